@@ -1,0 +1,4 @@
+Partial Class frmAccountBook_generalLedger
+    Inherits System.Windows.Forms.Form
+
+End Class

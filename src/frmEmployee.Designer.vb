@@ -1,0 +1,136 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmEmployee
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+        MyBase.New()
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Me.components = New System.ComponentModel.Container
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmEmployee))
+		Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
+		Me.btnNew = New System.Windows.Forms.ToolStripButton
+		Me.btnEdit = New System.Windows.Forms.ToolStripButton
+		Me.btnDelete = New System.Windows.Forms.ToolStripButton
+		Me.btnExportToExcel = New System.Windows.Forms.ToolStripButton
+		Me.ContextMenuDGV = New System.Windows.Forms.ContextMenuStrip(Me.components)
+		Me.dgvDBList = New SolleVik.KeyNavigationGrid
+		Me.ToolStrip1.SuspendLayout()
+		CType(Me.dgvDBList, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.SuspendLayout()
+		'
+		'ToolStrip1
+		'
+		Me.ToolStrip1.Font = New System.Drawing.Font("Times New Roman", 12.0!)
+		Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(24, 24)
+		Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnNew, Me.btnEdit, Me.btnDelete, Me.btnExportToExcel})
+		Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+		Me.ToolStrip1.Name = "ToolStrip1"
+		Me.ToolStrip1.Size = New System.Drawing.Size(529, 25)
+		Me.ToolStrip1.TabIndex = 6
+		Me.ToolStrip1.Text = "ToolStrip1"
+		'
+		'btnNew
+		'
+		Me.btnNew.Image = CType(resources.GetObject("btnNew.Image"), System.Drawing.Image)
+		Me.btnNew.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+		Me.btnNew.ImageTransparentColor = System.Drawing.Color.Magenta
+		Me.btnNew.Name = "btnNew"
+		Me.btnNew.Size = New System.Drawing.Size(60, 22)
+		Me.btnNew.Text = "&Mới"
+		Me.btnNew.ToolTipText = "Trong bảng này"
+		'
+		'btnEdit
+		'
+		Me.btnEdit.Image = CType(resources.GetObject("btnEdit.Image"), System.Drawing.Image)
+		Me.btnEdit.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+		Me.btnEdit.ImageTransparentColor = System.Drawing.Color.Magenta
+		Me.btnEdit.Name = "btnEdit"
+		Me.btnEdit.Size = New System.Drawing.Size(60, 22)
+		Me.btnEdit.Text = "&Sửa"
+		Me.btnEdit.ToolTipText = "Trong bảng này"
+		'
+		'btnDelete
+		'
+		Me.btnDelete.Image = CType(resources.GetObject("btnDelete.Image"), System.Drawing.Image)
+		Me.btnDelete.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+		Me.btnDelete.ImageTransparentColor = System.Drawing.Color.Magenta
+		Me.btnDelete.Name = "btnDelete"
+		Me.btnDelete.Size = New System.Drawing.Size(60, 22)
+		Me.btnDelete.Text = "&Xoá"
+		Me.btnDelete.ToolTipText = "Trong bảng này"
+		'
+		'btnExportToExcel
+		'
+		Me.btnExportToExcel.Image = CType(resources.GetObject("btnExportToExcel.Image"), System.Drawing.Image)
+		Me.btnExportToExcel.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+		Me.btnExportToExcel.ImageTransparentColor = System.Drawing.Color.Magenta
+		Me.btnExportToExcel.Name = "btnExportToExcel"
+		Me.btnExportToExcel.Size = New System.Drawing.Size(116, 22)
+		Me.btnExportToExcel.Text = "&Kết xuất ra Excel"
+		Me.btnExportToExcel.ToolTipText = "Go to the Object Category"
+		'
+		'ContextMenuDGV
+		'
+		Me.ContextMenuDGV.Name = "ContextMenuDGV"
+		Me.ContextMenuDGV.Size = New System.Drawing.Size(61, 4)
+		'
+		'dgvDBList
+		'
+		Me.dgvDBList.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+		Me.dgvDBList.Dock = System.Windows.Forms.DockStyle.Fill
+		Me.dgvDBList.Location = New System.Drawing.Point(0, 25)
+		Me.dgvDBList.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+		Me.dgvDBList.Name = "dgvDBList"
+		Me.dgvDBList.RowTemplate.Height = 23
+		Me.dgvDBList.Size = New System.Drawing.Size(529, 351)
+		Me.dgvDBList.TabIndex = 7
+		'
+		'frmEmployee
+		'
+		Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.ClientSize = New System.Drawing.Size(529, 376)
+		Me.Controls.Add(Me.dgvDBList)
+		Me.Controls.Add(Me.ToolStrip1)
+		Me.Font = New System.Drawing.Font("Times New Roman", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+		Me.KeyPreview = True
+		Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+		Me.MaximizeBox = False
+		Me.MinimumSize = New System.Drawing.Size(264, 191)
+		Me.Name = "frmEmployee"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "ĐỐI TƯỢNG NHÂN VIÊN"
+		Me.ToolStrip1.ResumeLayout(False)
+		Me.ToolStrip1.PerformLayout()
+		CType(Me.dgvDBList, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.ResumeLayout(False)
+		Me.PerformLayout()
+
+	End Sub
+	Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+	Friend WithEvents btnNew As System.Windows.Forms.ToolStripButton
+	Friend WithEvents btnEdit As System.Windows.Forms.ToolStripButton
+	Friend WithEvents btnDelete As System.Windows.Forms.ToolStripButton
+	Friend WithEvents btnExportToExcel As System.Windows.Forms.ToolStripButton
+	Friend WithEvents ContextMenuDGV As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents dgvDBList As KeyNavigationGrid
+#End Region
+End Class

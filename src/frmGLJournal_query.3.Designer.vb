@@ -1,0 +1,4 @@
+Partial Class frmGLJournal_query
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,131 @@
+Option Compare Text
+
+Imports System.Data
+
+Imports System.Data.OleDb
+Imports Microsoft.VisualBasic
+Imports VB = Microsoft.VisualBasic
+Imports AppConfig
+Imports CryptoHelpers
+Imports Helpers
+Imports Logging
+Imports Security
+Imports Shell
+Imports Status
+
+
+Public Class frmSMChangePassword
+
+    Private Sub frmSMChangePassword_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+    End Sub
+
+    Private Sub frmSMChangePassword_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            btnSave.Image = Image.FromFile(Application.StartupPath & "\Resources\shortcutsave.png")
+            btnCancel.Image = Image.FromFile(Application.StartupPath & "\Resources\shortcutcancel.png")
+            pbWindow.Image = Image.FromFile(Application.StartupPath & "\Resources\windows.png")
+            WorkspaceHelpers.CenterControlsHorizontally(btnSave, btnCancel)
+            WorkspaceHelpers.CenterControlsHorizontally(labelSave, labelCancel)
+        Catch
+        End Try
+        txtUserName.Text = RecordLookup.FilterValue
+        ChangeInterfaceLanguage()
+        WorkspaceHelpers.HideWaiting()
+        MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        Try
+            'Old Password
+            If txtOldPassword.TextLength = 0 Then
+                MsgBox(AuditLog.FormatRecordText(11, "Please type Old Password.", ""), MsgBoxStyle.Exclamation, DatabaseModule.Title)
+                txtOldPassword.Focus()
+                Exit Sub
+            End If
+
+            'New Password
+            If txtNewPassword.TextLength = 0 Then
+                MsgBox(AuditLog.FormatRecordText(12, "Please type New Password.", ""), MsgBoxStyle.Exclamation, DatabaseModule.Title)
+                txtNewPassword.Focus()
+                Exit Sub
+            End If
+
+            'Confirm Password
+            If txtConfirmPassword.TextLength = 0 Then
+                MsgBox(AuditLog.FormatRecordText(13, ".Please type Confirm Password.", ""), MsgBoxStyle.Exclamation, DatabaseModule.Title)
+                txtConfirmPassword.Focus()
+                Exit Sub
+            End If
+
+            'User Name
+            If txtUserName.TextLength = 0 Then
+                MsgBox(AuditLog.FormatRecordText(14, "Please type User Name.", ""), MsgBoxStyle.Exclamation, DatabaseModule.Title)
+                btnCancel.Focus()
+                Exit Sub
+            End If
+
+            If txtNewPassword.Text <> txtConfirmPassword.Text Then
+                MsgBox(AuditLog.FormatRecordText(15, "New Password and Confirm Password does not match.", ""), MsgBoxStyle.Exclamation, DatabaseModule.Title)
+                txtConfirmPassword.Focus()
+                Exit Sub
+            End If
+
+            Dim sSQL As String
+            Dim daOle As OleDbDataAdapter
+            Dim dtTable As DataTable
+
+            sSQL = "SELECT * FROM [tblUserCreation] where [UserName] = ?"
+            daOle = New OleDbDataAdapter(sSQL, DatabaseModule.gCon())
+            daOle.SelectCommand.Parameters.AddWithValue("@UserName", txtUserName.Text)
+            Dim cbCommandOle As OleDbCommandBuilder
+            cbCommandOle = New OleDbCommandBuilder(daOle)
+            dtTable = New DataTable
+            daOle.Fill(dtTable)
+            If dtTable.Rows.Count = 0 Then
+                Windows.Forms.MessageBox.Show("User Name does not exist.", DatabaseModule.Title, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
+                Exit Sub
+            Else
+                If PasswordHasher.ToEncrypt(txtOldPassword.Text, "YOUR_ENCRYPTION_KEY") <> dtTable.Rows(0)("UserPassword") Then
+                    MsgBox(AuditLog.FormatRecordText(16, "Old Password does not match.Can not complete.", ""), MsgBoxStyle.Exclamation, DatabaseModule.Title)
+                    txtOldPassword.Focus()
+                    Exit Sub
+                End If
+            End If
+
+            dtTable.Rows(0)("UserPassword") = PasswordHasher.ToEncrypt(txtNewPassword.Text, "YOUR_ENCRYPTION_KEY")
+            daOle.Update(dtTable)
+
+            MsgBox(AuditLog.FormatRecordText(18, "Change Password Successfully.", ""), MsgBoxStyle.Information, DatabaseModule.Title)
+            UsageTelemetry.LogUsage(AuditLog.FormatRecordText(329, "Change Password", ""))
+
+            Me.Close()
+        Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & " - btnSave_Click", MessageBoxIcon.Warning, False)
+        End Try
+    End Sub
+
+    Private Sub txtNewPassword_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtOldPassword.KeyPress, txtNewPassword.KeyPress, txtConfirmPassword.KeyPress, txtUserName.KeyPress
+        WorkspaceHelpers.CheckDataTypeStringOnly(e)
+    End Sub
+
+    Private Sub frmSMChangePassword_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            WorkspaceHelpers.InstantSaveData()
+        ElseIf e.KeyCode = Keys.F2 Then
+            WorkspaceHelpers.ToggleReportTypeAndCloseForms()
+        End If
+    End Sub
+
+    Public Sub ChangeInterfaceLanguage()
+        Try
+            WorkspaceHelpers.UcaseAllControlLabel(Me)
+        Catch
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,42 @@
+Partial Class frmUserDefineReport_formulaWizard
+    Inherits System.Windows.Forms.Form
+    Friend WithEvents labelFormula As System.Windows.Forms.GroupBox
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents btnMinus As System.Windows.Forms.Button
+    Friend WithEvents btnMultiply As System.Windows.Forms.Button
+    Friend WithEvents btnDivide As System.Windows.Forms.Button
+    Friend WithEvents btnLeftBracket As System.Windows.Forms.Button
+    Friend WithEvents btnRightBracket As System.Windows.Forms.Button
+    Friend WithEvents btnBackSpace As System.Windows.Forms.Button
+    Friend WithEvents btnClear As System.Windows.Forms.Button
+    Friend WithEvents txtFormula As Controls2.InputTextBox
+    Friend WithEvents btnEqual As System.Windows.Forms.Button
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents pageAccount As System.Windows.Forms.TabPage
+    Friend WithEvents pageCashFlow As System.Windows.Forms.TabPage
+    Friend WithEvents pageMath As System.Windows.Forms.TabPage
+    Friend WithEvents pageMisc As System.Windows.Forms.TabPage
+    Friend WithEvents labelOK As System.Windows.Forms.Label
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents labelCancel As System.Windows.Forms.Label
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents labelItemType As System.Windows.Forms.Label
+    Friend WithEvents btnEnterFormula1 As System.Windows.Forms.Button
+    Friend WithEvents listItemType As System.Windows.Forms.ListView
+    Friend WithEvents txtEndCode As Controls2.InputTextBox
+    Friend WithEvents txtStartCode As Controls2.InputTextBox
+    Friend WithEvents labelPeriod As FieldLabel
+    Friend WithEvents labelYear As FieldLabel
+    Friend WithEvents labelEndCode As FieldLabel
+    Friend WithEvents labelStartCode As FieldLabel
+    Friend WithEvents btnInputEndCode As System.Windows.Forms.Button
+    Friend WithEvents btnInputStartCode As System.Windows.Forms.Button
+    Friend WithEvents txtPeriod As OutlinedComboBox
+    Friend WithEvents txtYear As OutlinedComboBox
+    Friend WithEvents strEndCode As Controls2.InputTextBox
+    Friend WithEvents strStartCode As Controls2.InputTextBox
+    Friend WithEvents listCashFlow As System.Windows.Forms.ListView
+    Friend WithEvents btnEnterFormula_cashFlow As System.Windows.Forms.Button
+    Friend WithEvents labelCashFlowDesc As System.Windows.Forms.Label
+    Friend WithEvents listCashFlowItem As System.Windows.Forms.ListView
+End Class
