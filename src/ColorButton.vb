@@ -14,6 +14,13 @@ Public Class ColorButton
     Dim MouseOverInside As Integer
     Dim CurrentMouseOverState As Integer        '0 off, 1 hover (light), 2 pressed (dark)
     Dim CurrentButtonType As Integer    '0 recent, 1 fore, 2 back
+    ''' <summary>
+    ''' The ButtonType values the designer sets by name.
+    ''' </summary>
+    Public Enum ColorButtonType
+        forecolorButton = 1
+        backcolorButton = 2
+    End Enum
     Private _PopupColor As Integer
     Dim PopupMouseOverColor As Integer
     Dim PopupMouseOverButton As Integer

@@ -83,6 +83,18 @@ Partial Public Class FlatComboBox
         End If
     End Sub
 
+    Private Sub ListBox1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' Releasing the button over an item picks it: the list closes and Click tells the form.
+        If mouseInList And ListBox1.SelectedIndex >= 0 Then
+            Me.Text = CStr(ListBox1.SelectedItem)
+            ListBox1.Visible = False
+            NativeMethods.ReleaseCapture()
+            paintState = 0
+            Me.Invalidate()
+            RaiseEvent Click(Me, EventArgs.Empty)
+        End If
+    End Sub
+
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim p2 As NativeMethods.NativePoint
         Dim WR As NativeMethods.NativeRect
@@ -215,6 +227,28 @@ Partial Public Class FlatComboBox
         Me.DropDown()
         paintState = 2
         Me.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the item list under the box. The list goes onto the form, so that it can reach past
+    ''' the box's own edges, and takes the mouse, so that a click outside it closes it again
+    ''' (ListBox1_MouseDown). Called while the list is open, it closes the list.
+    ''' </summary>
+    Public Sub DropDown()
+        If ListBox1.Visible Then
+            ListBox1.Visible = False
+            NativeMethods.ReleaseCapture()
+            Exit Sub
+        End If
+        Dim host As Control = Me.FindForm()
+        If host Is Nothing Then host = Me.Parent
+        If host Is Nothing Then Exit Sub
+        If ListBox1.Parent IsNot host Then host.Controls.Add(ListBox1)
+        Dim below As Point = host.PointToClient(Me.PointToScreen(New Point(0, Me.Height)))
+        ListBox1.SetBounds(below.X, below.Y, Me.Width, ListBox1.Height)
+        ListBox1.BringToFront()
+        ListBox1.Visible = True
+        NativeMethods.SetCapture(ListBox1.Handle.ToInt32)
     End Sub
 
     Public Event Click(ByVal Sender As Object, ByVal e As System.EventArgs)

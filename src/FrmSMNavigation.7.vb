@@ -43,7 +43,7 @@ Partial Public Class frmSMNavigation
 
     Private Sub frmSMNavigation_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.OpenCurrentAccountNavigation()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -52,10 +52,10 @@ Partial Public Class frmSMNavigation
     Public Sub ChangeInterfaceLanguage()
         ' The first step that throws skips all the later steps, with no message.
         Try
-            Helpers.WorkspaceHelpers.ChangeControlLabel(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             SetCompanyNamePeriodOnTitle()
             SetUserDefineItemName()
-            Shell.MyAccess.AppSession.GetInstance().ChangeInterfaceLanguage()
+            My.Forms.frmMDI.ChangeInterfaceLanguage()
         Catch
         End Try
 

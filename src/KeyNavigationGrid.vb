@@ -4,7 +4,7 @@ Imports Helpers
 
 ''' <summary>
 ''' Grid that raises events for Enter, Escape, Up and Down before the built-in key handling runs,
-''' and paints a one-pixel border in WorkspaceHelpers.GridBorderColor.
+''' and paints a one-pixel border in WorkspaceHelpers.DetailLineColor.
 ''' </summary>
 Public Class KeyNavigationGrid
 
@@ -38,7 +38,7 @@ Public Class KeyNavigationGrid
             g = Graphics.FromHwnd(Me.Handle)
 
             ' uses g to draw the border
-            g.DrawRectangle(New Pen(WorkspaceHelpers.GridBorderColor), Me.ClientRectangle.Left, Me.ClientRectangle.Top, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+            g.DrawRectangle(New Pen(WorkspaceHelpers.DetailLineColor), Me.ClientRectangle.Left, Me.ClientRectangle.Top, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
 
             ' dispose g
             g.Dispose()

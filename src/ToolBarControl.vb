@@ -46,6 +46,24 @@ Public Class ToolBarControl
                   ControlStyles.DoubleBuffer, True)
    End Sub
 
+   ''' <summary>
+   ''' Adds a button after the last one, ButtonWidth pixels wide; the first one starts just right of
+   ''' the grip dots. A marker (isMarker) is a separator between groups of buttons, drawn as a
+   ''' line, and never clicks.
+   ''' </summary>
+   Public Sub AddButton(ByVal icon As System.Drawing.Icon, ByVal caption As String, ByVal ButtonWidth As Integer, ByVal isMarker As Boolean)
+      Dim ButtonLeft As Integer = ButtonSize + 2
+      If UBoundButtonCount > 0 Then ButtonLeft = Bounds(UBoundButtonCount - 1).Right + 1
+      ReDim Preserve Bounds(UBoundButtonCount), Icons(UBoundButtonCount), Captions(UBoundButtonCount), Indent(UBoundButtonCount)
+      ' Rows 1 to 23, the height the separator line takes.
+      Bounds(UBoundButtonCount) = New System.Drawing.Rectangle(ButtonLeft, 1, ButtonWidth, 22)
+      Icons(UBoundButtonCount) = icon
+      Captions(UBoundButtonCount) = caption
+      Indent(UBoundButtonCount) = isMarker
+      UBoundButtonCount = UBoundButtonCount + 1
+      Me.Invalidate()
+   End Sub
+
    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
       Dim S As IntPtr 'Handle to surface to create
       Dim DC As IntPtr 'Handle to DC on surface

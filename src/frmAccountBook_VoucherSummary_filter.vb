@@ -27,7 +27,7 @@ Public Class frmAccountBook_voucherSummary_filter
     'با بسته شدن فرم، فرم از لیست فرمهای باز پاک می شود
     Private Sub frmAccountBook_voucherSummary_filter_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Pairs with the Add at the end of Load, so the list only holds forms that are still open.
-        frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     'رویداد لود فرم
@@ -80,7 +80,7 @@ Public Class frmAccountBook_voucherSummary_filter
         Call ChangeInterfaceLanguage()
 
         'اضافه کردن فرم به لیست فرمهای باز
-        frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     'دکمه اعمال فیلتر
@@ -125,7 +125,7 @@ Public Class frmAccountBook_voucherSummary_filter
             Else
                 ShowWaiting("")
                 VoucherSummaryForm = New frmAccountBook_voucherSummary
-                VoucherSummaryForm.MdiParent = frmMain
+                VoucherSummaryForm.MdiParent = My.Forms.frmMDI
                 VoucherSummaryForm.Show()
             End If
 
@@ -164,7 +164,7 @@ Public Class frmAccountBook_voucherSummary_filter
     'کلید های میان برای فرم جاری
     Private Sub frmSMInputInfo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Windows.Forms.Keys.F1 Then 'کمک
-            Call G_HelpContext()
+            Call OpenHelpHTMLFile()
         ElseIf e.KeyCode = Windows.Forms.Keys.F2 Then
             Call ToggleReportTypeAndCloseForms()
         End If
@@ -173,7 +173,7 @@ Public Class frmAccountBook_voucherSummary_filter
     'جهت نمایش نوشتار فرم به زبان کاربر
     Sub ChangeInterfaceLanguage() 'آگاه سازی فرم جهت نمایش زبان
         Try
-            Call Change_Form_Language(Me)
+            Call ApplyFormLanguage(Me)
         Catch ex As Exception
 
         End Try
@@ -182,6 +182,11 @@ Public Class frmAccountBook_voucherSummary_filter
     'قبول نکردن کلید های خاص در فیلد های متنی
     Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtStartDate.KeyPress, txtEndDate.KeyPress
         Call reject_specialkey(e)
+    End Sub
+
+    Private Sub reject_specialkey(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        ' The date fields take digits, date separators and editing keys only.
+        If Not (Char.IsDigit(e.KeyChar) OrElse Char.IsControl(e.KeyChar) OrElse "/-.".IndexOf(e.KeyChar) >= 0) Then e.Handled = True
     End Sub
 
 End Class

@@ -34,8 +34,8 @@ Partial Public Class frmAccountBook_codeBalance
         WorkspaceHelpers.ShowWaiting(StringTable.GetString(23928))
 
         '0==循环所有科目,计算科目在某个月的余额----------------------
-        SqlExecutor.Execute(StringTable.GetString(23960), DatabaseModule.GetConnection())
-        SqlExecutor.Execute(StringTable.GetString(24044), DatabaseModule.GetConnection())
+        SqlExecutor.SqlAction(StringTable.GetString(23960), DatabaseModule.OpenUseConn())
+        SqlExecutor.SqlAction(StringTable.GetString(24044), DatabaseModule.OpenUseConn())
         '2.1创建计算的数据表
         WorkspaceHelpers.ShowWaiting(StringTable.GetString(24138))
         Dim strSQL As String
@@ -47,12 +47,12 @@ Partial Public Class frmAccountBook_codeBalance
 
         End If
 
-        Dim oleDataAdapter_source As New OleDbDataAdapter(strSQL, DatabaseModule.GetSourceConnection())
+        Dim oleDataAdapter_source As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         Dim DataTable_Excel As New DataTable
         oleDataAdapter_source.Fill(DataTable_Excel)
 
         strSQL = StringTable.GetString(26160)
-        Dim oleDataAdapter As New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        Dim oleDataAdapter As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         Dim oleDataAdapterCommandBuilder As New OleDbCommandBuilder(oleDataAdapter)
 
         Dim objDataTable As New DataTable
@@ -87,7 +87,7 @@ Partial Public Class frmAccountBook_codeBalance
         End If
 
         strSQL = StringTable.GetString(26888)
-        oleDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        oleDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         oleDataAdapterCommandBuilder = New OleDbCommandBuilder(oleDataAdapter)
         objDataTable = New DataTable
         oleDataAdapter.Fill(objDataTable)
@@ -101,7 +101,7 @@ Partial Public Class frmAccountBook_codeBalance
             StringTable.GetString(27218) & CStr(DatabaseHelper.FirstSegmentLength) & _
             StringTable.GetString(27974)
 
-            Dim oleDataAdapterSum As New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+            Dim oleDataAdapterSum As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim DataTable_ExcelSum As New DataTable
             oleDataAdapterSum.Fill(DataTable_ExcelSum)
             For Each lrowTmp As DataRow In DataTable_ExcelSum.Rows
@@ -140,7 +140,7 @@ Partial Public Class frmAccountBook_codeBalance
             StringTable.GetString(29004) & CStr(DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength) & _
             StringTable.GetString(29760)
 
-            Dim oleDataAdapterSum As New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+            Dim oleDataAdapterSum As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim DataTable_ExcelSum As New DataTable
             oleDataAdapterSum.Fill(DataTable_ExcelSum)
             For Each lrowTmp As DataRow In DataTable_ExcelSum.Rows
@@ -179,7 +179,7 @@ Partial Public Class frmAccountBook_codeBalance
             StringTable.GetString(30788) & CStr(DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength) & _
             StringTable.GetString(31544)
 
-            Dim oleDataAdapterSum As New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+            Dim oleDataAdapterSum As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim DataTable_ExcelSum As New DataTable
             oleDataAdapterSum.Fill(DataTable_ExcelSum)
             For Each lrowTmp As DataRow In DataTable_ExcelSum.Rows
@@ -218,7 +218,7 @@ Partial Public Class frmAccountBook_codeBalance
             StringTable.GetString(32572) & CStr(DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength + DatabaseHelper.FourthSegmentLength) & _
             StringTable.GetString(33328)
 
-            Dim oleDataAdapterSum As New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+            Dim oleDataAdapterSum As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim DataTable_ExcelSum As New DataTable
             oleDataAdapterSum.Fill(DataTable_ExcelSum)
             For Each lrowTmp As DataRow In DataTable_ExcelSum.Rows
@@ -252,7 +252,7 @@ Partial Public Class frmAccountBook_codeBalance
         '汇总求合计
         Call WorkspaceHelpers.ShowWaiting(StringTable.GetString(34198))
         strSQL = StringTable.GetString(34224)
-        oleDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        oleDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         oleDataAdapterCommandBuilder = New OleDbCommandBuilder(oleDataAdapter)
 
         objDataTable = New DataTable
@@ -283,7 +283,7 @@ Partial Public Class frmAccountBook_codeBalance
             If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_tzdf"))) < 0.0001 Then objDataRow("cn_tzdf") = System.DBNull.Value
 
             objDataRow("ln") = lngDate
-            If DatabaseHelper.IsSubSubject(CStr(objDataRow("cn_custid"))) OrElse DatabaseHelper.GetLookupLevel(CStr(objDataRow("cn_custid"))) = _codeGrade Then
+            If DatabaseHelper.IsDetailCode(CStr(objDataRow("cn_custid"))) OrElse DatabaseHelper.GetLookupLevel(CStr(objDataRow("cn_custid"))) = _codeGrade Then
                 dblqcyeOfsum = dblqcyeOfsum + ImeHelper.ToDoubleOrZero(objDataRow("cn_qcye"))
                 dblmcjfOfsum = dblmcjfOfsum + ImeHelper.ToDoubleOrZero(objDataRow("cn_mcjf"))
                 dblmcdfOfsum = dblmcdfOfsum + ImeHelper.ToDoubleOrZero(objDataRow("cn_mcdf"))
@@ -316,7 +316,7 @@ Partial Public Class frmAccountBook_codeBalance
         objDataTable.AcceptChanges()
 
         '显示数据
-        Me.g_dtbDayLog = objDataTable
+        Me.gDTLUsrCodeBalance = objDataTable
 
         Try
             Me.bsDayLog.DataSource = objDataTable

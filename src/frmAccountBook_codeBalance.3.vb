@@ -29,7 +29,7 @@ Partial Public Class frmAccountBook_codeBalance
 
 
             ' Option Compare Text makes this string comparison case-insensitive.
-            If BalanceType = modVariables.SegMask(0) Then
+            If BalanceType = "ALL" Then
                 GetDeferTran = "select SegMask,TranDate,sum(Amount),Beg =(select AggrMonthOpenBalance from Account where SegMask = ?" _
                                & ")  From AccountSegAnalysis where SegMask like ?" _
                                & " Group by SegMask,TranDate,Beg Order by TranDate"
@@ -48,7 +48,7 @@ Partial Public Class frmAccountBook_codeBalance
             End If
 
             cmdDeferTran.CommandText = GetDeferTran
-            cmdDeferTran.Connection = DatabaseModule.CreateConnection()
+            cmdDeferTran.Connection = DatabaseModule.OpenUseConn()
 
             Dim adp As New OleDb.OleDbDataAdapter(cmdDeferTran)
             Dim Datatable As New DataTable
@@ -62,7 +62,7 @@ Partial Public Class frmAccountBook_codeBalance
 
                 expression = "select * from DailyBalance where SegMask like ? and TranDate like ?"
 
-                Dim cmdApplyBase As New OleDb.OleDbCommand(expression, DatabaseModule.GetConnection())
+                Dim cmdApplyBase As New OleDb.OleDbCommand(expression, DatabaseModule.OpenUseConn())
                 cmdApplyBase.Parameters.AddWithValue("@p1", CDate(row("TranDate")).ToString("yyyyMMdd"))
                 ' Bound by position to the two ? markers above, in this order.
                 cmdApplyBase.Parameters.AddWithValue("@p2", row(0).ToString())

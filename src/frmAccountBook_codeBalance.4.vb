@@ -42,13 +42,13 @@ Partial Public Class frmAccountBook_codeBalance
         WorkspaceHelpers.ShowWaiting("Processing...")
         ' The correlated subquery sets DEBIT on every row. A code with no usr_beginbalance row
         ' gets NULL, and more than one match for a code makes the statement fail.
-        SqlExecutor.ExecuteCommand("update acc_codebalance set acc_codebalance.DEBIT = " & _
+        SqlExecutor.SqlAction("update acc_codebalance set acc_codebalance.DEBIT = " & _
                              "(select usr_beginbalance.debit from usr_beginbalance " & _
-                             "where usr_beginbalance.CODEBALANCE = acc_codebalance.CODEBALANCE)", DatabaseModule.GetConnection())
+                             "where usr_beginbalance.CODEBALANCE = acc_codebalance.CODEBALANCE)", DatabaseModule.OpenUseConn())
         ' CREDIT is set in a separate statement with the same matching rules as DEBIT.
-        SqlExecutor.ExecuteCommand("update acc_codebalance set acc_codebalance.CREDIT = " & _
+        SqlExecutor.SqlAction("update acc_codebalance set acc_codebalance.CREDIT = " & _
                              "(select usr_beginbalance.credit from usr_beginbalance " & _
-                             "where usr_beginbalance.CODEBALANCE = acc_codebalance.CODEBALANCE)", DatabaseModule.GetConnection())
+                             "where usr_beginbalance.CODEBALANCE = acc_codebalance.CODEBALANCE)", DatabaseModule.OpenUseConn())
         WorkspaceHelpers.ShowWaiting("Calculating...")
 
         Dim tmpString As String
@@ -65,15 +65,14 @@ Partial Public Class frmAccountBook_codeBalance
                     " and convert(datetime,acc_transaction.VoucherDate,103) >= '" & Replace(StartDate, "'", "''") & "'"
         End If
 
-        ' Reads go through the report connection, while writes to acc_codebalance go through
-        ' GetConnection.
-        Dim objDataAdapter As New OleDb.OleDbDataAdapter(tmpString, DatabaseModule.GetReportConnection())
+        ' Reads and the writes to acc_codebalance both go through DatabaseModule.OpenUseConn().
+        Dim objDataAdapter As New OleDb.OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
         Dim objectTable2 As New DataTable()
         objDataAdapter.Fill(objectTable2)
 
         tmpString = "Select *from acc_codebalance"
 
-        Dim ObjectDataAdapterCodeBalance As New OleDb.OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+        Dim ObjectDataAdapterCodeBalance As New OleDb.OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
         ' The command builder creates the insert, update and delete commands from the select.
         ' Update and delete need the select to return a primary key or unique column, while
         ' inserts do not.
@@ -124,7 +123,7 @@ Partial Public Class frmAccountBook_codeBalance
                     " and convert(datetime,acc_codebalance.VoucherDate,103) >= '" & Replace(StartDate, "'", "''") & "'" & _
                     " and convert(datetime,acc_codebalance.VoucherDate,103) <= '" & Replace(EndDate, "'", "''") & "'"
         End If
-        objDataAdapter = New OleDbDataAdapter(tmpString, DatabaseModule.GetReportConnection())
+        objDataAdapter = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
         objectTable2 = New DataTable()
         objDataAdapter.Fill(objectTable2)
 
@@ -133,7 +132,7 @@ Partial Public Class frmAccountBook_codeBalance
         For Each ObjectRowCodeBalance_1 In objectTable2.Rows
             tmpString = "Select *from acc_codebalance " & _
                             " where acc_codebalance.CODEBALANCE = '" & Replace(ObjectRowCodeBalance_1("CODEBALANCE").ToString(), "'", "''") & "'"
-            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
             ObjectCommandBuilderCodebalance = New OleDbCommandBuilder(ObjectDataAdapterCodeBalance)
             ObjectTableCodeBalance = New DataTable()
             ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
@@ -172,7 +171,7 @@ Partial Public Class frmAccountBook_codeBalance
         Next
 
         tmpString = "Select *from acc_codebalance"
-        ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+        ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
         ObjectCommandBuilderCodebalance = New OleDbCommandBuilder(ObjectDataAdapterCodeBalance)
         ObjectTableCodeBalance = New DataTable()
         ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
@@ -185,7 +184,7 @@ Partial Public Class frmAccountBook_codeBalance
         ObjectDataAdapterCodeBalance.Update(ObjectTableCodeBalance) ' Update du lieu trong bang usr-GENERAL-CODEBALANCE
         'Lay bang usr_general_codebalance
         tmpString = "Select *from acc_codebalance"
-        objDataAdapter = New OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+        objDataAdapter = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
         ' The builder is attached to objDataAdapter so the grade blocks below can insert their
         ' grouped rows through objectTable2.
         ObjectCommandBuilderCodebalance = New OleDbCommandBuilder(objDataAdapter)
@@ -202,7 +201,7 @@ Partial Public Class frmAccountBook_codeBalance
                              "Sum(acc_codebalance.closing) AS sumclosing, " & _
                              "Sum(acc_codebalance.CREDIT) AS sumCREDIT from acc_codebalance " & _
                               "group by Left(acc_codebalance.CODEBALANCE, " & DatabaseHelper.FirstSegmentLength & ")"
-            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
             ObjectTableCodeBalance = New DataTable()
             ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
 
@@ -244,7 +243,7 @@ Partial Public Class frmAccountBook_codeBalance
                              "Sum(acc_codebalance.closing) AS sumclosing, " & _
                              "Sum(acc_codebalance.CREDIT) AS sumCREDIT from acc_codebalance " & _
                               "group by Left(acc_codebalance.CODEBALANCE, " & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength) & ")"
-            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
             ObjectTableCodeBalance = New DataTable()
             ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
@@ -277,7 +276,7 @@ Partial Public Class frmAccountBook_codeBalance
                              "Sum(acc_codebalance.closing) AS sumclosing, " & _
                              "Sum(acc_codebalance.CREDIT) AS sumCREDIT from acc_codebalance " & _
                               "group by Left(acc_codebalance.CODEBALANCE, " & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength) & ")"
-            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
             ObjectTableCodeBalance = New DataTable()
             ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
@@ -310,7 +309,7 @@ Partial Public Class frmAccountBook_codeBalance
                              "Sum(acc_codebalance.closing) AS sumclosing, " & _
                              "Sum(acc_codebalance.CREDIT) AS sumCREDIT from acc_codebalance " & _
                               "group by Left(acc_codebalance.CODEBALANCE, " & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength + DatabaseHelper.FourthSegmentLength) & ")"
-            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+            ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
             ObjectTableCodeBalance = New DataTable()
             ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
@@ -340,7 +339,7 @@ Partial Public Class frmAccountBook_codeBalance
         WorkspaceHelpers.ShowWaiting("Total balance grade1")
         tmpString = "Select *from acc_codebalance"
 
-        objDataAdapter = New OleDbDataAdapter(tmpString, DatabaseModule.GetConnection())
+        objDataAdapter = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
         ObjectCommandBuilderCodebalance = New OleDbCommandBuilder(objDataAdapter)
         objectTable2 = New DataTable()
         objDataAdapter.Fill(objectTable2)
@@ -392,9 +391,9 @@ Partial Public Class frmAccountBook_codeBalance
             ' which equals the row count, so with 12 rows the ords run 0 to 11 and the total row
             ' gets 12 and sorts last.
             ObjectRowCodeBalance_1("ord") = numRecord
-            ' Only order codes and rows at exactly level _codeGrade are added into the total row.
+            ' Only detail codes and rows at exactly level _codeGrade are added into the total row.
             ' Rows at other levels are shown but not counted.
-            If DatabaseHelper.IsOrderCode(CStr(ObjectRowCodeBalance_1("CODEBALANCE"))) _
+            If DatabaseHelper.IsDetailCode(CStr(ObjectRowCodeBalance_1("CODEBALANCE"))) _
                  OrElse (DatabaseHelper.GetLookupLevel(CStr(ObjectRowCodeBalance_1("codebalance"))) = _codeGrade) _
                  Then
                 'Store total number of balance
@@ -446,11 +445,11 @@ Partial Public Class frmAccountBook_codeBalance
 
         Try
             'Update data grid
-            BindingSource_GRID.DataSource = objectTable2
+            bsDayLog.DataSource = objectTable2
             ' The DataTable is exposed through a DataView, which supports sorting by the ord
             ' column.
-            BindingSource_GRID.Sort = "ord"
-            dgvDataList.DataSource = BindingSource_GRID
+            bsDayLog.Sort = "ord"
+            dgvDataList.DataSource = bsDayLog
 
             Application.DoEvents()
 

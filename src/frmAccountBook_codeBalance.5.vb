@@ -11,6 +11,12 @@ Partial Public Class frmAccountBook_codeBalance
     Inherits Form
 
     Private _activeGrid As DataGridView
+    ' TblSetupOption columns of the column menu; INDEXCODE is the key HandleColumnMenuCheckedChanged selects by.
+    Private Const TLTG_COL_FIELD As String = "FIELD_NAME"
+    Private Const TLTG_COL_VISIBLE As String = "VISIBLE"
+    Private Const TLTG_COL_CAPTION As String = "Caption_VN"
+    Private Const TLTG_COL_CAPTION_EN As String = "Caption_EN"
+    Private Const TLTG_COL_INDEX As String = "INDEXCODE"
 
     Friend WithEvents btnFilter As System.Windows.Forms.ToolStripButton
     Friend WithEvents dgvDataList As KeyNavigationGrid
@@ -20,7 +26,7 @@ Partial Public Class frmAccountBook_codeBalance
 
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         ' The form is taken off the MDI form list that HandleFormLoad added it to.
-        mainMDI.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         ' The location is saved only in the Normal state, so maximized or minimized bounds are
         ' never stored.
@@ -45,7 +51,7 @@ Partial Public Class frmAccountBook_codeBalance
         End Try
         Call ChangeInterfaceLanguage()
         ' The form joins the MDI form list only after its language has been applied.
-        mainMDI.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     ''' <summary>
@@ -84,7 +90,7 @@ Partial Public Class frmAccountBook_codeBalance
         If Not ImeHelper.ActivateMdiChildByName("frmAccountBook_subsidiaryLedger") Then
             WorkspaceHelpers.ShowWaiting("")
             WorkspaceHelpers.SubsidiaryLedgerForm = New frmAccountBook_subsidiaryLedger
-            WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent = mainMDI
+            WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent = My.Forms.frmMDI
             WorkspaceHelpers.SubsidiaryLedgerForm.Show()
         End If
         WorkspaceHelpers.SubsidiaryLedgerForm.CalcShowResult(StartDate, EndDate, BalanceType, xRow.Cells("COL_ASSET_CODE").Value, xRow.Cells("COL_ASSET_NAME").Value, False, _includeSubordinate, False, False, False)
@@ -108,7 +114,7 @@ Partial Public Class frmAccountBook_codeBalance
             If Not ImeHelper.ActivateMdiChildByName("frmAccountBook_subsidiaryLedger") Then
                 WorkspaceHelpers.ShowWaiting("")
                 WorkspaceHelpers.SubsidiaryLedgerForm = New frmAccountBook_subsidiaryLedger
-                WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent = mainMDI
+                WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent = My.Forms.frmMDI
                 WorkspaceHelpers.SubsidiaryLedgerForm.Show()
             End If
             WorkspaceHelpers.SubsidiaryLedgerForm.CalcShowResult(StartDate, EndDate, BalanceType, xRow.Cells("COL_ASSET_CODE").Value, xRow.Cells("COL_ASSET_NAME").Value, False, _includeSubordinate, False, False, False)
@@ -233,7 +239,7 @@ Partial Public Class frmAccountBook_codeBalance
     ''' <remarks></remarks>
     Private Sub HandleKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.RefreshCurrentForm()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -242,7 +248,7 @@ Partial Public Class frmAccountBook_codeBalance
     Public Sub ChangeInterfaceLanguage()
 
         Try
-            WorkspaceHelpers.LoadLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
             btnFilter.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnFilter.Name)
             btnRefresh.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnRefresh.Name)

@@ -16,7 +16,7 @@ Partial Public Class frmAccountBook_codeBalance
             If dgvDataList.RowCount = 0 Then Exit Sub
 
             Dim frmNewPreview As New frmFRReport_preview
-            frmNewPreview.MdiParent = Shell.MyAccess.ApplicationState.GetMenuParent()
+            frmNewPreview.MdiParent = My.Forms.frmMDI
             ' The preview is shown before the report loads, so it stays open even if ShowReport
             ' fails.
             frmNewPreview.Show()

@@ -13,6 +13,8 @@ Partial Public Class frmAccountBook_codeBalance
     Private _codeGrade As Integer
     Private _includeSubordinate As Boolean
     Private _groupByTotal As Boolean
+    Private bsDayLog As New BindingSource
+    Private gDTLUsrCodeBalance As DataTable
 
     ''' <summary>
     ''' Keeps the chosen options in fields, then fills the report with one of two calculations that

@@ -86,7 +86,7 @@ Partial Public Class frmAccountBook_codeBalance
             ' SplitRow 5 all depend on this row.
             StartRow = 6
             Dim TypeCode1 As Long = 0, TypeCode2 As Long = 0, TypeCode3 As Long = 0
-            For Each RowList As DataRow In dtbDataList.Rows
+            For Each RowList As DataRow In gDTLUsrCodeBalance.Rows
                 ' A voucher date or code that cannot be read, such as DBNull, leaves these two
                 ' cells blank instead of ending the export.
                 Try
@@ -175,27 +175,27 @@ Partial Public Class frmAccountBook_codeBalance
             xls.ActiveSheet.Range("A4:K" & CStr(StartRow - 1)).VerticalAlignment = -4160
             xls.ActiveSheet.Range("A4:K" & CStr(StartRow - 1)).WrapText = True
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("A6:A" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "VoucherDate")
+            xls.ActiveSheet.Range("A6:A" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "VoucherDate")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("B6:B" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "VoucherCode")
+            xls.ActiveSheet.Range("B6:B" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "VoucherCode")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("C6:C" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "VoucherContent")
+            xls.ActiveSheet.Range("C6:C" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "VoucherContent")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("D6:D" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "accountCode")
+            xls.ActiveSheet.Range("D6:D" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "accountCode")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("E6:E" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "accountName")
+            xls.ActiveSheet.Range("E6:E" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "accountName")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("F6:F" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "accountBalanceNameOpenDr")
+            xls.ActiveSheet.Range("F6:F" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "accountBalanceNameOpenDr")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("G6:G" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "accountBalanceNameOpenCr")
+            xls.ActiveSheet.Range("G6:G" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "accountBalanceNameOpenCr")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("H6:H" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "accountBalanceNameCloseDr")
+            xls.ActiveSheet.Range("H6:H" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "accountBalanceNameCloseDr")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("I6:I" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "accountBalanceNameCloseCr")
+            xls.ActiveSheet.Range("I6:I" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "accountBalanceNameCloseCr")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("J6:J" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "accountBalanceVoucherNameDr")
+            xls.ActiveSheet.Range("J6:J" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "accountBalanceVoucherNameDr")
             WorkspaceHelpers.ShowWaiting("Định dạng")
-            xls.ActiveSheet.Range("K6:K" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "accountBalanceVoucherNameCr")
+            xls.ActiveSheet.Range("K6:K" & CStr(StartRow - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "accountBalanceVoucherNameCr")
 
             xls.ActiveSheet.Cells(1, 1).Select()
             ' Freezes the heading rows and the date, code and content columns while scrolling.

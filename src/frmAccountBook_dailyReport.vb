@@ -66,8 +66,8 @@ Public Class frmAccountBook_dailyReport
         ' These run on the shared connection before any accumulation. AccumulateCodeAmount adds
         ' onto any row it already finds for a code, so whatever rows exist at this point feed
         ' straight into the totals.
-        FinanceCommands.SqlExecutor.ExecuteSql(StringTable.StringTable.GetString(74120), AppConfig.DatabaseModule.LoadSharedConnectionString())
-        FinanceCommands.SqlExecutor.ExecuteSql(StringTable.StringTable.GetString(74214), AppConfig.DatabaseModule.LoadSharedConnectionString())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.StringTable.GetString(74120), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.StringTable.GetString(74214), AppConfig.DatabaseModule.OpenUseConn())
         Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(74298))
 
         ' Doubling apostrophes keeps each value inside its SQL literal.
@@ -108,7 +108,7 @@ Public Class frmAccountBook_dailyReport
 
         ' Vouchers are read through LoadConnectionString, while the work tables written below all
         ' use the shared connection.
-        Dim rdaQuery As New OleDb.OleDbDataAdapter(strQuery, AppConfig.DatabaseModule.LoadConnectionString())
+        Dim rdaQuery As New OleDb.OleDbDataAdapter(strQuery, AppConfig.DatabaseModule.connstr)
         Dim dtQuery As New DataTable
 
         rdaQuery.Fill(dtQuery)
@@ -134,12 +134,12 @@ Public Class frmAccountBook_dailyReport
             Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(75842))
 
             strSql = StringTable.StringTable.GetString(75874)
-            rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+            rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
             Dim dtCode As New DataTable
             rdaQuery.Fill(dtCode)
 
             strSql = StringTable.StringTable.GetString(75968)
-            rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+            rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
             cmdNew = New OleDb.OleDbCommandBuilder(rdaNew)
             dtNew = New DataTable
 
@@ -165,12 +165,12 @@ Public Class frmAccountBook_dailyReport
             '打印所有科目、不论有无都打印
             If Me.CodeGrade >= 1 Then
                 strSql = StringTable.StringTable.GetString(76470) & Tracking.DatabaseHelper.FirstSegmentLength & StringTable.StringTable.GetString(76528) & Tracking.DatabaseHelper.FirstSegmentLength & StringTable.StringTable.GetString(77042) & Tracking.DatabaseHelper.FirstSegmentLength & StringTable.StringTable.GetString(77108)
-                rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+                rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
                 dtQuery = New DataTable
                 rdaQuery.Fill(dtQuery)
 
                 strSql = StringTable.StringTable.GetString(77116)
-                rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+                rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
                 cmdNew = New OleDb.OleDbCommandBuilder(rdaNew)
                 dtNew = New DataTable
 
@@ -195,12 +195,12 @@ Public Class frmAccountBook_dailyReport
             If Me.CodeGrade >= 2 Then
                 '使用+也可以使用 & 来连接字符
                 strSql = StringTable.StringTable.GetString(77610) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength) & StringTable.StringTable.GetString(77668) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength) & StringTable.StringTable.GetString(78182) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength) & StringTable.StringTable.GetString(78248)
-                rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+                rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
                 dtQuery = New DataTable
                 rdaQuery.Fill(dtQuery)
 
                 strSql = StringTable.StringTable.GetString(78256)
-                rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+                rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
                 cmdNew = New OleDb.OleDbCommandBuilder(rdaNew)
                 dtNew = New DataTable
 
@@ -225,12 +225,12 @@ Public Class frmAccountBook_dailyReport
             If Me.CodeGrade >= 3 Then
                 '使用+也可以使用 & 来连接字符
                 strSql = StringTable.StringTable.GetString(78748) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength + Tracking.DatabaseHelper.ThirdSegmentLength) & StringTable.StringTable.GetString(78806) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength + Tracking.DatabaseHelper.ThirdSegmentLength) & StringTable.StringTable.GetString(79320) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength + Tracking.DatabaseHelper.ThirdSegmentLength) & StringTable.StringTable.GetString(79386)
-                rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+                rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
                 dtQuery = New DataTable
                 rdaQuery.Fill(dtQuery)
 
                 strSql = StringTable.StringTable.GetString(79394)
-                rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+                rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
                 cmdNew = New OleDb.OleDbCommandBuilder(rdaNew)
                 dtNew = New DataTable
 
@@ -254,12 +254,12 @@ Public Class frmAccountBook_dailyReport
             If Me.CodeGrade >= 4 Then
                 '使用+也可以使用 & 来连接字符
                 strSql = StringTable.StringTable.GetString(79886) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength + Tracking.DatabaseHelper.ThirdSegmentLength + Tracking.DatabaseHelper.FourthSegmentLength) & StringTable.StringTable.GetString(79944) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength + Tracking.DatabaseHelper.ThirdSegmentLength + Tracking.DatabaseHelper.FourthSegmentLength) & StringTable.StringTable.GetString(80458) & CStr(Tracking.DatabaseHelper.FirstSegmentLength + Tracking.DatabaseHelper.SecondSegmentLength + Tracking.DatabaseHelper.ThirdSegmentLength + Tracking.DatabaseHelper.FourthSegmentLength) & StringTable.StringTable.GetString(80524)
-                rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+                rdaQuery = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
                 dtQuery = New DataTable
                 rdaQuery.Fill(dtQuery)
 
                 strSql = StringTable.StringTable.GetString(80532)
-                rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+                rdaNew = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
                 cmdNew = New OleDb.OleDbCommandBuilder(rdaNew)
                 dtNew = New DataTable
 
@@ -284,7 +284,7 @@ Public Class frmAccountBook_dailyReport
         '金额求和期初、期末金额
         Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(80968))
         strSql = StringTable.StringTable.GetString(81004)
-        Dim rdaEnding As New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+        Dim rdaEnding As New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
 
         Dim cmdEnding As New OleDb.OleDbCommandBuilder(rdaEnding)
         Dim dtEnding As New DataTable()
@@ -296,7 +296,7 @@ Public Class frmAccountBook_dailyReport
             ' credit come from GetEndingVoucherWordBalance, which bounds its query by that start
             ' and strDate. CDate parses strDate with the current culture and throws if it cannot,
             ' with no handler in this method.
-            drEnding.Item(StringTable.StringTable.GetString(81132)) = Tracking.DatabaseHelper.GetEndingBalance(CStr(drEnding.Item(StringTable.StringTable.GetString(81170))), Calendar.DateFormatter.GetPeriodStart(CDate(Me.strDate)), fUseISO)
+            drEnding.Item(StringTable.StringTable.GetString(81132)) = Tracking.DatabaseHelper.GetOpeningBalance(CStr(drEnding.Item(StringTable.StringTable.GetString(81170))), Calendar.DateFormatter.GetPeriodStart(CDate(Me.strDate)), fUseISO)
             drEnding.Item(StringTable.StringTable.GetString(81198)) = GetEndingVoucherWordBalance(CStr(drEnding.Item(StringTable.StringTable.GetString(81244))), CDate(Me.strDate), fUseISO, IncludeUnpostedVoucher, True)
             drEnding.Item(StringTable.StringTable.GetString(81272)) = GetEndingVoucherWordBalance(CStr(drEnding.Item(StringTable.StringTable.GetString(81320))), CDate(Me.strDate), fUseISO, IncludeUnpostedVoucher, False)
             ' Closing equals opening plus debit minus credit. For example 100 + 30 - 50 = 80, or
@@ -445,7 +445,7 @@ Public Class frmAccountBook_dailyReport
             Dim drCode As DataRow
             Dim strSql As String = StringTable.StringTable.GetString(83412) & Replace(strCode, "'", "''") & StringTable.StringTable.GetString(83532)
 
-            rdaCode = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadSharedConnectionString())
+            rdaCode = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
             cmdCode = New OleDb.OleDbCommandBuilder(rdaCode)
             dtCode = New DataTable
             rdaCode.Fill(dtCode)
@@ -504,7 +504,7 @@ Public Class frmAccountBook_dailyReport
             strWhere = Text2.TextHelper.Left(strWhere, Len(strWhere) - 4)
 
             strSql = StringTable.StringTable.GetString(84240) & strWhere
-            rdaBalance = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.LoadConnectionString())
+            rdaBalance = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.connstr)
             cmdBalance = New OleDb.OleDbCommandBuilder(rdaBalance)
             dtBalance = New DataTable
             rdaBalance.Fill(dtBalance)
@@ -552,12 +552,12 @@ Public Class frmAccountBook_dailyReport
         ChangeInterfaceLanguage()
 
         '产生新的实例对象，放入全局变量中
-        TheParentForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub frmAccountBook_dailyReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '保存DateGridView的设置
-        TheParentForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
 
         ' Only normal-state bounds are saved, so closing while maximized or minimized keeps the
@@ -701,7 +701,7 @@ Public Class frmAccountBook_dailyReport
         ' KeyPreview is set in the designer, so these keys reach the form even while the grid has
         ' focus.
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -709,7 +709,7 @@ Public Class frmAccountBook_dailyReport
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.InitControlLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
 
@@ -763,7 +763,7 @@ Public Class frmAccountBook_dailyReport
 
             '创建打印对象    
             Dim fReport As New frmFRReport_preview
-            fReport.MdiParent = TheParentForm
+            fReport.MdiParent = My.Forms.frmMDI
             fReport.Show()
 
             '放在 Mdi 窗体打印，有边缘；放在 Sdi 窗体打印，无边缘，并要注释上两行代码

@@ -5,7 +5,7 @@ Partial Public Class frmAccountBook_generalLedger
 
     Private Sub OnLedgerFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         ' This undoes the registration made at the end of OnFormLoad.
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         '------ Save User Layout ---------------------------------------------
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
@@ -34,7 +34,7 @@ Partial Public Class frmAccountBook_generalLedger
         ChangeInterfaceLanguage()
         ' The form is registered only after its captions are set, and it is removed again on
         ' closing.
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub OnFilterClick(sender As Object, e As EventArgs) Handles btnFilter.Click
@@ -64,7 +64,7 @@ Partial Public Class frmAccountBook_generalLedger
         If Not DataConversion.ImeHelper.ActivateMdiChildByName("10109") Then
             Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(108052))
             Helpers.WorkspaceHelpers.SubsidiaryLedgerForm = New frmAccountBook_subsidiaryLedger()
-            Helpers.WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.SubsidiaryLedgerForm.Show()
         End If
         ' The stored range is passed with the selected row's SoHieuTaiKhoanTo and Column4 values,
@@ -88,7 +88,7 @@ Partial Public Class frmAccountBook_generalLedger
             If Not DataConversion.ImeHelper.ActivateMdiChildByName("10109") Then
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(108314))
                 Helpers.WorkspaceHelpers.SubsidiaryLedgerForm = New frmAccountBook_subsidiaryLedger()
-                Helpers.WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent = My.Forms.frmMain
+                Helpers.WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent = My.Forms.frmMDI
                 Helpers.WorkspaceHelpers.SubsidiaryLedgerForm.Show()
             End If
             Helpers.WorkspaceHelpers.SubsidiaryLedgerForm.CalcShowResult(_accountFrom, _accountTo, _cachedText, curRow.Cells("SoHieuTaiKhoanTo").Value, curRow.Cells("Column4").Value, False, False, False, False, False)
@@ -189,7 +189,7 @@ Partial Public Class frmAccountBook_generalLedger
 #Region "HotKey Control"
     Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             ' F2 switches the report type, which also closes forms.
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
@@ -199,7 +199,7 @@ Partial Public Class frmAccountBook_generalLedger
     Public Sub ChangeInterfaceLanguage()
         Try
             ' Everything shares one Try, so a failure leaves the later buttons untranslated.
-            Helpers.WorkspaceHelpers.ApplyLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
 
             btnFilter.Text = Helpers.WorkspaceHelpers.GetReportValue(Me.Name, btnFilter.Name)

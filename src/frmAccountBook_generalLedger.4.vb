@@ -1,6 +1,9 @@
 Partial Public Class frmAccountBook_generalLedger
     Inherits System.Windows.Forms.Form
 
+    ' The same export-error menu item in frmAccountBook_multiColumnAccount opens this page.
+    Private Const strLogLocation As String = "http://www.product-site.example/products-versions/plus-edition.html"
+
     Private Sub btnExportError_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExportError.Click
         Try
             ' Any failure to open the log is ignored.
@@ -19,7 +22,7 @@ Partial Public Class frmAccountBook_generalLedger
             ' An empty grid produces no preview.
             If dgvDataList.RowCount = 0 Then Exit Sub
             Dim f = New frmFRReport_preview
-            f.MdiParent = Shell.MyAccess.ApplicationState.GetMainForm()
+            f.MdiParent = My.Forms.frmMDI
             ' The preview form is shown before the report loads, so it stays open if ShowReport
             ' fails.
             f.Show()
@@ -42,7 +45,7 @@ Partial Public Class frmAccountBook_generalLedger
         Try
             If dgvDataList.RowCount = 0 Then Exit Sub
             Dim f = New frmFRReport_preview
-            f.MdiParent = Shell.MyAccess.ApplicationState.GetMainForm()
+            f.MdiParent = My.Forms.frmMDI
             f.Show()
             f.ShowReport("rptGeneralLedger.frx", labelPeriod.Text & " :" & txtPeriod.Text & "," & labelCurrency.Text & ":" & txtCurrency.Text, AppData2.DatabaseService.GetLoadedValue(), "")
 

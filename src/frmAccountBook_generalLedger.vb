@@ -66,11 +66,11 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
         Call WorkspaceHelpers.ShowWaiting(GetLiteralStr(89512))
         ' These two statements run on the temp connection before the work table is read, so the
         ' fill below sees their effect.
-        Call SqlExecutor.ExecuteSql(GetLiteralStr(89550), DatabaseModule.CnADOX_Temp())
-        Call SqlExecutor.ExecuteSql(GetLiteralStr(89648), DatabaseModule.CnADOX_Temp())
+        Call SqlExecutor.SqlAction(GetLiteralStr(89550), DatabaseModule.OpenUseConn())
+        Call SqlExecutor.SqlAction(GetLiteralStr(89648), DatabaseModule.OpenUseConn())
 
         strSQL = GetLiteralStr(89736)
-        DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+        DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         ' Update needs insert commands, which the builder derives from this select. Without it the
         ' batched Update calls fail.
         objCommandBuilder = New OleDb.OleDbCommandBuilder(DbDataAdapter_source)
@@ -106,7 +106,7 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
         strSQL = GetLiteralStr(90274) + strDate
         ' Entries come from CnADOX_Source but are written into the temp database through
         ' DbDataAdapter_source.
-        DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Source())
+        DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         DataTable_target = New DataTable
         DbDataAdapter_target.Fill(DataTable_target)
         intLineNumber = 0
@@ -155,12 +155,12 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
             ' The code prefix length goes into the query three times. With segment lengths 4, 2,
             ' 2, 2, levels 1 to 4 use prefixes of 4, 6, 8 and 10 characters.
             strSQL = GetLiteralStr(92420) & DatabaseHelper.FirstSegmentLength & GetLiteralStr(92478) & DatabaseHelper.FirstSegmentLength & GetLiteralStr(93826) & DatabaseHelper.FirstSegmentLength & GetLiteralStr(93930)
-            DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+            DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             DataTable_source = New DataTable
             DbDataAdapter_source.Fill(DataTable_source)
 
             strSQL = GetLiteralStr(93978)
-            DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+            DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             objCommandBuilder = New OleDb.OleDbCommandBuilder(DbDataAdapter_target)
             DataTable_target = New DataTable
             DbDataAdapter_target.Fill(DataTable_target)
@@ -230,12 +230,12 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
         If _fiscalYear >= 2 Then
             ' Level 2 prefix is the first two segment lengths added together.
             strSQL = GetLiteralStr(96028) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength) & GetLiteralStr(96086) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength) & GetLiteralStr(97434) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength) & GetLiteralStr(97538)
-            DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+            DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             DataTable_source = New DataTable
             DbDataAdapter_source.Fill(DataTable_source)
 
             strSQL = GetLiteralStr(97586)
-            DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+            DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             objCommandBuilder = New OleDb.OleDbCommandBuilder(DbDataAdapter_target)
             DataTable_target = New DataTable
             DbDataAdapter_target.Fill(DataTable_target)
@@ -291,12 +291,12 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
         If _fiscalYear >= 3 Then
             ' Level 3 prefix is the first three segment lengths added together.
             strSQL = GetLiteralStr(99634) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength) & GetLiteralStr(99692) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength) & GetLiteralStr(101040) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength) & GetLiteralStr(101144)
-            DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+            DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             DataTable_source = New DataTable
             DbDataAdapter_source.Fill(DataTable_source)
 
             strSQL = GetLiteralStr(101192)
-            DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+            DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             objCommandBuilder = New OleDb.OleDbCommandBuilder(DbDataAdapter_target)
             DataTable_target = New DataTable
             DbDataAdapter_target.Fill(DataTable_target)
@@ -352,12 +352,12 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
         If _fiscalYear >= 4 Then
             ' Level 4 prefix is all four segment lengths added together.
             strSQL = GetLiteralStr(103240) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength + DatabaseHelper.FourthSegmentLength) & GetLiteralStr(103298) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength + DatabaseHelper.FourthSegmentLength) & GetLiteralStr(104646) & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength + DatabaseHelper.FourthSegmentLength) & GetLiteralStr(104750)
-            DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+            DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             DataTable_source = New DataTable
             DbDataAdapter_source.Fill(DataTable_source)
 
             strSQL = GetLiteralStr(104798)
-            DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+            DbDataAdapter_target = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             objCommandBuilder = New OleDb.OleDbCommandBuilder(DbDataAdapter_target)
             DataTable_target = New DataTable
             DbDataAdapter_target.Fill(DataTable_target)
@@ -414,7 +414,7 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
         ' Re-reads the whole work table, now including heading and subtotal rows, to label
         ' balances.
         strSQL = GetLiteralStr(106816)
-        DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.CnADOX_Temp())
+        DbDataAdapter_source = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         objCommandBuilder = New OleDb.OleDbCommandBuilder(DbDataAdapter_source)
         DataTable_source = New DataTable
         DbDataAdapter_source.Fill(DataTable_source)
@@ -469,5 +469,13 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
         ' before this line, so the waiting display stays up.
         Call WorkspaceHelpers.HideWaiting()
     End Sub
+
+    ''' <summary>
+    ''' Looks up one of the program's own texts by id. The texts are not in the source tree,
+    ''' so the result is an empty string.
+    ''' </summary>
+    Private Function GetLiteralStr(ByVal id As Integer) As String
+        Return String.Empty
+    End Function
 
 End Class

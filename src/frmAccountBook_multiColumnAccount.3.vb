@@ -5,6 +5,22 @@ Imports DataConversion
 Partial Public Class frmAccountBook_multiColumnAccount
     Inherits System.Windows.Forms.Form
 
+    ' Column names of _dataTable: BuildMultiColumnTable names them with hidden texts, so these
+    ' hold empty strings, as the hidden-text holders do. The separator and sort suffix are the
+    ' ones CalcShow_debit uses.
+    Private Const COL_VOUCHER_NO As String = ""
+    Private Const COL_POST_DATE As String = ""
+    Private Const COL_TEXT As String = ""
+    Private Const COL_COMMON_REMARK As String = ""
+    Private Const COL_DEBIT As String = ""
+    Private Const COL_CREDIT As String = ""
+    Private Const COL_BALANCE_DIRECTION As String = ""
+    Private Const COL_BALANCE As String = ""
+    Private Const cCommonRemark As String = ""
+    Private Const cCtrl As String = ""
+    Private Const strDivideString As String = " - "
+    Private Const cSqlSortASC As String = " ASC"
+
     ''' <summary>
     ''' The parameters are copied into the form fields first, and every later step reads those
     ''' fields.
@@ -67,7 +83,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         End If
         '1.先计算起止期间内有余额的末级科目代码,跟期间起止日
         strSqlCommand = "Select AccountCode, AccountName, Direction, JOIN(StartTime, EndTime) AS time From  (Select AccountCode, AccountName, Direction, StartTime, EndTime From PeriodInfo WHERE (PeriodInfo.EndTime >= ?) AND (PeriodInfo.StartTime<= ?)))"
-        MyDa = New System.Data.OleDb.OleDbDataAdapter(strSqlCommand, AppConfig.DatabaseModule.GetConnection())
+        MyDa = New System.Data.OleDb.OleDbDataAdapter(strSqlCommand, AppConfig.DatabaseModule.OpenUseConn())
         ' OleDb binds "?" by position, not by name. The first value filters EndTime and the
         ' second StartTime, so every period overlapping the range is returned.
         MyDa.SelectCommand.Parameters.Add("@StartDate", System.Data.OleDb.OleDbType.Date).Value = CDate(_filterAccountName)
@@ -95,7 +111,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         MyDr.Item(COL_TEXT) = DBNull.Value 'Text,Note is null
         MyDr.Item(COL_COMMON_REMARK) = title 'CommonRemark
         For lngI = 1 To _columnCount
-            dblTemp = Tracking.DatabaseHelper.GetPeriodTotal(_columnNames(lngI), CDate(_filterAccountName), True)
+            dblTemp = Tracking.DatabaseHelper.GetOpeningBalance(_columnNames(lngI), CDate(_filterAccountName), True)
             ' Each column's opening amount is stored as a magnitude. Positive values stay as
             ' they are, negative ones are negated (-250 becomes 250), and zero stays zero.
             If dblTemp > 0.0# Then
@@ -119,7 +135,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         ' Removes the trailing four characters " OR ".
         strSqlCommand = Text2.TextHelper.Left(strSqlCommand, Len(strSqlCommand) - 4)
         strSqlCommand = "SELECT strDetailData FROM (" & strSqlCommand & ") ORDER BY rId"
-        MyDa1 = New System.Data.OleDb.OleDbDataAdapter(strSqlCommand, AppConfig.DatabaseModule.GetConnection())
+        MyDa1 = New System.Data.OleDb.OleDbDataAdapter(strSqlCommand, AppConfig.DatabaseModule.OpenUseConn())
         MyDa1.SelectCommand.Parameters.Add("@StartDate", System.Data.OleDb.OleDbType.Date).Value = CDate(_filterAccountName)
         MyDa1.SelectCommand.Parameters.Add("@EndDate", System.Data.OleDb.OleDbType.Date).Value = CDate(_codeText)
         ' The parameters must be added in placeholder order: start date, end date, then code.
@@ -131,7 +147,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         lngI = 0
         For Each MyDr1 In MyDt2.Rows
             'For each period item's records
-            For lngJ = 1 To Calendar.DateFormatter.CompareDates(CDate(MyDr1.Item("strDetailData")), datEnd(lngI)) 'First find the period Item according to period date, then calculate all accounts during the period.
+            For lngJ = 1 To Calendar.DateFormatter.MonthsBetween(CDate(MyDr1.Item("strDetailData")), datEnd(lngI)) 'First find the period Item according to period date, then calculate all accounts during the period.
                 MyDr = MyDt1.NewRow
                 MyDr.Item(COL_VOUCHER_NO) = "2" 'Status
                 MyDr.Item(COL_POST_DATE) = datEnd(lngI) 'Post_date

@@ -14,7 +14,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             Dim dtgc As DataTable
 
             sql = StringTable.StringTable.GetString(122638) + rootValue + StringTable.StringTable.GetString(122728) + CStr(Me._bookId) + StringTable.StringTable.GetString(122770)
-            adt = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+            adt = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
             dtgc = New DataTable
 
             adt.Fill(dtgc)
@@ -124,7 +124,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         Dim adapter As System.Data.OleDb.OleDbDataAdapter
         Dim ds As DataTable
 
-        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         ds = New DataTable()
 
 
@@ -142,8 +142,8 @@ Partial Public Class frmAccountBook_multiColumnAccount
         Dim i As Short
 
         For i = 1 To _columnCount
-            newrow.Item(StringTable.StringTable.GetString(123914) + Me._columnNames(i)) = DataConversion.ImeHelper.ZeroToDbNull(Tracking.DatabaseHelper.GetOpeningAmount(dateStart, Me._columnNames(i), True))
-            newrow.Item(StringTable.StringTable.GetString(123928) + Me._columnNames(i)) = DataConversion.ImeHelper.ZeroToDbNull(Tracking.DatabaseHelper.GetOpeningAmount(dateStart, Me._columnNames(i), False))
+            newrow.Item(StringTable.StringTable.GetString(123914) + Me._columnNames(i)) = DataConversion.ImeHelper.ZeroToDbNull(Tracking.DatabaseHelper.GetBalanceOnDate(dateStart, Me._columnNames(i), True))
+            newrow.Item(StringTable.StringTable.GetString(123928) + Me._columnNames(i)) = DataConversion.ImeHelper.ZeroToDbNull(Tracking.DatabaseHelper.GetBalanceOnDate(dateStart, Me._columnNames(i), False))
 
         Next
 

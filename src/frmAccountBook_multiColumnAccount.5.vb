@@ -56,7 +56,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         If LoadAccountColumns(_accountFilter) = False Then Exit Sub
         dbQuery = "SELECT DISTINCT TELLAVEX_ACCOUNT_YEAR FROM WD_VOUCHER_LIST WHERE TELLAVEX_ACCOUNT_DATE BETWEEN #" & _filterAccountName & "# AND #" & _codeText & "# " & _
           " ORDER BY TELLAVEX_ACCOUNT_YEAR"
-        SDCommand = New OleDbDataAdapter(dbQuery, AppConfig.DatabaseModule.GetConnectionString())
+        SDCommand = New OleDbDataAdapter(dbQuery, AppConfig.DatabaseModule.OpenUseConn())
         YearDataTable = New DataTable
         SDCommand.Fill(YearDataTable)
         lngYearCount = YearDataTable.Rows.Count
@@ -91,7 +91,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         strCondition = strCondition & " and tellavex_Account_Code='" & _accountFilter & "' "
         strCondition = StringTable.StringTable.GetString(124834) & Text2.TextHelper.LeftPart(strCondition, Len(strCondition) - 4)
         dbQuery = StringTable.StringTable.GetString(124850) & strCondition & StringTable.StringTable.GetString(125568)
-        SD = New OleDbDataAdapter(dbQuery, AppConfig.DatabaseModule.GetConnectionString())
+        SD = New OleDbDataAdapter(dbQuery, AppConfig.DatabaseModule.OpenUseConn())
         rs = New DataTable
         SD.Fill(rs)
         i = 0
@@ -296,7 +296,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         rsLoad.AcceptChanges()
         For i = _dataTable.Columns.Count To 1 Step -1
             Dim dcColumn As DataColumn
-            dcColumn = _dataTable.Columns(i - 1)
+            dcColumn = _dataTable.Columns(CInt(i - 1))
             If Text2.TextHelper.LeftPart(dcColumn.ColumnName, 5) = "CODE" Then
                 _dataTable.Columns.Remove(dcColumn)
             End If

@@ -11,6 +11,17 @@ Partial Public Class frmAccountBook_multiColumnAccount
     Inherits System.Windows.Forms.Form
     '设置DataTable的列明
     '扩展列的数字集
+    ' The SQL pieces are hidden texts (BuildMultiColumnTable and EnsureAccountRow build the same
+    ' queries from StringTable), so they hold empty strings. CalcShow_all passes "" to
+    ' FormatRecordText(183, ...) as well.
+    Private Const sqlNameString1 As String = ""
+    Private Const sqlNameString2 As String = ""
+    Private Const sqlNameString3 As String = ""
+    Private Const sqlNameString4 As String = ""
+    Private Const sqlNameString5 As String = ""
+    Private Const sqlNameString6 As String = ""
+    Private Const mId18Bit As String = ""
+    Private Const mIdSuffix As String = ""
 
     Private Function LoadAccountColumns(ByVal voucherSummaryColumn As String) As Boolean
         Try
@@ -22,7 +33,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
             sqlNameString = sqlNameString1 & voucherSummaryColumn & sqlNameString2 & _bookId & sqlNameString3
 
-            Dim mySQLAD As New OleDb.OleDbDataAdapter(sqlNameString, DatabaseModule.GetConnection())
+            Dim mySQLAD As New OleDb.OleDbDataAdapter(sqlNameString, DatabaseModule.OpenUseConn())
             rs = New DataTable
             mySQLAD.Fill(rs)
 
@@ -38,7 +49,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             For Each rsAccount In rs.Rows
                 ' Or does not short-circuit, so both lookups run for every row even when the first
                 ' one already matches.
-                If DatabaseHelper.IsMatchingAccount(CStr(rsAccount.Item("fatherCode"))) Or DatabaseHelper.GetLookupLevel(CStr(rsAccount("vKind"))) = _bookId Then
+                If DatabaseHelper.IsDetailCode(CStr(rsAccount.Item("fatherCode"))) Or DatabaseHelper.GetLookupLevel(CStr(rsAccount("vKind"))) = _bookId Then
                     _columnNames(I) = CStr(rsAccount.Item("itemName"))
                     I = I + 1
                 End If
@@ -148,7 +159,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
     '将上期余额的行加入表中
     Private Function EnsureOpeningRow(ByVal mytable As DataTable, ByVal fromDate As DateTime, ByVal toDate As DateTime) As Boolean
         Dim sqlString As String = sqlNameString4 & CStr(fromDate) & sqlNameString5 & _accountFilter & sqlNameString6
-        Dim mySQLAD As New OleDb.OleDbDataAdapter(sqlString, DatabaseModule.GetConnection())
+        Dim mySQLAD As New OleDb.OleDbDataAdapter(sqlString, DatabaseModule.OpenUseConn())
         Dim rs As New DataTable
         mySQLAD.Fill(rs)
         ' If the period already has a matching entry, no opening row is added.
@@ -169,8 +180,8 @@ Partial Public Class frmAccountBook_multiColumnAccount
         rsName.Item("orderNo") = AuditLog.FormatRecordText(183, mId18Bit, mIdSuffix)
         ' The count is capped at 100 above, so it fits in Int16.
         For i = 1 To _columnCount
-            rsName.Item("C" & _columnNames(i)) = ImeHelper.ZeroToDbNull(DatabaseHelper.GetOpeningBalance(fromDate, _columnNames(i), True))
-            rsName.Item("D" & _columnNames(i)) = ImeHelper.ZeroToDbNull(DatabaseHelper.GetOpeningBalance(fromDate, _columnNames(i), False))
+            rsName.Item("C" & _columnNames(i)) = ImeHelper.ZeroToDbNull(DatabaseHelper.GetBalanceOnDate(fromDate, _columnNames(i), True))
+            rsName.Item("D" & _columnNames(i)) = ImeHelper.ZeroToDbNull(DatabaseHelper.GetBalanceOnDate(fromDate, _columnNames(i), False))
         Next
 
         mytable.Rows.Add(rsName)

@@ -1,7 +1,7 @@
 Option Compare Text
 
 Imports System.Data.OleDb
-Imports Accounting
+Imports Tracking
 Imports AppConfig
 Imports Calendar
 Imports DataConversion
@@ -61,7 +61,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
       m_strSqlText = "SELECT REC_DATE, REC_CONTENT, REC_REFERENCE, REC_CODE1, REC_CODE2, REC_CODE3, REC_CODE4, REC_CODE5, REC_VALUE_1, REC_VALUE_2, REC_VALUE_3, REC_VALUE_4, REC_VALUE_5 FROM " & _
           " Where (REC_CODE1 = '#' OR REC_CODE2 = '#' OR REC_CODE3 = '#' OR REC_CODE4 = '#' OR REC_CODE5 = '#' ) And REC_DATE >=#" & _filterAccountName & "# And REC_DATE <=#" & _codeText & "# Order By REC_DATE"
-      m_da = New OleDbDataAdapter(m_strSqlText, DatabaseModule.L9oxMFjcZ())
+      m_da = New OleDbDataAdapter(m_strSqlText, DatabaseModule.OpenUseConn())
       Dim m_RsTemp As New DataTable
       m_da.Fill(m_RsTemp)
       Dim m_RecCount As Long = m_RsTemp.Rows.Count
@@ -85,7 +85,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
       dr("REC_CODE5") = strFormText
 
       For i As Long = 1 To _columnCount
-         m_BalanceValue = DatabaseHelper.Ekgen07ex(_columnNames(i), CDate(_filterAccountName), True)
+         m_BalanceValue = DatabaseHelper.GetOpeningBalance(_columnNames(i), CDate(_filterAccountName), True)
          If m_BalanceValue > 0 Then
             dr("REC_CODE" & _columnNames(i)) = m_BalanceValue
             dr("REC_VALUE_3") = ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3")) + m_BalanceValue
@@ -106,14 +106,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
       m_StrTemp = TextHelper.cATrb70R9(m_StrTemp, Len(m_StrTemp) - 4)
       m_strSqlText = m_StrTemp & " ORDER BY REC_DATE, REC_UID, REC_CODE1, REC_CODE2, REC_CODE3, REC_CODE4, REC_CODE5"
 
-      Dim m_da3 As OleDbDataAdapter = New OleDbDataAdapter(m_strSqlText, DatabaseModule.L9oxMFjcZ())
+      Dim m_da3 As OleDbDataAdapter = New OleDbDataAdapter(m_strSqlText, DatabaseModule.OpenUseConn())
       Dim m_RsTemp3 As DataTable
       m_RsTemp3 = New DataTable
       m_da3.Fill(m_RsTemp3)
 
       cnt = 0
       For Each drSource In m_RsTemp3.Rows
-         For i1 As Long = 1 To DateFormatter.MEDKRFryh(CDate(drSource("REC_DATE")), DateE(cnt))
+         For i1 As Long = 1 To DateFormatter.MonthsBetween(CDate(drSource("REC_DATE")), DateE(cnt))
             dr = dtTemp.NewRow
             dr("REC_CONTENT") = strSubtotalFormName1
             dr("REC_REFERENCE") = DateE(cnt)
@@ -337,7 +337,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
       dtTemp.AcceptChanges()
 
       For i As Long = _dataTable.Columns.Count To 1 Step -1
-         Column = _dataTable.Columns(i - 1)
+         Column = _dataTable.Columns(CInt(i - 1))
          If TextHelper.cATrb70R9(Column.ColumnName, 5) = "REC_9" Then
             _dataTable.Columns.Remove(Column)
          End If
@@ -356,5 +356,13 @@ Partial Public Class frmAccountBook_multiColumnAccount
    End Sub
 
 #End Region
+
+   ''' <summary>
+   ''' Looks up one of the program's own texts by id. The texts are not in the source tree,
+   ''' so the result is an empty string.
+   ''' </summary>
+   Private Function M_lang(ByVal id As Integer) As String
+      Return String.Empty
+   End Function
 
 End Class

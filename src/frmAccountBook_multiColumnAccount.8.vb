@@ -33,7 +33,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
                     " WHERE 集計体系番号='" & Replace(wkAccount, "'", "''") & _
                     "' AND 集計レベル<=" & _bookId & _
                     " Order by 集計体系番号 asc,内部ID asc"
-            wkAccountBalanceAdapter = New OleDbDataAdapter(wkSql, DatabaseModule.GetConnection())
+            wkAccountBalanceAdapter = New OleDbDataAdapter(wkSql, DatabaseModule.OpenUseConn())
             wkSourceTable = New DataTable
             wkAccountBalanceAdapter.Fill(wkSourceTable)
 
@@ -42,7 +42,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             For Each wkDataRow In wkSourceTable.Rows
                 ' A row becomes a column only when its level is blank or equals _bookId; the query
                 ' already drops deeper levels, so this also skips rows above the book's level.
-                If DatabaseHelper.IsBlank(wkDataRow("集計レベル")) Or DatabaseHelper.GetLookupLevel(wkDataRow("集計レベル")) = _bookId Then
+                If ImeHelper.IsEmptyValue(wkDataRow("集計レベル")) Or DatabaseHelper.GetLookupLevel(wkDataRow("集計レベル")) = _bookId Then
                     _columnNames(i) = wkDataRow("科目名称")
                     i = i + 1
                 End If
@@ -164,7 +164,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
                 " FROM 科目員数表 WHERE 日付='" & wkDate & _
                 "' AND 会計期間='" & Replace(wkAccountPeriod, "'", "''") & _
                 "' Order by 集計体系番号 asc,内部ID asc"
-        wkAccountBalanceAdapter = New OleDbDataAdapter(wkSql, DatabaseModule.GetConnection())
+        wkAccountBalanceAdapter = New OleDbDataAdapter(wkSql, DatabaseModule.OpenUseConn())
         wkSourceTable = New DataTable
         wkAccountBalanceAdapter.Fill(wkSourceTable)
 
@@ -183,8 +183,8 @@ Partial Public Class frmAccountBook_multiColumnAccount
         wkDataRow("通貨") = AuditLog.FormatRecordText(183, "YENT", "YENT")
         For i = 1 To _columnCount
             ' A zero balance is stored as DBNull, so the cell shows blank instead of 0.
-            wkDataRow("借方_" & _columnNames(i)) = ImeHelper.ZeroToDbNull(DatabaseHelper.GetAccountBalance(wkDate, _columnNames(i), True))
-            wkDataRow("貸方_" & _columnNames(i)) = ImeHelper.ZeroToDbNull(DatabaseHelper.GetAccountBalance(wkDate, _columnNames(i), False))
+            wkDataRow("借方_" & _columnNames(i)) = ImeHelper.ZeroToDbNull(DatabaseHelper.GetBalanceOnDate(wkDate, _columnNames(i), True))
+            wkDataRow("貸方_" & _columnNames(i)) = ImeHelper.ZeroToDbNull(DatabaseHelper.GetBalanceOnDate(wkDate, _columnNames(i), False))
         Next
         wkTable.Rows.Add(wkDataRow)
 
@@ -220,7 +220,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
 
         '关闭form时删除formlist内的该form
-        MainWnd.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         Call WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
 
@@ -255,7 +255,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         ChangeInterfaceLanguage()
 
         ' The form is registered only after its setup has finished.
-        MainWnd.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
 
@@ -302,7 +302,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
     Private Sub HandleKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.ShowHelp()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If

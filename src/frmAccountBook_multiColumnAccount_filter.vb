@@ -46,7 +46,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
     ''' </summary>
     Private Sub frmStockStatusFilter_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '注销
-        Shell.MyAccess.AppSession.GetMainForm().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmStockStatusFilter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -68,7 +68,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
         Try
             Dim strQuery As String = My.Resources.str1150
 
-            Dim Adapter As New OleDb.OleDbDataAdapter(strQuery, AppConfig.DatabaseModule.GetConnection())
+            Dim Adapter As New OleDb.OleDbDataAdapter(strQuery, AppConfig.DatabaseModule.OpenUseConn())
             Dim DataSet1 As New DataTable
 
             Adapter.Fill(DataSet1)
@@ -110,7 +110,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
         'reset mouse pointer
         Helpers.WorkspaceHelpers.HideWaiting()
         '注册form
-        Shell.MyAccess.AppSession.GetMainForm().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     ''' <summary>
@@ -128,13 +128,13 @@ Public Class frmAccountBook_multiColumnAccount_filter
                 btnFindStartCode.Focus()
                 Exit Sub
             End If
-            If Not Accounting.DatabaseHelper.CodeExists(txtStartCode.Text) Then
+            If Not Tracking.DatabaseHelper.CodeExists(txtStartCode.Text) Then
                 MsgBox(Logging.AuditLog.FormatRecordText(82, _
                         txtStartCode.Text, My.Resources.str1155), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, AppConfig.DatabaseModule.Title)
                 btnFindStartCode.Focus()
                 Exit Sub
             End If
-            If Accounting.DatabaseHelper.HasChildAccounts(txtStartCode.Text) Then
+            If Not Tracking.DatabaseHelper.IsDetailCode(txtStartCode.Text) Then
                 MsgBox(Logging.AuditLog.FormatRecordText(593, _
                         txtStartCode.Text, My.Resources.str1156), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, AppConfig.DatabaseModule.Title)
                 btnFindStartCode.Focus()
@@ -161,7 +161,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
             If Not DataConversion.ImeHelper.ActivateMdiChildByName(My.Resources.str1157) Then
                 Helpers.WorkspaceHelpers.ShowWaiting(My.Resources.str1158)
                 Helpers.WorkspaceHelpers.MultiColumnAccountForm = New frmAccountBook_multiColumnAccount
-                Helpers.WorkspaceHelpers.MultiColumnAccountForm.MdiParent = Shell.MyAccess.AppSession.GetMainForm()
+                Helpers.WorkspaceHelpers.MultiColumnAccountForm.MdiParent = My.Forms.frmMDI
                 Helpers.WorkspaceHelpers.MultiColumnAccountForm.Show()
             End If
             Helpers.WorkspaceHelpers.MultiColumnAccountForm.CalcShowResult(strStartDate, strEndDate, strStartCode, intExpend, intCodeGrade, fIncludeUnpostData, fIncludeYearSummary)
@@ -191,7 +191,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
     ''' </summary>
     Private Sub frmStockStatusFilter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelpTopic()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -201,7 +201,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
     Public Sub ChangeInterfaceLanguage()
         '更换目前运行的语言
         Try
-            Helpers.WorkspaceHelpers.ApplyInterfaceLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 
         Catch
 
@@ -210,24 +210,24 @@ Public Class frmAccountBook_multiColumnAccount_filter
     End Sub
 
     Private Sub btnFindStartCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindStartCode.Click
-        txtStartCode.Text = Accounting.DatabaseHelper.PromptForGlCode(txtStartCode.Text, Me)
+        txtStartCode.Text = Tracking.DatabaseHelper.PromptForGlCode(txtStartCode.Text, Me)
     End Sub
 
 
     Private Sub txtStartCode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartCode.TextChanged
         '将代码变成描述
         If txtStartCode.TextLength > 0 Then
-            txtStartCodeDesc.Text = txtStartCode.Text & My.Resources.str1160 & Accounting.DatabaseHelper.GetLookupDescription(txtStartCode.Text)
-            If Accounting.DatabaseHelper.CodeExists(txtStartCode.Text) Then  'valid code
+            txtStartCodeDesc.Text = txtStartCode.Text & My.Resources.str1160 & Tracking.DatabaseHelper.GetLookupDescription(txtStartCode.Text)
+            If Tracking.DatabaseHelper.CodeExists(txtStartCode.Text) Then  'valid code
                 '如果是有效代码，则设置收支方向
-                If Accounting.DatabaseHelper.IsLookupEnabled(txtStartCode.Text) Then
+                If Tracking.DatabaseHelper.IsLookupEnabled(txtStartCode.Text) Then
                     rbDebit.Checked = True
                 Else
                     rbCredit.Checked = True
                 End If
                 ' The level is set one below the chosen account's own level. For example, an
                 ' account at level 1 gives a level filter of 2.
-                comboCodeGrade.Text = CStr(Accounting.DatabaseHelper.GetLookupLevel(txtStartCode.Text) + 1)
+                comboCodeGrade.Text = CStr(Tracking.DatabaseHelper.GetLookupLevel(txtStartCode.Text) + 1)
 
             End If
         Else
@@ -259,7 +259,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
     ''' One handler serves the code box, the description box and both date combos.
     ''' </summary>
     Private Sub txtStartCode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtStartCode.KeyPress, txtStartCodeDesc.KeyPress, comboStartDate.KeyPress, comboEndDate.KeyPress
-        Helpers.WorkspaceHelpers.HandleSpellKeyPress(e)
+        Helpers.WorkspaceHelpers.ConvertEqualsKeyToShiftTab(e)
     End Sub
 
 

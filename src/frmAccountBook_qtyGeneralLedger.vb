@@ -59,11 +59,11 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
         strNone = AuditLog.FormatRecordText(186, "", "")
         'Update ton dauky
         WorkspaceHelpers.ShowWaiting("")
-        SqlExecutor.ExecuteNonQuery("", DatabaseModule.GetConnection())
+        SqlExecutor.SqlAction("", DatabaseModule.OpenUseConn())
 
         WorkspaceHelpers.ShowWaiting("")
         Dim rsSql As String = ""
-        daAccountBook = New OleDbDataAdapter(rsSql, DatabaseModule.GetConnection())
+        daAccountBook = New OleDbDataAdapter(rsSql, DatabaseModule.OpenUseConn())
         ' AvgCommand is never read, but creating the OleDbCommandBuilder attaches generated
         ' INSERT, UPDATE and DELETE commands to the adapter. Without it, the Update calls below
         ' have no commands to run. The builder also needs a key column in the adapter's SELECT.
@@ -75,7 +75,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
         ' quantities become the opening values of new working rows. # marks a date literal in the
         ' Jet/Access SQL dialect.
         rsSql = "SELECT * FROM tfin_AccountBook WHERE To_Date = #" & CStr(DateFormatter.FormatSqlDate(CDate(mStrEndDate))) & "#"
-        daData = New OleDbDataAdapter(rsSql, DatabaseModule.GetDataConnection())
+        daData = New OleDbDataAdapter(rsSql, DatabaseModule.OpenUseConn())
         tblData1 = New DataTable
         daData.Fill(tblData1)
         i = 0
@@ -100,7 +100,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
         '--------------------------------------------
         WorkspaceHelpers.ShowWaiting("")
         rsSql = ""
-        daAccountBook = New OleDbDataAdapter(rsSql, DatabaseModule.GetConnection())
+        daAccountBook = New OleDbDataAdapter(rsSql, DatabaseModule.OpenUseConn())
         AvgCommand = New OleDbCommandBuilder(daAccountBook)
         tblData = New DataTable
         daAccountBook.Fill(tblData)
@@ -109,7 +109,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
 
             rsSql = "SELECT Expression AS Conditional_Reconciliation FROM tfin_AccountList A WHERE A.Account_Number=?" _
                     & " AND Type_ID = ?"
-            Dim cmdReconciliation As New OleDbCommand(rsSql, DatabaseModule.GetDataConnection())
+            Dim cmdReconciliation As New OleDbCommand(rsSql, DatabaseModule.OpenUseConn())
             ' OleDb parameters are positional. The order of AddWithValue must follow the order of
             ' the ? marks in the SQL, not the names.
             cmdReconciliation.Parameters.AddWithValue("?", tmp("Account_Number"))
@@ -129,7 +129,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
         '------------------------------------------
         WorkspaceHelpers.ShowWaiting("")
         rsSql = ""
-        daAccountBook = New OleDbDataAdapter(rsSql, DatabaseModule.GetConnection())
+        daAccountBook = New OleDbDataAdapter(rsSql, DatabaseModule.OpenUseConn())
         AvgCommand = New OleDbCommandBuilder(daAccountBook)
         tblData = New DataTable
         daAccountBook.Fill(tblData)
@@ -139,7 +139,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
 
             rsSql = "SELECT Expression AS Conditional_Reconciliation FROM tfin_AccountList A WHERE A.Account_Number=?" _
                     & " AND Type_ID = ?"
-            Dim cmdReconciliation As New OleDbCommand(rsSql, DatabaseModule.GetDataConnection())
+            Dim cmdReconciliation As New OleDbCommand(rsSql, DatabaseModule.OpenUseConn())
             cmdReconciliation.Parameters.AddWithValue("?", tmp("Account_Number"))
             cmdReconciliation.Parameters.AddWithValue("?", "" & mStrStartDate & "" & "" & mStrEndDate & "")
             daData = New OleDbDataAdapter(cmdReconciliation)
@@ -157,7 +157,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
         '=============================================
         WorkspaceHelpers.ShowWaiting("")
         rsSql = ""
-        daAccountBook = New OleDbDataAdapter(rsSql, DatabaseModule.GetConnection())
+        daAccountBook = New OleDbDataAdapter(rsSql, DatabaseModule.OpenUseConn())
         AvgCommand = New OleDbCommandBuilder(daAccountBook)
         tblData = New DataTable
         daAccountBook.Fill(tblData)
@@ -274,7 +274,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
     End Sub
     Private Sub frmAccountBook_qtyGeneralLedger_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Pairs with the Add in Load, so the main form's list drops this form when it closes.
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         ' Location is saved only in Normal state so maximized or minimized bounds are never
@@ -303,7 +303,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
 
         ChangeInterfaceLanguage()
 
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
@@ -342,7 +342,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
             WorkspaceHelpers.ShowWaiting("")
 
             WorkspaceHelpers.QuantitySubsidiaryLedgerForm = New frmAccountBook_qtySubsidiaryLedger
-            WorkspaceHelpers.QuantitySubsidiaryLedgerForm.MdiParent = My.Forms.frmMain
+            WorkspaceHelpers.QuantitySubsidiaryLedgerForm.MdiParent = My.Forms.frmMDI
             WorkspaceHelpers.QuantitySubsidiaryLedgerForm.Show()
 
 
@@ -368,7 +368,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
                 WorkspaceHelpers.ShowWaiting("")
 
                 WorkspaceHelpers.QuantitySubsidiaryLedgerForm = New frmAccountBook_qtySubsidiaryLedger
-                WorkspaceHelpers.QuantitySubsidiaryLedgerForm.MdiParent = My.Forms.frmMain
+                WorkspaceHelpers.QuantitySubsidiaryLedgerForm.MdiParent = My.Forms.frmMDI
                 WorkspaceHelpers.QuantitySubsidiaryLedgerForm.Show()
 
 
@@ -462,14 +462,14 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
         ' KeyPreview is set in the designer, so these keys reach the form even when the grid has
         ' focus.
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.DisplayHTMLHelpFile()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
     End Sub
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
             btnFilter.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnFilter.Name)
             btnRefresh.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnRefresh.Name)
@@ -503,7 +503,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
                 Exit Sub
             End If
             Dim dlg As New frmFRReport_preview
-            dlg.MdiParent = My.Forms.frmMain
+            dlg.MdiParent = My.Forms.frmMDI
             dlg.Show()
             dlg.ShowReport("", labelPeriod.Text & "" & txtPeriod.Text, DatabaseService.GetLoadedValue(), "")
         Catch ex As Exception

@@ -40,7 +40,7 @@ Public Class frmAccountBook_qtyGeneralLedger_filter
     'Запрет на открытие нескольких форм
     Private Sub frmAccountBook_qtyGeneralLedger_filter_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Removes the entry that Load adds at its end.
-        MainMDI.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmAccountBook_qtyGeneralLedger_filter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -64,7 +64,7 @@ Public Class frmAccountBook_qtyGeneralLedger_filter
                 "SELECT conSelectRangeDate.conRangeDate " & _
                 "FROM conSelectRangeDate;"
 
-            Dim doCommandCategoryExcel As New OleDb.OleDbDataAdapter(strSQL_stage1, DatabaseModule.getDBOleConnection())
+            Dim doCommandCategoryExcel As New OleDb.OleDbDataAdapter(strSQL_stage1, DatabaseModule.OpenUseConn())
             Dim dtCategoryExcel As DataTable = New DataTable
             doCommandCategoryExcel.Fill(dtCategoryExcel)
 
@@ -91,7 +91,7 @@ Public Class frmAccountBook_qtyGeneralLedger_filter
         Call WorkspaceHelpers.HideWaiting()
 
         'Регистрация формы в коллекции
-        MainMDI.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 
@@ -108,7 +108,7 @@ Public Class frmAccountBook_qtyGeneralLedger_filter
             If Not ImeHelper.ActivateMdiChildByName("") Then
                 Call WorkspaceHelpers.ShowWaiting("")
                 WorkspaceHelpers.QuantityGeneralLedgerForm = New frmAccountBook_qtyGeneralLedger()
-                WorkspaceHelpers.QuantityGeneralLedgerForm.MdiParent = MainMDI
+                WorkspaceHelpers.QuantityGeneralLedgerForm.MdiParent = My.Forms.frmMDI
                 WorkspaceHelpers.QuantityGeneralLedgerForm.Show()
             End If
             WorkspaceHelpers.QuantityGeneralLedgerForm.CalcShowResult(strStartDate, strEndDate)
@@ -132,7 +132,7 @@ Public Class frmAccountBook_qtyGeneralLedger_filter
     'Обработка нажатия клавиш F1 и F2
     Private Sub frmAccountBook_qtyGeneralLedger_filter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.ShowHelp()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -142,13 +142,13 @@ Public Class frmAccountBook_qtyGeneralLedger_filter
     'Изменение языка интерфейса
     Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeCultureForLangForm(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub
 
     Private Sub ComboBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles comboStartDate.KeyPress, comboEndDate.KeyPress
-        WorkspaceHelpers.ComboBoxDispatchKey(e)
+        WorkspaceHelpers.ConvertEqualsKeyToShiftTab(e)
     End Sub
 
 End Class

@@ -8,7 +8,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
 
         ' Any error in this block is ignored, and the calculation continues with whatever the
         ' fields hold. Note the fields take swapped roles: _startAccount/_endAccount hold dates,
-        ' _startDate/_endCode hold codes.
+        ' _startDate/_endDate hold codes.
         Try
             Helpers.WorkspaceHelpers.StyleGridDefault(dgvCodeList)
             Helpers.WorkspaceHelpers.StyleGridDefault(dgvDataList)
@@ -18,7 +18,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             _startAccount = strStartDate
             _endAccount = strEndDate
             _startDate = strStartCode
-            _endCode = strEndCode
+            _endDate = strEndCode
             _flagState = fIncludeUnpostData
 
             txtPeriod.Text = _startAccount & " 至 " & _endAccount
@@ -36,8 +36,8 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         _textStateTen = Logging.AuditLog.FormatRecordText(186, "", "")
         Helpers.WorkspaceHelpers.ShowWaiting("")
         ' Both temp tables are emptied, so every run rebuilds the result from scratch.
-        FinanceCommands.SqlExecutor.ExecuteNonQuery("DELETE * FROM [voucher]", AppConfig.DatabaseModule.GetTempConnection())
-        FinanceCommands.SqlExecutor.ExecuteNonQuery("DELETE * FROM [subject]", AppConfig.DatabaseModule.GetTempConnection())
+        FinanceCommands.SqlExecutor.SqlAction("DELETE * FROM [voucher]", AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction("DELETE * FROM [subject]", AppConfig.DatabaseModule.OpenUseConn())
 
         '---------------------------------------------------
         '计算科目汇总，计算过程如下：
@@ -72,7 +72,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         ' Month list from the main database. An entry on 15 March yields 1 March and 31 March,
         ' because day 0 of the next month is the last day of this one. Only months with at least
         ' one entry in any account appear.
-        lDataAdapter1 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.GetConnection())
+        lDataAdapter1 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.OpenUseConn())
         lDataTable = New DataTable()
         lDataAdapter1.Fill(lDataTable)
         lnMaxRowNum = lDataTable.Rows.Count '出现在凭证中的月份的数量
@@ -90,15 +90,15 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
 
         'Start "科目汇总表"中的"期初数"行和本期合计======================================================================
         lstrRelatedSQL = ""
-        If _startDate.Length > 0 And _endCode.Length > 0 Then
+        If _startDate.Length > 0 And _endDate.Length > 0 Then
             ' Quotes are doubled to keep codes valid as SQL literals. Codes ending in "_" are
             ' excluded.
-            lstrRelatedSQL &= " AND B.code >= '" & Replace(_startDate, "'", "''") & "' AND B.code <= '" & Replace(_endCode, "'", "''") & "'" _
+            lstrRelatedSQL &= " AND B.code >= '" & Replace(_startDate, "'", "''") & "' AND B.code <= '" & Replace(_endDate, "'", "''") & "'" _
                 & " AND RIGHT(RTRIM(B.code),1)<>'_'"
-        ElseIf _startDate.Length = 0 And _endCode.Length > 0 Then
-            lstrRelatedSQL &= " AND B.code <= '" & Replace(_endCode, "'", "''") & "'" _
+        ElseIf _startDate.Length = 0 And _endDate.Length > 0 Then
+            lstrRelatedSQL &= " AND B.code <= '" & Replace(_endDate, "'", "''") & "'" _
                 & " AND RIGHT(RTRIM(B.code),1)<>'_'"
-        ElseIf _startDate.Length > 0 And _endCode.Length = 0 Then
+        ElseIf _startDate.Length > 0 And _endDate.Length = 0 Then
             lstrRelatedSQL &= " AND B.code >= '" & Replace(_startDate, "'", "''") & "'" _
                 & " AND RIGHT(RTRIM(B.code),1)<>'_'"
         End If
@@ -111,12 +111,12 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         ' Sorted by length first, so shorter codes come before longer ones.
         lstrSQL = "SELECT code,[length],name,year,exp,measure FROM subject B" & lstrRelatedSQL
 
-        lDataAdapter1 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.GetConnection())
+        lDataAdapter1 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.OpenUseConn())
         lDataTable = New DataTable()
         lDataAdapter1.Fill(lDataTable)
 
         lstrSQL = "SELECT * FROM [subject]"
-        lDataAdapter5 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.GetTempConnection())
+        lDataAdapter5 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.OpenUseConn())
         ca = New OleDbCommandBuilder(lDataAdapter5)
         lDataTable5 = New DataTable
         lDataAdapter5.Fill(lDataTable5)
@@ -136,7 +136,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
 
         lstrSQL = "SELECT * FROM [subject]"
 
-        lDataAdapter1 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.GetTempConnection())
+        lDataAdapter1 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.OpenUseConn())
         lDataTable = New DataTable()
         lDataAdapter1.Fill(lDataTable)
 
@@ -145,7 +145,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         For Each lDataRow In lDataTable.Rows
             Helpers.WorkspaceHelpers.ShowWaiting("开始" & lDataRow.Item("con7"))
             lstrSQL = "SELECT * FROM [voucher]"
-            lDataAdapter5 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.GetTempConnection())
+            lDataAdapter5 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.OpenUseConn())
             ca = New OleDbCommandBuilder(lDataAdapter5)
             lDataTable5 = New DataTable
             lDataAdapter5.Fill(lDataTable5)
@@ -162,7 +162,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             lDataRow2.Item("bala3") = Tracking.DatabaseHelper.GetPeriodSum(lDataRow.Item("con7"), CDate(_startAccount))
             ' Amount opening balance as of the period start. The quantity opening balance on the
             ' row above comes from a separate lookup.
-            lDataRow2.Item("bala1") = Tracking.DatabaseHelper.GetSubjectBalance(lDataRow.Item("con7"), CDate(_startAccount), lfChangeHuabun)
+            lDataRow2.Item("bala1") = Tracking.DatabaseHelper.GetOpeningBalance(lDataRow.Item("con7"), CDate(_startAccount), lfChangeHuabun)
             dblDebitAmount = 0 '累计(月)发生借方
             dblCreditAmount = 0 '累计(月)发生贷方
             ' Running balances start from the opening row, while the monthly sums start at zero.
@@ -183,7 +183,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             lstrRelatedSQL = " WHERE (" & Text2.TextHelper.RightText(lstrRelatedSQL, Len(lstrRelatedSQL) - 4)
             lstrSQL = "SELECT * FROM voucher" & lstrRelatedSQL & ") ORDER BY bookmark,type,voucher_no,entry"
 
-            lDataAdapter6 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.GetConnection())
+            lDataAdapter6 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.OpenUseConn())
             lDataTable6 = New DataTable()
             lDataAdapter6.Fill(lDataTable6)
             ccd = 0
@@ -275,7 +275,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
 
         Helpers.WorkspaceHelpers.ShowWaiting("")
         lstrSQL = "SELECT * FROM [voucher]"
-        lDataAdapter5 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.GetTempConnection())
+        lDataAdapter5 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.OpenUseConn())
         ca = New OleDbCommandBuilder(lDataAdapter5)
         lDataTable5 = New DataTable
         lDataAdapter5.Fill(lDataTable5)

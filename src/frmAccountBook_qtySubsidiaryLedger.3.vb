@@ -5,7 +5,6 @@ Imports AppData
 Imports DataConversion
 Imports Helpers
 Imports Logging
-Imports Shell
 
 Partial Public Class frmAccountBook_qtySubsidiaryLedger
     Inherits System.Windows.Forms.Form
@@ -25,7 +24,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         Dim valSql As String
         valSql = "select top 1 * from Account where AccountDateOrder < ? and AccountCode = ? order by AccountDateOrder Desc,Accountdate Desc"
 
-        Dim daData As New OleDb.OleDbDataAdapter(valSql, DatabaseModule.CommonConnection())
+        Dim daData As New OleDb.OleDbDataAdapter(valSql, DatabaseModule.OpenUseConn())
         daData.SelectCommand.Parameters.AddWithValue("?", CStr(beginLastYear))
         daData.SelectCommand.Parameters.AddWithValue("?", valCode)
         Dim dtH As New DataTable
@@ -36,7 +35,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         End If
         'kiem tra xem co phan sinh trong ky hay khong
         valSql = "select * from Account where AccountDateOrder >= ? and AccountCode = ? order by AccountDateOrder Desc,Accountdate  Desc"
-        daData = New OleDb.OleDbDataAdapter(valSql, DatabaseModule.CommonConnection())
+        daData = New OleDb.OleDbDataAdapter(valSql, DatabaseModule.OpenUseConn())
         daData.SelectCommand.Parameters.AddWithValue("?", CStr(beginLastYear))
         daData.SelectCommand.Parameters.AddWithValue("?", valCode)
         dtH = New DataTable
@@ -64,7 +63,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
     End Function
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         ' Removes the form from the session list it joined on load.
-        MyAccess.AppSession.getInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvCodeList)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         WorkspaceHelpers.SaveControlWidths(Me)
@@ -92,7 +91,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         ChangeInterfaceLanguage()
         ' The form is registered only after loading finishes, so session-wide actions reach it
         ' once it is fully set up.
-        MyAccess.AppSession.getInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub ShowFilterDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim f As frmAccountBook_qtySubsidiaryLedger_filter = New frmAccountBook_qtySubsidiaryLedger_filter(_startAccount, _endAccount, _startDate, _fromCode, _flagState)
@@ -200,7 +199,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
     End Sub
     Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ClickToolstripF1()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             ' F2 switches the report language and closes open forms.
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
@@ -209,7 +208,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
     ' Use this function when changing interface Language
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.InLabelText(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
             Me.btnFilter.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnFilter.Name)
             Me.btnRefresh.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnRefresh.Name)

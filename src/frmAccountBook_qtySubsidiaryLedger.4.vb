@@ -96,7 +96,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
                 ' Data starts on row 6, directly below the two header rows.
                 i = 6
                 sSql = StringTable.StringTable.GetString(170320)
-                ds = New OleDb.OleDbDataAdapter(sSql, AppConfig.DatabaseModule.GetConnectionString())
+                ds = New OleDb.OleDbDataAdapter(sSql, AppConfig.DatabaseModule.OpenUseConn())
                 dt = New DataTable
                 ' Fill opens and closes the adapter's own connection, which it creates from the
                 ' connection string. Each row of dt is one group, and the loop below runs a
@@ -118,7 +118,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
                     ' The detail query is built from a field of the current group row, so every
                     ' group costs a separate database round trip.
                     sSql = StringTable.StringTable.GetString(170840) & drw.Item(StringTable.StringTable.GetString(170992)) & StringTable.StringTable.GetString(171020)
-                    dsx = New OleDb.OleDbDataAdapter(sSql, AppConfig.DatabaseModule.GetConnectionString())
+                    dsx = New OleDb.OleDbDataAdapter(sSql, AppConfig.DatabaseModule.OpenUseConn())
                     dtx = New DataTable
                     dsx.Fill(dtx)
                     ' IntR1 is the first detail row of this group, and the range built after the
@@ -162,7 +162,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
                         End If
                         ' The row format is applied to a range address built from the current row
                         ' before the counter moves on.
-                        CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(171696), CallType.Get, StringTable.StringTable.GetString(171710) & i & StringTable.StringTable.GetString(171716) & i), StringTable.StringTable.GetString(171724), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(171766)))
+                        CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(171696), CallType.Get, StringTable.StringTable.GetString(171710) & i & StringTable.StringTable.GetString(171716) & i), StringTable.StringTable.GetString(171724), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(171766)))
                         CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(171784), CallType.Get, i, 1), StringTable.StringTable.GetString(171798), CallType.Method)
                         i = i + 1
                     Next
@@ -219,31 +219,31 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
                 ' Each number format comes from the matching grid column through GetColumnFormat
                 ' and is applied down to the last written row. The waiting text is updated before
                 ' each step so the dialog shows progress.
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(173734), CallType.Get, StringTable.StringTable.GetString(173748) & (i - 1)), StringTable.StringTable.GetString(173760), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(173802)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(173734), CallType.Get, StringTable.StringTable.GetString(173748) & (i - 1)), StringTable.StringTable.GetString(173760), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(173802)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(173834))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(173888), CallType.Get, StringTable.StringTable.GetString(173902) & (i - 1)), StringTable.StringTable.GetString(173914), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(173956)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(173888), CallType.Get, StringTable.StringTable.GetString(173902) & (i - 1)), StringTable.StringTable.GetString(173914), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(173956)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(173984))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174038), CallType.Get, StringTable.StringTable.GetString(174052) & (i - 1)), StringTable.StringTable.GetString(174064), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(174106)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174038), CallType.Get, StringTable.StringTable.GetString(174052) & (i - 1)), StringTable.StringTable.GetString(174064), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(174106)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(174128))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174182), CallType.Get, StringTable.StringTable.GetString(174196) & (i - 1)), StringTable.StringTable.GetString(174208), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(174250)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174182), CallType.Get, StringTable.StringTable.GetString(174196) & (i - 1)), StringTable.StringTable.GetString(174208), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(174250)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(174276))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174330), CallType.Get, StringTable.StringTable.GetString(174344) & (i - 1)), StringTable.StringTable.GetString(174356), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(174398)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174330), CallType.Get, StringTable.StringTable.GetString(174344) & (i - 1)), StringTable.StringTable.GetString(174356), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(174398)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(174428))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174482), CallType.Get, StringTable.StringTable.GetString(174496) & (i - 1)), StringTable.StringTable.GetString(174508), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(174550)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174482), CallType.Get, StringTable.StringTable.GetString(174496) & (i - 1)), StringTable.StringTable.GetString(174508), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(174550)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(174570))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174624), CallType.Get, StringTable.StringTable.GetString(174638) & (i - 1)), StringTable.StringTable.GetString(174650), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(174692)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174624), CallType.Get, StringTable.StringTable.GetString(174638) & (i - 1)), StringTable.StringTable.GetString(174650), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(174692)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(174720))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174774), CallType.Get, StringTable.StringTable.GetString(174788) & (i - 1)), StringTable.StringTable.GetString(174800), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(174842)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174774), CallType.Get, StringTable.StringTable.GetString(174788) & (i - 1)), StringTable.StringTable.GetString(174800), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(174842)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(174874))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174928), CallType.Get, StringTable.StringTable.GetString(174942) & (i - 1)), StringTable.StringTable.GetString(174954), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(174996)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(174928), CallType.Get, StringTable.StringTable.GetString(174942) & (i - 1)), StringTable.StringTable.GetString(174954), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(174996)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(175018))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175072), CallType.Get, StringTable.StringTable.GetString(175086) & (i - 1)), StringTable.StringTable.GetString(175098), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(175140)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175072), CallType.Get, StringTable.StringTable.GetString(175086) & (i - 1)), StringTable.StringTable.GetString(175098), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(175140)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(175166))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175220), CallType.Get, StringTable.StringTable.GetString(175234) & (i - 1)), StringTable.StringTable.GetString(175246), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(175288)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175220), CallType.Get, StringTable.StringTable.GetString(175234) & (i - 1)), StringTable.StringTable.GetString(175246), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(175288)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(175318))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175372), CallType.Get, StringTable.StringTable.GetString(175386) & (i - 1)), StringTable.StringTable.GetString(175398), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(175440)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175372), CallType.Get, StringTable.StringTable.GetString(175386) & (i - 1)), StringTable.StringTable.GetString(175398), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(175440)))
                 Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(175474))
-                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175528), CallType.Get, StringTable.StringTable.GetString(175542) & (i - 1)), StringTable.StringTable.GetString(175554), CallType.Let, Helpers.WorkspaceHelpers.GetColumnFormat(dgvDataList, StringTable.StringTable.GetString(175596)))
+                CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175528), CallType.Get, StringTable.StringTable.GetString(175542) & (i - 1)), StringTable.StringTable.GetString(175554), CallType.Let, Helpers.WorkspaceHelpers.GetExcelFormat(dgvDataList, StringTable.StringTable.GetString(175596)))
 
                 'Freeze
                 CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(175620), CallType.Get, 1, 1), StringTable.StringTable.GetString(175634), CallType.Method)

@@ -14,7 +14,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             ' With no rows in the list there is nothing to print, so no preview window opens.
             If dgvDataList.RowCount = 0 Then Exit Sub
             Dim fPreview As New frmFRReport_preview
-            fPreview.MdiParent = Shell.MyAccess.AppSession.GetMainForm()
+            fPreview.MdiParent = My.Forms.frmMDI
             fPreview.Show()
             fPreview.ShowReport("AccountBook_qtySubsidiaryLedger", labelPeriod.Text & ":" & txtPeriod.Text, AppData2.DatabaseService.GetLoadedValue(), "")
         Catch ex As Exception
@@ -31,7 +31,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         Try
             If dgvDataList.RowCount = 0 Then Exit Sub
             Dim fPreview As New frmFRReport_preview
-            fPreview.MdiParent = Shell.MyAccess.AppSession.GetMainForm()
+            fPreview.MdiParent = My.Forms.frmMDI
             fPreview.Show()
             ' Same steps as the continuous preview; only the report name differs, selecting the
             ' page-break layout.

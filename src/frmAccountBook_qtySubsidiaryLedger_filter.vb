@@ -16,6 +16,8 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
     Private strStartCode As String = ""
     Private strEndCode As String = ""
     Private bIncludeUnpostData As Boolean = False
+    ' Date_Format pattern for the list of opened years, in the dd.MM.yyyy order used above.
+    Private Const iniDBDateFormatSQL As String = "%d.%m.%Y"
 
     Public Sub New(ByVal strStartDate As String, _
                    ByVal strEndDate As String, _
@@ -42,7 +44,7 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
     End Sub
 
     Private Sub frmAccountBook_qtySubsidiaryLedger_filter_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        MainForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmAccountBook_qtySubsidiaryLedger_filter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -63,7 +65,7 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
             ' Chr(39) wraps the configured date format in single quotes for the SQL Date_Format
             ' call. Ordering by OpenedDate keeps both lists chronological.
             Dim strSelect As String = "SELECT Date_Format(T_Opened_Year.OpenedDate, " & Chr(39) & iniDBDateFormatSQL & Chr(39) & ") AS NewDate FROM T_Opened_Year ORDER BY T_Opened_Year.OpenedDate;"
-            Dim adp As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSelect, DatabaseModule.curCnDB())
+            Dim adp As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSelect, DatabaseModule.OpenUseConn())
             Dim dtb As DataTable = New DataTable
             adp.Fill(dtb)
             comboStartDate.DataSource = dtb
@@ -87,7 +89,7 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
         checkIncludeUnpostData.Checked = bIncludeUnpostData
         ChangeInterfaceLanguage()
         ' The form is registered here and removed on FormClosing, so it is listed only while open.
-        MainForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
@@ -103,7 +105,7 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
             If Not ImeHelper.ActivateMdiChildByName("frmAccountBook_qtySubsidiaryLedger") Then
                 WorkspaceHelpers.ShowWaiting("Loading Form... Please wait")
                 WorkspaceHelpers.QuantitySubsidiaryLedgerForm = New frmAccountBook_qtySubsidiaryLedger
-                WorkspaceHelpers.QuantitySubsidiaryLedgerForm.MdiParent = MainForm
+                WorkspaceHelpers.QuantitySubsidiaryLedgerForm.MdiParent = My.Forms.frmMDI
                 WorkspaceHelpers.QuantitySubsidiaryLedgerForm.Show()
             End If
             ' This relies on QuantitySubsidiaryLedgerForm referring to the window that is shown.
@@ -126,7 +128,7 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
 
     Private Sub frmAccountBook_qtySubsidiaryLedger_filter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -134,18 +136,18 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.SetLanguageForForm(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub
 
     Private Sub btnFindStartCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindStartCode.Click
-        txtStartCode.Text = DatabaseHelper.PromptForGlCode(txtStartCode.Text, Me)
+        txtStartCode.Text = Tracking.DatabaseHelper.PromptForGlCode(txtStartCode.Text, Me)
     End Sub
 
     Private Sub txtStartCode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartCode.TextChanged
         If txtStartCode.TextLength > 0 Then
-            txtStartCodeDesc.Text = txtStartCode.Text & Constants.slash & DatabaseHelper.GetLookupDescription(txtStartCode.Text)
+            txtStartCodeDesc.Text = txtStartCode.Text & Constants.slash & Tracking.DatabaseHelper.GetLookupDescription(txtStartCode.Text)
         Else
             txtStartCodeDesc.Text = ""
         End If
@@ -170,12 +172,12 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
     End Sub
 
     Private Sub btnFindEndCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindEndCode.Click
-        txtEndCode.Text = DatabaseHelper.PromptForGlCode(txtEndCode.Text, Me)
+        txtEndCode.Text = Tracking.DatabaseHelper.PromptForGlCode(txtEndCode.Text, Me)
     End Sub
 
     Private Sub txtEndCode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEndCode.TextChanged
         If txtEndCode.TextLength > 0 Then
-            txtEndCodeDesc.Text = txtEndCode.Text & Constants.slash & DatabaseHelper.GetLookupDescription(txtEndCode.Text)
+            txtEndCodeDesc.Text = txtEndCode.Text & Constants.slash & Tracking.DatabaseHelper.GetLookupDescription(txtEndCode.Text)
         Else
             txtEndCodeDesc.Text = ""
         End If

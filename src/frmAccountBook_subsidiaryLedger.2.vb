@@ -47,8 +47,8 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
         WorkspaceHelpers.ShowWaiting(StringId(178932))
 
-        SqlExecutor.ExecuteSql(StringId(178964), DatabaseModule.GetAccountBookConnection())
-        SqlExecutor.ExecuteSql(StringId(179066), DatabaseModule.GetAccountBookConnection())
+        SqlExecutor.SqlAction(StringId(178964), DatabaseModule.OpenUseConn())
+        SqlExecutor.SqlAction(StringId(179066), DatabaseModule.OpenUseConn())
 
         Dim intRow As Long
         '-----------------------------------------------------------------------------
@@ -73,7 +73,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         '1、得到期间列表
         '   ========================================================================================
         strSQL = StringId(179160) & _filterSubjectFrom & StringId(179268) & _filterSubjectTo & StringId(179286)
-        RsTmp = New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        RsTmp = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
 
         DtTmp = New DataTable
         RsTmp.Fill(DtTmp)
@@ -118,7 +118,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
         strSQL = StringId(179690) & strCcy
 
-        RsTmp = New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        RsTmp = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
 
         DtTmp = New DataTable
         RsTmp.Fill(DtTmp)
@@ -128,7 +128,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         Dim cmd As OleDbCommandBuilder
         Dim DtTmp_NewData As DataTable
 
-        adoDt = New OleDbDataAdapter(strSQL, DatabaseModule.GetAccountBookConnection())
+        adoDt = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         cmd = New OleDbCommandBuilder(adoDt)
 
         DtTmp_NewData = New DataTable
@@ -152,7 +152,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         strSQL = StringId(180012)
 
         ' 每一个科目的记录：
-        RsTmp = New OleDbDataAdapter(strSQL, DatabaseModule.GetAccountBookConnection())
+        RsTmp = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         DtTmp = New DataTable
         RsTmp.Fill(DtTmp)
         For Each rw1 In DtTmp.Rows ' 科目
@@ -163,7 +163,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
             ' 把期初记录写入
             strSQL = StringId(180172)
-            adoDt = New OleDbDataAdapter(strSQL, DatabaseModule.GetAccountBookConnection())
+            adoDt = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             cmd = New OleDbCommandBuilder(adoDt)
             DtTmp_NewData = New DataTable
             adoDt.Fill(DtTmp_NewData)
@@ -177,7 +177,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             rwTmp(StringId(180460)) = StringId(180478)
             rwTmp(StringId(180494)) = DBNull.Value
             rwTmp(StringId(180514)) = DBNull.Value
-            rwTmp(StringId(180536)) = DatabaseHelper.GetCodeInitialDebtorAmount(rw1(StringId(180560)), CDate(_filterSubjectFrom), booOnlySubsidiaryAccount)
+            rwTmp(StringId(180536)) = DatabaseHelper.GetOpeningBalance(rw1(StringId(180560)), CDate(_filterSubjectFrom), booOnlySubsidiaryAccount)
             tmpDebit = 0
             tmpCredit = 0
             curAmount = rwTmp(StringId(180588))
@@ -192,7 +192,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             strTmpSQL = StringId(180916) & TextHelper.LeftChars(strTmpSQL, Len(strTmpSQL) - 4)
 
             strTmpSQL_D = StringId(180932) & strTmpSQL & StringId(181698)
-            adoDt_4_D = New OleDbDataAdapter(strTmpSQL_D, DatabaseModule.GetConnection())
+            adoDt_4_D = New OleDbDataAdapter(strTmpSQL_D, DatabaseModule.OpenUseConn())
             dt_of_4_L = New DataTable
             adoDt_4_D.Fill(dt_of_4_L)
             i_of_4_L = 0
@@ -249,7 +249,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
         '   ========================================================================================
         strSQL = StringId(182782)
-        RsTmp = New OleDbDataAdapter(strSQL, DatabaseModule.GetAccountBookConnection())
+        RsTmp = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         cmd = New OleDbCommandBuilder(RsTmp)
         DtTmp = New DataTable
         RsTmp.Fill(DtTmp)
@@ -266,16 +266,16 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         End If
 
         If _flagD = True Then
-            SqlExecutor.ExecuteSql(StringId(182984), DatabaseModule.GetAccountBookConnection())
+            SqlExecutor.SqlAction(StringId(182984), DatabaseModule.OpenUseConn())
         End If
         If _flagE = True Then
-            SqlExecutor.ExecuteSql(StringId(183136), DatabaseModule.GetAccountBookConnection())
+            SqlExecutor.SqlAction(StringId(183136), DatabaseModule.OpenUseConn())
         End If
 
         WorkspaceHelpers.ShowWaiting(StringId(183286))
 
         strSQL = StringId(183312)
-        adoDt = New OleDbDataAdapter(strSQL, DatabaseModule.GetAccountBookConnection())
+        adoDt = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         cmd = New OleDbCommandBuilder(adoDt)
         DtTmp_NewData = New DataTable
         adoDt.Fill(DtTmp_NewData)
@@ -332,5 +332,13 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         WorkspaceHelpers.HideWaiting()
     End Sub
 
+
+    ''' <summary>
+    ''' Looks up one of the program's own texts by id. The texts are not in the source tree,
+    ''' so the result is an empty string.
+    ''' </summary>
+    Private Function StringId(ByVal id As Integer) As String
+        Return String.Empty
+    End Function
 
 End Class

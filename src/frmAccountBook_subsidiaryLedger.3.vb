@@ -93,7 +93,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
             Dim sQueryDW As String = "SELECT codeAcc, text, level FROM AccountCodes WHERE (del = '0') AND (mahiat = '2' OR mahiat = '3' OR mahiat = '4') order by code"
 
-            Dim DWAdapter As New OleDb.OleDbDataAdapter(sQueryDW, DatabaseModule.GetConnection())
+            Dim DWAdapter As New OleDb.OleDbDataAdapter(sQueryDW, DatabaseModule.OpenUseConn())
             Dim DWTable As New System.Data.DataTable
             DWAdapter.Fill(DWTable)
 
@@ -114,7 +114,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
                 Dim sQuery As String = "SELECT ID, Num, date2, text, debit, credit, user2, code, correspondingPerson FROM GeneralLedger as t where code=? order by sj,ID"
 
-                Dim Adapter As New OleDb.OleDbDataAdapter(sQuery, DatabaseModule.GetConnection())
+                Dim Adapter As New OleDb.OleDbDataAdapter(sQuery, DatabaseModule.OpenUseConn())
                 ' OLE DB binds ? placeholders by position, so the parameter name here is not used
                 ' for matching.
                 Adapter.SelectCommand.Parameters.AddWithValue("@code", DWRow("codeAcc"))
@@ -147,7 +147,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
                         i = 0
                     End If
 
-                    app.ActiveSheet.Range("E" & l & ":F" & l).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "Debit")
+                    app.ActiveSheet.Range("E" & l & ":F" & l).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "Debit")
                     app.ActiveSheet.Cells(l, 1).Select()
                     l += 1
                 Next
@@ -191,19 +191,19 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             app.ActiveSheet.Range("A5:U" & (l - 1)).VerticalAlignment = Excel.XlVAlign.xlVAlignTop
             app.ActiveSheet.Range("D5:D" & (l - 1)).WrapText = True
             WorkspaceHelpers.ShowWaiting("در حال ارائه گزارش در نرم افزار اکسل")
-            app.ActiveSheet.Range("B5:B" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "date2")
+            app.ActiveSheet.Range("B5:B" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "date2")
             WorkspaceHelpers.ShowWaiting("در حال ارائه گزارش در نرم افزار اکسل")
-            app.ActiveSheet.Range("C5:C" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "Num")
+            app.ActiveSheet.Range("C5:C" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "Num")
             WorkspaceHelpers.ShowWaiting("در حال ارائه گزارش در نرم افزار اکسل")
-            app.ActiveSheet.Range("D5:D" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "Text")
+            app.ActiveSheet.Range("D5:D" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "Text")
             WorkspaceHelpers.ShowWaiting("در حال ارائه گزارش در نرم افزار اکسل")
-            app.ActiveSheet.Range("E5:E" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "Debit")
+            app.ActiveSheet.Range("E5:E" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "Debit")
             WorkspaceHelpers.ShowWaiting("در حال ارائه گزارش در نرم افزار اکسل")
-            app.ActiveSheet.Range("F5:F" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "Credit")
+            app.ActiveSheet.Range("F5:F" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "Credit")
             WorkspaceHelpers.ShowWaiting("در حال ارائه گزارش در نرم افزار اکسل")
-            app.ActiveSheet.Range("G5:G" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "code")
+            app.ActiveSheet.Range("G5:G" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "code")
             WorkspaceHelpers.ShowWaiting("در حال ارائه گزارش در نرم افزار اکسل")
-            app.ActiveSheet.Range("H5:H" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetColumnAlignment(dgvDataList, "mrj3")
+            app.ActiveSheet.Range("H5:H" & (l - 1)).HorizontalAlignment = WorkspaceHelpers.GetExcelHorizontalAlignment(dgvDataList, "mrj3")
             ' Scroll back to the top first, because freezing at row 5 fixes whatever rows are
             ' currently visible above the split.
             app.ActiveSheet.Cells(1, 1).Activate()

@@ -14,7 +14,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
                 Exit Sub
             End If
             Dim preview As New frmFRReport_preview
-            preview.MdiParent = frmMain
+            preview.MdiParent = My.Forms.frmMDI
             preview.Show()
 
             ' The title joins both labels and values, e.g. "Period : Q1 Currency : EUR".
@@ -40,7 +40,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
                 Exit Sub
             End If
             Dim preview As New frmFRReport_preview
-            preview.MdiParent = frmMain
+            preview.MdiParent = My.Forms.frmMDI
             preview.Show()
 
             preview.ShowReport("rptBook_AccountBook_subsidiaryLedger_PageBreak", labelPeriod.Text & " : " & txtPeriod.Text & " " & labelCurrency.Text & " : " & txtCurrency.Text, AppData2.DatabaseService.GetLoadedValue(), "")

@@ -31,7 +31,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         "Where 傳票帳.日期<" & aDate1 & " And 傳票帳.會計科目 Like '" & Replace(aCodeNum, "'", "''") & "%' " & _
         "Order By 傳票帳.日期 Desc"
 
-        aObjDA = New OleDbDataAdapter(aSQL, DatabaseModule.GetConnectionString())
+        aObjDA = New OleDbDataAdapter(aSQL, DatabaseModule.OpenUseConn())
         aDT = New DataTable
         aObjDA.Fill(aDT)
 
@@ -46,7 +46,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         "Where 傳票帳.日期>=" & aDate1 & " And 傳票帳.會計科目 Like '" & Replace(aCodeNum, "'", "''") & "%' " & _
         "Order By 傳票帳.日期 Desc"
 
-        aObjDA = New OleDbDataAdapter(aSQL, DatabaseModule.GetConnectionString())
+        aObjDA = New OleDbDataAdapter(aSQL, DatabaseModule.OpenUseConn())
         aDT = New DataTable
         aObjDA.Fill(aDT)
 
@@ -84,7 +84,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         Dim aDR As DataRow
 
         Try
-            aDA = New OleDbDataAdapter("" & mySQL & "", DatabaseModule.GetDataConnectionString())
+            aDA = New OleDbDataAdapter("" & mySQL & "", DatabaseModule.connstr)
             ' The command builder supplies the DELETE command that aDA.Update needs. Without it,
             ' Update fails for deleted rows.
             aCB = New OleDbCommandBuilder(aDA)
@@ -115,7 +115,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
 #Region "FORM區"
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        CN_MAIN.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         WorkspaceHelpers.SaveGridEdits(Me, dgvCodeList)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
@@ -144,7 +144,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         WorkspaceHelpers.HideWaiting()
 
         ' The form is registered last, after the language has been applied.
-        CN_MAIN.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub OpenFilterDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFilter.Click
@@ -260,7 +260,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
     Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.HandleF1Key()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             ' Switching the report type closes forms, so nothing should run after this call.
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()

@@ -29,7 +29,7 @@ Public Class frmAccountBook_trialBalance_filter
 
     Private Sub frmAccountBook_trialBalance_filter_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' This removal pairs with the Add at the end of Load. Keep the two balanced.
-        frmMainMDI.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     '_____________________________________________________________________________
@@ -69,7 +69,7 @@ Public Class frmAccountBook_trialBalance_filter
             'Load the data of kỳ in Combobox comboStartDate
             '*******************************************************
             strSelect = "SELECT DateCommon FROM [COMMON] GROUP BY DateCommon"
-            adapter = New OleDbDataAdapter(strSelect, DatabaseModule.bas_Connection())
+            adapter = New OleDbDataAdapter(strSelect, DatabaseModule.OpenUseConn())
             TableAccount = New DataTable
             adapter.Fill(TableAccount)
             'Add Month to Start Day
@@ -85,7 +85,7 @@ Public Class frmAccountBook_trialBalance_filter
             'Load the data of Currency in Combobox comboCurrency
             '*******************************************************
             strSelect = "SELECT * FROM [CURKIND]"
-            adapter = New OleDbDataAdapter(strSelect, DatabaseModule.bas_Connection())
+            adapter = New OleDbDataAdapter(strSelect, DatabaseModule.OpenUseConn())
             TableAccount = New DataTable
             adapter.Fill(TableAccount)
             For Each records In TableAccount.Rows
@@ -125,7 +125,7 @@ Public Class frmAccountBook_trialBalance_filter
         ChangeInterfaceLanguage()
         '_________________________________
         'Load all the form into the array
-        frmMainMDI.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     '_____________________________________________________________________________
@@ -151,7 +151,7 @@ Public Class frmAccountBook_trialBalance_filter
                 'form is not loaded yet
                 WorkspaceHelpers.TrialBalanceForm = New frmAccountBook_trialBalance()
                 'Show the form
-                WorkspaceHelpers.TrialBalanceForm.MdiParent = CType(frmMainMDI, Form)
+                WorkspaceHelpers.TrialBalanceForm.MdiParent = CType(My.Forms.frmMDI, Form)
                 WorkspaceHelpers.TrialBalanceForm.Show()
 
             End If
@@ -183,7 +183,7 @@ Public Class frmAccountBook_trialBalance_filter
     Private Sub frmAccountBook_trialBalance_filter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so these keys work while any control has focus.
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -195,7 +195,7 @@ Public Class frmAccountBook_trialBalance_filter
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Call WorkspaceHelpers.bas_GetCaption(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch ex As Exception
             'Do nothing
         End Try
@@ -206,6 +206,6 @@ Public Class frmAccountBook_trialBalance_filter
     ''' This handles KeyPress despite its name, for all three combos.
     ''' </summary>
     Private Sub GotFocusHander(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles comboStartDate.KeyPress, comboCodeGrade.KeyPress, comboCurrency.KeyPress
-        Call WorkspaceHelpers.bas_EnterInsertTab(e)
+        Call WorkspaceHelpers.EnterKeyToTab(e)
     End Sub
 End Class

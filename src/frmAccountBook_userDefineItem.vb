@@ -48,7 +48,7 @@ Public Class frmAccountBook_userDefineItem
 
         ' 首先清空临时表……
         Helpers.WorkspaceHelpers.ShowWaiting("正在汇总相关数据,请耐心等待...")
-        FinanceCommands.SqlExecutor.ClearTable("tbyDeBit", AppConfig.DatabaseModule.GetConnection())
+        FinanceCommands.SqlExecutor.ClearTable("tbyDeBit", AppConfig.DatabaseModule.OpenUseConn())
 
         Select Case i_itemType
             Case 1
@@ -83,14 +83,14 @@ Public Class frmAccountBook_userDefineItem
         strSQLDR = Text2.TextHelper.LeftChars(strSQLDR, Len(strSQLDR) - 4)
         strSQLDR = strSQLDR & "" & strDRTable & ""
 
-        objDADR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.GetQueryConnection())
+        objDADR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.OpenUseConn())
         objDtblSrcDR = New DataTable
         objDADR.Fill(objDtblSrcDR)
 
         '进行汇总并返回汇总结果至汇总单
         Helpers.WorkspaceHelpers.ShowWaiting("")
         strSQLDR = "SELECT * FROM tbySortChildStatistics"
-        objDATgtDR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.GetConnection())
+        objDATgtDR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.OpenUseConn())
         objCmdBDR = New OleDbCommandBuilder(objDATgtDR) '必须加，否则不能更新数据库只是更新了datatable
         objDtblTgtDR = New DataTable
         objDATgtDR.Fill(objDtblTgtDR)
@@ -112,7 +112,7 @@ Public Class frmAccountBook_userDefineItem
         Helpers.WorkspaceHelpers.ShowWaiting("计算并显示所选账户账簿的统计列表，请耐心等待...")
 
         strSQLDR = "SELECT * FROM tbySortChildStatistics ORDER BY tbySortChildStatistics.ID ASC"
-        objDADR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.GetConnection())
+        objDADR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.OpenUseConn())
         objDtblSrcDR = New DataTable
         objDADR.Fill(objDtblSrcDR)
 
@@ -122,7 +122,7 @@ Public Class frmAccountBook_userDefineItem
         Helpers.WorkspaceHelpers.ShowWaiting("计算并显示所选账户账簿的分类统计列表，请耐心等待...")
 
         strSQLDR = "SELECT * FROM tbySortChildStatistics ORDER BY tbySortChildStatistics.ID ASC"
-        objDADR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.GetConnection())
+        objDADR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.OpenUseConn())
         objDtblSrcDR = New DataTable
         objDADR.Fill(objDtblSrcDR)
 
@@ -132,7 +132,7 @@ Public Class frmAccountBook_userDefineItem
         Helpers.WorkspaceHelpers.ShowWaiting("计算并显示所选账户账簿的详细统计列表，请耐心等待...")
 
         strSQLDR = ""
-        objDATgtDR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.GetConnection())
+        objDATgtDR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.OpenUseConn())
         objDtblTgtDR = New DataTable
         objDATgtDR.Fill(objDtblTgtDR)
 
@@ -158,7 +158,7 @@ Public Class frmAccountBook_userDefineItem
 
     Private Sub frmAccountBook_userDefineItem_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '窗体退出事件处理过程
-        Shell.MyAccess.Forms.GetMainForm().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvItemList)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvCodeList)
@@ -189,7 +189,7 @@ Public Class frmAccountBook_userDefineItem
 
         ChangeInterfaceLanguage()
 
-        Shell.MyAccess.Forms.GetMainForm().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnFilter_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnFilter.Click
@@ -242,7 +242,7 @@ Public Class frmAccountBook_userDefineItem
         Select Case e.KeyCode
             Case Keys.F1
                 '帮助
-                Helpers.WorkspaceHelpers.ShowHelp()
+                Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
             Case Keys.F2
                 Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End Select
@@ -253,7 +253,7 @@ Public Class frmAccountBook_userDefineItem
         '1、根据语言设置文件更新
         Try
             Dim formName = Me.Name
-            Helpers.WorkspaceHelpers.setControlPropertyToNewLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, Me.dgvDataList)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, Me.dgvItemList)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, Me.dgvCodeList)

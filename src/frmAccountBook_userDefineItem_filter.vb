@@ -53,7 +53,7 @@ Public Class frmAccountBook_userDefineItem_filter
         ' If this fails, the combos stay empty and the preselection below fails silently.
         Try
             Dim strQuery As String = StringTable.StringTable.GetString(218616)
-            Dim da As New OleDb.OleDbDataAdapter(strQuery, AppConfig.DatabaseModule.GetDBConnection())
+            Dim da As New OleDb.OleDbDataAdapter(strQuery, AppConfig.DatabaseModule.OpenUseConn())
             Dim dt As New DataTable
             da.Fill(dt)
             comboStartDate.DataSource = dt
@@ -144,7 +144,7 @@ Public Class frmAccountBook_userDefineItem_filter
     ''' </summary>
     Private Sub frmAccountBook_userDefineItem_filter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If (e.KeyCode = Keys.F1) Then
-            Helpers.WorkspaceHelpers.EnableDBBtn()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf (e.KeyCode = Keys.F2) Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -152,14 +152,14 @@ Public Class frmAccountBook_userDefineItem_filter
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.changeInterfaceLanguageHandle(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub
 
     Private Sub comboStartDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles comboStartDate.KeyPress, _
                                                        comboEndDate.KeyPress
-        Helpers.WorkspaceHelpers.checkKeyPressedOnCombobox(e)
+        Helpers.WorkspaceHelpers.ConvertEqualsKeyToShiftTab(e)
     End Sub
 
 End Class

@@ -30,7 +30,7 @@ Public Class frmAccountBook_voucherSummary
             txtStartDate.Text = mstrStartDate       '显示查询的起始日期
             txtEndDate.Text = mstrEndDate           '显示查询的结束日期
             mtbQuery = New DataTable
-            SqlExecutor.ExecuteSQL("SET sql_mode = 'STRICT_TRANS_TABLES'", DatabaseModule.ConnAccount())
+            SqlExecutor.SqlAction("SET sql_mode = 'STRICT_TRANS_TABLES'", DatabaseModule.OpenUseConn())
             Dim strSQL As String = ""
             Dim strSQL1 As String = ""
             Dim tbDict As New DataTable
@@ -52,12 +52,12 @@ Public Class frmAccountBook_voucherSummary
                      "select DISTINCT voucher_record.凭证号,voucher_record.制单人,voucher_record.involvedate,voucher_record.附件数 from voucher_record where " & _
                      strSQL1 & " group by voucher_record.凭证号 ,voucher_record.involvedate,voucher_record.制单人 order by cDate(voucher_record.involvedate),voucher_record.凭证号 " & _
                      DatabaseHelper.FirstSegmentLength & "" & DatabaseHelper.FirstSegmentLength & ""
-            Dim adapterVoucher As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.ConnAccountRead())
+            Dim adapterVoucher As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             adapterVoucher.Fill(tbVoucher)
 
             strSQL = "SELECT Voucher_Record.凭证号,Voucher_Record.摘要,Voucher_Record.DebitC,Voucher_Record.CreditC FROM Voucher_Record order by voucherflag"
 
-            Dim adapter As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.ConnAccount())
+            Dim adapter As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim builder As OleDb.OleDbCommandBuilder = New OleDb.OleDbCommandBuilder(adapter)
             adapter.Fill(tbDict)
             Dim rVoucher As DataRow
@@ -101,7 +101,7 @@ Public Class frmAccountBook_voucherSummary
 
     Private Sub frmAccountBook_voucherSummary_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         '6、退出时释放本窗体从MainForm中的窗体集合中移走
-        MainForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         If Me.WindowState = FormWindowState.Normal Then
             WorkspaceHelpers.SaveFormLocation(Me)
@@ -122,7 +122,7 @@ Public Class frmAccountBook_voucherSummary
         End Try
         Me.ChangeInterfaceLanguage()
 
-        MainForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
@@ -134,7 +134,7 @@ Public Class frmAccountBook_voucherSummary
         Try
             If dgvDataList.RowCount = 0 Then Exit Sub    '如果有没有查询到内容，则不运行预览
             Dim frmPreview As New frmFRReport_preview
-            frmPreview.MdiParent = MainForm
+            frmPreview.MdiParent = My.Forms.frmMDI
             frmPreview.Show()
             frmPreview.ShowReport("Pub99001_reports\threeremain1.frf", labelStartDate.Text & " " & txtStartDate.Text & " " & labelEndDate.Text & " " & txtEndDate.Text & "", DatabaseService.GetLoadedValue(), "")
         Catch ex As Exception
@@ -214,7 +214,7 @@ Public Class frmAccountBook_voucherSummary
 
     Private Sub frmAccountBook_voucherSummary_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -223,7 +223,7 @@ Public Class frmAccountBook_voucherSummary
     Public Sub ChangeInterfaceLanguage()
         Try
             '切换窗体中的语言
-            WorkspaceHelpers.ChangeLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             '切换列表中的标题语言
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
             '切换按钮上的文本信息

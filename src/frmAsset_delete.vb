@@ -8,7 +8,7 @@ Imports System.Data.OleDb
 ''' </summary>
 Public Class frmAsset_delete
     Private Sub frmAsset_delete_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
     Private Sub frmAsset_delete_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -20,7 +20,7 @@ Public Class frmAsset_delete
         Dim dataAdapter As OleDbDataAdapter
         Dim dataTable As DataTable
         commandText = "select ItemValue from zzItemList where Item='减少类型' order by SerialNo"
-        dataAdapter = New OleDbDataAdapter(commandText, AppConfig.DatabaseModule.Connection)
+        dataAdapter = New OleDbDataAdapter(commandText, AppConfig.DatabaseModule.OpenUseConn())
         dataTable = New DataTable
 
         dataAdapter.Fill(dataTable)
@@ -31,7 +31,7 @@ Public Class frmAsset_delete
         strReduceType.Text = ""
 
         commandText = "select Name from tblStaffInfoList order by ID"
-        dataAdapter = New OleDbDataAdapter(commandText, AppConfig.DatabaseModule.Connection)
+        dataAdapter = New OleDbDataAdapter(commandText, AppConfig.DatabaseModule.OpenUseConn())
         dataTable = New DataTable
         dataAdapter.Fill(dataTable)
         strReduceResponsiblePerson.DataSource = dataTable
@@ -85,7 +85,7 @@ Public Class frmAsset_delete
 
         ' The form joins the main form's list only after loading, and it leaves that list when it
         ' closes.
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 
@@ -99,7 +99,7 @@ Public Class frmAsset_delete
             Dim sqlString As String
             sqlString = "select * from tblAssetList where 资产编号=?"
 
-            Dim dataAdapter As New OleDbDataAdapter(sqlString, AppConfig.DatabaseModule.Connection)
+            Dim dataAdapter As New OleDbDataAdapter(sqlString, AppConfig.DatabaseModule.OpenUseConn())
             ' OleDb binds ? placeholders by position, not by name, so the parameter order must
             ' match the order of the placeholders.
             dataAdapter.SelectCommand.Parameters.AddWithValue("@AssetID", strAssetID.Text)
@@ -136,7 +136,7 @@ Public Class frmAsset_delete
         Dim sqlString As String
         sqlString = "select * from tblAssetList where 资产编号=?"
 
-        Dim dataAdapter As New OleDbDataAdapter(sqlString, AppConfig.DatabaseModule.Connection)
+        Dim dataAdapter As New OleDbDataAdapter(sqlString, AppConfig.DatabaseModule.OpenUseConn())
         dataAdapter.SelectCommand.Parameters.AddWithValue("@AssetID", strAssetID.Text)
         Dim cmdbuilder As New OleDbCommandBuilder(dataAdapter)
         Dim dataTable As New DataTable
@@ -218,7 +218,7 @@ Public Class frmAsset_delete
     End Sub
     Private Sub frmAssetDelete_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Windows.Forms.Keys.F1 Then
-            Helpers.WorkspaceHelpers.GetHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Windows.Forms.Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -226,7 +226,7 @@ Public Class frmAsset_delete
     Public Sub ChangeInterfaceLanguage()
         ' Any failure while assigning tip text is ignored, so the form still opens.
         Try
-            Helpers.WorkspaceHelpers.AssignTipTextStr(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

@@ -10,7 +10,7 @@ Partial Public Class frmAsset_edit
     ''' tracked there.
     ''' </summary>
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        Shell.MyAccess.ApplicationState.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
 #End Region

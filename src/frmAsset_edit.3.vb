@@ -3,6 +3,12 @@ Option Compare Text
 Partial Public Class frmAsset_edit
     Inherits System.Windows.Forms.Form
 
+    ' The asset list's mOperation holds the name of the handler that opened this dialog, as the
+    ' "btnAdd_Click" and "btnEdit_Click" cases of ConfirmAndClose show.
+    Public Const OPERATIONTYPEMODIFY As String = "btnEdit_Click"
+    Public Const OPERATIONTYPEDELETE As String = "btnDelete_Click"
+    Public Const OPERATIONTYPEREADONLY As String = "dgvDataList_CellDoubleClick"
+
     ''' <summary>
     ''' Fills the dialog from the current row of the asset list, according to the operation that
     ''' list has set. Only delete and read-only copy the row's values; modify just hides the reduce
@@ -114,10 +120,10 @@ Partial Public Class frmAsset_edit
                 End If
         End Select
         '改变语言
-        ChangeInterfaceLanguage()
+        Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         ' The form registers itself in the main form's list in every mode, including modify, after
         ' its language has been applied.
-        Shell.MyAccess.AppSession.GetMainForm().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 End Class

@@ -42,7 +42,7 @@ Partial Public Class frmAsset_edit
         Dim strSelectTemp As String = "SELECT AssetTypeName AS name FROM AssetTypeTable ORDER BY AssetTypeName ASC"
         ' Every list is refilled on each ClearForm call, so entries added since the last save
         ' appear. Fill opens and closes the shared connection itself when it is closed.
-        Dim MyOleDbAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.MyOleDbConnection)
+        Dim MyOleDbAdapter As OleDbDataAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.OpenUseConn())
         Dim MyDataTable As DataTable = New DataTable
         MyOleDbAdapter.Fill(MyDataTable)
         strAssetName.DataSource = MyDataTable
@@ -53,7 +53,7 @@ Partial Public Class frmAsset_edit
         strAssetName.Text = ""
         '设置资产类别数据源
         strSelectTemp = "SELECT AssetCssfctnName AS name FROM AssetCssfctnTable ORDER BY AssetCssfctnName ASC"
-        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.MyOleDbConnection)
+        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.OpenUseConn())
         MyDataTable = New DataTable
         MyOleDbAdapter.Fill(MyDataTable)
         strAssetType.DataSource = MyDataTable
@@ -62,7 +62,7 @@ Partial Public Class frmAsset_edit
         strAssetType.Text = ""
         '设置计量单位选项
         strSelectTemp = "SELECT MeasureUnit AS name FROM MeasureUnitTable ORDER BY MeasureUnit ASC"
-        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.MyOleDbConnection)
+        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.OpenUseConn())
         MyDataTable = New DataTable
         MyOleDbAdapter.Fill(MyDataTable)
         strMeasureUnit.DataSource = MyDataTable
@@ -105,7 +105,7 @@ Partial Public Class frmAsset_edit
         strDepreciationMethod.SelectedValue = StringTable.StringTable.GetString(248186)
         '设置入账方式下拉菜单数据源
         strSelectTemp = "SELECT AdjustmentWayOfAcntngName AS name FROM AdjustmentWayOfAcntngTable ORDER BY AdjustmentWayOfAcntngName ASC"
-        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.MyOleDbConnection)
+        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.OpenUseConn())
         MyDataTable = New DataTable
         MyOleDbAdapter.Fill(MyDataTable)
         strAddType.DataSource = MyDataTable
@@ -114,7 +114,7 @@ Partial Public Class frmAsset_edit
         strAddType.Text = ""
         '设置资产现状下拉菜单数据源
         strSelectTemp = "SELECT AssetCurrentStatusName AS name FROM AssetCurrentStatusTable ORDER BY AssetCurrentStatusName ASC"
-        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.MyOleDbConnection)
+        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.OpenUseConn())
         MyDataTable = New DataTable
         MyOleDbAdapter.Fill(MyDataTable)
         strCurrentStatus.DataSource = MyDataTable
@@ -123,7 +123,7 @@ Partial Public Class frmAsset_edit
         strCurrentStatus.Text = ""
         '设置存放地点下拉菜单数据源
         strSelectTemp = "SELECT LayPlaceName AS name FROM LayPlaceTable ORDER BY LayPlaceName ASC"
-        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.MyOleDbConnection)
+        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.OpenUseConn())
         MyDataTable = New DataTable
         MyOleDbAdapter.Fill(MyDataTable)
         strLayPlace.DataSource = MyDataTable
@@ -132,7 +132,7 @@ Partial Public Class frmAsset_edit
         strLayPlace.Text = ""
         '设置使用部门下拉菜单数据源
         strSelectTemp = "SELECT DepartmentName AS name FROM DepartmentTable ORDER BY DepartmentName ASC"
-        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.MyOleDbConnection)
+        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.OpenUseConn())
         MyDataTable = New DataTable
         MyOleDbAdapter.Fill(MyDataTable)
         strUseDepartment.DataSource = MyDataTable
@@ -141,7 +141,7 @@ Partial Public Class frmAsset_edit
         strUseDepartment.Text = ""
         '设置保管人下拉菜单数据源
         strSelectTemp = "SELECT StaffName AS name FROM StaffTable ORDER BY StaffName ASC"
-        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.MyOleDbConnection)
+        MyOleDbAdapter = New OleDbDataAdapter(strSelectTemp, AppConfig.DatabaseModule.OpenUseConn())
         MyDataTable = New DataTable
         MyOleDbAdapter.Fill(MyDataTable)
         strDepositaryPerson.DataSource = MyDataTable
@@ -212,6 +212,94 @@ Partial Public Class frmAsset_edit
                 End If
         End Select
     End Sub
+
+    ' Adds the card as a new AssetCardTable row under the code in strAssetID. The other columns
+    ' carry the names the asset list shows (LoadAssetFromGrid reads them back). Blank dates and
+    ' numbers are stored as DBNull. A failure is logged and gives False.
+    Private Function SaveEditResult() As Boolean
+        Try
+            Dim adapter As New OleDbDataAdapter("SELECT * FROM AssetCardTable WHERE AssetCardID = ?", AppConfig.DatabaseModule.OpenUseConn())
+            adapter.SelectCommand.Parameters.AddWithValue("@AssetCardID", strAssetID.Text)
+            Dim builder As New OleDbCommandBuilder(adapter)
+            Dim table As New DataTable
+            adapter.Fill(table)
+            Dim row As DataRow = table.NewRow()
+            row("AssetCardID") = strAssetID.Text
+            row("资产名称") = strAssetName.Text
+            row("资产类型") = strAssetType.Text
+            row("八位型号") = strModelNumber.Text
+            row("八位厂家") = strGBCode.Text
+            row("厂商") = strManufacturer.Text
+            row("建造日期") = IIf(IsDate(dtmBuildDate.Text), dtmBuildDate.Text, DBNull.Value)
+            row("数量") = DataConversion.ImeHelper.EmptyStringToDbNull(dblQuantity.Text)
+            row("计量单位") = strMeasureUnit.Text
+            row("单价") = DataConversion.ImeHelper.EmptyStringToDbNull(dblPrice.Text)
+            row("入账日期") = IIf(IsDate(dtmAccountDate.Text), dtmAccountDate.Text, DBNull.Value)
+            row("使用年限") = DataConversion.ImeHelper.EmptyStringToDbNull(intLifeTime.Text)
+            row("折旧方式") = DataConversion.ImeHelper.ToStringOrEmpty(strDepreciationMethod.SelectedValue)
+            row("资产原值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblOriginValue.Text)
+            row("净残值率") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageRate.Text)
+            row("净残值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageValue.Text)
+            row("增加方式") = strAddType.Text
+            row("目前状况") = strCurrentStatus.Text
+            row("存放地点") = strLayPlace.Text
+            row("使用部门") = strUseDepartment.Text
+            row("保存责任人") = strDepositaryPerson.Text
+            row("String1") = String1.Text
+            row("String2") = String2.Text
+            row("备注") = strRemark.Text
+            row("是否已经减少") = False
+            table.Rows.Add(row)
+            adapter.Update(table)
+            Return True
+        Catch ex As Exception
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & " SaveEditResult", MessageBoxIcon.Exclamation, False)
+            Return False
+        End Try
+    End Function
+
+    ' Writes the dialog back over the card selected in the asset list, which may take a new code.
+    ' Gives False when that card is no longer there or the save fails.
+    Private Function EditResult() As Boolean
+        Try
+            Dim adapter As New OleDbDataAdapter("SELECT * FROM AssetCardTable WHERE AssetCardID = ?", AppConfig.DatabaseModule.OpenUseConn())
+            adapter.SelectCommand.Parameters.AddWithValue("@AssetCardID", DataConversion.ImeHelper.ToStringOrEmpty(Helpers.WorkspaceHelpers.AssetForm.dgvDataList.CurrentRow.Cells("资产编号").Value))
+            Dim builder As New OleDbCommandBuilder(adapter)
+            Dim table As New DataTable
+            adapter.Fill(table)
+            If table.Rows.Count <> 1 Then Return False
+            Dim row As DataRow = table.Rows(0)
+            row("AssetCardID") = strAssetID.Text
+            row("资产名称") = strAssetName.Text
+            row("资产类型") = strAssetType.Text
+            row("八位型号") = strModelNumber.Text
+            row("八位厂家") = strGBCode.Text
+            row("厂商") = strManufacturer.Text
+            row("建造日期") = IIf(IsDate(dtmBuildDate.Text), dtmBuildDate.Text, DBNull.Value)
+            row("数量") = DataConversion.ImeHelper.EmptyStringToDbNull(dblQuantity.Text)
+            row("计量单位") = strMeasureUnit.Text
+            row("单价") = DataConversion.ImeHelper.EmptyStringToDbNull(dblPrice.Text)
+            row("入账日期") = IIf(IsDate(dtmAccountDate.Text), dtmAccountDate.Text, DBNull.Value)
+            row("使用年限") = DataConversion.ImeHelper.EmptyStringToDbNull(intLifeTime.Text)
+            row("折旧方式") = DataConversion.ImeHelper.ToStringOrEmpty(strDepreciationMethod.SelectedValue)
+            row("资产原值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblOriginValue.Text)
+            row("净残值率") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageRate.Text)
+            row("净残值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageValue.Text)
+            row("增加方式") = strAddType.Text
+            row("目前状况") = strCurrentStatus.Text
+            row("存放地点") = strLayPlace.Text
+            row("使用部门") = strUseDepartment.Text
+            row("保存责任人") = strDepositaryPerson.Text
+            row("String1") = String1.Text
+            row("String2") = String2.Text
+            row("备注") = strRemark.Text
+            adapter.Update(table)
+            Return True
+        Catch ex As Exception
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & " EditResult", MessageBoxIcon.Exclamation, False)
+            Return False
+        End Try
+    End Function
 
     '检查各项输入是否符合格式要求
     Private Function ValidateInput() As Boolean

@@ -18,7 +18,7 @@ Public Class frmAuditItem_userDefine1_edit
     ''' removes it, so the list only holds forms still open.
     ''' </summary>
     Private Sub frmAuditItem_userDefine1_edit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
     Private Sub frmAuditItem_userDefine1_edit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mrow As DataGridViewRow
@@ -55,7 +55,7 @@ Public Class frmAuditItem_userDefine1_edit
                 Me.Close()
         End Select
         ChangeInterfaceLanguage()
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 #End Region
 
@@ -96,7 +96,7 @@ Public Class frmAuditItem_userDefine1_edit
         Try
             WorkspaceHelpers.ShowWaiting("正在保存，请稍候...")
             Dim str As String = "Select * From 质量单位"
-            Dim da As New OleDb.OleDbDataAdapter(str, DatabaseModule.GetConnection())
+            Dim da As New OleDb.OleDbDataAdapter(str, DatabaseModule.OpenUseConn())
             Dim cbd As New OleDb.OleDbCommandBuilder(da)
             Dim dt As New DataTable
             da.Fill(dt)
@@ -134,7 +134,7 @@ Public Class frmAuditItem_userDefine1_edit
             ' OleDb binds "?" by position, so the parameter name passed below is not used for
             ' matching.
             Dim str As String = "Select * From 质量单位 where 名称=?"
-            Dim da As New OleDb.OleDbDataAdapter(str, DatabaseModule.GetConnection())
+            Dim da As New OleDb.OleDbDataAdapter(str, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("名称", Me.strUserDefine1.Text)
             Dim cbd As New OleDb.OleDbCommandBuilder(da)
             Dim dt As New DataTable
@@ -194,7 +194,7 @@ Public Class frmAuditItem_userDefine1_edit
     ''' </summary>
     Private Sub Me_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.Calculator()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -204,7 +204,7 @@ Public Class frmAuditItem_userDefine1_edit
 #Region "本地化"
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

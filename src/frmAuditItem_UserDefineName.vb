@@ -6,7 +6,7 @@ Public Class frmAuditItem_UserDefineName
 
 
     Private Sub frmAuditItem_UserDefineName_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Shell.MyAccess.Forms.MdiParentForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmAuditItem_UserDefineName_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -23,7 +23,7 @@ Public Class frmAuditItem_UserDefineName
 
         Try
             Dim sqlString As String = "select * from auditItem"
-            Dim Adapter As New OleDb.OleDbDataAdapter(sqlString, AppConfig.DatabaseModule.DBConnection())
+            Dim Adapter As New OleDb.OleDbDataAdapter(sqlString, AppConfig.DatabaseModule.OpenUseConn())
             Dim Table As New DataTable
             Adapter.Fill(Table)
             ' Only the first row of auditItem is read; if the table is empty both boxes stay
@@ -39,14 +39,14 @@ Public Class frmAuditItem_UserDefineName
         Helpers.WorkspaceHelpers.HideWaiting()
         ' Registered here and removed in FormClosing; keep the two calls paired so the parent's
         ' form list stays accurate.
-        Shell.MyAccess.Forms.MdiParentForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click, labelSave.Click
         Helpers.WorkspaceHelpers.ShowWaiting("保存")
         Try
             Dim sqlString As String = "select * from auditItem"
-            Dim Adapter As New OleDb.OleDbDataAdapter(sqlString, AppConfig.DatabaseModule.DBConnection())
+            Dim Adapter As New OleDb.OleDbDataAdapter(sqlString, AppConfig.DatabaseModule.OpenUseConn())
             ' The builder supplies the UPDATE command that Adapter.Update needs; without it the
             ' save fails.
             Dim Builder As New OleDb.OleDbCommandBuilder(Adapter)
@@ -72,7 +72,7 @@ Public Class frmAuditItem_UserDefineName
     Private Sub frmAuditItem_UserDefineName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' These keys arrive here only because KeyPreview is True.
         If e.KeyCode = Windows.Forms.Keys.F1 Then
-            Call Helpers.WorkspaceHelpers.HelpTopic()
+            Call Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Windows.Forms.Keys.F2 Then
             Call Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -80,7 +80,7 @@ Public Class frmAuditItem_UserDefineName
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Call Helpers.WorkspaceHelpers.LanguageSetForForm(Me)
+            Call Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

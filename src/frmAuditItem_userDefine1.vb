@@ -12,7 +12,7 @@ Public Class frmAuditItem_userDefine1
 
     Private Sub frmAuditItem_userDefine1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' The form leaves the form list on closing. It is added back only at the end of Load.
-        My.Application.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDBList)
         ' Location is saved only in the normal state, so maximized or minimized bounds are not
         ' stored.
@@ -44,7 +44,7 @@ Public Class frmAuditItem_userDefine1
         WorkspaceHelpers.FormatGridColumns(Me, dgvDBList) : ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
 
-        My.Application.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
 
@@ -114,7 +114,7 @@ Public Class frmAuditItem_userDefine1
             Dim sqlstr As String
             sqlstr = StringTable.StringTable.ConfigDescription(252542) & sqlValue & StringTable.StringTable.ConfigDescription(252668)
 
-            Dim adp As New OleDb.OleDbDataAdapter(sqlstr, DatabaseModule.GetConnection())
+            Dim adp As New OleDb.OleDbDataAdapter(sqlstr, DatabaseModule.OpenUseConn())
             Dim dt As New DataTable
 
             adp.Fill(dt)
@@ -129,7 +129,7 @@ Public Class frmAuditItem_userDefine1
             If MsgBox(AuditLog.FormatRecordText(272, reValue, StringTable.StringTable.ConfigDescription(252684)), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, DatabaseModule.Title) = MsgBoxResult.No Then Exit Sub
 
             sqlstr = StringTable.StringTable.ConfigDescription(252694) & sqlValue & StringTable.StringTable.ConfigDescription(252818)
-            adp = New OleDb.OleDbDataAdapter(sqlstr, DatabaseModule.GetConnection())
+            adp = New OleDb.OleDbDataAdapter(sqlstr, DatabaseModule.OpenUseConn())
             Dim cb As New OleDb.OleDbCommandBuilder(adp)
             dt = New DataTable
             adp.Fill(dt)
@@ -227,7 +227,7 @@ Public Class frmAuditItem_userDefine1
 
     Private Sub frmAuditItem_userDefine1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.PrintRecord()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -235,7 +235,7 @@ Public Class frmAuditItem_userDefine1
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeFormDisplay(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDBList)
 
             btnNew.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnNew.Name)

@@ -13,7 +13,7 @@ Public Class frmAuditItem_userDefine2
 
     Private Sub frmAuditItem_userDefine2_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        MainForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDBList)
         ' Saving only in the Normal state keeps maximised or minimised bounds out of the stored
         ' location.
@@ -56,7 +56,7 @@ Public Class frmAuditItem_userDefine2
         WorkspaceHelpers.HideWaiting()
 
         ' The form is listed only once loading finishes; FormClosing removes it again.
-        MainForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
 
@@ -126,7 +126,7 @@ Public Class frmAuditItem_userDefine2
             Dim sqlstr As String = "select top 1 * from audit_record where audit_record.item = ?"
             Dim daTemp As OleDb.OleDbDataAdapter
             Dim dtTemp As DataTable
-            daTemp = New OleDb.OleDbDataAdapter(sqlstr, DatabaseModule.GetConnection())
+            daTemp = New OleDb.OleDbDataAdapter(sqlstr, DatabaseModule.OpenUseConn())
             daTemp.SelectCommand.Parameters.AddWithValue("@item", tb_item_id)
             dtTemp = New DataTable
             daTemp.Fill(dtTemp)
@@ -143,7 +143,7 @@ Public Class frmAuditItem_userDefine2
 
             '更新数据库
             sqlstr = "select * from audit_item where item = ?"
-            daTemp = New OleDb.OleDbDataAdapter(sqlstr, DatabaseModule.GetConnection())
+            daTemp = New OleDb.OleDbDataAdapter(sqlstr, DatabaseModule.OpenUseConn())
             daTemp.SelectCommand.Parameters.AddWithValue("@item", tb_item_id)
             ' The builder derives the DELETE from this select, which needs audit_item to have a
             ' primary key or unique column.
@@ -178,7 +178,7 @@ Public Class frmAuditItem_userDefine2
     ''' </summary>
     Private Sub frmAuditorGroup_1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If (e.KeyCode = Keys.F1) Then
-            Call WorkspaceHelpers.mhelp()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf (e.KeyCode = Keys.F2) Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -186,7 +186,7 @@ Public Class frmAuditItem_userDefine2
 
     Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.setForm_lableTextFromRes(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDBList)
             btnNew.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnNew.Name)
             btnEdit.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnEdit.Name)

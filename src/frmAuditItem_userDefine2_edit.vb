@@ -10,7 +10,7 @@ Public Class frmAuditItem_userDefine2_edit
     Private Sub frmAuditItem_userDefine2_edit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Paired with the Add at the end of Load, so the session form list drops this dialog
         ' however it closes.
-        Global.Shell.MyAccess.AppSession.gCompany.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
     '
     Private Sub frmAuditItem_userDefine2_edit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -50,7 +50,7 @@ Public Class frmAuditItem_userDefine2_edit
         End Select
         ChangeInterfaceLanguage()
 
-        Global.Shell.MyAccess.AppSession.gCompany.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 
@@ -101,7 +101,7 @@ Public Class frmAuditItem_userDefine2_edit
             ' This fill only supplies the table's columns, so NewRow has the right schema and the
             ' command builder can generate the INSERT.
             Dim strSQL = "select * from AuditItem where userDefine2 ='不存在此号码'"
-            Dim adapter As New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            Dim adapter As New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             Dim myCommand As New System.Data.OleDb.OleDbCommandBuilder(adapter)
             Dim dt As New DataTable
             adapter.Fill(dt)
@@ -136,7 +136,7 @@ Public Class frmAuditItem_userDefine2_edit
             ' OleDb binds the ? placeholders by position, so the parameter name passed below is
             ' not used for matching.
             Dim strSQL = "select * from AuditItem where userDefine2 = ?"
-            Dim adapter As New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            Dim adapter As New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             adapter.SelectCommand.Parameters.AddWithValue("@userDefine2", strUserDefine2.Text)
             Dim myCommand As New System.Data.OleDb.OleDbCommandBuilder(adapter)
             Dim dt As New DataTable
@@ -198,7 +198,7 @@ Public Class frmAuditItem_userDefine2_edit
     End Sub
     Private Sub frmAuditItem_userDefine2_edit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelpDocument()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -206,7 +206,7 @@ Public Class frmAuditItem_userDefine2_edit
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ApplyInterfaceLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

@@ -14,7 +14,7 @@ Public Class frmCashFlow_setup
 
     Private Sub frmCashFlow_setup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' This pairs with the Add at the end of Load.
-        ApplicationState.GetInstance.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, Me.dgvDataList)
         WorkspaceHelpers.SaveFormLocation(Me)
     End Sub
@@ -34,10 +34,10 @@ Public Class frmCashFlow_setup
         WorkspaceHelpers.CenterControlsHorizontally(Me.labelSave, Me.labelCancel)
         ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
-        ApplicationState.GetInstance.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
         Dim sSqlstr1 As String = "SELECT * FROM 現金流量"
-        odbatemp1 = New OleDbDataAdapter(sSqlstr1, DatabaseModule.gOleConnection())
+        odbatemp1 = New OleDbDataAdapter(sSqlstr1, DatabaseModule.OpenUseConn())
         ' The builder supplies the UPDATE command that odbatemp1.Update in btnSave_Click relies
         ' on. It needs the SELECT to return a key column.
         Dim objcb As OleDbCommandBuilder = New OleDbCommandBuilder(odbatemp1)
@@ -130,7 +130,7 @@ Public Class frmCashFlow_setup
     Private Sub frmCashFlow_setup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is True, so these keys reach the form even while the grid has focus.
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.Information()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -138,7 +138,7 @@ Public Class frmCashFlow_setup
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, Me.dgvDataList)
 
             ' The symbols are reloaded on every language change, so CellFormatting shows them in

@@ -13,7 +13,7 @@ Public Class frmCustomer
     Public mOperation As String
 
     Private Sub frmCustomer_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Application.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDBList)
         ' Bounds are saved only in the Normal state, so a maximized or minimized size is never
         ' stored as the window location.
@@ -48,7 +48,7 @@ Public Class frmCustomer
         Helpers.WorkspaceHelpers.HideWaiting()
 
         ' The form is added to the active list only after loading has finished.
-        My.Application.mFormList.Add(Me) ' adiciona el formulario a la lista de formularios activos
+        My.Forms.frmMDI.mFormList.Add(Me) ' adiciona el formulario a la lista de formularios activos
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
@@ -103,7 +103,7 @@ Public Class frmCustomer
             ' verifica la integridad referencial antes de eliminar
             Dim sql As String = "select c.id from move_accounts c " & _
                 "where c.customer_id = ?"
-            Dim dta As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnectionString())
+            Dim dta As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
             ' A null identification is sent as "", so the check and the delete both look up an
             ' empty key.
             dta.SelectCommand.Parameters.AddWithValue("?", If(keyValue, ""))
@@ -121,7 +121,7 @@ Public Class frmCustomer
 
             ' realiza el borrado
             sql = "select * from customers where identification = ?"
-            dta = New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnectionString())
+            dta = New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
             dta.SelectCommand.Parameters.AddWithValue("?", If(keyValue, ""))
             ' The builder generates the DELETE command from this single-table SELECT.
             Dim builder As OleDb.OleDbCommandBuilder = New OleDb.OleDbCommandBuilder(dta)
@@ -203,7 +203,7 @@ Public Class frmCustomer
 
     Private Sub frmCustomer_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -211,7 +211,7 @@ Public Class frmCustomer
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ApplyInterfaceLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             ' Columns are formatted again because their headings depend on the language.
             Call Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDBList)
 

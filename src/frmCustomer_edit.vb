@@ -7,9 +7,28 @@ Public Class frmCustomer_edit
 	'------------------------------------------------------------------
 
 	Private Const DOUBLE_APOSTROPHE As String = "'"""
+	' The customer table (frmCustomer deletes from it too) and its columns, which are also the
+	' columns of CodeTableLoader.Codes that the customer grid shows.
+	Private Const TABLE_CUSTOMER As String = "customers"
+	Private Const CUSTOMER_ID As String = "customer_id"
+	Private Const ABBREVIAION As String = "abbreviation"
+	Private Const FULLNAME As String = "fullname"
+	Private Const CUSTOMER_TYPE As String = "customer_type"
+	Private Const ADDRESS As String = "address"
+	Private Const PHONE As String = "phone"
+	Private Const WEBSITE As String = "website"
+	Private Const NOTE As String = "note"
+	' Button images sit beside frmCustomer's in \Resources.
+	Private Const LOGO_PATH As String = "\Resources\"
+	Private Const IMAGE_ACCEPT As String = "Accept.bmp"
+	Private Const IMAGE_EXIT As String = "Exit.bmp"
+	' Message texts are not in the tree, so they are empty.
+	Private Const msg0009 As String = ""
+	Private Const msg0011 As String = ""
+	Private Const msg0016 As String = ""
 
 	Private Sub frmCustomer_edit_FormClosing(ByVal Sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-		Global.Shell.MyAccess.Forms.GetMenuForm().mFormList.Remove(Me)
+		My.Forms.frmMDI.mFormList.Remove(Me)
 	End Sub
 
 	Private Sub frmCustomer_edit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -22,8 +41,8 @@ Public Class frmCustomer_edit
 			' still opens. Centering is skipped if an image fails to load.
 			Dim ctrl() As Control
 			'Set image
-			Me.btnSave.Image = Image.FromFile(Application.StartupPath & glo.LOGO_PATH & IMAGE_ACCEPT)
-			Me.btnCancel.Image = Image.FromFile(Application.StartupPath & glo.LOGO_PATH & IMAGE_EXIT)
+			Me.btnSave.Image = Image.FromFile(Application.StartupPath & LOGO_PATH & IMAGE_ACCEPT)
+			Me.btnCancel.Image = Image.FromFile(Application.StartupPath & LOGO_PATH & IMAGE_EXIT)
 
 			ReDim ctrl(1)
 			ctrl(0) = Me.btnSave
@@ -45,7 +64,7 @@ Public Class frmCustomer_edit
 		Dim _Adapter As OleDb.OleDbDataAdapter
 		' Only syscode rows with code_type 'CT' are offered, sorted by caption.
 		Dim _SQL As String = "SELECT code_str, code_caption from syscode WHERE code_type = 'CT' ORDER BY code_caption ASC"
-		_Adapter = New OleDb.OleDbDataAdapter(_SQL, Global.AppConfig.DatabaseModule.GetConnection())
+		_Adapter = New OleDb.OleDbDataAdapter(_SQL, Global.AppConfig.DatabaseModule.OpenUseConn())
 		Dim dtCustomerType As New DataTable
 		_Adapter.Fill(dtCustomerType)
 
@@ -68,16 +87,16 @@ Public Class frmCustomer_edit
 
 			Case "u"
 				'[Modify]
-				Me.strCustomerID.Text = CStr(r.Cells(GRID_CUSTOMER_ID).Value)
+				Me.strCustomerID.Text = CStr(r.Cells(CUSTOMER_ID).Value)
 
 				'If is Null change to ""
-				Me.strAbbrName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_ABBREVIATON).Value, ""))
-				Me.strFullName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_FULLNAME).Value, ""))
-				Me.strCustomerType.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_CUSTOMER_TYPE).Value, ""))
-				Me.strAddress.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_ADDRESS).Value, ""))
-				Me.strPhone.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_PHONE).Value, ""))
-				Me.strWebSite.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_WEBSITE).Value, ""))
-				Me.strNote.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_NOTE).Value, ""))
+				Me.strAbbrName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ABBREVIAION).Value, ""))
+				Me.strFullName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(FULLNAME).Value, ""))
+				Me.strCustomerType.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(CUSTOMER_TYPE).Value, ""))
+				Me.strAddress.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ADDRESS).Value, ""))
+				Me.strPhone.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(PHONE).Value, ""))
+				Me.strWebSite.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(WEBSITE).Value, ""))
+				Me.strNote.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(NOTE).Value, ""))
 
 				Me.strAbbrName.Focus()
 
@@ -94,14 +113,14 @@ Public Class frmCustomer_edit
 				strWebSite.ReadOnly = True
 				strNote.ReadOnly = True
 
-				Me.strCustomerID.Text = CStr(r.Cells(GRID_CUSTOMER_ID).Value)
-				Me.strAbbrName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_ABBREVIATON).Value, ""))
-				Me.strFullName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_FULLNAME).Value, ""))
-				Me.strCustomerType.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_CUSTOMER_TYPE).Value, ""))
-				Me.strAddress.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_ADDRESS).Value, ""))
-				Me.strPhone.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_PHONE).Value, ""))
-				Me.strWebSite.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_WEBSITE).Value, ""))
-				Me.strNote.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(GRID_NOTE).Value, ""))
+				Me.strCustomerID.Text = CStr(r.Cells(CUSTOMER_ID).Value)
+				Me.strAbbrName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ABBREVIAION).Value, ""))
+				Me.strFullName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(FULLNAME).Value, ""))
+				Me.strCustomerType.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(CUSTOMER_TYPE).Value, ""))
+				Me.strAddress.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ADDRESS).Value, ""))
+				Me.strPhone.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(PHONE).Value, ""))
+				Me.strWebSite.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(WEBSITE).Value, ""))
+				Me.strNote.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(NOTE).Value, ""))
 
 				'Button
 				btnSave.Enabled = False
@@ -115,7 +134,7 @@ Public Class frmCustomer_edit
 		Global.Helpers.WorkspaceHelpers.HideWaiting()
 
 		' The form joins the menu's form list only after loading finishes. FormClosing removes it.
-		Global.Shell.MyAccess.Forms.GetMenuForm().mFormList.Add(Me)
+		My.Forms.frmMDI.mFormList.Add(Me)
 	End Sub
 
 	''' <summary>
@@ -188,7 +207,7 @@ Public Class frmCustomer_edit
 
 			'Define SQL String
 			Dim _SQL As String = "SELECT * FROM " & TABLE_CUSTOMER
-			_Adapter = New OleDb.OleDbDataAdapter(_SQL, Global.AppConfig.DatabaseModule.GetConnection())
+			_Adapter = New OleDb.OleDbDataAdapter(_SQL, Global.AppConfig.DatabaseModule.OpenUseConn())
 			' The builder stays attached to _Adapter and supplies the INSERT command used by
 			' Update, even though the variable is never read.
 			_CommandBuilder = New OleDb.OleDbCommandBuilder(_Adapter)
@@ -262,7 +281,7 @@ Public Class frmCustomer_edit
 
 			Dim _SQL As String = "SELECT * FROM " & TABLE_CUSTOMER & " WHERE customer_id = ?"
 
-			_Adapter = New OleDb.OleDbDataAdapter(_SQL, Global.AppConfig.DatabaseModule.GetConnection())
+			_Adapter = New OleDb.OleDbDataAdapter(_SQL, Global.AppConfig.DatabaseModule.OpenUseConn())
 			' OleDb binds ? placeholders by position. The parameter name is not used for matching.
 			_Adapter.SelectCommand.Parameters.AddWithValue("customer_id", strCustomerID.Text)
 			' OleDbCommandBuilder can only build the UPDATE if the selected columns include a
@@ -363,7 +382,7 @@ Public Class frmCustomer_edit
 	''' </summary>
 	Private Sub frmCustomer_edit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 		If e.KeyCode = Keys.F1 Then
-			Global.Helpers.WorkspaceHelpers.HandleF1Key()
+			Global.Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
 
 		ElseIf e.KeyCode = Keys.F2 Then
 			Global.Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
@@ -376,7 +395,7 @@ Public Class frmCustomer_edit
 	Public Sub ChangeInterfaceLanguage()
 		Try
 			' A translation failure is ignored, and the designer texts remain.
-			Global.Helpers.WorkspaceHelpers.ApplyControlLanguage(Me)
+			Global.Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 		Catch
 		End Try
 	End Sub

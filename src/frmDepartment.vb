@@ -4,7 +4,7 @@ Public Class frmDepartment
     Public mOperation As String
 
     Private Sub frmDepartment_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Global.Shell.MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDBList)
         ' Only the normal window bounds are saved, not maximized or minimized ones.
@@ -42,7 +42,7 @@ Public Class frmDepartment
 
         ' The form joins the session list only after loading finishes. It leaves the list first
         ' thing when closing.
-        Global.Shell.MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
         ' mOperation is set only while the modal editor is open and is cleared after it closes.
@@ -86,7 +86,7 @@ Public Class frmDepartment
             ' Check if record is used
             Dim mDName As String = dgvDBList.CurrentRow.Cells("colDepartmentName").Value
             Dim mCmdText As String = "SELECT DepartmentID FROM tbAccounts WHERE lkpDepartmentID IN (SELECT DepartmentID FROM tbDepartments WHERE DepartmentName=?)"
-            Dim da As New OleDb.OleDbDataAdapter(mCmdText, AppConfig.DatabaseModule.GetConnection())
+            Dim da As New OleDb.OleDbDataAdapter(mCmdText, AppConfig.DatabaseModule.OpenUseConn())
             ' A Nothing name is sent as an empty string so the parameter always has a value.
             da.SelectCommand.Parameters.AddWithValue("@DepartmentName", If(mDName, ""))
             Dim dt As New DataTable
@@ -103,7 +103,7 @@ Public Class frmDepartment
             End If
 
             mCmdText = "SELECT * FROM tbDepartments WHERE DepartmentName=?"
-            da = New OleDb.OleDbDataAdapter(mCmdText, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(mCmdText, AppConfig.DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("@DepartmentName", If(mDName, ""))
             ' The command builder makes the DELETE statement from this SELECT, so the query must
             ' return the table's key column.
@@ -198,7 +198,7 @@ Public Class frmDepartment
 
     Private Sub frmDepartment_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.OpenHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -210,7 +210,7 @@ Public Class frmDepartment
     ''' </summary>
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.TranslateForm(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDBList)
             btnNew.Text = Helpers.WorkspaceHelpers.GetReportValue(Me.Name, btnNew.Name)

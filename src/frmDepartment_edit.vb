@@ -29,7 +29,7 @@ Public Class frmDepartment_edit
     ''' </summary>
     Private Sub frmDepartment_edit_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmDepartment_edit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -81,7 +81,7 @@ Public Class frmDepartment_edit
 
         Call WorkspaceHelpers.HideWaiting()
 
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
 
     End Sub
@@ -149,7 +149,7 @@ labelSave.Click
 
 
             Dim SQLstr As String = StringTable.GetResourceString(275294)
-            Dim da As New OleDbDataAdapter(SQLstr, DatabaseModule.GetConnection())
+            Dim da As New OleDbDataAdapter(SQLstr, DatabaseModule.OpenUseConn())
             Dim cb As New OleDbCommandBuilder(da)
             Dim dt As New DataTable
             ' Fill gives dt the table's columns, so NewRow has the fields set below.
@@ -200,7 +200,7 @@ labelSave.Click
             ' Single quotes are doubled so the name fits in a SQL string literal, for example
             ' O'Brien becomes O''Brien.
             Dim SQLstr As String = StringTable.GetResourceString(275666) & Replace(Me.strDepartmentName.Text, "'", "''") & StringTable.GetResourceString(275778)
-            Dim da As New OleDbDataAdapter(SQLstr, DatabaseModule.GetConnection())
+            Dim da As New OleDbDataAdapter(SQLstr, DatabaseModule.OpenUseConn())
             Dim cb As New OleDbCommandBuilder(da)
             Dim dt As New DataTable
             Dim dsrows() As DataRow
@@ -281,7 +281,7 @@ labelCancel.Click
     Private Sub frmDepartment_edit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case Keys.F1
-                Call WorkspaceHelpers.HelpEX()
+                Call WorkspaceHelpers.OpenHelpHTMLFile()
             Case Keys.F2
                 Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End Select
@@ -292,7 +292,7 @@ labelCancel.Click
 
         Try
 
-            Call WorkspaceHelpers.ChangeInterfaceLanguageExtend(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
 
         Catch
 

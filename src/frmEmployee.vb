@@ -12,7 +12,7 @@ Public Class frmEmployee
     Private Sub frmEmployee_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The form is taken out of the list first, so it leaves the list even if a layout save
         ' below throws.
-        mdiMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         'Save DGV Layout
         WorkspaceHelpers.SaveGridEdits(Me, dgvDBList)
@@ -27,7 +27,7 @@ Public Class frmEmployee
 
     Private Sub frmEmployee_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '--- Khai báo Form hien hành
-        WorkspaceHelpers.g_CurrentForm = Me
+        WorkspaceHelpers.EmployeeForm = Me
         WorkspaceHelpers.RestoreFormLocation(Me)
         Application.DoEvents()
 
@@ -63,7 +63,7 @@ Public Class frmEmployee
         WorkspaceHelpers.HideWaiting()
 
         ' The form is only added at the end of Load; FormClosing removes it.
-        mdiMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
@@ -136,7 +136,7 @@ Public Class frmEmployee
             ' Any dmdt row carrying this coitem blocks the delete, before the user is asked to
             ' confirm.
             L_SQL = "select * from dmdt  where coitem = ?"
-            Dim adp As New OleDbDataAdapter(L_SQL, DatabaseModule.GetConnectionString())
+            Dim adp As New OleDbDataAdapter(L_SQL, DatabaseModule.OpenUseConn())
             ' OleDb binds ? parameters by position, so the name here is only a label; Nothing is
             ' sent as an empty string.
             adp.SelectCommand.Parameters.AddWithValue("@coitem", If(mObjectCode, ""))
@@ -154,7 +154,7 @@ Public Class frmEmployee
             ' The row is re-read by ma_nv so OleDbCommandBuilder can build the DELETE, which needs
             ' the table's primary key among the selected columns.
             L_SQL = "select * from dm_nv  where ma_nv = ?"
-            adp = New OleDbDataAdapter(L_SQL, DatabaseModule.GetConnectionString())
+            adp = New OleDbDataAdapter(L_SQL, DatabaseModule.OpenUseConn())
             adp.SelectCommand.Parameters.AddWithValue("@ma_nv", If(mObjectCode, ""))
             Dim cmb As OleDbCommandBuilder = New OleDbCommandBuilder(adp)
             dtb = New DataTable
@@ -257,7 +257,7 @@ Public Class frmEmployee
 
     Private Sub frmEmployee_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = System.Windows.Forms.Keys.F1 Then
-            WorkspaceHelpers.LoadHelpDocument()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = System.Windows.Forms.Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -266,7 +266,7 @@ Public Class frmEmployee
     Sub ChangeInterfaceLanguage()
         Try
             'Change form interface language to current mode
-            WorkspaceHelpers.ChangeFormLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
 
             '-> Change DGV Header
             WorkspaceHelpers.FormatGridColumns(Me, dgvDBList)

@@ -13,7 +13,7 @@ Public Class frmEmployee_edit
 
 
   Private Sub frmStuff_edit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-    My.Forms.frmMain.mFormList.Remove(Me)
+    My.Forms.frmMDI.mFormList.Remove(Me)
   End Sub
 
   Private Sub frmClient_edit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -28,7 +28,7 @@ Public Class frmEmployee_edit
     End Try
 
     Dim SQL As String = "SELECT Department FROM Department"
-    Dim da As New System.Data.OleDb.OleDbDataAdapter(SQL, DatabaseModule.GetConnection())
+    Dim da As New System.Data.OleDb.OleDbDataAdapter(SQL, DatabaseModule.OpenUseConn())
     Dim DT As New DataTable
     da.Fill(DT)
     ' Both lists are bound before the Edit and Detail branches set Text, which picks the matching
@@ -38,7 +38,7 @@ Public Class frmEmployee_edit
     strDepartment.ValueMember = "Department"
 
     SQL = "SELECT Type FROM [Employee type]"
-    da = New System.Data.OleDb.OleDbDataAdapter(SQL, DatabaseModule.GetConnection())
+    da = New System.Data.OleDb.OleDbDataAdapter(SQL, DatabaseModule.OpenUseConn())
     DT = New DataTable
     da.Fill(DT)
     strType.DataSource = DT
@@ -91,7 +91,7 @@ Public Class frmEmployee_edit
     WorkspaceHelpers.HideWaiting()
 
     ' The form registers itself only after loading; FormClosing removes it again.
-    My.Forms.frmMain.mFormList.Add(Me)
+    My.Forms.frmMDI.mFormList.Add(Me)
   End Sub 'frmClient_edit_Load
 
   Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click, labelSave.Click
@@ -139,7 +139,7 @@ Public Class frmEmployee_edit
     Try
       WorkspaceHelpers.ShowWaiting("Start Save Employee")
       Dim SQL As String = "SELECT * FROM [Employee]"
-      Dim da As New OleDb.OleDbDataAdapter(SQL, DatabaseModule.GetConnection())
+      Dim da As New OleDb.OleDbDataAdapter(SQL, DatabaseModule.OpenUseConn())
       ' The command builder creates the INSERT from the SELECT's schema; Fill is needed so DT has
       ' the table's columns for NewRow.
       Dim cb As New OleDb.OleDbCommandBuilder(da)
@@ -196,7 +196,7 @@ Public Class frmEmployee_edit
       ' OLE DB matches ? placeholders by position, not by name, so the "@EmployeeID" name below
       ' has no effect; parameters must be added in placeholder order.
       Dim SQL As String = "SELECT * FROM [Employee] " & "WHERE [EmployeeID] = ?"
-      Dim da As New OleDb.OleDbDataAdapter(SQL, DatabaseModule.GetConnection())
+      Dim da As New OleDb.OleDbDataAdapter(SQL, DatabaseModule.OpenUseConn())
       da.SelectCommand.Parameters.AddWithValue("@EmployeeID", strEmployeeID.Text)
       ' The builder needs the table's key among the selected columns to create the UPDATE.
       Dim cb As New OleDb.OleDbCommandBuilder(da)
@@ -268,7 +268,7 @@ Public Class frmEmployee_edit
 
   Private Sub frmClient_edit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
     If e.KeyCode = Keys.F1 Then
-      WorkspaceHelpers.ShowHelp()
+      WorkspaceHelpers.OpenHelpHTMLFile()
     ElseIf e.KeyCode = Keys.F2 Then
       WorkspaceHelpers.ToggleReportTypeAndCloseForms()
     End If
@@ -276,7 +276,7 @@ Public Class frmEmployee_edit
 
   Public Sub ChangeInterfaceLanguage()
     Try
-      WorkspaceHelpers.ApplyInterfaceLanguage(Me)
+      WorkspaceHelpers.ApplyFormLanguage(Me)
     Catch
     End Try
   End Sub 'ChangeInterfaceLanguage

@@ -12,7 +12,7 @@ Partial Public Class frmFRReport_preview
     Dim m_strP3 As String = ""
 
     Private Sub frmFRReport_preview_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         '
         If Me.WindowState = FormWindowState.Normal Then
             ' The location is saved only in the Normal state, so minimized or maximized bounds are
@@ -39,7 +39,7 @@ Partial Public Class frmFRReport_preview
         ChangeInterfaceLanguage()
         ' The form is added to the main form's list here and removed in FormClosing, so the two
         ' calls must stay paired.
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnDesignPrintFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDesignPrintFormat.Click
@@ -66,7 +66,7 @@ Partial Public Class frmFRReport_preview
         sReportData = My.Computer.FileSystem.ReadAllText(sFileName)
 
         strSQL = "SELECT * from FormatPrintReports WHERE ReportName=?"
-        adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         ' A Nothing report name is sent as "", so the query matches rows whose name is empty
         ' instead of passing a null parameter.
         adp.SelectCommand.Parameters.AddWithValue("ReportName", If(m_strReportName, ""))
@@ -97,7 +97,7 @@ Partial Public Class frmFRReport_preview
             WorkspaceHelpers.ShowWaiting("Восстанавливаем формат печатной формы...")
             '
             strSQL = "SELECT * from FormatPrintReports WHERE ReportName=?"
-            adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+            adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             adp.SelectCommand.Parameters.AddWithValue("ReportName", If(m_strReportName, ""))
             cmd = New OleDb.OleDbCommandBuilder(adp)
             dt = New DataTable
@@ -208,7 +208,7 @@ Partial Public Class frmFRReport_preview
         sReportData = My.Computer.FileSystem.ReadAllText(sFileNameOpen)
 
         strSQL = "SELECT * from FormatPrintReports WHERE ReportName=?"
-        adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         adp.SelectCommand.Parameters.AddWithValue("ReportName", If(m_strReportName, ""))
         cmd = New OleDb.OleDbCommandBuilder(adp)
         dt = New DataTable
@@ -228,7 +228,7 @@ Partial Public Class frmFRReport_preview
     Private Sub frmFRReport_preview_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = System.Windows.Forms.Keys.F1 Then
-            Call WorkspaceHelpers.ShowHelpForm()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = System.Windows.Forms.Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -237,7 +237,7 @@ Partial Public Class frmFRReport_preview
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Call WorkspaceHelpers.ApplyLanguage(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
             Me.btnDesignPrintFormat.Text = WorkspaceHelpers.GetReportValue(Me.Name, Me.btnDesignPrintFormat.Name)
             Me.btnRestoreDefaultFormat.Text = WorkspaceHelpers.GetReportValue(Me.Name, Me.btnRestoreDefaultFormat.Name)
             Me.btnExportToDataFile.Text = WorkspaceHelpers.GetReportValue(Me.Name, Me.btnExportToDataFile.Name)
@@ -277,7 +277,7 @@ Partial Public Class frmFRReport_preview
         Dim dt As DataTable
         '
         strSQL = "SELECT * from FormatPrintReports WHERE ReportName=?"
-        adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         adp.SelectCommand.Parameters.AddWithValue("ReportName", If(m_strReportName, ""))
         dt = New DataTable
         adp.Fill(dt)
@@ -296,7 +296,7 @@ Partial Public Class frmFRReport_preview
         Dim dt As DataTable
         '
         strSQL = "SELECT * from FormatPrintReports WHERE ReportName=?"
-        adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+        adp = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         adp.SelectCommand.Parameters.AddWithValue("ReportName", If(m_strReportName, ""))
         dt = New DataTable
         adp.Fill(dt)
@@ -335,7 +335,7 @@ Partial Public Class frmFRReport_preview
         Try
             ' ReportName doubles as the data query: the stored name is passed as the SQL command
             ' text, so each row's ReportName must be a statement the database can run.
-            Dim adp04 As New OleDb.OleDbDataAdapter(str_Name, DatabaseModule.GetConnection())
+            Dim adp04 As New OleDb.OleDbDataAdapter(str_Name, DatabaseModule.OpenUseConn())
             Dim dt04 As New DataTable
             adp04.Fill(dt04)
 
@@ -345,7 +345,7 @@ Partial Public Class frmFRReport_preview
             ' This replaces the connection saved inside the layout with the current one. It
             ' expects at least one connection in the layout; if there is none, the error is logged
             ' by the Catch below.
-            rep.Dictionary.Connections(0).ConnectionString = DatabaseModule.ReportConnectionString
+            rep.Dictionary.Connections(0).ConnectionString = DatabaseModule.connstr
 
             ' The layout must refer to its data under the name "DataSource", or the registered
             ' table is not used.

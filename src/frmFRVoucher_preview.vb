@@ -81,7 +81,7 @@ Public Class frmFRVoucher_preview
         Dim strDefinition As String = My.Computer.FileSystem.ReadAllText(strAppPath)
 
         Dim str_SQL As String = "SELECT * FROM tblVouchers_Reports WHERE strVoucherName = ? AND blnIsDeleted = 0;"
-        Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.dbConn())
+        Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.OpenUseConn())
         cmd.SelectCommand.Parameters.AddWithValue("?", If(Me.strCurrentReportName, ""))
         ' The command builder lets Update generate the UPDATE statement from the SELECT. This
         ' works only if the result set includes a primary key.
@@ -113,7 +113,7 @@ Public Class frmFRVoucher_preview
             Call WorkspaceHelpers.ShowWaiting("tblVouchers_Reports")
 
             Dim str_SQL As String = "SELECT * FROM tblVouchers_Reports WHERE strVoucherName = ? AND blnIsDeleted = 0;"
-            Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.dbConn())
+            Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.OpenUseConn())
             cmd.SelectCommand.Parameters.AddWithValue("?", If(Me.strCurrentReportName, ""))
             Dim cb = New OleDb.OleDbCommandBuilder(cmd)
             Dim tbl = New DataTable
@@ -165,7 +165,7 @@ Public Class frmFRVoucher_preview
         Try
 
             Dim str_SQL As String = "SELECT * FROM tblVouchers WHERE strVoucherID = ? AND blnIsDeleted = 0;"
-            Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.dbConn())
+            Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.OpenUseConn())
             cmd.SelectCommand.Parameters.AddWithValue("?", If(Me.strCurrentReportName, ""))
             Dim cb = New OleDb.OleDbCommandBuilder(cmd)
             Dim tbl = New DataTable
@@ -197,7 +197,7 @@ Public Class frmFRVoucher_preview
         Try
 
             Dim str_SQL As String = "SELECT * FROM tblVouchers WHERE strVoucherID = ? AND blnIsDeleted = 0;"
-            Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.dbConn())
+            Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.OpenUseConn())
             cmd.SelectCommand.Parameters.AddWithValue("?", If(Me.strCurrentReportName, ""))
             Dim cb = New OleDb.OleDbCommandBuilder(cmd)
             Dim tbl = New DataTable
@@ -309,7 +309,7 @@ Public Class frmFRVoucher_preview
         strDefinition = My.Computer.FileSystem.ReadAllText(srFileName)
 
         Dim str_SQL As String = "SELECT * FROM tblVouchers_Reports WHERE strVoucherName = ? AND blnIsDeleted = 0;"
-        Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.dbConn())
+        Dim cmd = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.OpenUseConn())
         cmd.SelectCommand.Parameters.AddWithValue("?", If(Me.strCurrentReportName, ""))
         Dim cb = New OleDb.OleDbCommandBuilder(cmd)
         Dim tbl = New DataTable
@@ -330,7 +330,7 @@ Public Class frmFRVoucher_preview
     '
     Private Sub frmFRVoucher_preview_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If eventArgs.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.ViewHelpDocument()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf eventArgs.KeyCode = Keys.F2 Then
             ' F2 switches the report type and closes forms.
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
@@ -346,7 +346,7 @@ Public Class frmFRVoucher_preview
         Dim strLanguage As String
 
         Try
-            Call WorkspaceHelpers.ChangeAllFormCaptions(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
 
             ' Captions come from the language tables, keyed by form name and control name.
             labelPageRecordCount.Text = WorkspaceHelpers.GetReportValue(Me.Name, labelPageRecordCount.Name)
@@ -393,7 +393,7 @@ Public Class frmFRVoucher_preview
         ' Refresh the printing params
         '
         Dim str_SQL As String = "SELECT * FROM tblVouchers WHERE strVoucherID = ? AND blnIsDeleted = 0;"
-        Dim da = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.dbConn())
+        Dim da = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.OpenUseConn())
         da.SelectCommand.Parameters.AddWithValue("?", If(Me.strCurrentReportName, ""))
         Dim tbl = New DataTable
         da.Fill(tbl)
@@ -432,7 +432,7 @@ Public Class frmFRVoucher_preview
     Private Sub RefreshReports()
 
         Dim str_SQL As String = "SELECT * FROM tblVouchers_Reports WHERE strVoucherName = ? AND blnIsDeleted = 0;"
-        Dim da = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.dbConn())
+        Dim da = New OleDb.OleDbDataAdapter(str_SQL, DatabaseModule.OpenUseConn())
         da.SelectCommand.Parameters.AddWithValue("?", If(Me.strCurrentReportName, ""))
         Dim tbl = New DataTable
         da.Fill(tbl)
@@ -486,7 +486,7 @@ Public Class frmFRVoucher_preview
 
         Try
 
-            Dim sqlAdapter = New OleDb.OleDbDataAdapter(sqlStr, DatabaseModule.dbConn())
+            Dim sqlAdapter = New OleDb.OleDbDataAdapter(sqlStr, DatabaseModule.OpenUseConn())
             Dim sqlTable = New DataTable()
             sqlAdapter.Fill(sqlTable)
 
@@ -496,7 +496,7 @@ Public Class frmFRVoucher_preview
 
             ' Assumes the layout defines at least one connection. Otherwise the exception is
             ' caught below and the preview stays unchanged.
-            rep.Dictionary.Connections(0).ConnectionString = DatabaseModule.strConnect
+            rep.Dictionary.Connections(0).ConnectionString = DatabaseModule.connstr
 
             rep.RegisterData(sqlTable, "tblCompanies")
             ' Renders into the embedded preview control instead of a separate window.

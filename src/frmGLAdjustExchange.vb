@@ -16,15 +16,72 @@ Imports Tracking
 
 Public Class frmGLAdjustExchange
 
+    ' Table and column names of the exchange-adjustment voucher, named as they are called.
+    Private Class gc_TableName
+        Public Const AccountMaster As String = "AccountMaster"
+        Public Const GLAdjustExcSys As String = "GLAdjustExcSys"
+        Public Const GLOriginalFinanceReport As String = "GLOriginalFinanceReport"
+        Public Const GLTemp As String = "GLTemp"
+        Public Const GeneralLedger As String = "GeneralLedger"
+    End Class
+    Private Class gc_AccountMaster
+        Public Const BillNo As String = "BillNo"
+        Public Const CreatedDate As String = "CreatedDate"
+        Public Const Forex As String = "Forex"
+        Public Const OutStandingStatus As String = "OutStandingStatus"
+        Public Const Posted As String = "Posted"
+        Public Const PostedDate As String = "PostedDate"
+        Public Const PostedType As String = "PostedType"
+        Public Const Rate As String = "Rate"
+        Public Const ReasonCode As String = "ReasonCode"
+        Public Const Transfered As String = "Transfered"
+        Public Const VoucherNo As String = "VoucherNo"
+    End Class
+    Private Class gc_GeneralLedger
+        Public Const Amount As String = "Amount"
+        Public Const AmountMapCredit As String = "AmountMapCredit"
+        Public Const AmountMapDebit As String = "AmountMapDebit"
+        Public Const BillNo As String = "BillNo"
+        Public Const ColumnOrder As String = "ColumnOrder"
+        Public Const CreatedDate As String = "CreatedDate"
+        Public Const CreditAccount As String = "CreditAccount"
+        Public Const CreditObjectID As String = "CreditObjectID"
+        Public Const DebitAccount As String = "DebitAccount"
+        Public Const DebitObjectID As String = "DebitObjectID"
+        Public Const ExchangeRate3 As String = "ExchangeRate3"
+        Public Const StrDigest As String = "StrDigest"
+    End Class
+    Private Class gc_GLTemp
+        Public Const Amount As String = "Amount"
+        Public Const AmountCurrency As String = "AmountCurrency"
+        Public Const AmountMapCredit As String = "AmountMapCredit"
+        Public Const AmountMapDebit As String = "AmountMapDebit"
+        Public Const BillNo As String = "BillNo"
+        Public Const ColumnOrder As String = "ColumnOrder"
+        Public Const CreditAccount As String = "CreditAccount"
+        Public Const CreditObjectID As String = "CreditObjectID"
+        Public Const DebitAccount As String = "DebitAccount"
+        Public Const DebitObjectID As String = "DebitObjectID"
+        Public Const ExchangeRate1 As String = "ExchangeRate1"
+        Public Const ExchangeRate3 As String = "ExchangeRate3"
+        Public Const StrDigest As String = "StrDigest"
+    End Class
+    Private Class gc_GLOriginalFinanceReport
+        Public Const CurrencyID As String = "CurrencyID"
+    End Class
+    Private Class gc_GLAdjustExcSys
+        Public Const AdjustCodeExchange As String = "AdjustCodeExchange"
+    End Class
+
     Private Sub frmGLAdjustExchange_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        MainFrame.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, Me.dgvDataList)
     End Sub
 
     ''' <summary>
     ''' Errors while loading the button images or centering the buttons are ignored, so the form
     ''' still opens. If one image file is missing, the centering calls after it are skipped as well.
-    ''' This form is added to MainFrame.mFormList only at the very end of Load.
+    ''' This form is added to frmMDI.mFormList only at the very end of Load.
     ''' </summary>
     Private Sub frmGLAdjustExchange_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
@@ -39,7 +96,7 @@ Public Class frmGLAdjustExchange
         'Doi voi tung khoan muc
         Dim strSQL As String
         strSQL = "SELECT * FROM " & NumberSpeller.LastStatus & ""
-        Dim da As OleDbDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.GetSysConnect())
+        Dim da As OleDbDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.OpenSysConn())
         Dim dt As New DataTable
         da.Fill(dt)
         Me.dgvDataList.DataSource = dt
@@ -64,7 +121,7 @@ Public Class frmGLAdjustExchange
         Me.strDigest.Text = AuditLog.FormatRecordText(441, "", "") & " " & Year(DateRangeStore.StartDate) & " - " & Month(DateRangeStore.StartDate)
         'Cac muc khac deu dang su dung chung
         strSQL = ""
-        da = New OleDbDataAdapter(strSQL, DatabaseModule.GetSysConnect())
+        da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenSysConn())
         dt = New DataTable
         da.Fill(dt)
         ' Only the first row is used. If no row comes back, the account code stays empty and
@@ -74,7 +131,7 @@ Public Class frmGLAdjustExchange
         End If
         Call ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
-        MainFrame.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     ''' <summary>
@@ -83,7 +140,7 @@ Public Class frmGLAdjustExchange
     ''' </summary>
     Private Sub frmGLAdjustExchange_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.ShowHelpManual()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -91,7 +148,7 @@ Public Class frmGLAdjustExchange
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeCaptionLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, Me.dgvDataList)
         Catch
         End Try
@@ -124,7 +181,7 @@ Public Class frmGLAdjustExchange
         Call WorkspaceHelpers.ShowWaiting("MsgCreateBill")
         '0. Them bo phieu
         Dim strSQL As String = "SELECT * FROM " & gc_TableName.AccountMaster & " WHERE 1=2"
-        Dim daBill As OleDbDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.GetConnect())
+        Dim daBill As OleDbDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         Dim dtBill As New DataTable
         daBill.Fill(dtBill)
         'Them bo phieu
@@ -150,11 +207,11 @@ Public Class frmGLAdjustExchange
         strUpdateSQL = TextHelper.Left(strUpdateSQL, Len(strUpdateSQL) - 1)
         Dim BillExchange As Double = 0
         'sua phan hach toan chenh lech thanh 1 but toan
-        Dim daBillRate As OleDbDataAdapter = New OleDbDataAdapter("SELECT * FROM " & gc_TableName.GLTemp & " WHERE 1=2", DatabaseModule.GetConnect())
+        Dim daBillRate As OleDbDataAdapter = New OleDbDataAdapter("SELECT * FROM " & gc_TableName.GLTemp & " WHERE 1=2", DatabaseModule.OpenUseConn())
         Dim dtBillRate As New DataTable
         daBillRate.Fill(dtBillRate)
         dtBillRate.Clear()
-        Dim daKQDanhGia As OleDbDataAdapter = New OleDbDataAdapter("" & strUpdateSQL & "" & DateRangeStore.StartDate.ToString("") & "", DatabaseModule.GetSysConnect())
+        Dim daKQDanhGia As OleDbDataAdapter = New OleDbDataAdapter("" & strUpdateSQL & "" & DateRangeStore.StartDate.ToString("") & "", DatabaseModule.OpenSysConn())
         Dim dtKQDanhGia As New DataTable
         daKQDanhGia.Fill(dtKQDanhGia)
         For Each row As DataRow In dtKQDanhGia.Rows
@@ -249,7 +306,7 @@ Public Class frmGLAdjustExchange
         Dim cn As OleDbConnection
         Dim trn As OleDbTransaction
         Try
-            cn = DatabaseModule.GetSysConnect()
+            cn = DatabaseModule.OpenSysConn()
             trn = cn.BeginTransaction
         Catch
             Call WorkspaceHelpers.HideWaiting()
@@ -330,7 +387,7 @@ Public Class frmGLAdjustExchange
                 End If
                 Call WorkspaceHelpers.ShowWaiting("MsgUpdateAdjustCurrencyName")
                 strSQL = "SELECT * FROM " & gc_TableName.GLAdjustExcSys & ""
-                Dim daSys As OleDbDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.GetSysConnect())
+                Dim daSys As OleDbDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.OpenSysConn())
                 Dim cb As New OleDbCommandBuilder(daSys)
                 Dim dtSys As New DataTable
                 daSys.Fill(dtSys)
@@ -379,7 +436,7 @@ Public Class frmGLAdjustExchange
         Try
             Dim strSQL As String
             strSQL = "SELECT * FROM " & gc_TableName.GLOriginalFinanceReport & ""
-            Dim da As OleDbDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.GetSysConnect())
+            Dim da As OleDbDataAdapter = New OleDbDataAdapter(strSQL, DatabaseModule.OpenSysConn())
             Dim cb As New OleDbCommandBuilder(da)
             Dim dt As New DataTable
             da.Fill(dt)
@@ -429,7 +486,7 @@ Public Class frmGLAdjustExchange
                 MsgBox(AuditLog.FormatRecordText(82, Me.txtGLAdjustExchangeCode.Text, ""), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, DatabaseModule.Title)
                 Me.txtGLAdjustExchangeCode.Focus()
                 Return False
-            ElseIf Not DatabaseHelper.CheckAccountDetail(Me.txtGLAdjustExchangeCode.Text) Then
+            ElseIf Not DatabaseHelper.IsDetailCode(Me.txtGLAdjustExchangeCode.Text) Then
                 MsgBox(AuditLog.FormatRecordText(80, Me.txtGLAdjustExchangeCode.Text, ""), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, DatabaseModule.Title)
                 Me.txtGLAdjustExchangeCode.Focus()
                 Return False
@@ -488,7 +545,7 @@ Public Class frmGLAdjustExchange
     End Sub
 
     Private Sub Decimal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles strDigest.KeyPress, txtGLAdjustExchangeCode.KeyPress
-        Call WorkspaceHelpers.IsDecimalKey(e)
+        Call WorkspaceHelpers.OnlyNumericKeyPress(e)
     End Sub
 
     ''' <summary>

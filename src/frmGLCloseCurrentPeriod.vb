@@ -30,7 +30,7 @@ Public Class frmGLCloseCurrentPeriod
                 Return False
             End If
             strSQL = "select * from GLVoucher where voucher_number <> '' "
-            da = New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+            da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             If dt.Rows.Count = 0 Then
@@ -39,7 +39,7 @@ Public Class frmGLCloseCurrentPeriod
             End If
             ' Unnumbered vouchers in the current period block the close.
             strSQL = "select * from GLVoucher where (voucher_number = '' AND account_period_uid = " & DateRangeStore.StartDate & ")"
-            da = New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+            da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             If dt.Rows.Count > 0 Then
@@ -47,13 +47,13 @@ Public Class frmGLCloseCurrentPeriod
                 Return False
             End If
             strSQL = "SELECT free_forward_close FROM FMConfig"
-            da = New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+            da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             ' An empty FMConfig throws here and lands in the Catch, so the check returns False.
             Dim dtEndDate As DateTime = CType(dt.Rows(0)("free_forward_close"), Date)
             strSQL = "SELECT Top 1 end_date FROM AccountingPeriod WHERE is_current = False and [end_date] < GETDATE() ORDER BY start_date DESC"
-            da = New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+            da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             If dt.Rows.Count > 0 Then
@@ -74,7 +74,7 @@ Public Class frmGLCloseCurrentPeriod
     ''' Load adds the form to this list, so the two calls must stay paired.
     ''' </summary>
     Private Sub frmGLCloseCurrentPeriod_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
     Private Sub frmGLCloseCurrentPeriod_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strSQL As String
@@ -94,7 +94,7 @@ Public Class frmGLCloseCurrentPeriod
             strAccountPeriod.Text = DateRangeStore.StartDate.ToString("") & ", bắt đầu " & DateRangeStore.EndDate.ToString("")
             'Kiểm tra chứng từ chưa đánh số và chưa ghi sổ
             strSQL = "select * from GLVoucher where voucher_number <> '' AND account_period_uid = " & DateRangeStore.StartDate.ToString("") & ""
-            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim dt As New DataTable
             da.Fill(dt)
             ' Counting adds 1 to the text box text, which VB converts to a number and back. This
@@ -109,7 +109,7 @@ Public Class frmGLCloseCurrentPeriod
             'Kiểm tra khoá sổ chuyển tiếp đã thực hiện hay chưa
 
             strSQL = "SELECT * FROM GLVoucher WHERE reclose_forward = True AND account_period_uid = " & DateRangeStore.StartDate.ToString("") & ""
-            da = New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+            da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             If dt.Rows.Count > 0 Then
@@ -131,7 +131,7 @@ Public Class frmGLCloseCurrentPeriod
 
         WorkspaceHelpers.HideWaiting()
 
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
         WorkspaceHelpers.CloseFormByName("")
         WorkspaceHelpers.CloseFormByName("")
@@ -174,7 +174,7 @@ Public Class frmGLCloseCurrentPeriod
         DateRangeStore.TryAddNextPeriod()
         'Lấy ngày khoá sổ cuối kỳ
         strSQL = "SELECT free_forward_close FROM FMConfig" & DateRangeStore.StartDate.ToString("") & ""
-        da = New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+        da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         dt = New DataTable
         da.Fill(dt)
         If dt.Rows.Count > 0 Then
@@ -185,11 +185,11 @@ Public Class frmGLCloseCurrentPeriod
             Exit Sub
         End If
         strSQL = "SELECT * FROM GLVoucher WHERE account_period_uid = " & DateRangeStore.StartDate.ToString("") & ""
-        da = New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+        da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         dtAdd = New DataTable
         da.Fill(dtAdd)
         strSQL = "SELECT * FROM AccountingPeriod"
-        da = New OleDbDataAdapter(strSQL, DatabaseModule.CnnStr_GIS())
+        da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         drAdd = New DataTable
         da.Fill(drAdd)
         If drAdd.Rows.Count > 0 And dtAdd.Rows.Count = 0 Then
@@ -199,7 +199,7 @@ Public Class frmGLCloseCurrentPeriod
         End If
         Dim trn As OleDbTransaction
         Try
-            cnn = DatabaseModule.CnnStr_GIS()
+            cnn = DatabaseModule.OpenUseConn()
             trn = cnn.BeginTransaction()
         Catch
             WorkspaceHelpers.HideWaiting()
@@ -299,7 +299,7 @@ Public Class frmGLCloseCurrentPeriod
 
     Private Sub frmGLCloseCurrentPeriod_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.OpenHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -310,7 +310,7 @@ Public Class frmGLCloseCurrentPeriod
     ''' </summary>
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeInterfaceLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

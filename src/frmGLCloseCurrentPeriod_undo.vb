@@ -12,6 +12,9 @@ Public Class frmGLCloseCurrentPeriod_undo
 
 #Region "Variable declaration"
     Private cancelOperation As Boolean
+    ' Date formats are hidden texts; frmGLCloseCurrentPeriod formats the same period dates with "".
+    Private Const FormatDate As String = ""
+    Private Const FormatDateTimeReport As String = ""
 #End Region
 
 #Region "Btn Function"
@@ -20,7 +23,7 @@ Public Class frmGLCloseCurrentPeriod_undo
     End Sub
     Private Sub frmGLGeneratedSetup_closeWindow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' This keeps mFormList in step with the Add in the Load handler.
-        frmMainGeneralLedger.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
     Private Sub frmGLGeneratedSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'display toolbar image
@@ -38,7 +41,7 @@ Public Class frmGLCloseCurrentPeriod_undo
         'load caption form
         ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
-        frmMainGeneralLedger.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
         WorkspaceHelpers.CloseFormByName(Me.Name & "_btnOK")
         WorkspaceHelpers.CloseFormByName(Me.Name & "_btnCancel")
         WorkspaceHelpers.CloseFormByName(Me.Name)
@@ -46,7 +49,7 @@ Public Class frmGLCloseCurrentPeriod_undo
         Try
             cancelOperation = False
             Dim strSQL As String = "Select * from tblGLAccountPeriod Where lngFPID=" & CStr(DateRangeStore.StartDate) & ""
-            Dim tmpComm As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.GetConnectionString())
+            Dim tmpComm As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim tmpTable As New DataTable
             tmpComm.Fill(tmpTable)
             If tmpTable.Rows.Count = 0 Then
@@ -72,7 +75,7 @@ Public Class frmGLCloseCurrentPeriod_undo
             Dim tmpComm As OleDbDataAdapter
             Dim tmpTable As DataTable
             tmpSQL = "Select * from tblGLGeneralLedgerMasterHistory Where lngFPID = " & DateRangeStore.StartDate.ToString(FormatDate) & ""
-            tmpComm = New OleDbDataAdapter(tmpSQL, DatabaseModule.GetConnectionString())
+            tmpComm = New OleDbDataAdapter(tmpSQL, DatabaseModule.OpenUseConn())
             tmpTable = New DataTable
             tmpComm.Fill(tmpTable)
             ' The note is shown only when history rows exist for the current period.
@@ -94,7 +97,7 @@ Public Class frmGLCloseCurrentPeriod_undo
             Dim tmpComm As OleDbDataAdapter
             Dim tmpTable As DataTable
             tmpSQL = "Select * from tblGLGeneralLedgerMaster Where lngFPID = " & DateRangeStore.StartDate.ToString(FormatDate) & " and blnPosted = true"
-            tmpComm = New OleDbDataAdapter(tmpSQL, DatabaseModule.GetConnectionString())
+            tmpComm = New OleDbDataAdapter(tmpSQL, DatabaseModule.OpenUseConn())
             tmpTable = New DataTable
             tmpComm.Fill(tmpTable)
             ' Any posted entry in the current period blocks the operation. An error also returns
@@ -131,7 +134,7 @@ Public Class frmGLCloseCurrentPeriod_undo
         Dim tmpTable As DataTable
         ' get the date of last closed company date
         strSQL = "Select * from tblGSCompany Where lngFPID = " & DateRangeStore.StartDate.ToString(FormatDate) & ""
-        tmpComm = New OleDbDataAdapter(strSQL, DatabaseModule.GetConnectionString())
+        tmpComm = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         tmpTable = New DataTable
         tmpComm.Fill(tmpTable)
         ' Without a company row for this period there is nothing to reopen, so OK stays disabled
@@ -149,7 +152,7 @@ Public Class frmGLCloseCurrentPeriod_undo
         Dim cnn As OleDbConnection
         Dim tran As OleDbTransaction
         Try
-            cnn = DatabaseModule.GetConnectionString()
+            cnn = DatabaseModule.OpenUseConn()
             tran = cnn.BeginTransaction
         Catch
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ": begin connection...", MessageBoxIcon.Exclamation, False)
@@ -216,7 +219,7 @@ Public Class frmGLCloseCurrentPeriod_undo
         Dim strSQL As String
         Dim tran As OleDbTransaction
         Try
-            cnn = DatabaseModule.GetConnectionString()
+            cnn = DatabaseModule.OpenUseConn()
             tran = cnn.BeginTransaction
         Catch
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ":begin conection...", MessageBoxIcon.Exclamation, False)
@@ -267,7 +270,7 @@ Public Class frmGLCloseCurrentPeriod_undo
     Private Sub frmGLGeneratedSetup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is set on the form, so these keys work even while a child control has focus.
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.launchCalculator()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -275,7 +278,7 @@ Public Class frmGLCloseCurrentPeriod_undo
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.changeCaptionLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

@@ -8,7 +8,7 @@ Imports System.Data.OleDb
 Public Class frmGLCloseForwardProfit
 
     Private Sub frmGLCloseForwardProfit_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
-        My.Forms.MainForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmGLCloseForwardProfit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -44,7 +44,7 @@ Public Class frmGLCloseForwardProfit
 
         ' Only the first matching class is used.
         sql = "select * from GeneralCodeF, TableInfo where GeneralCodeF.CodeClass = TableInfo.CodeClass and Left(codetype, 7) = '收支科目'"
-        adap = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        adap = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         tb = New DataTable
         adap.Fill(tb)
 
@@ -61,7 +61,7 @@ Public Class frmGLCloseForwardProfit
         ChangeInterfaceLanguage()
         Helpers.WorkspaceHelpers.HideWaiting()
         ' The form is registered here and removed again in FormClosing.
-        My.Forms.MainForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
 
@@ -69,7 +69,7 @@ Public Class frmGLCloseForwardProfit
 
         ' This handler fires only because KeyPreview is True on the form.
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.btnOKClick()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -78,7 +78,7 @@ Public Class frmGLCloseForwardProfit
 
     Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.LangTrans(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub
@@ -98,7 +98,7 @@ Public Class frmGLCloseForwardProfit
                 Return False
             End If
 
-            If DataConversion.ImeHelper.CheckDBNULL(txtGLCloseRevenueCostCode) Then
+            If DataConversion.ImeHelper.IsEmptyValue(txtGLCloseRevenueCostCode.Text) Then
                 MsgBox(Logging.AuditLog.FormatRecordText(138, "請選擇代轉科目", "請選擇代轉科目"), vbExclamation, AppConfig.DatabaseModule.Title)
                 txtGLCloseRevenueCostCode.Focus()
                 Return False
@@ -164,7 +164,7 @@ Public Class frmGLCloseForwardProfit
         ' GeneralTemp is emptied so that the read below returns its columns with no rows. tb2
         ' therefore starts empty.
         sql = "delete * from GeneralTemp"
-        FinanceCommands.SqlExecutor.ExecuteSql(sql, AppConfig.DatabaseModule.GetTempConnection())
+        FinanceCommands.SqlExecutor.SqlAction(sql, AppConfig.DatabaseModule.OpenUseConn())
 
         Helpers.WorkspaceHelpers.ShowWaiting("正在計算科目結餘...")
 
@@ -174,14 +174,14 @@ Public Class frmGLCloseForwardProfit
         WithDetail = 0
 
         sql = "select * from GeneralTemp"
-        adap2 = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetTempConnection())
+        adap2 = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         tb2 = New DataTable
         adap2.Fill(tb2)
 
         ' The date is written as an Access #yyyy/MM/dd# literal, and only accounts closed on the
         ' period start are read.
         sql = "select * from GeneralCodeF where ClosingDate = #" & Configuration.DateRangeStore.StartDate.ToString("yyyy/MM/dd") & "#"
-        adap = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        adap = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         tb = New DataTable
         adap.Fill(tb)
 
@@ -374,7 +374,7 @@ Public Class frmGLCloseForwardProfit
         ' If opening the transaction fails, the error is logged and the method exits with nothing
         ' saved.
         Try
-            sqlconn = AppConfig.DatabaseModule.GetConnection()
+            sqlconn = AppConfig.DatabaseModule.OpenUseConn()
             trans = sqlconn.BeginTransaction()
         Catch
             Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & " btnOKClick()", MessageBoxIcon.Exclamation, False)

@@ -17,7 +17,7 @@ Public Class frmGLCode
         Me.Close()
 	End Sub
     Private Sub frmGLCode_FormClosing(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvAccountCode)
         If Me.WindowState = FormWindowState.Normal Then WorkspaceHelpers.SaveFormLocation(Me)
     End Sub
@@ -35,7 +35,7 @@ Public Class frmGLCode
         Call ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
 
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub btnCodeClass_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCodeClass0.CheckedChanged, btnCodeClass1.CheckedChanged, btnCodeClass2.CheckedChanged, btnCodeClass3.CheckedChanged, btnCodeClass4.CheckedChanged, btnCodeClass5.CheckedChanged, btnCodeClass6.CheckedChanged
         Dim rdo As RadioButton = CType(sender, RadioButton)
@@ -243,7 +243,7 @@ Public Class frmGLCode
     End Sub
     Private Sub frmAccoutCode_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If eventArgs.KeyCode = System.Windows.Forms.Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
             Exit Sub
         End If
         If eventArgs.KeyCode = System.Windows.Forms.Keys.F2 Then
@@ -253,7 +253,7 @@ Public Class frmGLCode
     End Sub
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ApplyInterfaceLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, Me.dgvAccountCode)
             Exit Sub
         Catch
@@ -401,7 +401,7 @@ Public Class frmGLCode
                     MsgBox(AuditLog.FormatRecordText(45L, StringTable.StringTable.GetString(311990), StringTable.StringTable.GetString(312000)), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, DatabaseModule.Title)
                     Exit Sub
                 Else
-                    If DatabaseHelper.IsCodeUsed(xstrCode) Then
+                    If DatabaseHelper.IsCodeInUse(xstrCode) Then
                         If MsgBox(AuditLog.FormatRecordText(60L, xstrCode, StringTable.StringTable.GetString(312010)), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton1, DatabaseModule.Title) = MsgBoxResult.No Then
                             Exit Sub
                         Else
@@ -443,14 +443,14 @@ Public Class frmGLCode
             Me.btnCancel.Focus()
             Exit Sub
         End If
-		If Not DatabaseHelper.CanDeleteCode(xstrCode) Then
+		If Not DatabaseHelper.IsDetailCode(xstrCode) Then
             MsgBox(AuditLog.FormatRecordText(50L, StringTable.StringTable.GetString(312182), StringTable.StringTable.GetString(312192)), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, DatabaseModule.Title)
             Me.btnCancel.Focus()
             Exit Sub
 		End If
         Dim strQuery As String = StringTable.StringTable.GetString(312202) & xstrCode & _
         StringTable.StringTable.GetString(312372)
-        Dim da As New OleDbDataAdapter(strQuery, DatabaseModule.GetConnection())
+        Dim da As New OleDbDataAdapter(strQuery, DatabaseModule.OpenUseConn())
         Dim dt As New DataTable
         da.Fill(dt)
         If dt.Rows.Count > 0 Then
@@ -458,7 +458,7 @@ Public Class frmGLCode
             Exit Sub
         End If
         strQuery = StringTable.StringTable.GetString(312400)
-        da = New OleDbDataAdapter(strQuery, DatabaseModule.GetConnection())
+        da = New OleDbDataAdapter(strQuery, DatabaseModule.OpenUseConn())
         dt = New DataTable
         da.Fill(dt)
         If dt.Rows.Count > 0 Then
@@ -469,7 +469,7 @@ Public Class frmGLCode
         End If
         strQuery = StringTable.StringTable.GetString(312580) & xstrCode & _
         StringTable.StringTable.GetString(312676)
-        da = New OleDbDataAdapter(strQuery, DatabaseModule.GetConnection())
+        da = New OleDbDataAdapter(strQuery, DatabaseModule.OpenUseConn())
         dt = New DataTable
         da.Fill(dt)
         For Each dr As DataRow In dt.Rows
@@ -495,7 +495,7 @@ Public Class frmGLCode
             strCodeDefault = DatabaseHelper.GetCodeAtLevel(xstrCode)
         End If
         'delete Account Code
-        Dim Cnn As OleDbConnection = DatabaseModule.GetConnection()
+        Dim Cnn As OleDbConnection = DatabaseModule.OpenUseConn()
         Dim oleTrans As OleDbTransaction = Cnn.BeginTransaction()
         Try
             Dim cmd As New OleDbCommand
@@ -554,7 +554,7 @@ Public Class frmGLCode
         End If
         If ImeHelper.ActivateMdiChildByName(StringTable.StringTable.GetString(313368)) Then Exit Sub
         WorkspaceHelpers.GlShowCodeBalanceForm = New frmGLShowCodeBalance
-        WorkspaceHelpers.GlShowCodeBalanceForm.MdiParent = My.Forms.frmMain
+        WorkspaceHelpers.GlShowCodeBalanceForm.MdiParent = My.Forms.frmMDI
         WorkspaceHelpers.GlShowCodeBalanceForm.Show()
     End Sub
 

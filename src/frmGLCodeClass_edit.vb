@@ -1,12 +1,11 @@
 Option Compare Text
 
-Imports SolleVik.frmMain
+Imports SolleVik.frmMDI
 Imports System.Data.OleDb
 Imports AppConfig
 Imports DataConversion
 Imports Helpers
 Imports Logging
-Imports Shell.MyAccess
 Imports Text2
 
 Public Class frmGLCodeClass_edit
@@ -16,8 +15,18 @@ Public Class frmGLCodeClass_edit
     Private DataTable As DataTable
 #End Region
 
+    ' "Selec" is the code column DataGrid1_CellFormatting greys out. The name column and the
+    ' class SELECT are hidden texts, so they are empty; the icons sit in the IconToolbar folder.
+    Private Const csSelec As String = "Selec"
+    Private Const csName As String = ""
+    Private Const csIconToolbar As String = "/IconToolbar/"
+
+    Private Function csSelectObj(ByVal objectType As Integer) As String
+        Return ""
+    End Function
+
     Private Sub frmGLCodeClass_edit_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        AppSession.GetMainForm().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, Me.dgvDataList)
         WorkspaceHelpers.SaveFormLocation(Me)
     End Sub
@@ -47,14 +56,14 @@ Public Class frmGLCodeClass_edit
 
         WorkspaceHelpers.HideWaiting()
         ' The form joins the main form's list only after loading and leaves it on closing.
-        AppSession.GetMainForm().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 #Region " GridLoad "
     Private Sub GridLoad()
         Try
             Dim SelectString As String = csSelectObj(8)
-            DataAdapter = New OleDb.OleDbDataAdapter(SelectString, DatabaseModule.GetConnection())
+            DataAdapter = New OleDb.OleDbDataAdapter(SelectString, DatabaseModule.OpenUseConn())
             ' Builds the insert, update and delete commands that DataAdapter.Update uses when
             ' saving.
             Dim DataBuilder As New OleDb.OleDbCommandBuilder(DataAdapter)
@@ -104,7 +113,7 @@ Public Class frmGLCodeClass_edit
 
     Private Sub frmMat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowAdvSearch()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -112,7 +121,7 @@ Public Class frmGLCodeClass_edit
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.LoadLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
 
             Me.btnRefresh.Text = WorkspaceHelpers.GetReportValue(Me.Name, Me.btnRefresh.Name)

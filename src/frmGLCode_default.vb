@@ -12,7 +12,7 @@ Public Class frmGLCode_default
 
     Private Sub frmAccount_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        fMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmAccount_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -38,7 +38,7 @@ Public Class frmGLCode_default
         strSQL = "SELECT intClassPKey,strClassCode," & _
             "CONCAT(strClassCode,' - ',strClassName) AS strClassCodeClass_desc " & _
             "FROM Account_Class WHERE intClassType=4 ORDER BY strClassCodeClass_desc"
-        daData = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.cnADO)
+        daData = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         dtData = New DataTable
         daData.Fill(dtData)
 
@@ -55,7 +55,7 @@ Public Class frmGLCode_default
 
         strSQL = "SELECT intAccountClassPKey,strGLCloseRevenueExpense,strGLAdjustExchange " & _
             "FROM System_Default"
-        daData = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.cnADO)
+        daData = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         dtData = New DataTable
         daData.Fill(dtData)
         If dtData.Rows.Count > 0 Then
@@ -77,7 +77,7 @@ Public Class frmGLCode_default
         Call WorkspaceHelpers.HideWaiting()
 
         ' The form is registered only after loading succeeds. FormClosing removes it again.
-        fMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     ''' <summary>
@@ -85,7 +85,7 @@ Public Class frmGLCode_default
     ''' </summary>
     Private Sub frmAccount_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.ShowHelp()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -94,7 +94,7 @@ Public Class frmGLCode_default
     Public Sub ChangeInterfaceLanguage()
 
         Try
-            Call WorkspaceHelpers.ChangeFormLanguage(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
 
         End Try
@@ -116,18 +116,18 @@ Public Class frmGLCode_default
         Dim drData As DataRow
         ' An empty code skips validation and is saved as empty. An unknown code stops the save
         ' before anything is written.
-        If Me.strGLCloseRevenueExpense.TextLength > 0 AndAlso Not DatabaseHelper.GlCodeExists(strGLCloseRevenueExpense.Text) Then
+        If Me.strGLCloseRevenueExpense.TextLength > 0 AndAlso Not DatabaseHelper.CodeExists(strGLCloseRevenueExpense.Text) Then
             MessageBox.Show(AuditLog.FormatRecordText(80, strGLCloseRevenueExpense.Text, "科目"), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If Me.strGLAdjustExchange.TextLength > 0 AndAlso Not DatabaseHelper.GlCodeExists(strGLAdjustExchange.Text) Then
+        If Me.strGLAdjustExchange.TextLength > 0 AndAlso Not DatabaseHelper.CodeExists(strGLAdjustExchange.Text) Then
             MessageBox.Show(AuditLog.FormatRecordText(80, strGLAdjustExchange.Text, "科目"), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
         Try
             Call WorkspaceHelpers.ShowWaiting("Saving data")
             strSQL = "SELECT * FROM System_Default"
-            daData = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.cnADO)
+            daData = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             ' The command builder generates the UPDATE and INSERT commands used by daData.Update.
             ' Updating the existing row needs SELECT * to return a key column.
             cbCmdB = New OleDb.OleDbCommandBuilder(daData)

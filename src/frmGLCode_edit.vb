@@ -4,10 +4,39 @@ Imports System.Data.OleDb
 
 Public Class frmGLCode_edit
 
+    ' frmGLCode sets CurrentOperation from hidden texts, so the modes compared with it are empty
+    ' strings, as are the message and caption texts below.
+    Private Const cEdo_OperationMode_View As String = ""
+    Private Const cEdo_OperationMode_Edit As String = ""
+    Private Const cEdo_OperationMode_Add_SubCode As String = ""
+    Private Const cEdo_OperationMode_Add_SyncCode As String = ""
+    Private Const cEdo_OperationMode_Add As String = ""
+    Private Const cmErrMsg003 As String = ""
+    Private Const cmErrMsg004 As String = ""
+    Private Const cmErrMsg005 As String = ""
+    Private Const cmErrMsg006 As String = ""
+    Private Const cmErrMsg318 As String = ""
+    Private Const cmFormName306 As String = ""
+    Private Const cmCodeName As String = ""
+    ' Characters reserved in account names (none are given in the tree).
+    Private Const gc科目設定 As String = ""
+    ' Permission names of the currency and unit editors, named like their tables.
+    Private Const gc貨幣設定 As String = "貨幣設定"
+    Private Const gc單位設定 As String = "單位設定"
+    Private Const gcLeftBracket As String = "["
+    Private Const gcRightBracket As String = "]"
+    ' Like pattern for "any further characters" after a parent code.
+    Private Const cCodeValue_Any As String = "*"
+    ' Button images, in the folder frmGLAdjustExchange takes btnCancel.ico from.
+    Private Const gcPic_btnCancel As String = "/Resources/Images/Button/btnCancel.ico"
+    Private Const gcPic_btnSave As String = "/Resources/Images/Button/btnSave.ico"
+    Private Const gcPic_btnEdit As String = "/Resources/Images/Button/btnEdit.ico"
+    Private Const gcPic_btnSetting As String = "/Resources/Images/Button/btnSetting.ico"
+
     Private Sub frmGLCode_edit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim mForm As Form
         mForm = Me
-        Shell.MyAccess.Forms.MainForm.mFormList.Remove(mForm)
+        My.Forms.frmMDI.mFormList.Remove(mForm)
     End Sub
 
     Private Sub frmGLCode_edit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -25,7 +54,7 @@ Public Class frmGLCode_edit
 
         Dim mForm As Form
         mForm = Me
-        Shell.MyAccess.Forms.MainForm.mFormList.Add(mForm)
+        My.Forms.frmMDI.mFormList.Add(mForm)
 
 
         Call LoadcodeClass()
@@ -59,7 +88,7 @@ Public Class frmGLCode_edit
         ''強較幣別
 
         StrSql = "SELECT * FROM 貨幣設定 WHERE No<>? Order by No"
-        DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+        DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
         DbAdp.SelectCommand.Parameters.AddWithValue("No", NumberSpelling.NumberSpeller.LastStatus)
         MyTable = New DataTable
         DbAdp.Fill(MyTable)
@@ -70,7 +99,7 @@ Public Class frmGLCode_edit
 
         ''數量單位總表
         StrSql = "select * from 單位設定"
-        DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+        DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
         MyTable = New DataTable
         DbAdp.Fill(MyTable)
 
@@ -90,7 +119,7 @@ Public Class frmGLCode_edit
 
         StrSql = "Select * From 會計科目設定 WHERE No=?"
 
-        DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+        DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
         DbAdp.SelectCommand.Parameters.AddWithValue("No", Helpers.WorkspaceHelpers.GlCodeForm.mstrCode)
         MyTable = New DataTable
         DbAdp.Fill(MyTable)
@@ -435,7 +464,7 @@ Public Class frmGLCode_edit
                 Dim mID As String
 
                 StrSql = "SELECT * FROM 會計科目設定 WHERE 科目=?"
-                DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+                DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
                 DbAdp.SelectCommand.Parameters.AddWithValue("科目", strCodeName.Text)
                 MyTable = New DataTable
                 DbAdp.Fill(MyTable)
@@ -508,7 +537,7 @@ Public Class frmGLCode_edit
             End If
 
             StrSql = "SELECT * FROM 會計科目設定  WHERE No='ZZZZZZZZZZ'"
-            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
             CmdBldr = New OleDb.OleDbCommandBuilder(DbAdp)
 
             MyTable = New DataTable
@@ -596,7 +625,7 @@ Public Class frmGLCode_edit
 
             StrSql = "SELECT * FROM 會計科目設定 WHERE No=?"
 
-            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
             DbAdp.SelectCommand.Parameters.AddWithValue("No", mstrCode)
             CmdBldr = New OleDb.OleDbCommandBuilder(DbAdp)
 
@@ -669,7 +698,7 @@ Public Class frmGLCode_edit
                 Return False
             End If
 
-            mCn = AppConfig.DatabaseModule.GetConnection()
+            mCn = AppConfig.DatabaseModule.OpenUseConn()
             MyTrans = mCn.BeginTransaction()
             Try
 
@@ -784,7 +813,7 @@ Public Class frmGLCode_edit
 
             StrSql = StringTable.StringTable.GetString(322710) & Helpers.WorkspaceHelpers.GlCodeForm.mstrCode & StringTable.StringTable.GetString(322790)
 
-            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
             MyTable = New DataTable
             DbAdp.Fill(MyTable)
             If MyTable.Rows.Count = 1 Then
@@ -793,7 +822,7 @@ Public Class frmGLCode_edit
                 Return False
             End If
 
-            mCn = AppConfig.DatabaseModule.GetConnection()
+            mCn = AppConfig.DatabaseModule.OpenUseConn()
             MyTrans = mCn.BeginTransaction()
 
             Try
@@ -901,7 +930,7 @@ Public Class frmGLCode_edit
             StrSql = StringTable.StringTable.GetString(324392) & mCode & StringTable.StringTable.GetString(324466)
 
 
-            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
             CmdBldr = New OleDb.OleDbCommandBuilder(DbAdp)
 
             MyTable = New DataTable
@@ -935,11 +964,11 @@ Public Class frmGLCode_edit
     End Function
 
     Private Sub Field_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles strSubCode.KeyPress, strCode.KeyPress, strCodeName.KeyPress, strMeasureCurrency.KeyPress, strUnit.KeyPress, intCodeClassID.KeyPress
-        Helpers.WorkspaceHelpers.CheckKeyPress(e)
+        Helpers.WorkspaceHelpers.ConvertEqualsKeyToShiftTab(e)
     End Sub
     Private Sub frmGLCode_edit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -947,7 +976,7 @@ Public Class frmGLCode_edit
     Public Sub ChangeInterfaceLanguage()
         Try
 
-            Helpers.WorkspaceHelpers.ApplyLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             '更新自訂項目名
             Call LoadAuditItem_UserDefine()
 
@@ -970,7 +999,7 @@ Public Class frmGLCode_edit
             Dim DbAdp As OleDbDataAdapter
             Dim MyTable As DataTable
             StrSql = "select * from 貨幣設定 where No<>? order by No Asc"
-            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.GetConnection())
+            DbAdp = New OleDb.OleDbDataAdapter(StrSql, AppConfig.DatabaseModule.OpenUseConn())
             DbAdp.SelectCommand.Parameters.AddWithValue("No", NumberSpelling.NumberSpeller.LastStatus)
             MyTable = New DataTable
             DbAdp.Fill(MyTable)
@@ -1005,7 +1034,7 @@ Public Class frmGLCode_edit
             Dim da As OleDbDataAdapter
             Dim DT As DataTable
             strSQL = "select * from 單位設定"
-            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             DT = New DataTable
             da.Fill(DT)
             strUnit.DataSource = DT

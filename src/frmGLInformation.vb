@@ -3,7 +3,7 @@ Option Compare Text
 Public Class frmGLInformation
 
     Private Sub frmGLInformation_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Global.Shell.MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmGLInformation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -25,7 +25,7 @@ Public Class frmGLInformation
         ReadGLInfomation()
 
         ' Added only after loading; FormClosing removes it again.
-        Global.Shell.MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub ReadGLInfomation()
@@ -36,13 +36,13 @@ Public Class frmGLInformation
 
         Helpers.WorkspaceHelpers.ShowWaiting("")
         Try
-            txtCodeStructure.Text = Accounting.DatabaseHelper.FirstSegmentLength & " - " & Accounting.DatabaseHelper.SecondSegmentLength & " - " & Accounting.DatabaseHelper.ThirdSegmentLength & " - " & Accounting.DatabaseHelper.FourthSegmentLength
+            txtCodeStructure.Text = Tracking.DatabaseHelper.FirstSegmentLength & " - " & Tracking.DatabaseHelper.SecondSegmentLength & " - " & Tracking.DatabaseHelper.ThirdSegmentLength & " - " & Tracking.DatabaseHelper.FourthSegmentLength
             'Get general information
-            txtDataFilePath.Text = AppConfig.DatabaseModule.strDataDir
+            txtDataFilePath.Text = AppConfig.DatabaseModule.DBName
             txtDefaultCurrency.Text = NumberSpelling.NumberSpeller.LastStatus
             strSQL = "SELECT g.startTime FROM sys_General g "
 
-            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             ' If sys_General has no rows, Rows(0) throws and the outer Catch skips every field
@@ -51,7 +51,7 @@ Public Class frmGLInformation
 
             txtCompanyName.Text = AppData2.DatabaseService.GetLoadedValue()
 
-            txtAccountDataVersion.Text = AppConfig.DatabaseModule.GetLicenseKey(txtDataFilePath.Text)
+            txtAccountDataVersion.Text = AppConfig.DatabaseModule.GetDataVersion(txtDataFilePath.Text)
 
 
             'Get current Period
@@ -63,7 +63,7 @@ Public Class frmGLInformation
             strSQL = "SELECT DISTINCT g.assignDate,g.UnPost FROM acc_General g Where year(g.assignDate)<= '" & Configuration.DateRangeStore.StartDate.ToString("") & "'"
 
 
-            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
 
@@ -80,7 +80,7 @@ Public Class frmGLInformation
 
 
             strSQL = "Select a.assignDate, a.documentID, a.Creator FROM acc_General a Where a.assignDate Not IsNull AND year(a.assignDate)<= '" & Configuration.DateRangeStore.StartDate.ToString("") & "' ORDER BY a.assignDate DESC , a.documentID DESC"
-            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             ' Rows are sorted by assignDate descending, so row 0 holds the latest date; with no
@@ -91,7 +91,7 @@ Public Class frmGLInformation
 
 
             strSQL = "SELECT i.profit FROM  VIEW_InitialBalance i WHERE year(i.assignDate)<= '" & Configuration.DateRangeStore.StartDate.ToString("") & "'"
-            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             ' Any matching row at all counts as carried forward; text 188 is shown then, otherwise
@@ -101,7 +101,7 @@ Public Class frmGLInformation
             'Get code structure infomation
 
             strSQL = "Select c.levelId,c.Length FROM sys_codeLevel c Order by c.levelId"
-            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             ' Every level row is summed, including levelIds outside 1 to 4 that get no box;
@@ -123,7 +123,7 @@ Public Class frmGLInformation
             txtCode_all.Text = CStr(total)
 
             strSQL = "Select g.Length FROM sys_codeLevel g WHERE g.ParentID is NULL"
-            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             ' Set only when exactly one root level exists; zero or several roots leave the
@@ -132,7 +132,7 @@ Public Class frmGLInformation
 
             strSQL = "Select g.accountID FROM acc_General g Inner Join acc_Detail d on d.id=g.accountID"
 
-            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             dt = New DataTable
             da.Fill(dt)
             ' This counts joined rows, so an account used by several general rows is counted once
@@ -150,13 +150,13 @@ Public Class frmGLInformation
     End Sub
 
     Private Sub frmGLInformation_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.F1 Then Helpers.WorkspaceHelpers.ShowHelp()
+        If e.KeyCode = Keys.F1 Then Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         If e.KeyCode = Keys.F2 Then Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
     End Sub
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.LngFrm(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
 
         End Try

@@ -37,7 +37,7 @@ Public Class frmGLInitialData
 
     Private Sub frmGLInitialData_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        Shell.MyAccess.AppSession.GetDefault().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         '关闭窗体时先强制提交 DataGridView 中当前编辑的内容
 
         AllCellEndEdit()
@@ -105,7 +105,7 @@ Public Class frmGLInitialData
 
         ' The form joins the session list only when loading reaches the end. The early exits above
         ' skip this.
-        Shell.MyAccess.AppSession.GetDefault().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
 
@@ -117,7 +117,7 @@ Public Class frmGLInitialData
 
             Dim strSQL As String = "SELECT * FROM t_gl_initial_data"
 
-            Me.m_adapter = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            Me.m_adapter = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
 
             ' OleDbCommandBuilder generates the commands Update uses from the SELECT. This needs
             ' the table to return a key column.
@@ -215,7 +215,7 @@ Public Class frmGLInitialData
             m_table.AcceptChanges()
 
             '获得审计月份
-            m_num_of_audit_month = CInt(Accounting.DatabaseHelper.QueryLongValue())
+            m_num_of_audit_month = CInt(Tracking.DatabaseHelper.QueryLongValue())
 
             dgvDataList.DataSource = m_table
 
@@ -422,7 +422,7 @@ Public Class frmGLInitialData
     Private Sub KeyboardListener(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -433,7 +433,7 @@ Public Class frmGLInitialData
     Public Sub ChangeInterfaceLanguage()
 
         Try
-            Helpers.WorkspaceHelpers.FillFormText(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
 

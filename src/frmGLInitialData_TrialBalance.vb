@@ -1,6 +1,5 @@
 Option Compare Text
 
-Imports Shell.MyAccess
 Imports Helpers
 Imports AppConfig
 Imports Logging
@@ -17,7 +16,7 @@ Public Class frmGLInitialData_TrialBalance
 
     Private Sub frmGLInitialData_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         'Remove from list of MDI Form
-        AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         WorkspaceHelpers.SaveFormLocation(Me)
@@ -37,7 +36,7 @@ Public Class frmGLInitialData_TrialBalance
         Try
             ' The data load fails softly: the error is logged and the grid stays empty, but
             ' styling, language and HideWaiting below still run.
-            Dim da As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter("SELECT * FROM facTrialBalance", DatabaseModule.GetConnectionString())
+            Dim da As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter("SELECT * FROM facTrialBalance", DatabaseModule.OpenUseConn())
             Dim dt As DataTable = New DataTable()
             da.Fill(dt)
             dgvDataList.DataSource = dt
@@ -55,7 +54,7 @@ Public Class frmGLInitialData_TrialBalance
         ' This runs even when the load failed, so the waiting indicator is always closed.
         WorkspaceHelpers.HideWaiting()
         'Add Form to List
-        AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 #End Region
@@ -73,7 +72,7 @@ Public Class frmGLInitialData_TrialBalance
         Select Case e.KeyCode
             Case Keys.F1
                 'Call Help
-                WorkspaceHelpers.GoHelp()
+                WorkspaceHelpers.OpenHelpHTMLFile()
             Case Keys.F2
                 WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End Select
@@ -85,7 +84,7 @@ Public Class frmGLInitialData_TrialBalance
     Public Sub ChangeInterfaceLanguage()
         Try
             'Change language for Form
-            WorkspaceHelpers.ChangeLanguageInForm(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             ' Column captions depend on the language, so they are formatted again here; on Load
             ' this means FormatGridColumns runs twice.
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)

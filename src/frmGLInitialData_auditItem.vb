@@ -16,6 +16,33 @@ Public Class frmGLInitialData_auditItem
     ''' <remarks></remarks>
     Dim mchangeFlag As Boolean = True
 
+    ' Columns of frmGLInitialData.dgvDataList (t_gl_initial_data). subj_code and d_c are the
+    ' names frmGLInitialData itself uses for the code and the balance side; the rest are named as
+    ' they are called.
+    Private Const strAccountCodeNameColumn As String = "subj_code"
+    Private Const strAccountDescriptionColumn As String = "subj_code"
+    Private Const acBalanceSingleIndicator As String = "d_c"
+    Private Const acAccountID As String = "acAccountID"
+    Private Const acInitialCurrency As String = "acInitialCurrency"
+    Private Const acYearInitialQty As String = "acYearInitialQty"
+    Private Const acyearInitialRate As String = "acyearInitialRate"
+    Private Const acYearInitialRatePercent As String = "acYearInitialRatePercent"
+    Private Const acYearDimension As String = "acYearDimension"
+    Private Const acDebitQty As String = "acDebitQty"
+    Private Const acDebitRate As String = "acDebitRate"
+    Private Const acDebitSum As String = "acDebitSum"
+    Private Const acCreditQty As String = "acCreditQty"
+    Private Const acCreditRate As String = "acCreditRate"
+    Private Const acCreditSum As String = "acCreditSum"
+    Private Const acInitialQty As String = "acInitialQty"
+    Private Const acInitialRate As String = "acInitialRate"
+    Private Const acInitialSum As String = "acInitialSum"
+    Private Const acBalanceIndicatorNamelist As String = "acBalanceIndicatorNamelist"
+    Private Const acBalanceIndicatorNamelistTmp As String = "acBalanceIndicatorNamelistTmp"
+    ' The Cancel and OK images frmGLAdjustExchange uses.
+    Private Const fmInsideImages As String = "/Resources/Images/Button/btnCancel.ico"
+    Private Const fmNewImages As String = "/Resources/Images/Button/btnOK.ico"
+
     Public Sub New()
 
         ' Этот вызов является обязательным для конструктора форм Windows Forms.
@@ -29,7 +56,7 @@ Public Class frmGLInitialData_auditItem
     ''' </summary>
     Private Sub frmGLInitialData_auditItem_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'Удаляем форму из списка открытых форм
-        frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmGLInitialData_auditItem_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -49,7 +76,7 @@ Public Class frmGLInitialData_auditItem
         Call ChangeInterfaceLanguage()
 
         'Добавляем форму в список открытых форм 
-        frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
         ' This requires a current row in the ledger grid. OK reads the same row again, so the grid
         ' selection must not change while this dialog is open.
@@ -235,7 +262,7 @@ Public Class frmGLInitialData_auditItem
         'обработка сочетаний клавиш
         If e.KeyCode = Keys.F1 Then
             'Нажатие кнопки F1
-            Call WorkspaceHelpers.JobButonF1()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             'Нажатие кнопки F2
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
@@ -245,7 +272,7 @@ Public Class frmGLInitialData_auditItem
     Public Sub ChangeInterfaceLanguage() 'Применяет выбранный язык на интерфейс формы.
         ' Errors from applying the language are ignored, and the form keeps its designer texts.
         Try
-            WorkspaceHelpers.ChangeLanguageFormControl(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
 
         End Try

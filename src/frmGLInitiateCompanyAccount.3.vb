@@ -97,7 +97,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             ' it on each row; it must be set before that loop.
             NumberSpeller.LastStatus = txtDefaultCurrencyCode.Text
             sSQL = "Select * From CASH_CURRENCY"
-            oAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oAdapter)
             dtData = New DataTable
             oAdapter.Fill(dtData)
@@ -137,7 +137,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             oBuilder = New OleDbCommandBuilder(oAdapter)
             dtData = New DataTable
             oAdapter.Fill(dtData)
-            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oCompanyAdapter)
             dtCompany = New DataTable
             oCompanyAdapter.Fill(dtCompany)
@@ -188,7 +188,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             oBuilder = New OleDbCommandBuilder(oAdapter)
             dtData = New DataTable
             oAdapter.Fill(dtData)
-            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oCompanyAdapter)
             dtCompany = New DataTable
             oCompanyAdapter.Fill(dtCompany)
@@ -217,7 +217,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             oBuilder = New OleDbCommandBuilder(oAdapter)
             dtData = New DataTable
             oAdapter.Fill(dtData)
-            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oCompanyAdapter)
             dtCompany = New DataTable
             oCompanyAdapter.Fill(dtCompany)
@@ -249,7 +249,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             oBuilder = New OleDbCommandBuilder(oAdapter)
             dtData = New DataTable
             oAdapter.Fill(dtData)
-            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oCompanyAdapter)
             dtCompany = New DataTable
             oCompanyAdapter.Fill(dtCompany)
@@ -293,7 +293,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             dtData = New DataTable
             oAdapter.Fill(dtData)
             sSQL = ""
-            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oCompanyAdapter)
             dtCompany = New DataTable
             oCompanyAdapter.Fill(dtCompany)
@@ -330,7 +330,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             dtData = New DataTable
             oAdapter.Fill(dtData)
             sSQL = ""
-            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oCompanyAdapter)
             dtCompany = New DataTable
             oCompanyAdapter.Fill(dtCompany)
@@ -381,7 +381,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             oBuilder = New OleDbCommandBuilder(oAdapter)
             dtData = New DataTable
             oAdapter.Fill(dtData)
-            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oCompanyAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oCompanyAdapter)
             dtCompany = New DataTable
             oCompanyAdapter.Fill(dtCompany)
@@ -418,7 +418,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             WorkspaceHelpers.ShowWaiting("")
             Dim intCount As Integer = 0
             sSQL = ""
-            oAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.GetCompanyConnectionString())
+            oAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             oBuilder = New OleDbCommandBuilder(oAdapter)
             dtData = New DataTable
             oAdapter.Fill(dtData)

@@ -21,7 +21,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             ' write this value into intUserAddingCode.
             NumberSpelling.NumberSpeller.LastStatus = txtDefaultCurrencyCode.Text
             sSQL = "select * from SysCurrencyTB"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             ' The builder must exist before Update, because it supplies the INSERT command
             ' generated from the select. The variable is never read otherwise.
             builder = New OleDb.OleDbCommandBuilder(adapter)
@@ -49,7 +49,7 @@ Partial Public Class frmGLInitiateCompanyAccount
         Try
             Helpers.WorkspaceHelpers.ShowWaiting("8858")
             sSQL = "select * from ParameterSetupTB"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
@@ -73,7 +73,7 @@ Partial Public Class frmGLInitiateCompanyAccount
         Try
             Helpers.WorkspaceHelpers.ShowWaiting("8882")
             sSQL = "select * from GL_MainGroupsTB where intBusinessTypeCode_FK=?"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetTemplateConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connsysstr)
             ' OleDb binds parameters by position, not by name. The "?" name is ignored, and the
             ' single value fills the single placeholder.
             adapter.SelectCommand.Parameters.AddWithValue("?", comboBusinessType.SelectedValue)
@@ -81,7 +81,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             dt = New DataTable
             adapter.Fill(dt)
             sSQL = "select * from StdGL_MainGroupTB"
-            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
             targetAdapter.Fill(dt2)
@@ -102,13 +102,13 @@ Partial Public Class frmGLInitiateCompanyAccount
             ' Each template query walks the parent keys back to intBusinessTypeCode_FK, so only
             ' rows under the chosen business type are copied.
             sSQL = "select * from GL_GroupsTB where intMainGroup_FK in (select intMaingroupcode_pk from GL_MainGroupsTB where intBusinessTypeCode_FK=?)"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetTemplateConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connsysstr)
             adapter.SelectCommand.Parameters.AddWithValue("?", comboBusinessType.SelectedValue)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
             sSQL = "select * from StdGL_GroupsTB"
-            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
             targetAdapter.Fill(dt2)
@@ -132,13 +132,13 @@ Partial Public Class frmGLInitiateCompanyAccount
         Try
             Helpers.WorkspaceHelpers.ShowWaiting("9016")
             sSQL = "select * from GL_SubMainGroup_TB where intSubGroupId_FK in (select intSubGroupCode_pk from GL_SubGroupTB where intGLGroup_FK in (select intGLGroupCode_pk from GL_GroupsTB where intMainGroup_FK in (select intMaingroupcode_pk from GL_MainGroupsTB where intBusinessTypeCode_FK=?)))"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetTemplateConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connsysstr)
             adapter.SelectCommand.Parameters.AddWithValue("?", comboBusinessType.SelectedValue)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
             sSQL = "select * from StdGL_SubMainGroup_TB"
-            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
             targetAdapter.Fill(dt2)
@@ -163,13 +163,13 @@ Partial Public Class frmGLInitiateCompanyAccount
         End Try
         Try
             sSQL = "select * from GL_SubGroupTB where intGLGroup_FK in (select intGLGroupCode_pk from GL_GroupsTB where intMainGroup_FK in (select intMaingroupcode_pk from GL_MainGroupsTB where intBusinessTypeCode_FK=?))"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetTemplateConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connsysstr)
             adapter.SelectCommand.Parameters.AddWithValue("?", comboBusinessType.SelectedValue)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
             sSQL = "select * from StdGL_SubGroupTB"
-            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
             targetAdapter.Fill(dt2)
@@ -212,13 +212,13 @@ Partial Public Class frmGLInitiateCompanyAccount
         Try
             Helpers.WorkspaceHelpers.ShowWaiting("9064")
             sSQL = "select * from GL_ChildGroup_TB where intSubMainGroup_FK in (select intSubMainGroup_pk from GL_SubMainGroup_TB where intSubGroupId_FK in (select intSubGroupCode_pk from GL_SubGroupTB where intGLGroup_FK in (select intGLGroupCode_pk from GL_GroupsTB where intMainGroup_FK in (select intMaingroupcode_pk from GL_MainGroupsTB where intBusinessTypeCode_FK=?))))"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetTemplateConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connsysstr)
             adapter.SelectCommand.Parameters.AddWithValue("?", comboBusinessType.SelectedValue)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
             sSQL = "select * from StdGL_ChildGroup_TB"
-            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
             targetAdapter.Fill(dt2)
@@ -240,13 +240,13 @@ Partial Public Class frmGLInitiateCompanyAccount
         Try
             Helpers.WorkspaceHelpers.ShowWaiting("9202")
             sSQL = "select * from GL_ChildGroup_Level_3_TB where intChildGroup_FK in (select intChildGroup_pk from GL_ChildGroup_TB where intSubMainGroup_FK in (select intSubMainGroup_pk from GL_SubMainGroup_TB where intSubGroupId_FK in (select intSubGroupCode_pk from GL_SubGroupTB where intGLGroup_FK in (select intGLGroupCode_pk from GL_GroupsTB where intMainGroup_FK in (select intMaingroupcode_pk from GL_MainGroupsTB where intBusinessTypeCode_FK=?)))))"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetTemplateConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connsysstr)
             adapter.SelectCommand.Parameters.AddWithValue("?", comboBusinessType.SelectedValue)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
             sSQL = "select * from StdGL_ChildGroup_TB"
-            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
             targetAdapter.Fill(dt2)
@@ -283,13 +283,13 @@ Partial Public Class frmGLInitiateCompanyAccount
         Try
             Helpers.WorkspaceHelpers.ShowWaiting("9262")
             sSQL = "select * from GL_ChildGroup_TB where intSubMainGroup_FK in (select intSubMainGroup_pk from GL_SubMainGroup_TB where intSubGroupId_FK in (select intSubGroupCode_pk from GL_SubGroupTB where intGLGroup_FK in (select intGLGroupCode_pk from GL_GroupsTB where intMainGroup_FK in (select intMaingroupcode_pk from GL_MainGroupsTB where intBusinessTypeCode_FK=?))))"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetTemplateConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connsysstr)
             adapter.SelectCommand.Parameters.AddWithValue("?", comboBusinessType.SelectedValue)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
             sSQL = "select * from GL_ChildGroup_Level_3_TB"
-            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
             targetAdapter.Fill(dt2)
@@ -319,13 +319,13 @@ Partial Public Class frmGLInitiateCompanyAccount
         Try
             Helpers.WorkspaceHelpers.ShowWaiting("9306")
             sSQL = "select * from GL_Analysis_TB where intAnalysis_MainGroup_FK in (select intMaingroupcode_pk from GL_MainGroupsTB where intBusinessTypeCode_FK=?)"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetTemplateConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connsysstr)
             adapter.SelectCommand.Parameters.AddWithValue("?", comboBusinessType.SelectedValue)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
             sSQL = "select * from StdGL_Analysis_TB"
-            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
             targetAdapter.Fill(dt2)
@@ -364,7 +364,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             ' Only customers whose chr_MainCode is null or empty are filled, so running this again
             ' skips customers that already have a code.
             sSQL = "select * from Customer where isnull(chr_MainCode,'')=''"
-            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetCompanyConnectionString())
+            adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)

@@ -18,7 +18,7 @@ Partial Public Class frmGLInitiateCompanyAccount
         Dim GLTransactionAdapter As OleDb.OleDbDataAdapter
         Dim GLTransactionDataTable As DataTable
         Dim SQLStr As String = StringTable.StringTable.GetString(358612)
-        GLTransactionAdapter = New OleDb.OleDbDataAdapter(SQLStr, AppConfig.DatabaseModule.SQLConn)
+        GLTransactionAdapter = New OleDb.OleDbDataAdapter(SQLStr, AppConfig.DatabaseModule.OpenUseConn())
         GLTransactionCommandBuilder = New OleDb.OleDbCommandBuilder(GLTransactionAdapter)
         GLTransactionDataTable = New DataTable
         GLTransactionAdapter.Fill(GLTransactionDataTable)
@@ -110,14 +110,14 @@ Partial Public Class frmGLInitiateCompanyAccount
 
     Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
     End Sub
 
     Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        clsMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmGLInitiateCompanyAccount_Load(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -142,7 +142,7 @@ Partial Public Class frmGLInitiateCompanyAccount
         ChangeInterfaceLanguage()
 
         'Add tung form trong list Closing
-        clsMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
         ' Setting the box off and then on makes its change handler run even if it already started
         ' as checked.
@@ -153,7 +153,7 @@ Partial Public Class frmGLInitiateCompanyAccount
 
         'Bind combo business type
         busiTypeStr = "Select *,(Case when @Language = 0 then BusinessTypeCode +' - '  +BusinessTypeNameVN else BusinessTypeCode +' - '  +BusinessTypeNameEN end) as DisplayText from tblMNCBusinessType "
-        busiTypeAdap = New OleDb.OleDbDataAdapter(busiTypeStr, AppConfig.DatabaseModule.SystemConn)
+        busiTypeAdap = New OleDb.OleDbDataAdapter(busiTypeStr, AppConfig.DatabaseModule.OpenSysConn())
         busiTypeDataTable = New DataTable
         busiTypeAdap.Fill(busiTypeDataTable)
 

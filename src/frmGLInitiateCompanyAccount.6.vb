@@ -18,36 +18,35 @@ Partial Public Class frmGLInitiateCompanyAccount
     ''' </summary>
     Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ucControlLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
 
             ' The tip text is kept in Tag so ShowTip can show it when the label is clicked.
             labelTip.Tag = WorkspaceHelpers.GetReportValue(Me.Name, "msgGLAccountTipIinfo")
 
             Select Case WorkspaceHelpers.ReportType
                 Case "LANGUAGE_CODE_1"
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_1_1", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_1_2", DatabaseModule.gCon())
-                    ' The third statement in each group runs on the second connection, not gCon.
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_1_3", DatabaseModule.GetSecondConnection())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_1_4", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_1_5", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_1_6", DatabaseModule.gCon())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_1_1", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_1_2", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_1_3", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_1_4", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_1_5", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_1_6", DatabaseModule.OpenUseConn())
 
                 Case "LANGUAGE_CODE_2"
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_2_1", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_2_2", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_2_3", DatabaseModule.GetSecondConnection())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_2_4", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_2_5", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_2_6", DatabaseModule.gCon())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_2_1", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_2_2", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_2_3", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_2_4", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_2_5", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_2_6", DatabaseModule.OpenUseConn())
 
                 Case Else
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_3_1", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_3_2", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_3_3", DatabaseModule.GetSecondConnection())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_3_4", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_3_5", DatabaseModule.gCon())
-                    SqlExecutor.ExecuteSql("SQL_STATEMENT_3_6", DatabaseModule.gCon())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_3_1", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_3_2", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_3_3", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_3_4", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_3_5", DatabaseModule.OpenUseConn())
+                    SqlExecutor.SqlAction("SQL_STATEMENT_3_6", DatabaseModule.OpenUseConn())
 
             End Select
         Catch ex As Exception
@@ -115,7 +114,7 @@ Partial Public Class frmGLInitiateCompanyAccount
                 ' OLE DB binds "?" by position, so parameters must be added in placeholder order.
                 ' Their names are not used for binding.
                 Dim strSQL As String = "SELECT * FROM tlbGLBusinessTemplate WHERE intBusinessCode=?"
-                Dim dtaGLChartAccount As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.gCon())
+                Dim dtaGLChartAccount As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
                 dtaGLChartAccount.SelectCommand.Parameters.AddWithValue("@intBusinessCode", CInt(comboBusinessType.SelectedValue))
                 Dim dtbGLChartAccount As New DataTable
                 dtaGLChartAccount.Fill(dtbGLChartAccount)
@@ -134,7 +133,7 @@ Partial Public Class frmGLInitiateCompanyAccount
                 ' The inner join leaves out detail rows whose first-level code has no matching
                 ' category.
                 strSQL = "SELECT tlbGLBusinessTemplate_Detail.*, tlbGLCategory.strCategoryName_L, tlbGLCategory.strCategoryName_EN FROM tlbGLBusinessTemplate_Detail INNER JOIN tlbGLCategory ON tlbGLBusinessTemplate_Detail.intFirstLevelCode = tlbGLCategory.intCategoryID WHERE tlbGLBusinessTemplate_Detail.intBusinessCode =?" & " ORDER BY tlbGLBusinessTemplate_Detail.intBusinessCode"
-                dtaGLChartAccount = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.gCon())
+                dtaGLChartAccount = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
                 ' The new adapter has its own command, so the parameter must be added again.
                 dtaGLChartAccount.SelectCommand.Parameters.AddWithValue("@intBusinessCode", CInt(comboBusinessType.SelectedValue))
                 dtbGLChartAccount = New DataTable

@@ -27,19 +27,19 @@ Partial Public Class frmGLInitiateCompanyAccount
 
     ''' <summary>
     ''' Despite its name, this loads no text into controls. It runs nine stored statements from
-    ''' StringTable in the order listed, each on the connection CurrentConnection() returns at that
+    ''' StringTable in the order listed, each on the connection DatabaseModule.OpenUseConn() returns at that
     ''' call, and reads no results.
     ''' </summary>
     Private Sub LoadLocalizedText()
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(340918), AppConfig.DatabaseModule.CurrentConnection())
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(340982), AppConfig.DatabaseModule.CurrentConnection())
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(341044), AppConfig.DatabaseModule.CurrentConnection())
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(341092), AppConfig.DatabaseModule.CurrentConnection())
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(341134), AppConfig.DatabaseModule.CurrentConnection())
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(341194), AppConfig.DatabaseModule.CurrentConnection())
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(341246), AppConfig.DatabaseModule.CurrentConnection())
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(341296), AppConfig.DatabaseModule.CurrentConnection())
-        FinanceCommands.SqlExecutor.Execute(StringTable.GetString(341368), AppConfig.DatabaseModule.CurrentConnection())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(340918), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(340982), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(341044), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(341092), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(341134), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(341194), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(341246), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(341296), AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.GetString(341368), AppConfig.DatabaseModule.OpenUseConn())
     End Sub
 
 End Class

@@ -9,7 +9,7 @@ Partial Public Class frmGLJournal
     Inherits System.Windows.Forms.Form
 
     Private Sub OnFormClosingSaveLayout(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        gGuiApp.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
 
         'Save the widths of each DataGridView
@@ -154,7 +154,7 @@ Partial Public Class frmGLJournal
 
         WorkspaceHelpers.HideWaiting()
 
-        gGuiApp.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
         WorkspaceHelpers.CloseFormByName("frmGLJournal.dgvVoucherList")
         WorkspaceHelpers.CloseFormByName("frmGLJournal.dgvVoucherContent")
     End Sub
@@ -168,7 +168,7 @@ Partial Public Class frmGLJournal
 
         mDT_voucherMain = New DataTable
 
-        mDA_voucherMain = New OleDbDataAdapter(strSQL, DatabaseModule.gADOConnectString())
+        mDA_voucherMain = New OleDbDataAdapter(strSQL, DatabaseModule.connstr)
         mDA_voucherMain.SelectCommand.Parameters.AddWithValue("@VoucherID", If(strVoucherID, ""))
         mDA_voucherMain.Fill(mDT_voucherMain)
 
@@ -181,7 +181,7 @@ Partial Public Class frmGLJournal
 
         strSQL = "select * From GLJournal where " & strWhereCondition
         mDT_voucherMain = New DataTable
-        mDA_voucherMain = New OleDbDataAdapter(strSQL, DatabaseModule.gADOConnectString())
+        mDA_voucherMain = New OleDbDataAdapter(strSQL, DatabaseModule.connstr)
         mDA_voucherMain.Fill(mDT_voucherMain)
 
         Call BindVoucherGrid()

@@ -49,7 +49,7 @@ Partial Public Class frmGLJournal
             ' Single quotes in Para are doubled, the SQL escape for a quote inside a string
             ' literal.
             sSQL = MyConst.conSQL_VOUCHERSUB_BYMAINSQL & Replace(Para, "'", "''") & MyConst.conSQL_VOUCHERSUB_BYMAINSQL2
-            mDA_voucherSub = New OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetConnection())
+            mDA_voucherSub = New OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.OpenUseConn())
             ' Fill adds rows to what the table already holds, so without Clear the previous
             ' voucher's lines would stay in the grid.
             mDT_voucherSub.Clear()
@@ -165,7 +165,7 @@ Partial Public Class frmGLJournal
             'Load Only Account Structure into mDT_voucherSub
             Dim sSQL As String
             sSQL = MyConst.conSQL_VOUCHERSUB_BYINITIALIZE
-            mDA_voucherSub = New OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.GetConnection())
+            mDA_voucherSub = New OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.OpenUseConn())
             ' The builder attaches to the adapter and generates its insert, update and delete
             ' commands from the select, so the local need not be kept. The adapter created in
             ' LoadVoucher gets no builder.

@@ -4,6 +4,10 @@ Partial Public Class frmGLJournal
     Inherits System.Windows.Forms.Form
 
 #Region "Variables"
+    ' Editor modes handed to frmGLJournal_edit through mOperation (its .14.vb part tests these).
+    Friend Const sInsert As String = "Addnew"
+    Friend Const sUpdate As String = "Edit"
+    Friend Const sDuplicate As String = "Duplicated"
 #End Region
 
 #Region "Custom column header"
@@ -185,7 +189,7 @@ Partial Public Class frmGLJournal
     Private Sub NewEntryClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditVoucher.Click
         ' The access check comes before the row check, so a user without access is warned even
         ' when the list is empty.
-        If Security.RecordLookup.ContainsValue(mstrModule_Code) = False Then
+        If Security.RecordLookup.ContainsValue(My.Resources.Resource.ModuloGL0101) = False Then
             MessageBox.Show(Logging.AuditLog.FormatRecordText(4, "", ""), AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -202,7 +206,7 @@ Partial Public Class frmGLJournal
     ''' This handler runs for btnNewVoucher and opens the editor in insert mode.
     ''' </summary>
     Private Sub EditEntryClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewVoucher.Click
-        If Security.RecordLookup.ContainsValue(mstrModule_Code) = False Then
+        If Security.RecordLookup.ContainsValue(My.Resources.Resource.ModuloGL0101) = False Then
             MessageBox.Show(Logging.AuditLog.FormatRecordText(4, "", ""), AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -214,7 +218,7 @@ Partial Public Class frmGLJournal
     ''' This handler runs for btnDuplicate and opens the editor in duplicate mode.
     ''' </summary>
     Private Sub ViewEntryClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDuplicate.Click
-        If Security.RecordLookup.ContainsValue(mstrModule_Code) = False Then
+        If Security.RecordLookup.ContainsValue(My.Resources.Resource.ModuloGL0101) = False Then
             MessageBox.Show(Logging.AuditLog.FormatRecordText(4, "", ""), AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If

@@ -31,7 +31,7 @@ Partial Public Class frmGLJournal
             ' OleDb binds "?" placeholders by position; the parameter name is ignored, so the
             ' order of added parameters is what counts.
             MySQL = "select * from tblVouchers where Journal=?"
-            DA = New OleDbDataAdapter(MySQL, AppConfig.DatabaseModule.ConnectDB())
+            DA = New OleDbDataAdapter(MySQL, AppConfig.DatabaseModule.OpenUseConn())
             ' A Nothing code is sent as an empty string rather than as a Nothing parameter value.
             DA.SelectCommand.Parameters.AddWithValue("@Journal", If(strJournalCode, String.Empty))
             ' The command builder generates the DELETE statements that Update runs, so the select
@@ -44,7 +44,7 @@ Partial Public Class frmGLJournal
             DA.Update(DT)
 
             MySQL = "select * from tblVouchersSub where Journal=?"
-            DA = New OleDbDataAdapter(MySQL, AppConfig.DatabaseModule.ConnectDB())
+            DA = New OleDbDataAdapter(MySQL, AppConfig.DatabaseModule.OpenUseConn())
             DA.SelectCommand.Parameters.AddWithValue("@Journal", If(strJournalCode, String.Empty))
             cmdBD = New OleDbCommandBuilder(DA)
             DA.Fill(DT)
@@ -182,7 +182,7 @@ Partial Public Class frmGLJournal
                 strCodeID = strCodeID & dRow.Cells("").Value & "','"
             Next
             Dim fFRVoucher_preview As New frmFRVoucher_preview
-            fFRVoucher_preview.MdiParent = Shell.MyAccess.AppSession.GetMDIForm()
+            fFRVoucher_preview.MdiParent = My.Forms.frmMDI
             fFRVoucher_preview.Show()
             ' Option Compare Text makes these matches case-insensitive, and any other value falls
             ' through to the third layout.
@@ -216,7 +216,7 @@ Partial Public Class frmGLJournal
                 strCodeID = strCodeID & dRow.Cells("").Value & "','"
             Next
             Dim fFRVoucher_preview As New frmFRVoucher_preview
-            fFRVoucher_preview.MdiParent = Shell.MyAccess.AppSession.GetMDIForm()
+            fFRVoucher_preview.MdiParent = My.Forms.frmMDI
             fFRVoucher_preview.Show()
             Select Case Helpers.WorkspaceHelpers.ReportType
                 Case "Vietnamese"

@@ -151,7 +151,7 @@ Partial Public Class frmGLJournal
             Next
             '--------------------------------------------------------------------------------------------
             Dim previewForm As New frmFRVoucher_preview
-            previewForm.MdiParent = Shell.MyAccess.Forms.GetMainForm()
+            previewForm.MdiParent = My.Forms.frmMDI
             ' The preview is shown as an MDI child before its data is requested, so a failure
             ' inside ShowVoucher leaves an empty preview window open.
             previewForm.Show()
@@ -255,7 +255,7 @@ Partial Public Class frmGLJournal
     ''' </summary>
     Private Sub OnShortcutKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -268,7 +268,7 @@ Partial Public Class frmGLJournal
     ''' </summary>
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ReplaceControlText(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             '-------------
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvVoucherList)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvVoucherContent)
@@ -310,7 +310,7 @@ Partial Public Class frmGLJournal
         If Not DataConversion.ImeHelper.ActivateMdiChildByName("frmCashFlow_distributeVoucher") Then
             Helpers.WorkspaceHelpers.ShowWaiting("frmCashFlow_distributeVoucher")
             Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm = New frmCashFlow_distributeVoucher
-            Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm.MdiParent = Shell.MyAccess.Forms.GetMainForm()
+            Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm.Show()
             ' Period data loads before the voucher is set, after the form is shown.
             Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm.LoadCurrentPeriodData()
@@ -331,7 +331,7 @@ Partial Public Class frmGLJournal
         If Not DataConversion.ImeHelper.ActivateMdiChildByName("frmGLShowCodeBalance") Then
             Helpers.WorkspaceHelpers.ShowWaiting("frmGLShowCodeBalance")
             Helpers.WorkspaceHelpers.GlShowCodeBalanceForm = New frmGLShowCodeBalance
-            Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.MdiParent = Shell.MyAccess.Forms.GetMainForm()
+            Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.Show()
             Try
                 ' No current content row, or a missing strCo_Vo cell, throws here. The error is

@@ -84,6 +84,12 @@ Partial Public Class frmGLJournal
     Public mDT_voucherSub As New DataTable
 
     ''' <summary>
+    ''' id_header of the voucher kept in memory slot 1 (voucher_header rows, frmGLJournal_edit
+    ''' memory1 Save/Load/Clear).
+    ''' </summary>
+    Public Const intMemory_voucherid As Integer = 1
+
+    ''' <summary>
     ''' One binding source is created per form instance.
     ''' </summary>
     Private _bindingSource As New BindingSource

@@ -15,7 +15,7 @@ Public Class frmGLJournalDigest
 
     Private Sub frmGLJournalDigest_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         ' Bounds are stored only in the normal state, so maximized or minimized sizes are never
         ' saved.
@@ -53,7 +53,7 @@ Public Class frmGLJournalDigest
         WorkspaceHelpers.HideWaiting()
 
         ' Registered only after loading finishes. It is removed again in FormClosing.
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
 
@@ -66,7 +66,7 @@ Public Class frmGLJournalDigest
             mSQLStr = "select cDigest from digest"
             ' A new adapter and table are built on every reload. If this fails, the grid keeps its
             ' previous data source.
-            DADataList = New OleDbDataAdapter(mSQLStr, DatabaseModule.GetConnectionString())
+            DADataList = New OleDbDataAdapter(mSQLStr, DatabaseModule.OpenUseConn())
             oleDBcmdBuilder = New OleDbCommandBuilder(DADataList)
             DS_Batch_TempSum = New DataTable
             DADataList.Fill(DS_Batch_TempSum)
@@ -115,7 +115,7 @@ Public Class frmGLJournalDigest
     ''' </summary>
     Private Sub frmGLJournalDigest_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -126,7 +126,7 @@ Public Class frmGLJournalDigest
 
         Try
 
-            Call WorkspaceHelpers.ChangeFormLanguage(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, Me.dgvDataList)
 
             Me.btnRefresh.Text = WorkspaceHelpers.GetReportValue(Me.Name, Me.btnRefresh.Name)

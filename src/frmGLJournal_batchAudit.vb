@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports AppConfig
 Imports AppData
-Imports Bootstrap2
+Imports AppData2
 Imports Configuration
 Imports FinanceCommands
 Imports Helpers
@@ -13,7 +13,7 @@ Public Class frmGLJournal_batchAudit
     Private mCurrentGrid As DataGridView
 
     Private Sub frmGLJournal_batchAudit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        frmMainForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, Me.dgvDataList1)
         WorkspaceHelpers.SaveGridEdits(Me, Me.dgvDataList2)
         WorkspaceHelpers.SaveGridEdits(Me, Me.dgvDataList3)
@@ -50,7 +50,7 @@ Public Class frmGLJournal_batchAudit
         WorkspaceHelpers.HideWaiting()
         WorkspaceHelpers.CloseFormByName("frmGLJournal_batchPost")
 
-        frmMainForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
         WorkspaceHelpers.CloseFormByName("frmGLJournal")
         WorkspaceHelpers.CloseFormByName("frmGLJournal_list")
     End Sub
@@ -64,12 +64,12 @@ Public Class frmGLJournal_batchAudit
             ' The local temporary table is emptied before it is read. The read then returns no
             ' rows, and dt1 only supplies the column layout, including the FAudited tick column
             ' that GLJournal does not have.
-            SqlExecutor.ExecuteSql("DELETE * FROM tmpGLJournalUnaudited", DatabaseModule.GetLocalConnectionString())
+            SqlExecutor.SqlAction("DELETE * FROM tmpGLJournalUnaudited", DatabaseModule.OpenUseConn())
 
             sSQL = "SELECT * FROM tmpGLJournalUnaudited"
             Dim cmBuilder1 As OleDb.OleDbCommandBuilder
             Dim da1 As OleDb.OleDbDataAdapter
-            da1 = New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.GetLocalConnectionString())
+            da1 = New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             cmBuilder1 = New OleDb.OleDbCommandBuilder(da1)
             Dim dt1 As New DataTable
             da1.Fill(dt1)
@@ -85,7 +85,7 @@ Public Class frmGLJournal_batchAudit
             ' The date is written as a #yyyy-MM-dd# literal so the OLE DB query reads the same
             ' start date whatever the regional settings. Only vouchers on or after
             ' DateRangeStore.StartDate are listed.
-            Dim da As New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.GetFinanceConnectionString())
+            Dim da As New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             Dim dt As New DataTable
             da.Fill(dt)
 
@@ -286,12 +286,12 @@ Public Class frmGLJournal_batchAudit
             Dim sSQL As String = ""
 
             WorkspaceHelpers.ShowWaiting("正在加载已审核单据，请稍候...")
-            SqlExecutor.ExecuteSql("DELETE * FROM tmpGLJournalAudited", DatabaseModule.GetLocalConnectionString())
+            SqlExecutor.SqlAction("DELETE * FROM tmpGLJournalAudited", DatabaseModule.OpenUseConn())
 
             sSQL = "SELECT * FROM tmpGLJournalAudited"
             Dim cmBuilder1 As OleDb.OleDbCommandBuilder
             Dim da1 As OleDb.OleDbDataAdapter
-            da1 = New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.GetLocalConnectionString())
+            da1 = New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             cmBuilder1 = New OleDb.OleDbCommandBuilder(da1)
             Dim dt1 As New DataTable
             da1.Fill(dt1)
@@ -302,7 +302,7 @@ Public Class frmGLJournal_batchAudit
                 & "WHERE Audited = TRUE AND VoucherDate >= #" & DateRangeStore.StartDate.ToString("yyyy-MM-dd") _
                 & "# ORDER BY ID ASC"
 
-            Dim da As New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.GetFinanceConnectionString())
+            Dim da As New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             Dim dt As New DataTable
             da.Fill(dt)
 
@@ -367,12 +367,12 @@ Public Class frmGLJournal_batchAudit
             Dim sSQL As String = ""
 
             WorkspaceHelpers.ShowWaiting("正在加载单据摘要，请稍候...")
-            SqlExecutor.ExecuteSql("DELETE * FROM tmpGLJournalSummary", DatabaseModule.GetLocalConnectionString())
+            SqlExecutor.SqlAction("DELETE * FROM tmpGLJournalSummary", DatabaseModule.OpenUseConn())
 
             sSQL = "SELECT * FROM tmpGLJournalSummary"
             Dim cmBuilder1 As OleDb.OleDbCommandBuilder
             Dim da1 As OleDb.OleDbDataAdapter
-            da1 = New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.GetLocalConnectionString())
+            da1 = New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             cmBuilder1 = New OleDb.OleDbCommandBuilder(da1)
             Dim dt1 As New DataTable
             da1.Fill(dt1)
@@ -383,7 +383,7 @@ Public Class frmGLJournal_batchAudit
                 & "WHERE Audited = TRUE AND VoucherDate >= #" & DateRangeStore.StartDate.ToString("yyyy-MM-dd") _
                 & "# ORDER BY ID ASC"
 
-            Dim da As New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.GetFinanceConnectionString())
+            Dim da As New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.connstr)
             Dim dt As New DataTable
             da.Fill(dt)
 
@@ -602,7 +602,7 @@ Public Class frmGLJournal_batchAudit
 
     Private Sub KeyDown_Action(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -610,7 +610,7 @@ Public Class frmGLJournal_batchAudit
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ApplyInterfaceLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList1)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList2)
 

@@ -6,9 +6,9 @@ Imports System.Windows.Forms
 Imports System.Drawing
 Imports AppConfig
 Imports AppData
-Imports Bootstrap2
+Imports AppData2
 Imports Configuration
-Imports DataAccess
+Imports FinanceCommands
 Imports Helpers
 Imports Logging
 Imports PermissionGuard
@@ -19,13 +19,13 @@ Public Class frmGLJournal_batchPost
     Private dgvSelected As System.Windows.Forms.DataGridView
 
     ''' <summary>
-    ''' Removes the form from frmMain.mFormList, which frmLoad added it to, then saves the column
+    ''' Removes the form from frmMDI.mFormList, which frmLoad added it to, then saves the column
     ''' layout of all three grids.
     ''' </summary>
     Private Sub frmClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'Ui_State_back
         '=============
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList1)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList2)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList3)
@@ -67,7 +67,7 @@ Public Class frmGLJournal_batchPost
         WorkspaceHelpers.CloseFormByName("Preparing form window...")
 
         ' Registered only after loading succeeds; frmClosing removes it again.
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
         WorkspaceHelpers.CloseFormByName("")
         WorkspaceHelpers.CloseFormByName("")
 
@@ -90,12 +90,12 @@ Public Class frmGLJournal_batchPost
             WorkspaceHelpers.ShowWaiting("Loading data...")
 
             SqlExecutor.gSelectData_toDatatable("SELECT Top 1 *" & _
-                        " FROM  (Journal_Type_VW JV INNER JOIN Gl_Checkbook_Accounts CB ON JV.Chrt_Account_Cde = CB.Chart_Account_Cde)", DatabaseModule.gConnDataMdb)
+                        " FROM  (Journal_Type_VW JV INNER JOIN Gl_Checkbook_Accounts CB ON JV.Chrt_Account_Cde = CB.Chart_Account_Cde)", DatabaseModule.OpenUseConn())
 
 
             sSQLcmd = "SELECT GL.*" & _
                         " FROM  (GL_Journal_Hdr_Dtl_VW GL INNER JOIN Journal_Type_VW JV ON GL.Journal_Type_Cde = JV.Journal_Type_Cde)"
-            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.gConnDataMdb)
+            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.OpenUseConn())
             optCmdBuilder = New OleDbCommandBuilder(oDte)
 
             dtSourceTbl = New DataTable
@@ -111,7 +111,7 @@ Public Class frmGLJournal_batchPost
                         " And Tbl1.Adjustment_Hdr_Dtl_Id = Tbl2.Ref_Sub_Id" & _
                         " And Tbl1.Posted_Ind = 0" & _
                         " And Tbl2.Activity_End_Datetime Is NULL"
-            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.gConnLedgerMdb)
+            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.OpenUseConn())
 
             dtAdjustTbl = New DataTable
             oDte.Fill(dtAdjustTbl)
@@ -221,7 +221,7 @@ Public Class frmGLJournal_batchPost
 
             ' Confirmation comes before the tick count, so an empty selection is still asked to
             ' confirm and then gets message 121.
-            bAns = CacheRefresher.PostUnpostConfirmation()
+            bAns = CacheRefresher.fPasswordValidate()
             If bAns = False Then
                 Exit Sub
             End If
@@ -324,12 +324,12 @@ Public Class frmGLJournal_batchPost
             WorkspaceHelpers.ShowWaiting("Loading data...")
 
             SqlExecutor.gSelectData_toDatatable("SELECT Top 1 *" & _
-                        " FROM  (Journal_Type_VW JV INNER JOIN Gl_Checkbook_Accounts CB ON JV.Chrt_Account_Cde = CB.Chart_Account_Cde)", DatabaseModule.gConnDataMdb)
+                        " FROM  (Journal_Type_VW JV INNER JOIN Gl_Checkbook_Accounts CB ON JV.Chrt_Account_Cde = CB.Chart_Account_Cde)", DatabaseModule.OpenUseConn())
 
 
             sSQLcmd = "SELECT GL.*" & _
                         " FROM  (GL_Journal_Hdr_Dtl_VW GL INNER JOIN Journal_Type_VW JV ON GL.Journal_Type_Cde = JV.Journal_Type_Cde)"
-            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.gConnDataMdb)
+            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.OpenUseConn())
             optCmdBuilder = New OleDbCommandBuilder(oDte)
 
             dtSourceTbl = New DataTable
@@ -341,7 +341,7 @@ Public Class frmGLJournal_batchPost
                             " From GL_Adjustment_Hdr_Dtl_VW" & _
                             " WHERE Post_DateTime >= #" & DateRangeStore.StartDate.ToString("yyyy-MM-dd") & "#" & _
                             " AND Posted_Ind = 1"
-            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.gConnLedgerMdb)
+            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.OpenUseConn())
 
             dtAdjustTbl = New DataTable
             oDte.Fill(dtAdjustTbl)
@@ -408,12 +408,12 @@ Public Class frmGLJournal_batchPost
             WorkspaceHelpers.ShowWaiting("Loading data...")
 
             SqlExecutor.gSelectData_toDatatable("SELECT Top 1 *" & _
-                        " FROM  (Journal_Type_VW JV INNER JOIN Gl_Checkbook_Accounts CB ON JV.Chrt_Account_Cde = CB.Chart_Account_Cde)", DatabaseModule.gConnDataMdb)
+                        " FROM  (Journal_Type_VW JV INNER JOIN Gl_Checkbook_Accounts CB ON JV.Chrt_Account_Cde = CB.Chart_Account_Cde)", DatabaseModule.OpenUseConn())
 
 
             sSQLcmd = "SELECT GL.*" & _
                         " FROM  (GL_Journal_Hdr_Dtl_VW GL INNER JOIN Journal_Type_VW JV ON GL.Journal_Type_Cde = JV.Journal_Type_Cde)"
-            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.gConnDataMdb)
+            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.OpenUseConn())
             optCmdBuilder = New OleDbCommandBuilder(oDte)
 
             dtSourceTbl = New DataTable
@@ -423,7 +423,7 @@ Public Class frmGLJournal_batchPost
                         " From GL_Adjustment_Hdr_Dtl_VW" & _
                         " WHERE Trans_Date >= #" & DateRangeStore.StartDate.ToString("yyyy-MM-dd") & "#" & _
                         " AND Posted_Ind = 0"
-            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.gConnLedgerMdb)
+            oDte = New OleDbDataAdapter(sSQLcmd, DatabaseModule.OpenUseConn())
 
             dtAdjustTbl = New DataTable
             oDte.Fill(dtAdjustTbl)
@@ -511,7 +511,7 @@ Public Class frmGLJournal_batchPost
             Catch ex As Exception
             End Try
 
-            bAns = CacheRefresher.PostUnpostConfirmation()
+            bAns = CacheRefresher.fPasswordValidate()
             If bAns = False Then
                 Exit Sub
             End If
@@ -641,7 +641,7 @@ Public Class frmGLJournal_batchPost
     Private Sub Form_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so F1 and F2 reach the form even when a grid has focus.
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowAllHelpTextPopUpMsgBox()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -650,7 +650,7 @@ Public Class frmGLJournal_batchPost
     '===============
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.changeControlLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList1)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList2)
 

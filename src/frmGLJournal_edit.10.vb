@@ -78,7 +78,7 @@ Partial Public Class frmGLJournal_edit
 
                     ' Distinct digests are reloaded from TvouchersUI every time a digest cell
                     ' starts editing.
-                    Dim xDA_digest As New OleDb.OleDbDataAdapter("SELECT distinct strDigest From TvouchersUI", AppConfig.DatabaseModule.GetConnection())
+                    Dim xDA_digest As New OleDb.OleDbDataAdapter("SELECT distinct strDigest From TvouchersUI", AppConfig.DatabaseModule.OpenUseConn())
                     DepartmentTable = New DataTable
 
                     xDA_digest.Fill(DepartmentTable)
@@ -367,7 +367,7 @@ Partial Public Class frmGLJournal_edit
             End If
 
             If dgvVoucherContent.Columns(m.ColumnIndex).Name = "dblDebitMoney" Then
-                Dim buf1 As String = Formatting.AmountFormatter.GetMoneyValue(DataConversion.ImeHelper.ToStringOrEmpty(dgvVoucherContent.Item(m.ColumnIndex, m.RowIndex).Value))
+                Dim buf1 As String = Formatting.AmountFormatter.ClearTextString(DataConversion.ImeHelper.ToStringOrEmpty(dgvVoucherContent.Item(m.ColumnIndex, m.RowIndex).Value))
                 If buf1.Length > 0 AndAlso IsNumeric(buf1) Then
                     dgvVoucherContent.Item(m.ColumnIndex, m.RowIndex).Value = Math.Round(CDbl(buf1), 2)
 
@@ -388,7 +388,7 @@ Partial Public Class frmGLJournal_edit
                     mfTriggerEvent = True
                 End If
             ElseIf dgvVoucherContent.Columns(m.ColumnIndex).Name = "dblCreditMoney" Then
-                Dim buf1 As String = Formatting.AmountFormatter.GetMoneyValue(DataConversion.ImeHelper.ToStringOrEmpty(dgvVoucherContent.Item(m.ColumnIndex, m.RowIndex).Value))
+                Dim buf1 As String = Formatting.AmountFormatter.ClearTextString(DataConversion.ImeHelper.ToStringOrEmpty(dgvVoucherContent.Item(m.ColumnIndex, m.RowIndex).Value))
                 If buf1.Length > 0 AndAlso IsNumeric(buf1) Then
                     dgvVoucherContent.Item(m.ColumnIndex, m.RowIndex).Value = Math.Round(CDbl(buf1), 2)
 

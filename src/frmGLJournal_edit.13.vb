@@ -2,6 +2,22 @@ Option Compare Text
 Partial Public Class frmGLJournal_edit
     Inherits System.Windows.Forms.Form
 
+    ' Columns of dgvVoucherContent: the voucher lines come from frmGLJournal's hidden MyConst SQL,
+    ' so their names are empty strings here too, as is the hidden function code.
+    Private Class cFixWidth
+        Public Const rowNO As String = ""
+        Public Const digestview As String = ""
+        Public Const accountview As String = ""
+        Public Const balanceview As String = ""
+        Public Const adjustflag As String = ""
+        Public Const exchangeview As String = ""
+        Public Const debitValueIndex As String = ""
+        Public Const creditValueIndex As String = ""
+    End Class
+    Private Class cEFFUNCTION
+        Public Const GLJOURNAL_N1M11_ENTER_CODE As String = ""
+    End Class
+
     Private Sub LayoutFooterControls()
         Try
             labelAttachVoucherNumber_footer.BackColor = Helpers.WorkspaceHelpers.HighlightColor
@@ -134,7 +150,7 @@ Partial Public Class frmGLJournal_edit
     End Sub
     Private Sub OnFormKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         ElseIf e.KeyCode = Keys.F5 Then
@@ -147,7 +163,7 @@ Partial Public Class frmGLJournal_edit
             ReCalcTotalRowNumber()
             ValidateVoucher()
         ElseIf e.KeyCode = Keys.F7 Then
-            SaveVoucher()
+            SaveCurrentVoucher()
         ElseIf e.KeyCode = Keys.Oemplus And Not e.Shift Then
             If dgvVoucherContent.CurrentCell.ColumnIndex = dgvVoucherContent.Columns(cFixWidth.debitValueIndex).Index OrElse dgvVoucherContent.CurrentCell.ColumnIndex = dgvVoucherContent.Columns(cFixWidth.creditValueIndex).Index Then
                 BalanceVoucher()
@@ -157,11 +173,11 @@ Partial Public Class frmGLJournal_edit
                 e.Handled = True
             End If
         ElseIf e.Control And e.KeyCode = Keys.S Then
-            SaveVoucher()
+            SaveCurrentVoucher()
         ElseIf e.Control And e.KeyCode = Keys.Up Then
             ' Handled is set first so the grid does not also move the selection up a row.
             e.Handled = True
-            MoveRowUp(sender, e)
+            btnMoveup_Click(sender, e)
         ElseIf e.Control And e.KeyCode = Keys.Down Then
             e.Handled = True
             MoveRowDown()
@@ -173,7 +189,7 @@ Partial Public Class frmGLJournal_edit
     ''' </summary>
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.TranslateControl(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvVoucherContent)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvAccountList)
             ' Tool strip buttons are ToolStripItems, not members of a Controls collection, so each
@@ -202,7 +218,7 @@ Partial Public Class frmGLJournal_edit
         If Not DataConversion.ImeHelper.ActivateMdiChildByName("") Then
             Helpers.WorkspaceHelpers.ShowWaiting("Not kkkkkkkkkkkkkk AccountDetail ")
             Helpers.WorkspaceHelpers.GlShowCodeBalanceForm = New frmGLShowCodeBalance
-            Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.MdiParent = GL_mainMDI
+            Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.Show()
             Try
                 ' A missing current row or a failed lookup is ignored so the waiting notice below
@@ -232,7 +248,7 @@ Partial Public Class frmGLJournal_edit
     Private Sub UpdateJournalIdFromDate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtmDate.TextChanged
         ' While adding, the journal ID is kept as it is; otherwise it is rebuilt from a valid date
         ' or cleared. Validation runs in every case.
-        If Helpers.WorkspaceHelpers.GlJournalForm.mOperation = OperationMode.OperatingAdd Then
+        If Helpers.WorkspaceHelpers.GlJournalForm.mOperation = frmGLJournal.sInsert Then
         ElseIf IsDate(dtmDate.Text) Then
             strJournalID.Text = AppData.VoucherDb.GenerateVoucherNumber(CDate(dtmDate.Text))
         Else

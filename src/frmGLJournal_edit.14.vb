@@ -151,7 +151,7 @@ Partial Class frmGLJournal_edit
                         If iError > 97 Then Exit For
                     End If
 
-                    If Not Tracking.DatabaseHelper.ValueExists(CStr(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherCreditExpireDate").Value)) Then
+                    If Not Tracking.DatabaseHelper.IsDetailCode(CStr(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherCreditExpireDate").Value)) Then
                         getPosition(iError).Severity = "??????????"
                         getPosition(iError).Description = Logging.AuditLog.FormatRecordText(80, CStr(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherCreditExpireDate").Value), "??????????????????????")
                         iError += 1

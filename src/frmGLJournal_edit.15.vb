@@ -6,6 +6,8 @@ Partial Public Class frmGLJournal_edit
     Inherits System.Windows.Forms.Form
 
 #Region "Form Declaration"
+    ' Text put before the table name in the error log; message texts are not in the tree.
+    Private Const ERR_READ_DB As String = ""
 
     ''' <summary>
     ''' Drops the last three characters of the label text before showing it. Texts shorter than
@@ -53,7 +55,7 @@ Partial Public Class frmGLJournal_edit
             ToolTip1.SetToolTip(Me.memory1Clear, "Clear the data in Memory 1")
 
             strSQL = " SELECT * FROM temp_vouchersub WHERE strBatchCode='1' "
-            ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.SQL_CONN)
+            ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             rs = New DataTable : ad.Fill(rs)
 
             If rs.Rows.Count > 0 Then
@@ -66,7 +68,7 @@ Partial Public Class frmGLJournal_edit
                 ToolTip1.SetToolTip(Me.memory1Load, "Load Memory 1 - No Record")
             End If
         Catch
-            FinanceCommands.SqlExecutor.ErrLog(ERR_READ_DB & "temp_vouchersub", AppConfig.DatabaseModule.SQL_CONN)
+            FinanceCommands.SqlExecutor.ErrLog(ERR_READ_DB & "temp_vouchersub", AppConfig.DatabaseModule.OpenUseConn())
             Me.memory1Load.Visible = False : Me.memory1Save.Visible = False : Me.memory1Clear.Visible = False
         End Try
 
@@ -79,7 +81,7 @@ Partial Public Class frmGLJournal_edit
             ToolTip1.SetToolTip(Me.memory2Clear, "Clear the data in Memory 2")
 
             strSQL = " SELECT * FROM temp_vouchersub WHERE strBatchCode='2' "
-            ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.SQL_CONN)
+            ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             rs = New DataTable : ad.Fill(rs)
 
             If rs.Rows.Count > 0 Then
@@ -92,7 +94,7 @@ Partial Public Class frmGLJournal_edit
                 ToolTip1.SetToolTip(Me.memory2Load, "Load Memory 2 - No Record")
             End If
         Catch
-            FinanceCommands.SqlExecutor.ErrLog(ERR_READ_DB & "temp_vouchersub", AppConfig.DatabaseModule.SQL_CONN)
+            FinanceCommands.SqlExecutor.ErrLog(ERR_READ_DB & "temp_vouchersub", AppConfig.DatabaseModule.OpenUseConn())
             Me.memory2Load.Visible = False : Me.memory2Save.Visible = False : Me.memory2Clear.Visible = False
         End Try
     End Sub
@@ -123,7 +125,7 @@ Partial Public Class frmGLJournal_edit
             Exit Try
         End Try
 
-        FinanceCommands.SqlExecutor.ErrLog("", AppConfig.DatabaseModule.SQL_CONN)
+        FinanceCommands.SqlExecutor.ErrLog("", AppConfig.DatabaseModule.OpenUseConn())
         Try
             'Create DataTable - Temp_Vouchersub
             Dim ad As OleDbDataAdapter, cb As OleDbCommandBuilder, strSQL As String
@@ -132,13 +134,13 @@ Partial Public Class frmGLJournal_edit
             ' This SELECT gives the column layout for the new rows. OleDbCommandBuilder derives
             ' the INSERT used by ad.Update from it.
             strSQL = "SELECT * From temp_vouchersub WHERE ID = '-1' "
-            ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.SQL_CONN)
+            ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             cb = New OleDbCommandBuilder(ad)
             rs = New DataTable : ad.Fill(rs)
 
             For i = 0 To Me.mDT_vouchersub.Rows.Count - 1
                 ' Lines without an account code are not saved.
-                If Not DataConversion.ImeHelper.IsNothing(Me.mDT_vouchersub.Rows(i).Item("strAccountCode")) Then
+                If Not DataConversion.ImeHelper.IsEmptyValue(Me.mDT_vouchersub.Rows(i).Item("strAccountCode")) Then
                     rw = rs.NewRow
                     rw.Item("ID") = 1 'Memory1 has been assigned to '1'
                     rw.Item("dtmDate") = Me.dtmDate.Text

@@ -19,7 +19,7 @@ Partial Public Class frmGLJournal_edit
             ' the date, attachment count and remark.
             strSQL = "SELECT * FROM voucher_header WHERE id_header = " & frmGLJournal.intMemory_voucherid
 
-            Dim adpReader As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.MyConnection)
+            Dim adpReader As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             Dim dtblReader As New DataTable
 
             adpReader.Fill(dtblReader)
@@ -72,7 +72,7 @@ Partial Public Class frmGLJournal_edit
         Catch
 
         Finally
-            subCalGrandTotal()
+            ReCalcTotalRowNumber()
             Me.dgvVoucherContent.Refresh()
 
 
@@ -96,7 +96,7 @@ Partial Public Class frmGLJournal_edit
         btnFindAccountID.Visible = False
         dgvAccountList.Visible = False
 
-        FinanceCommands.SqlExecutor.RunSQLCommand("DELETE FROM voucher_header Where id_header =" & frmGLJournal.intMemory_voucherid, AppConfig.DatabaseModule.MyConnection)
+        FinanceCommands.SqlExecutor.SqlAction("DELETE FROM voucher_header Where id_header =" & frmGLJournal.intMemory_voucherid, AppConfig.DatabaseModule.OpenUseConn())
 
         Call LoadMemoryButtonImages()
 
@@ -130,14 +130,14 @@ Partial Public Class frmGLJournal_edit
 
         ' Saving replaces the template: every stored line for this id is deleted first, so only
         ' the lines added below remain.
-        FinanceCommands.SqlExecutor.RunSQLCommand("DELETE FROM voucher_header Where id_header =" & frmGLJournal.intMemory_voucherid, AppConfig.DatabaseModule.MyConnection)
+        FinanceCommands.SqlExecutor.SqlAction("DELETE FROM voucher_header Where id_header =" & frmGLJournal.intMemory_voucherid, AppConfig.DatabaseModule.OpenUseConn())
         Dim strSQL As String
 
             Try
                 ' The whole table is read so the command builder can derive the INSERT. Update
                 ' then writes only the rows added in the loop.
                 strSQL = "SELECT * FROM voucher_header"
-                Dim adpReader As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.MyConnection)
+                Dim adpReader As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
                 Dim cmd As New OleDbCommandBuilder(adpReader)
                 Dim mDT As New DataTable
 
@@ -145,7 +145,7 @@ Partial Public Class frmGLJournal_edit
 
                 For index As Integer = 0 To mDT_vouchersub.Rows.Count - 1
                     ' Lines with a blank id_account are not stored.
-                    If DataConversion.ImeHelper.rowblank(mDT_vouchersub.Rows(index).Item("id_account")) = False Then
+                    If DataConversion.ImeHelper.IsEmptyValue(mDT_vouchersub.Rows(index).Item("id_account")) = False Then
                         Dim mDRow As DataRow = mDT.NewRow
                         mDRow("type_transaction") = 2     'GLJournal
                         mDRow("date_voucher") = Me.dtmDate.Text

@@ -12,7 +12,7 @@ Partial Public Class frmGLJournal_edit
             Dim sourceRow As DataRow
             Dim dr As DataRow
             sql = StringTable.StringTable.cIIrRZpXY(421098)
-            adapter = New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.QI394rJTv)
+            adapter = New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
             dt = New DataTable
             adapter.Fill(dt)
             ' Exit Sub still runs the Finally block, so blank lines are still removed and
@@ -74,7 +74,7 @@ Partial Public Class frmGLJournal_edit
     Private Sub OpenAccountSearch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles memory2Clear.Click
         btnFindAccountID.Visible = False
         dgvAccountList.Visible = False
-        FinanceCommands.SqlExecutor.cATrb70R9(StringTable.StringTable.cIIrRZpXY(422258), AppConfig.DatabaseModule.QI394rJTv)
+        FinanceCommands.SqlExecutor.SqlAction(StringTable.StringTable.cIIrRZpXY(422258), AppConfig.DatabaseModule.OpenUseConn())
         ' The memory button images are refreshed after the stored voucher is cleared.
         LoadMemoryButtonImages()
     End Sub
@@ -102,5 +102,6 @@ Partial Public Class frmGLJournal_edit
     Private Structure AccountRecord
         Public AccountID As String
         Public Description As String
+        Public Severity As String
     End Structure
 End Class

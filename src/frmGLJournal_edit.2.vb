@@ -10,10 +10,21 @@ Imports Formatting
 Imports Helpers
 Imports Logging
 Imports Security
-Imports Shell
 
 Partial Public Class frmGLJournal_edit
     Inherits System.Windows.Forms.Form
+
+    ' The voucher-line columns come from frmGLJournal's hidden MyConst SQL, so their names are
+    ' empty strings here. The button images sit under the journal's \images folder.
+    Private Const L_DigestID As String = ""
+    Private Const L_Remark As String = ""
+    Private Const L_SubjectID As String = ""
+    Private Const L_LocaleCurrencyAmount As String = ""
+    Private Const L_OriginalCurrencyAmount As String = ""
+    Private Const L_Price As String = ""
+    Private Const L_ExchangeRate As String = ""
+    Private Const L_CreateTime As String = ""
+    Private Const m_Images As String = "\images"
 
     Friend WithEvents checkShowErrorNotice As System.Windows.Forms.CheckBox
     Friend WithEvents btnGetCodeBalance As System.Windows.Forms.ToolStripButton
@@ -27,7 +38,7 @@ Partial Public Class frmGLJournal_edit
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         ' Paired with the Add at the end of loading, so the main form's list drops this form when
         ' it closes.
-        MyAccess.Forms.GetMainForm().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         ' Both grids' layouts are saved, including the account list, which is only shown as a
         ' pop-up.
         WorkspaceHelpers.SaveGridEdits(Me, Me.dgvVoucherContent)
@@ -200,7 +211,7 @@ Partial Public Class frmGLJournal_edit
         Call ChangeInterfaceLanguage()
 
         ' Registered only once loading has got this far; closing removes it again.
-        MyAccess.Forms.GetMainForm().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
         ' Sized and brought to the front so it sits above the grid cell it is placed over, and
         ' stays hidden until needed.
         Me.btnFindAccountID.Height = 20
@@ -218,7 +229,7 @@ Partial Public Class frmGLJournal_edit
     Private Sub HandleVoucherNumberKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dtmDate.KeyPress
         ' Enter in the date box moves focus to the attachment count; Handled stops the key being
         ' passed on.
-        If CType(e.KeyChar, String) = mPublicConstant.Global_Return Then
+        If CType(e.KeyChar, String) = vbCr Then
             Me.intAttachVoucherNumber_header.Focus()
             e.Handled = True
         End If

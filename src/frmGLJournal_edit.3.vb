@@ -261,10 +261,10 @@ Partial Public Class frmGLJournal_edit
 	End Sub
 
 	''' <summary>
-	''' One handler is shared by three text boxes, and key filtering is left to ProcessKeyPress.
+	''' One handler is shared by three text boxes, and key filtering is left to ConvertEqualsKeyToShiftTab.
 	''' </summary>
 	Private Sub InputField_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles strRemark.KeyPress, dblQuantity.KeyPress, dblExchangeRate.KeyPress
-		Helpers.WorkspaceHelpers.ProcessKeyPress(e)
+		Helpers.WorkspaceHelpers.ConvertEqualsKeyToShiftTab(e)
 	End Sub
 
 	'Control events

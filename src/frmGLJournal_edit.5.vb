@@ -23,7 +23,7 @@ Partial Public Class frmGLJournal_edit
         Dim bytPos As Byte
 
         Try
-            objconn = AppConfig.DatabaseModule.GetConnection()
+            objconn = AppConfig.DatabaseModule.OpenUseConn()
             ' Fails before anything is written. It is logged and the method returns, so nothing
             ' needs rolling back.
             objTran = objconn.BeginTransaction

@@ -16,7 +16,7 @@ Partial Public Class frmGLJournal_edit
 
       '先删除原来的数据,主表和子表的相应数据
       Try
-         mConnection = AppConfig.DatabaseModule.Connect()
+         mConnection = AppConfig.DatabaseModule.OpenUseConn()
          ' Every command and adapter below runs on this transaction, so the deletes and the
          ' reinserts are committed or rolled back together.
          mDBTransaction = mConnection.BeginTransaction
@@ -72,7 +72,7 @@ Partial Public Class frmGLJournal_edit
          For tmpIndexCounter As Integer = 0 To mDT_vouchersub.Rows.Count - 1
             ' Grid rows whose key column is null or empty are skipped, so a blank row never
             ' reaches the database.
-            If DataConversion.ImeHelper.IsNullOrEmptyValue(mDT_vouchersub.Rows(tmpIndexCounter).Item(StringTable.StringTable.GetString(402900))) = False Then
+            If DataConversion.ImeHelper.IsEmptyValue(mDT_vouchersub.Rows(tmpIndexCounter).Item(StringTable.StringTable.GetString(402900))) = False Then
                mDr = gl_voucherSub_RowUpdate.NewRow
                mDr.Item(StringTable.StringTable.GetString(402928)) = strJournalID.Text
                mDr.Item(StringTable.StringTable.GetString(402956)) = mDT_vouchersub.Rows(tmpIndexCounter).Item(StringTable.StringTable.GetString(402978))

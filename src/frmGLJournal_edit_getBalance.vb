@@ -21,7 +21,7 @@ Public Class frmGLJournal_edit_getBalance
     End Sub
 
     Private Sub frmGLJournal_edit_getBalance_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        frmFinanceMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvCodeBalance)
     End Sub
 
@@ -51,7 +51,7 @@ Public Class frmGLJournal_edit_getBalance
         ChangeInterfaceLanguage()
 
         ' FormClosing removes this entry again.
-        frmFinanceMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnSelectCode_Click(sender As Object, e As EventArgs) Handles btnSelectCode.Click
@@ -99,7 +99,7 @@ Public Class frmGLJournal_edit_getBalance
                 "and GLAcckind = 1 and iPeriod is not null and isForeign = 0  " & _
                 "and GLAccBal.iYear = Year(#" & DateRangeStore.StartDate.ToShortDateString() & "#) " & _
                 "order by GLAccBook.cCode,iYear,iPeriod;"
-            Dim ad As New OleDb.OleDbDataAdapter(sql, DatabaseModule.conxString)
+            Dim ad As New OleDb.OleDbDataAdapter(sql, DatabaseModule.connstr)
             Dim dt As New DataTable
 
             ad.Fill(dt)
@@ -298,7 +298,7 @@ Public Class frmGLJournal_edit_getBalance
         ' This works because KeyPreview is on, so the form sees the keys before the focused
         ' control does.
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.MoveToRow()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -308,7 +308,7 @@ Public Class frmGLJournal_edit_getBalance
 
         ' Caption or column formatting errors are ignored, so loading can continue.
         Try
-            WorkspaceHelpers.ChangeCaptions(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvCodeBalance)
         Catch
 

@@ -3,6 +3,8 @@ Option Compare Text
 Imports System.Data.OleDb
 
 Public Class frmGLJournal_filter
+    ' The dates in the filter text are written month/day/year.
+    Private Shared ReadOnly MDY_CULTURE As New System.Globalization.CultureInfo("en-US")
     Public mstrFilterCriteria As String = ""
 
     Private Sub btnCancel_Click(ByVal obj As Object, ByVal e As System.EventArgs) Handles btnCancel.Click, labelCancel.Click
@@ -10,7 +12,7 @@ Public Class frmGLJournal_filter
     End Sub
 
     Private Sub frmGLJournal_filter_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmGLJournal_filter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -36,7 +38,7 @@ Public Class frmGLJournal_filter
         Dim strSQL As String
 
         strSQL = "select AccountID, AccountID_en as AccountName from FXACCN"
-        Dim mydta As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnectionString())
+        Dim mydta As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
         Dim tbllist As New DataTable
         mydta.Fill(tbllist)
         dtmStartDate.DataSource = tbllist
@@ -54,7 +56,7 @@ Public Class frmGLJournal_filter
         dtmEndDate.SelectedItem = Nothing
 
         strSQL = "select CurrencyID, CurrencyID_en as CurrencyName from FXCURR"
-        mydta = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnectionString())
+        mydta = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
         tbllist = New DataTable
         mydta.Fill(tbllist)
         strCurrencyID.DataSource = tbllist
@@ -63,7 +65,7 @@ Public Class frmGLJournal_filter
         strCurrencyID.SelectedItem = Nothing
 
         strSQL = "select DepartmentID, DepartmentID_en as DepartmentName from FXDEPT"
-        mydta = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnectionString())
+        mydta = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
         tbllist = New DataTable
         mydta.Fill(tbllist)
         strDepartmentID.DataSource = tbllist
@@ -75,7 +77,7 @@ Public Class frmGLJournal_filter
         ' the designer text.
         ChangeInterfaceLanguage()
         ' Added here and removed in FormClosing, so the main form's list holds only open dialogs.
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub FilterType_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles labelAll.CheckedChanged, labelCurrentPeriod.CheckedChanged, labelUserParameter.CheckedChanged
@@ -93,7 +95,7 @@ Public Class frmGLJournal_filter
 
     Private Sub frmGLJournal_filter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.PrintScreen()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -101,7 +103,7 @@ Public Class frmGLJournal_filter
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.TranslateControlText(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             labelUserDefine1.Text = App.Setup.SetupData.GetSetupValue()
             labelUserDefine2.Text = App.Setup.SetupData.GetSecondSetupValue()
         Catch
@@ -151,7 +153,7 @@ Public Class frmGLJournal_filter
             ' which gives the end of the month before. For example, a start of 1 March gives 14
             ' February and then 28 or 29 February.
             Dim lastdate As Date = DateAdd(DateInterval.Day, -15, Configuration.DateRangeStore.StartDate)
-            lastdate = DateFormatter.LastDayOfMonth(lastdate)
+            lastdate = Calendar.DateFormatter.LastDayOfMonth(lastdate)
             strClause = " and (accountingdate <= '" & lastdate.ToString(MDY_CULTURE) & "')"
 
         ElseIf labelUserParameter.Checked Then
@@ -233,12 +235,12 @@ Public Class frmGLJournal_filter
                 ' Drops the first four characters (the " and" that opens a fragment such as " and
                 ' (accountingdate ...") and puts back " and ", so the criteria follow "where 1 =
                 ' 1".
-                strCriteria = " and " & TextHelper.Right(strCriteria, Len(strCriteria) - 4)
+                strCriteria = " and " & Text2.TextHelper.Right(strCriteria, Len(strCriteria) - 4)
             End If
             ' Conditions are tested against detail lines in FXJOURD. DISTINCT turns the matches
             ' into voucher IDs, so one matching line selects its whole voucher.
             Dim strSQL As String = " select distinct journalid from FXJOURD where 1 = 1 " & strCriteria & " order by journalid"
-            Dim mydta As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnectionString())
+            Dim mydta As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             Dim tbl As New DataTable
             Try
                 mydta.Fill(tbl)
@@ -254,7 +256,7 @@ Public Class frmGLJournal_filter
             Next
 
             If strCriteria.Length > 0 Then
-                strCriteria = TextHelper.Right(strCriteria, Len(strCriteria) - 1)
+                strCriteria = Text2.TextHelper.Right(strCriteria, Len(strCriteria) - 1)
 
                 strCriteria = " and upper(journalid) in (" & strCriteria & ")"
             Else
@@ -292,7 +294,7 @@ Public Class frmGLJournal_filter
     End Sub
 
     Private Sub btnSelectAccountCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAccountCode.Click
-        strAccountID.Text = Accounting.DatabaseHelper.PromptForGlCode(strAccountID.Text, Me)
+        strAccountID.Text = Tracking.DatabaseHelper.PromptForGlCode(strAccountID.Text, Me)
     End Sub
 
     Private Sub btnInputCompanyID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInputCompanyID.Click
@@ -304,7 +306,7 @@ Public Class frmGLJournal_filter
     End Sub
 
     Private Sub dblAmount_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dblAmount.DoubleClick
-        Dim value As String = AmountFormatter.FormatNumber(dblAmount.Text)
+        Dim value As String = Formatting.AmountFormatter.ClearTextString(dblAmount.Text)
         If value.Length > 0 AndAlso IsNumeric(value) Then
             ' Normalises the formatted amount and rounds it to two decimals.
             dblAmount.Text = Math.Round(CDbl(value), 2)
@@ -312,13 +314,13 @@ Public Class frmGLJournal_filter
     End Sub
 
     Private Sub frmGLJournal_filter_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dblAmount.KeyPress, strAccountID.KeyPress, strCurrencyID.KeyPress, strDigest.KeyPress, dtmEndDate.KeyPress, dtmStartDate.KeyPress, strRemark.KeyPress, strDocMaker.KeyPress, strDocAuditor.KeyPress, strJournalID.KeyPress, strUserDefine1.KeyPress, strUserDefine2.KeyPress, strDepartmentID.KeyPress, strEmployeeID.KeyPress, strCompanyID.KeyPress
-        Helpers.WorkspaceHelpers.TextBoxKeyPress(e)
+        Helpers.WorkspaceHelpers.ConvertEqualsKeyToShiftTab(e)
     End Sub
     Private Sub strAccountID_desc_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles strAccountID.TextChanged
         If strAccountID.TextLength > 0 Then
             ' The visible box shows "code - description". The real code stays in the hidden
             ' strAccountID, which the filter reads.
-            strAccountID_desc.Text = strAccountID.Text & " - " & Accounting.DatabaseHelper.GetLookupDescription(strAccountID.Text)
+            strAccountID_desc.Text = strAccountID.Text & " - " & Tracking.DatabaseHelper.GetLookupDescription(strAccountID.Text)
         Else
             strAccountID_desc.Text = ""
         End If

@@ -130,9 +130,9 @@ Partial Public Class frmGLJournal_query
         ' PendingRemark holds the last layout chosen from the numbered menu. When it is empty,
         ' "voucher_I" is used.
         If AppData.VoucherDb.PendingRemark.Length > 0 Then
-            btnPrintLayoutVoucher_Click(AppData.VoucherDb.PendingRemark)
+            ExportFromFastReport(AppData.VoucherDb.PendingRemark)
         Else
-            btnPrintLayoutVoucher_Click("voucher_I") : Exit Sub
+            ExportFromFastReport("voucher_I") : Exit Sub
         End If
     End Sub
 
@@ -181,7 +181,7 @@ Partial Public Class frmGLJournal_query
             Me.pbProgress.Visible = False
             p = New frmFRVoucher_preview
             ' The parent is set before Show so that the preview opens inside the shell window.
-            p.MdiParent = Global.Shell.MyAccess.Forms.GetInstance()
+            p.MdiParent = My.Forms.frmMDI
             p.Show()
             ' Only "vn" gets the Vietnamese layout, and every other ReportType uses the English
             ' one. Column captions differ here because they fall back to Japanese.
@@ -247,7 +247,7 @@ Partial Public Class frmGLJournal_query
 
             Me.pbProgress.Visible = False
             p = New frmFRVoucher_preview
-            p.MdiParent = Global.Shell.MyAccess.Forms.GetInstance()
+            p.MdiParent = My.Forms.frmMDI
             p.Show()
             Select Case Helpers.WorkspaceHelpers.ReportType
                 Case "vn" : p.ShowVoucher("voucher_I_vn.ChungTu", strVoucherID_list)
@@ -270,11 +270,11 @@ Partial Public Class frmGLJournal_query
     ''' repeat them.
     ''' </summary>
     Private Sub PrintWithDefaultFormat(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_general_onlydata.Click
-        btnPrintLayoutVoucher_Click("voucher_A.Voucher_data")
+        ExportFromFastReport("voucher_A.Voucher_data")
     End Sub
 
     Private Sub PrintWithAlternateFormat(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_X1_onlydata.Click
-        btnPrintLayoutVoucher_Click("voucher_A.Voucher_data_Body")
+        ExportFromFastReport("voucher_A.Voucher_data_Body")
     End Sub
 
     ''' <summary>
@@ -284,47 +284,47 @@ Partial Public Class frmGLJournal_query
     Private Sub SelectPrintFormatOne(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_01.Click
         AppData.VoucherDb.PendingRemark = "voucher_I"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_I")
+        ExportFromFastReport("voucher_I")
     End Sub
     Private Sub SelectPrintFormatTwo(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_02.Click
         AppData.VoucherDb.PendingRemark = "voucher_II"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_II")
+        ExportFromFastReport("voucher_II")
     End Sub
     Private Sub SelectPrintFormatThree(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_03.Click
         AppData.VoucherDb.PendingRemark = "voucher_III"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_III")
+        ExportFromFastReport("voucher_III")
     End Sub
     Private Sub SelectPrintFormatFour(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_04.Click
         AppData.VoucherDb.PendingRemark = "voucher_IV"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_IV")
+        ExportFromFastReport("voucher_IV")
     End Sub
     Private Sub SelectPrintFormatFive(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_05.Click
         AppData.VoucherDb.PendingRemark = "voucher_V"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_V")
+        ExportFromFastReport("voucher_V")
     End Sub
     Private Sub SelectPrintFormatSix(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_06.Click
         AppData.VoucherDb.PendingRemark = "voucher_VI"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_VI")
+        ExportFromFastReport("voucher_VI")
     End Sub
     Private Sub SelectPrintFormatSeven(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_07.Click
         AppData.VoucherDb.PendingRemark = "voucher_VII"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_VII")
+        ExportFromFastReport("voucher_VII")
     End Sub
     Private Sub SelectPrintFormatEight(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_08.Click
         AppData.VoucherDb.PendingRemark = "voucher_VIII"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_VIII")
+        ExportFromFastReport("voucher_VIII")
     End Sub
     Private Sub SelectPrintFormatNine(ByVal e As Object, ByVal m As System.EventArgs) Handles btnPrint_more_09.Click
         AppData.VoucherDb.PendingRemark = "voucher_IX"
         Me.btnLastPrintFormat.Visible = True : Me.btnLastPrintFormat.Text = AppData.VoucherDb.PendingRemark
-        btnPrintLayoutVoucher_Click("voucher_IX")
+        ExportFromFastReport("voucher_IX")
     End Sub
 
 End Class

@@ -115,7 +115,7 @@ Partial Public Class frmGLJournal_query
             ' The preview opens as an MDI child of the main window before the template and codes
             ' are loaded into it.
             Dim newChildForm As New frmFRVoucher_preview
-            newChildForm.MdiParent = frmMainMDI1
+            newChildForm.MdiParent = My.Forms.frmMDI
             newChildForm.Show()
 
             newChildForm.ShowVoucher(FileName, st_tranCode)

@@ -77,7 +77,7 @@ Partial Public Class frmGLJournal_query
 
             pbProgress.Visible = False
             dblRate = VoucherDb.ReadRateSetting()
-            intGroupSize = VoucherDb.GetGroupSize()
+            intGroupSize = VoucherDb.ReadMaxAttempts()
             ' The group size read just above is passed in here. The same value splits dt into
             ' vouchers in the loop below, so both must come from the same call.
             dt = VoucherDb.BuildSplitVoucherTable(strListOrder, intGroupSize, 1)

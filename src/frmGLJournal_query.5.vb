@@ -11,7 +11,7 @@ Partial Public Class frmGLJournal_query
     ''' </summary>
     Private Function IsPrefixSuffixMatch(ByVal pModelName As String) As Boolean
         Try
-            Dim i As Long = InStr(1, pModelName, ModMain.gLanguageResource.GetString(224662))
+            Dim i As Long = InStr(1, pModelName, StringTable.StringTable.GetString(224662))
             If Strings.Left(pModelName, i - 1) = Strings.Right(pModelName, Len(pModelName) - i) Then
                 Return True
             Else

@@ -8,7 +8,7 @@ Partial Public Class frmGLJournal_query
     Inherits System.Windows.Forms.Form
 
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        Shell.MyAccess.AppSession.GetFormCollection().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDataList_main)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDataList_detail)
 
@@ -51,7 +51,7 @@ Partial Public Class frmGLJournal_query
         Helpers.WorkspaceHelpers.HideWaiting()
 
         'Add Form
-        Shell.MyAccess.AppSession.GetFormCollection().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 #Region "2. Descriptions"
@@ -83,7 +83,7 @@ Partial Public Class frmGLJournal_query
                    "FROM Tfi_GLBook " & _
                    " Where " & strWhereCondition & _
                    " Order by DateDoc,VoucherType,DocNum "
-        da = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnectionString())
+        da = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
         dtb = New DataTable
         da.Fill(dtb)
         dtcol = New DataColumn
@@ -113,7 +113,7 @@ Partial Public Class frmGLJournal_query
         " Where " & strWhereCondition & _
         " Order by DateDoc,VoucherType,DocNum, Tfi_GLBook_Detail_AutoId "
 
-        da = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnectionString())
+        da = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
         dtb = New DataTable
         da.Fill(dtb)
         Me.dgvDataList_detail.DataSource = dtb
@@ -133,7 +133,7 @@ Partial Public Class frmGLJournal_query
     'Using short cut keys
     Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.AddNewInDataGridView()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -147,7 +147,7 @@ Partial Public Class frmGLJournal_query
         Try
 
             'Description
-            Helpers.WorkspaceHelpers.SetLanguageFoxFormAuto(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDataList_main)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDataList_detail)
 

@@ -4,7 +4,7 @@
 Public Class frmGLJournal_query_exportFormat
     Private Sub frmGLJournal_query_exportFormat_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Pairs with the Add in Load.
-        GetCurrentCompanyInfo.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmGLJournal_query_setExportFormat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -17,7 +17,7 @@ Public Class frmGLJournal_query_exportFormat
         Catch : End Try
 
         Call Me.ChangeInterfaceLanguage()
-        GetCurrentCompanyInfo.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub nudRecordsInOnePage_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles nudRecordsInOnePage.MouseUp
         Try
@@ -37,7 +37,7 @@ Public Class frmGLJournal_query_exportFormat
     ''' </summary>
     Private Sub frmGLJournal_query_setExportFormat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.SwithLanguage()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -45,7 +45,7 @@ Public Class frmGLJournal_query_exportFormat
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ChangeInterfaceLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch : End Try
     End Sub
 End Class

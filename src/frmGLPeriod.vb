@@ -26,9 +26,9 @@ Public Class frmGLPeriod
         If MsgBox(Logging.AuditLog.FormatRecordText(72, "", ""), MsgBoxStyle.Question + MsgBoxStyle.YesNo, AppConfig.DatabaseModule.Title) = MsgBoxResult.No Then Exit Sub
 
         Try
-            FinanceCommands.SqlExecutor.BeginTrans("frmGLPeriod.btnOK_Click()", AppConfig.DatabaseModule.DbConnection())
+            FinanceCommands.SqlExecutor.BeginTrans("frmGLPeriod.btnOK_Click()", AppConfig.DatabaseModule.OpenUseConn())
             Dim sqlCmd As String = "SELECT * FROM DateDefault"
-            Dim dta As New OleDbDataAdapter(sqlCmd, AppConfig.DatabaseModule.DbConnection())
+            Dim dta As New OleDbDataAdapter(sqlCmd, AppConfig.DatabaseModule.OpenUseConn())
             ' The builder supplies the INSERT command that Update needs for the added row.
             Dim cmdBuilder As New OleDbCommandBuilder(dta)
             Dim dtb As New DataTable
@@ -59,7 +59,7 @@ Public Class frmGLPeriod
     End Sub
     Private Sub _FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Pairs with the Add in _Load so the session list never keeps a closed form.
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub _Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -76,7 +76,7 @@ Public Class frmGLPeriod
 
         ChangeInterfaceLanguage()
         Helpers.WorkspaceHelpers.HideWaiting()
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
         Try
             ' ข้อความที่เอามาแสดงใน ComboBox ก็จะมี  ปีปัจจุบัน+1, ปีปัจจุบัน, ปีปัจจุบัน-1, ..., ปีปัจจุบัน-4
@@ -96,7 +96,7 @@ Public Class frmGLPeriod
 
     Private Sub _KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.HomePage()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -104,7 +104,7 @@ Public Class frmGLPeriod
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ProcessChangeInterfaceLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

@@ -17,7 +17,7 @@ Public Class frmGLPeriod_browse
     Private bytP_MaxCredit As Integer = 0
 
     Private Sub frmGLPeriod_browse_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.mdiFinance.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvPeriodList)
         ' The location is saved only in the Normal state, so minimized or maximized bounds are
         ' never stored.
@@ -82,7 +82,7 @@ Public Class frmGLPeriod_browse
         ChangeInterfaceLanguage()
         Helpers.WorkspaceHelpers.HideWaiting()
         ' The form is registered only after loading finishes. Closing removes it again.
-        My.Forms.mdiFinance.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub LoadDataGLPeriod()
         Dim dadData As OleDbDataAdapter
@@ -91,7 +91,7 @@ Public Class frmGLPeriod_browse
         Dim drData As DataRow
         Try
             strQ = "SELECT * FROM Period"
-            dadData = New OleDbDataAdapter(strQ, AppConfig.DatabaseModule.ConnectionString)
+            dadData = New OleDbDataAdapter(strQ, AppConfig.DatabaseModule.connstr)
             datData = New DataTable
             dadData.Fill(datData)
             For Each drData In datData.Rows
@@ -137,7 +137,7 @@ Public Class frmGLPeriod_browse
         If Not DataConversion.ImeHelper.ActivateMdiChildByName("frmAccountBook_generalLedger") Then
             Helpers.WorkspaceHelpers.ShowWaiting("Loading general ledger")
             Helpers.WorkspaceHelpers.GeneralLedgerForm = New frmAccountBook_generalLedger
-            Helpers.WorkspaceHelpers.GeneralLedgerForm.MdiParent = My.Forms.mdiFinance
+            Helpers.WorkspaceHelpers.GeneralLedgerForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.GeneralLedgerForm.Show()
         End If
         ' StartDate and EndDate must hold dates, because CDate throws on an empty cell. Both are
@@ -161,7 +161,7 @@ Public Class frmGLPeriod_browse
         If Not DataConversion.ImeHelper.ActivateMdiChildByName("frmAccountBook_generalLedger") Then
             Helpers.WorkspaceHelpers.ShowWaiting("Loading general ledger")
             Helpers.WorkspaceHelpers.GeneralLedgerForm = New frmAccountBook_generalLedger
-            Helpers.WorkspaceHelpers.GeneralLedgerForm.MdiParent = My.Forms.mdiFinance
+            Helpers.WorkspaceHelpers.GeneralLedgerForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.GeneralLedgerForm.Show()
         End If
         Helpers.WorkspaceHelpers.GeneralLedgerForm.CalcShowResult(CDate(dgrCurrent.Cells("StartDate").Value).ToString("yyyy/MM/dd"), CDate(dgrCurrent.Cells("EndDate").Value).ToString("yyyy/MM/dd"), "##D", 4, "", "", False)
@@ -234,7 +234,7 @@ Public Class frmGLPeriod_browse
     ''' </summary>
     Private Sub KeyDownEvent(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.CreateHelpFile()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -244,7 +244,7 @@ Public Class frmGLPeriod_browse
 #Region "ChangeInterfaceLanguage"
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.Change_interface_language(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvPeriodList)
             ' Captions are looked up by form and control name, so renaming a control changes its

@@ -11,7 +11,7 @@ Public Class frmGLSetup
         Select Case s
             Case 1
                 Dim sql As String = "SELECT * FROM SMCompany"
-                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 Dim table As New DataTable
                 adapter.Fill(table)
 
@@ -24,7 +24,7 @@ Public Class frmGLSetup
                 Return True
             Case 2
                 Dim sql As String = "SELECT * FROM GLAccount WHERE IsOperating = True"
-                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 Dim table As New DataTable
                 adapter.Fill(table)
 
@@ -36,7 +36,7 @@ Public Class frmGLSetup
                 ' The second query counts every account, not only operating ones, and passes only
                 ' when the count is exactly 1.
                 sql = "SELECT * FROM GLAccount"
-                adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+                adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 table = New DataTable
                 adapter.Fill(table)
 
@@ -48,7 +48,7 @@ Public Class frmGLSetup
                 Return True
             Case 3
                 Dim sql As String = "SELECT * FROM GLPeriod"
-                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 Dim table As New DataTable
                 adapter.Fill(table)
 
@@ -60,7 +60,7 @@ Public Class frmGLSetup
                 Return True
             Case 4
                 Dim sql As String = "SELECT * FROM GLCode WHERE IsNominated = True"
-                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 Dim table As New DataTable
                 adapter.Fill(table)
 
@@ -72,7 +72,7 @@ Public Class frmGLSetup
                 Return True
             Case 5
                 Dim sql As String = "SELECT * FROM Info" & NumberSpelling.NumberSpeller.LastStatus & ""
-                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 Dim table As New DataTable
                 adapter.Fill(table)
 
@@ -85,7 +85,7 @@ Public Class frmGLSetup
             Case 6
                 ' This case has no query; it passes or fails on RecalculateAccounts alone. btn6
                 ' runs that call once itself before asking for this case, so it runs twice.
-                If Not Bootstrap2.DatabaseService.RecalculateAccounts() Then
+                If Not AppData2.DatabaseService.RecalculateAccounts() Then
                     MsgBox(Logging.AuditLog.FormatRecordText(71, "The module data set up process has been finished.", ""), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
                     Return False
                 End If
@@ -109,7 +109,7 @@ Public Class frmGLSetup
         Try
             btnExit.Focus()
             sql = "SELECT * FROM GLSetup"
-            adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+            adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
             table = New DataTable
             adapter.Fill(table)
 
@@ -177,13 +177,13 @@ Public Class frmGLSetup
     Private Sub frmGLSetup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Pairs with the Add in Load, so the form is dropped from mFormList however it closes,
         ' including the Close at the end of btn7.
-        MCK.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmGLSetup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            MCK.MenuStrip1.Visible = True
-            MCK.ToolStrip1.Visible = True
+            My.Forms.frmMDI.MenuStrip1.Visible = True
+            My.Forms.frmMDI.ToolStrip1.Visible = True
 
             ' Icon loading is wrapped on its own, so a missing icon file leaves the buttons
             ' without images and does not stop the load.
@@ -201,7 +201,7 @@ Public Class frmGLSetup
         ChangeInterfaceLanguage()
         ' The form is registered before createForm runs, so it is in mFormList even if reading
         ' GLSetup fails.
-        MCK.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
         createForm()
 
         Status.UsageTelemetry.LogUsage(Logging.AuditLog.FormatRecordText(480, "GL Setup", ""))
@@ -235,7 +235,7 @@ Public Class frmGLSetup
     ''' </summary>
     Private Sub frmGLSetup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, TabControl1.KeyDown, pageStep1.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -243,7 +243,7 @@ Public Class frmGLSetup
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ApplyLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch ex As Exception
         End Try
     End Sub
@@ -265,7 +265,7 @@ Public Class frmGLSetup
             company.ShowDialog(Me)
 
             Dim sql As String = "SELECT * FROM GLSetup WHERE Stepnumber = 1"
-            adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+            adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
             ' The command builder supplies the UPDATE that adapter.Update uses. It can only build
             ' that command if GLSetup has a primary key or unique column included in the SELECT.
             commandBuilder = New OleDbCommandBuilder(adapter)
@@ -301,7 +301,7 @@ Public Class frmGLSetup
         acc.ShowDialog(Me)
 
         Dim sql As String = "SELECT * FROM GLSetup WHERE Stepnumber = 2"
-        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         commandBuilder = New OleDbCommandBuilder(adapter)
         table = New DataTable
         adapter.Fill(table)
@@ -331,7 +331,7 @@ Public Class frmGLSetup
         period.ShowDialog(Me)
 
         Dim sql As String = "SELECT * FROM GLSetup WHERE Stepnumber = 3"
-        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         commandBuilder = New OleDbCommandBuilder(adapter)
         table = New DataTable
         adapter.Fill(table)
@@ -360,7 +360,7 @@ Public Class frmGLSetup
         currency.ShowDialog(Me)
 
         Dim sql As String = "SELECT * FROM GLSetup WHERE Stepnumber = 5"
-        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         commandBuilder = New OleDbCommandBuilder(adapter)
         table = New DataTable
         adapter.Fill(table)
@@ -380,8 +380,8 @@ Public Class frmGLSetup
 
     Private Sub btn4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn4.Click
         ' Both tables are loaded before the code dialog opens.
-        Accounting.DatabaseHelper.LoadCodeTable()
-        Accounting.DatabaseHelper.RefreshLookupTable()
+        Tracking.DatabaseHelper.LoadCodeTable()
+        Tracking.DatabaseHelper.RefreshLookupTable()
 
         Dim table As DataTable
         Dim adapter As OleDbDataAdapter
@@ -391,7 +391,7 @@ Public Class frmGLSetup
         code.ShowDialog(Me)
 
         Dim sql As String = "SELECT * FROM GLSetup WHERE Stepnumber = 4"
-        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         commandBuilder = New OleDbCommandBuilder(adapter)
         table = New DataTable
         adapter.Fill(table)
@@ -412,11 +412,11 @@ Public Class frmGLSetup
     Private Sub btn6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn6.Click
         ' The wait cursor covers only InitializeDatabase, not the register dialog shown after it.
         Me.Cursor = Cursors.WaitCursor
-        Bootstrap2.DatabaseService.InitializeDatabase()
+        AppData2.DatabaseService.InitializeDatabase()
         Me.Cursor = Cursors.Default
 
         Helpers.WorkspaceHelpers.ShowWaiting("Generate serial number.")
-        Register.ShowDialog(Me)
+        frmSMRegisterPay.ShowDialog(Me)
 
         Dim table As DataTable
         Dim adapter As OleDbDataAdapter
@@ -425,14 +425,14 @@ Public Class frmGLSetup
         ' This reads the Info table rather than GLSetup, so the stepdoneon written below goes to
         ' the first Info row.
         Dim sql As String = "SELECT * FROM Info"
-        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         commandBuilder = New OleDbCommandBuilder(adapter)
         table = New DataTable
         adapter.Fill(table)
 
         ' When RecalculateAccounts fails, the else branch clears stepdoneon and redraws the form,
         ' so the step shows as not finished again.
-        If Bootstrap2.DatabaseService.RecalculateAccounts() Then
+        If AppData2.DatabaseService.RecalculateAccounts() Then
             If IsDBNull(table.Rows(0).Item("stepdoneon")) Then
                 If Not checkIfOk(6) Then
                     Exit Sub
@@ -458,19 +458,19 @@ Public Class frmGLSetup
         ' ShowWaiting and HideWaiting paired on every path.
         Helpers.WorkspaceHelpers.ShowWaiting("")
         Me.Cursor = Cursors.WaitCursor
-        Bootstrap2.DatabaseService.InitializeDatabase()
+        AppData2.DatabaseService.InitializeDatabase()
         Me.Cursor = Cursors.Default
         ' Startup checks run before IsExpired is read, and again after CompleteSetup succeeds.
-        Bootstrap2.DatabaseService.RunStartupChecks()
+        AppData2.DatabaseService.RunStartupChecks()
 
-        If Bootstrap2.DatabaseService.IsExpired Then
+        If AppData2.DatabaseService.IsExpired Then
             Helpers.WorkspaceHelpers.HideWaiting()
             MsgBox(Logging.AuditLog.FormatRecordText(54, "Data transform error, please try again or contact your system administrator.", ""), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
             Exit Sub
         End If
 
         Helpers.WorkspaceHelpers.ShowWaiting("Initialize GL Module, please wait...")
-        If Not Bootstrap2.DatabaseService.ValidateRecordLayout() Then
+        If Not AppData2.DatabaseService.ValidateRecordLayout() Then
             Helpers.WorkspaceHelpers.HideWaiting()
             MsgBox(Logging.AuditLog.FormatRecordText(53, "Data transform error, please try again or contact your system administrator.", ""), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
             Exit Sub
@@ -483,7 +483,7 @@ Public Class frmGLSetup
         End If
 
         Dim sql As String = "SELECT * FROM GLPeriod WHERE IsCurrentPeriod = True and IsClosed = True"
-        Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         Dim table As DataTable = New DataTable
         adapter.Fill(table)
 
@@ -504,15 +504,15 @@ Public Class frmGLSetup
 
         Helpers.WorkspaceHelpers.ShowWaiting("")
         ' This step writes no GLSetup date. Success is shown by opening navigation as an MDI child
-        ' of MCK and closing this form.
-        If Bootstrap2.DatabaseService.CompleteSetup() Then
-            Bootstrap2.DatabaseService.RunStartupChecks()
+        ' of frmMDI and closing this form.
+        If AppData2.DatabaseService.PostAccumulatedBalances() Then
+            AppData2.DatabaseService.RunStartupChecks()
             Status.UsageTelemetry.LogUsage(Logging.AuditLog.FormatRecordText(504, "", ""))
             Helpers.WorkspaceHelpers.HideWaiting()
             MsgBox(Logging.AuditLog.FormatRecordText(61, "All setup completed. Thank you indeed for your trust, your company can now start using SolleVik.", ""), MsgBoxStyle.Information, AppConfig.DatabaseModule.Title)
             Helpers.WorkspaceHelpers.ShowWaiting("")
             Helpers.WorkspaceHelpers.NavigationForm = New frmSMNavigation
-            Helpers.WorkspaceHelpers.NavigationForm.MdiParent = MCK
+            Helpers.WorkspaceHelpers.NavigationForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.NavigationForm.Show()
             Me.Close()
         Else

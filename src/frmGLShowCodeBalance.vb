@@ -2,7 +2,7 @@ Option Compare Text
 Option Explicit On
 
 ''' <summary>
-''' Tool window that shows one code's balances. It adds itself to frmMain.mFormList on load and
+''' Tool window that shows one code's balances. It adds itself to frmMDI.mFormList on load and
 ''' removes itself on closing.
 ''' </summary>
 Public Class frmGLShowCodeBalance
@@ -132,7 +132,7 @@ Public Class frmGLShowCodeBalance
     Private Sub frmGLShowCodeBalance_FormClosing(ByVal sender As Object, _
                     ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Call Helpers.WorkspaceHelpers.SaveFormLocation(Me)
     End Sub
 
@@ -157,14 +157,14 @@ Public Class frmGLShowCodeBalance
         ' words used for the direction labels.
         ChangeInterfaceLanguage()
 
-        frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     '窗体支持快捷键
     Private Sub frmGLShowCodeBalance_KeyDown(ByVal sender As Object, _
                 ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then '按F1帮助
-            Helpers.WorkspaceHelpers.ClickHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -173,18 +173,26 @@ Public Class frmGLShowCodeBalance
     '
     '   改变语言
     '
+    ' Sets the balance-direction words in the current language before a balance is shown. The
+    ' record texts take no extra parts, as in frmAccountBook_multiColumnAccount.
+    Private Sub PrepareVariant()
+        mstrBalanceDirectionDebitWord = Logging.AuditLog.FormatRecordText(184, "", "")
+        mstrBalanceDirectionCreditWord = Logging.AuditLog.FormatRecordText(185, "", "")
+        mstrBalanceDirectionZeroWord = Logging.AuditLog.FormatRecordText(186, "", "")
+    End Sub
+
     Public Sub ChangeInterfaceLanguage()
 
 
         Try
-            Call Helpers.WorkspaceHelpers.PopulateControlsOnForm(Me)
+            Call Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 
             '
-            mstrBalanceDirectionDebitWord = Logging.AuditLog.FormatRecordText(184, gcstrBalanceDirectionDebit, gcstrBalanceDirectionDebitEng) '余额方向语言version
+            mstrBalanceDirectionDebitWord = Logging.AuditLog.FormatRecordText(184, "", "") '余额方向语言version
 
-            mstrBalanceDirectionCreditWord = Logging.AuditLog.FormatRecordText(185, gcstrBalanceDirectionCredit, gcstrBalanceDirectionCreditEng) '余额方向语言version
+            mstrBalanceDirectionCreditWord = Logging.AuditLog.FormatRecordText(185, "", "") '余额方向语言version
 
-            mstrBalanceDirectionZeroWord = Logging.AuditLog.FormatRecordText(186, gcstrBalanceDirectionZero, gcstrBalanceDirectionZeroEng)   '余额方向语言version
+            mstrBalanceDirectionZeroWord = Logging.AuditLog.FormatRecordText(186, "", "")   '余额方向语言version
 
             '
 

@@ -50,7 +50,7 @@ Public Class frmMDI
         Else
             ' Cancel before showing the dialog so the window stays open if the user declines.
             m.Cancel = True
-            frmSMProgramExit.ShowDialog()
+            frmSMExit.ShowDialog()
             If DatabaseModule.xmSysExit = True Then
                 Try
                     UsageTelemetry.NotifyHighVolume()
@@ -61,7 +61,7 @@ Public Class frmMDI
                     Catch
 
                     End Try
-                    frmSMExitForm.Close()
+                    frmSMExit.Close()
                 Catch ex As Exception
 
                 Finally
@@ -141,7 +141,7 @@ Public Class frmMDI
 
         Try
             Dim mSQL As String = "SELECT * FROM SYSTEMSETTING"
-            Dim olea As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(mSQL, DatabaseModule.dbConnstring())
+            Dim olea As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(mSQL, DatabaseModule.connstr)
             ' The command builder lets Update generate the SQL for changed or added rows. It needs
             ' a key column in the table.
             Dim olec As OleDb.OleDbCommandBuilder = New OleDb.OleDbCommandBuilder(olea)
@@ -164,7 +164,7 @@ Public Class frmMDI
                 'Add a datarow as current user info
 
                 mSQL = "SELECT * FROM USERLOGIN"
-                olea = New OleDb.OleDbDataAdapter(mSQL, DatabaseModule.dbConnstring())
+                olea = New OleDb.OleDbDataAdapter(mSQL, DatabaseModule.connstr)
                 olec = New OleDb.OleDbCommandBuilder(olea)
                 olet = New DataTable
                 olea.Fill(olet)
@@ -232,7 +232,20 @@ Public Class frmMDI
         MenuItem_OpenDataFile_Click(eventSender, eventArgs)
 
     End Sub
+
+    Private Sub MenuItem_OpenDataFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+
+        Dim D As frmSMLogin = New frmSMLogin
+        D.ShowDialog()
+
+    End Sub
 #End Region
+
+    ' Saves what Load read from the settings: the user options and the control layout.
+    Private Sub SaveConfig()
+        WorkspaceHelpers.SaveSettingsData()
+        WorkspaceHelpers.SaveControlLayout()
+    End Sub
 
 
 #Region "显示计算器 - 弹出窗体"
@@ -314,7 +327,7 @@ Public Class frmMDI
         If StatusLabelLeft.Text.Length > 1 Then
             StatusLabelLeft.Text = ""
         Else
-            StatusLabelLeft.Text = DatabaseModule.mLeftStatus
+            StatusLabelLeft.Text = DatabaseModule.DBName
         End If
 
 
@@ -346,8 +359,8 @@ Public Class frmMDI
 
     Private Sub btnOpenDataFileFolder_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnOpenDataFileFolder.Click
         Try
-            If FileHelper.FileExists(DatabaseModule.mLeftStatus) Then
-                Shell("explorer """ + DatabaseModule.mLeftStatus + """", AppWinStyle.NormalFocus)
+            If FileHelper.FileExists(DatabaseModule.DBName) Then
+                Shell("explorer """ + DatabaseModule.DBName + """", AppWinStyle.NormalFocus)
             End If
         Catch
 

@@ -1,12 +1,11 @@
 Option Compare Text
-Imports Shell
 Imports Helpers
 
 Public Class frmSMAbout
 
     Private Sub frmSMAbout_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Pairs with the Add at the end of Load.
-        MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
     Private Sub frmSMAbout_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
@@ -20,7 +19,7 @@ Public Class frmSMAbout
 
         Call WorkspaceHelpers.HideWaiting()
 
-        MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     ''' <summary>
     ''' Also handles the form's own Click, so clicking the background closes the window.
@@ -42,14 +41,14 @@ Public Class frmSMAbout
     Private Sub frmSMAbout_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'Deschide Help-ul daca se apasa tasta F1
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.OpenHelp()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf (e.KeyCode = Keys.F2) Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
     End Sub
     Sub ChangeInterfaceLanguage()
         Try
-            Call WorkspaceHelpers.SetLanguageForForm(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

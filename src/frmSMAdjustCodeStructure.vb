@@ -1,12 +1,11 @@
 Option Compare Text
 
 Imports System.Data.OleDb
-Imports Accounting
+Imports Tracking
 Imports AppConfig
 Imports DataConversion
 Imports Helpers
 Imports Logging
-Imports Shell
 Imports Status
 Imports Text2
 
@@ -25,7 +24,7 @@ Public Class frmSMAdjustCodeStructure
     ''' </summary>
     Private Sub frmSMAdjustCodeStructure_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Удаление ссылки формы из списка ссылок перечня форм
-        MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
     Private Sub frmSMAdjustCodeStructure_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Вставка пиктограм, пооформление
@@ -57,13 +56,13 @@ Public Class frmSMAdjustCodeStructure
         WorkspaceHelpers.HideWaiting()
 
         ' Добавление ссылки формы в список ссылок перечня форм
-        MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
     Private Sub frmSMAdjustCodeStructure_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Перехват функциональных клавиш
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -73,7 +72,7 @@ Public Class frmSMAdjustCodeStructure
     Sub ChangeInterfaceLanguage()
         ' Смена языка интерфейса формы
         Try
-            WorkspaceHelpers.TranslateForm(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub
@@ -149,7 +148,7 @@ Public Class frmSMAdjustCodeStructure
                     "FROM JOURN_ENTRY_SUBACCS " & _
                     "ORDER BY JOURN_ENTRY_SUBACCS_ID "
 
-        odaJournEntySubaccsGrades = New OleDbDataAdapter(lStrSQL, DatabaseModule.GetConnection())
+        odaJournEntySubaccsGrades = New OleDbDataAdapter(lStrSQL, DatabaseModule.OpenUseConn())
         odcbJournEntySubaccsGrades = New OleDbCommandBuilder(odaJournEntySubaccsGrades)
         dtJournEntySubaccsGrades = New DataTable
         odaJournEntySubaccsGrades.Fill(dtJournEntySubaccsGrades)
@@ -179,7 +178,7 @@ Public Class frmSMAdjustCodeStructure
                 ElseIf lLngFirstGrade_old <> lLngFirstGrade_new Then
                     ' CInt throws on a non-numeric segment or one beyond Integer range. This part
                     ' of the handler has no Try, so the exception leaves btnOK_Click.
-                    lStrNormalisedValuePortion = Format(CInt(lStrNormalisedValuePortion), StrDup(lLngFirstGrade_new, "0"))
+                    lStrNormalisedValuePortion = Format(CInt(lStrNormalisedValuePortion), StrDup(CInt(lLngFirstGrade_new), "0"))
                 End If
                 ' Drops the old-length digits just consumed. A raw value shorter than the old
                 ' length gives a negative count, which Strings.Right rejects with an exception.
@@ -191,7 +190,7 @@ Public Class frmSMAdjustCodeStructure
                 If lLngSecondGrade_old > lLngSecondGrade_new Then
                     lStrNormalisedValuePortion = Strings.Right(lStrNormalisedValuePortion, lLngSecondGrade_new)
                 ElseIf lLngSecondGrade_old <> lLngSecondGrade_new Then
-                    lStrNormalisedValuePortion = Format(CInt(lStrNormalisedValuePortion), StrDup(lLngSecondGrade_new, "0"))
+                    lStrNormalisedValuePortion = Format(CInt(lStrNormalisedValuePortion), StrDup(CInt(lLngSecondGrade_new), "0"))
                 End If
                 lStrRawValue = Strings.Right(lStrRawValue, Len(lStrRawValue) - lLngSecondGrade_old)
                 lStrNormalisedValue = lStrNormalisedValue & lStrNormalisedValuePortion
@@ -201,7 +200,7 @@ Public Class frmSMAdjustCodeStructure
                 If lLngThirdGrade_old > lLngThirdGrade_new Then
                     lStrNormalisedValuePortion = Strings.Right(lStrNormalisedValuePortion, lLngThirdGrade_new)
                 ElseIf lLngThirdGrade_old <> lLngThirdGrade_new Then
-                    lStrNormalisedValuePortion = Format(CInt(lStrNormalisedValuePortion), StrDup(lLngThirdGrade_new, "0"))
+                    lStrNormalisedValuePortion = Format(CInt(lStrNormalisedValuePortion), StrDup(CInt(lLngThirdGrade_new), "0"))
                 End If
                 lStrRawValue = Strings.Right(lStrRawValue, Len(lStrRawValue) - lLngThirdGrade_old)
                 lStrNormalisedValue = lStrNormalisedValue & lStrNormalisedValuePortion
@@ -211,7 +210,7 @@ Public Class frmSMAdjustCodeStructure
                 If lLngForthGrade_old > lLngForthGrade_new Then
                     lStrNormalisedValuePortion = Strings.Right(lStrNormalisedValuePortion, lLngForthGrade_new)
                 ElseIf lLngForthGrade_old <> lLngForthGrade_new Then
-                    lStrNormalisedValuePortion = Format(CInt(lStrNormalisedValuePortion), StrDup(lLngForthGrade_new, "0"))
+                    lStrNormalisedValuePortion = Format(CInt(lStrNormalisedValuePortion), StrDup(CInt(lLngForthGrade_new), "0"))
                 End If
                 lStrRawValue = Strings.Right(lStrRawValue, Len(lStrRawValue) - lLngForthGrade_old)
                 lStrNormalisedValue = lStrNormalisedValue & lStrNormalisedValuePortion
@@ -230,7 +229,7 @@ Public Class frmSMAdjustCodeStructure
                     "FROM JOURN_ENTRY_SUBACCS " & _
                     "GROUP BY JOURN_ENTRY_SUBACCS_ID "
 
-        odaJournEntySubaccsGrades = New OleDbDataAdapter(lStrSQL, DatabaseModule.GetConnection())
+        odaJournEntySubaccsGrades = New OleDbDataAdapter(lStrSQL, DatabaseModule.OpenUseConn())
         odcbJournEntySubaccsGrades = New OleDbCommandBuilder(odaJournEntySubaccsGrades)
         dtJournEntySubaccsGrades = New DataTable
         odaJournEntySubaccsGrades.Fill(dtJournEntySubaccsGrades)
@@ -252,7 +251,7 @@ Public Class frmSMAdjustCodeStructure
                         "Please select ""Revert"" and check operational account codes"
             lStrSQL = "" & lStrErrorMessage
 
-            odaConflicts = New OleDbDataAdapter(lStrSQL, DatabaseModule.GetConnection())
+            odaConflicts = New OleDbDataAdapter(lStrSQL, DatabaseModule.OpenUseConn())
             dtConflicts = New DataTable
             odaConflicts.Fill(dtConflicts)
 
@@ -286,7 +285,7 @@ Public Class frmSMAdjustCodeStructure
             Dim lTrSolleVik As OleDbTransaction
 
             Try
-                lCnSolleVik = DatabaseModule.GetConnection()
+                lCnSolleVik = DatabaseModule.OpenUseConn()
                 ' If no transaction can be begun, the error is logged and nothing past this point
                 ' runs.
                 lTrSolleVik = lCnSolleVik.BeginTransaction

@@ -10,14 +10,13 @@ Imports CryptoHelpers
 Imports Helpers
 Imports Logging
 Imports Security
-Imports Shell
 Imports Status
 
 
 Public Class frmSMChangePassword
 
     Private Sub frmSMChangePassword_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmSMChangePassword_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -32,7 +31,7 @@ Public Class frmSMChangePassword
         txtUserName.Text = RecordLookup.FilterValue
         ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
-        MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -80,7 +79,7 @@ Public Class frmSMChangePassword
             Dim dtTable As DataTable
 
             sSQL = "SELECT * FROM [tblUserCreation] where [UserName] = ?"
-            daOle = New OleDbDataAdapter(sSQL, DatabaseModule.gCon())
+            daOle = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             daOle.SelectCommand.Parameters.AddWithValue("@UserName", txtUserName.Text)
             Dim cbCommandOle As OleDbCommandBuilder
             cbCommandOle = New OleDbCommandBuilder(daOle)
@@ -90,14 +89,14 @@ Public Class frmSMChangePassword
                 Windows.Forms.MessageBox.Show("User Name does not exist.", DatabaseModule.Title, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If PasswordHasher.ToEncrypt(txtOldPassword.Text, "YOUR_ENCRYPTION_KEY") <> dtTable.Rows(0)("UserPassword") Then
+                If PasswordHasher.HashPassword(txtOldPassword.Text, "YOUR_ENCRYPTION_KEY") <> dtTable.Rows(0)("UserPassword") Then
                     MsgBox(AuditLog.FormatRecordText(16, "Old Password does not match.Can not complete.", ""), MsgBoxStyle.Exclamation, DatabaseModule.Title)
                     txtOldPassword.Focus()
                     Exit Sub
                 End If
             End If
 
-            dtTable.Rows(0)("UserPassword") = PasswordHasher.ToEncrypt(txtNewPassword.Text, "YOUR_ENCRYPTION_KEY")
+            dtTable.Rows(0)("UserPassword") = PasswordHasher.HashPassword(txtNewPassword.Text, "YOUR_ENCRYPTION_KEY")
             daOle.Update(dtTable)
 
             MsgBox(AuditLog.FormatRecordText(18, "Change Password Successfully.", ""), MsgBoxStyle.Information, DatabaseModule.Title)
@@ -110,12 +109,12 @@ Public Class frmSMChangePassword
     End Sub
 
     Private Sub txtNewPassword_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtOldPassword.KeyPress, txtNewPassword.KeyPress, txtConfirmPassword.KeyPress, txtUserName.KeyPress
-        WorkspaceHelpers.CheckDataTypeStringOnly(e)
+        WorkspaceHelpers.CheckIsExcludeChar(e)
     End Sub
 
     Private Sub frmSMChangePassword_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.InstantSaveData()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -123,7 +122,7 @@ Public Class frmSMChangePassword
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.UcaseAllControlLabel(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

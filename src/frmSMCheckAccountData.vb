@@ -16,6 +16,12 @@ Imports Tracking
 ''' </summary>
 Public Class frmSMCheckAccountData
 
+    ' Images of the Cancel and Start buttons and the window picture, kept where
+    ' frmGLAdjustExchange keeps the same kinds of images.
+    Private Const gCommonItem As String = "/Resources/Images/Button/btnCancel.ico"
+    Private Const sm_Exclude_Item As String = "/Resources/Images/Button/btnOK.ico"
+    Private Const sm_CheckAccountData As String = "/Resources/Images/Icon/iconCheckAccountData.bmp"
+
 #Region "FormEvents"
 
     ''' <summary>
@@ -23,7 +29,7 @@ Public Class frmSMCheckAccountData
     ''' </summary>
     Private Sub frmSMCheckAccountData_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         'Удаляем форму из коллекции открытых форм
-        DefineActiveWindow.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmSMCheckAccountData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -48,7 +54,7 @@ Public Class frmSMCheckAccountData
         WorkspaceHelpers.HideWaiting()
 
         'Добавляем форму в коллекцию открытых форм
-        DefineActiveWindow.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
 
@@ -58,7 +64,7 @@ Public Class frmSMCheckAccountData
     ''' </summary>
     Private Sub frmSMCheckAccountData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelpForm()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -69,7 +75,7 @@ Public Class frmSMCheckAccountData
     ''' </summary>
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
 
@@ -163,7 +169,7 @@ Public Class frmSMCheckAccountData
             sSQL = "SELECT Entry.entry_id, Entry.entry_document_id FROM Entry WHERE Entry.entry_document_id 
                     NOT IN(SELECT Document.document_id FROM Document)"
 
-            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.mCnnCnnSolleVik())
+            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             objTable = New DataTable()
 
             ' Заполним таблицу
@@ -177,7 +183,7 @@ Public Class frmSMCheckAccountData
             sSQL = "SELECT Document.document_id, Document.document_account_id FROM Document WHERE Document.document_account_id 
                     NOT IN(SELECT Account.account_id FROM Account)"
 
-            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.mCnnCnnSolleVik())
+            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             objTable = New DataTable()
 
             ' Заполним таблицу
@@ -196,7 +202,7 @@ Public Class frmSMCheckAccountData
                     WHERE  Document.document_id IN(Select Entry.entry_document_id " & _
                                                    "From Entry WHERE Document.document_id=Entry.entry_document_id)"
 
-            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.mCnnCnnSolleVik())
+            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             objTable = New DataTable()
 
             Dim LastDate As Date
@@ -260,7 +266,7 @@ Public Class frmSMCheckAccountData
             Dim objAdapter As OleDbDataAdapter
             Dim CmdBuilder As OleDbCommandBuilder
             Dim objTable As DataTable
-            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.mCnnCnnSolleVik())
+            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             CmdBuilder = New OleDbCommandBuilder(objAdapter)
             objTable = New DataTable()
             Dim iLenCode As Integer
@@ -325,7 +331,7 @@ Public Class frmSMCheckAccountData
 
             sSQL = "SELECT * FROM Operation"
 
-            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.mCnnCnnSolleVik())
+            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             CmdBuilder = New OleDbCommandBuilder(objAdapter)
             objTable = New DataTable()
 
@@ -409,7 +415,7 @@ Public Class frmSMCheckAccountData
             sSQL = "SELECT * FROM Account WHERE Account.account_id = ?"
             Dim objAdapter As OleDbDataAdapter
             Dim objTable As DataTable
-            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.mCnnCnnSolleVik())
+            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             ' OleDb binds "?" parameters by position, not by name. The concatenation sends the
             ' value as a string.
             objAdapter.SelectCommand.Parameters.AddWithValue("?", "" & NumberSpeller.LastStatus)
@@ -442,7 +448,7 @@ Public Class frmSMCheckAccountData
         Try
 
             Dim sSQL As String = "SELECT * FROM Account WHERE (Account.account_date_begin < ?)"
-            Dim objAdapter As OleDbDataAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.mCnnSolleVik)
+            Dim objAdapter As OleDbDataAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             ' .Date drops the time, so the comparison is against midnight of StartDate.
             objAdapter.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = DateRangeStore.StartDate.Date
             Dim objTable As DataTable = New DataTable()
@@ -459,7 +465,7 @@ Public Class frmSMCheckAccountData
             End If
 
             sSQL = "SELECT * FROM Account WHERE (Account.account_date_end <= ?)"
-            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.mCnnSolleVik)
+            objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             ' Against midnight of EndDate, an account ending later that same day is not flagged.
             objAdapter.SelectCommand.Parameters.Add("?", OleDbType.Date).Value = DateRangeStore.EndDate.Date
             objTable = New DataTable()

@@ -19,7 +19,7 @@ Public Class frmSMCompanySetup
     End Sub
 
     Private Sub frmCompanySetup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        gInit.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmCompanySetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -40,7 +40,7 @@ Public Class frmSMCompanySetup
 
 
         ' Pairs with the Remove in FormClosing. It runs even if loading the row fails.
-        gInit.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
 
         Try
@@ -51,7 +51,7 @@ Public Class frmSMCompanySetup
 
             Dim da As OleDbDataAdapter
             Dim dt As DataTable
-            da = New OleDbDataAdapter(sql, DatabaseModule.conSMDB)
+            da = New OleDbDataAdapter(sql, DatabaseModule.OpenSysConn())
             dt = New DataTable
             da.Fill(dt)
 
@@ -93,7 +93,7 @@ Public Class frmSMCompanySetup
     ''' </summary>
     Private Sub frmCompanySetup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -102,7 +102,7 @@ Public Class frmSMCompanySetup
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ChangeInterfaceLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
 
         End Try
@@ -140,7 +140,7 @@ Public Class frmSMCompanySetup
             Dim dt As DataTable
             Dim dr As DataRow
 
-            da = New OleDbDataAdapter(sql, DatabaseModule.conSMDB)
+            da = New OleDbDataAdapter(sql, DatabaseModule.OpenSysConn())
             ' The command builder derives the UPDATE and INSERT commands from the SELECT. It can
             ' only build the UPDATE if PrintCheckSetup has a primary key or unique column.
             cb = New OleDbCommandBuilder(da)
@@ -223,7 +223,7 @@ Public Class frmSMCompanySetup
     ''' list.
     ''' </summary>
     Private Sub Event_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles strAddress.KeyPress, strCity.KeyPress, strCompanyName.KeyPress, strContactName.KeyPress, strCountry.KeyPress, strCounty.KeyPress, strEmail.KeyPress, strFax.KeyPress, strFederalTaxID.KeyPress, strPhone.KeyPress, strState.KeyPress, strStateTaxID.KeyPress, strBusinessType.KeyPress, strWebSite.KeyPress, strZip.KeyPress
-        WorkspaceHelpers.CheckKeyPress(e)
+        WorkspaceHelpers.ConvertEqualsKeyToShiftTab(e)
     End Sub
 
 End Class

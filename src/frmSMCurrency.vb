@@ -6,19 +6,34 @@ Imports Helpers
 Imports Logging
 Imports NumberSpelling
 Imports Security
-Imports Shell
 Imports Text2
 
 Public Class frmSMCurrency
     Private dtaSMCurrency As System.Data.OleDb.OleDbDataAdapter
     Private dtSMCurrency As System.Data.DataTable
+    ' Tool strip images, in the folder and names frmSMUnit uses for the same buttons.
+    Private Const menuStripImagePath As String = "\images\toolstrip\"
+    Private Const gDelImage As String = "maintenance_delete.gif"
+    Private Const gExcelImage As String = "maintenance_export.gif"
+    ' Texts handed to FormatRecordText. Records 490 and 488 take "DataInvalid" and "ErrorUpdate",
+    ' as in frmGLCodeClass_edit; the other texts are not in the tree.
+    Private Const lCommonFuncError As String = ""
+    Private Class CommonAccountStringDefault
+        Public Const DataFormatError As String = "DataInvalid"
+        Public Const DataSaveError As String = "ErrorUpdate"
+        Public Const RequiredFieldNull As String = ""
+        Public Const RequiredFieldError As String = ""
+    End Class
+    Private Class CommonFuncStringDefault
+        Public Const CannotEdit As String = ""
+    End Class
 
 #Region "Form Events"
     '關閉表單之前
     Private Sub frmSMCurrency_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The form is added to the session list only after loading finishes, and it is removed
         ' here when it closes.
-        MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         ' Only the normal window bounds are stored, so a maximized or minimized state is not saved
         ' as the position.
@@ -44,7 +59,7 @@ Public Class frmSMCurrency
         LoadDataGridView()
         ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
-        MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 #End Region
 
@@ -57,7 +72,7 @@ Public Class frmSMCurrency
                       " ORDER BY CurrencyID"
             ' Every load creates a new adapter and table, so a refresh discards edits that were
             ' not saved.
-            dtaSMCurrency = New System.Data.OleDb.OleDbDataAdapter(strSql, DatabaseModule.GetConnection())
+            dtaSMCurrency = New System.Data.OleDb.OleDbDataAdapter(strSql, DatabaseModule.OpenUseConn())
             ' The command builder gives the adapter the insert, update and delete commands that
             ' Update uses when saving. For updates and deletes the SELECT must return a primary
             ' key or unique column.
@@ -143,7 +158,7 @@ Public Class frmSMCurrency
     '設定快捷鍵F1-F2
     Private Sub frmSMCurrency_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.BtnRefreshClick()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -155,7 +170,7 @@ Public Class frmSMCurrency
     Public Sub ChangeInterfaceLanguage()
         Try
             '將所有標題、控件、datagrid替換成當前語系
-            WorkspaceHelpers.setFormStringByLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
             btnRefresh.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnRefresh.Name)
             btnDelete.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnDelete.Name)

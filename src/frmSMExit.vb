@@ -14,7 +14,7 @@ Public Class frmSMExit
 
     Private Sub frmSMExit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Pairs with the Add in Load, so the form leaves mFormList however it closes.
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmSMExit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -33,7 +33,7 @@ Public Class frmSMExit
 
         ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
         Try
             ' Shows the input controls, which a successful backup hides.
@@ -50,7 +50,7 @@ Public Class frmSMExit
         'ดงชือทีอยู่ไฟล์ BACKUP มาจากไฟล์ใน SETTING USER
         Try
             Dim sql As String = "SELECT BackupPath FROM _UserSetting"
-            Dim adt As New OleDbDataAdapter(sql, DatabaseModule.DBConnect())
+            Dim adt As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             Dim dt As New DataTable
             adt.Fill(dt)
             ' An empty _UserSetting table or a null BackupPath throws here, and the Catch falls
@@ -88,7 +88,7 @@ Public Class frmSMExit
     ''' dialog.
     ''' </summary>
     Private Sub btnExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExit.Click
-        DatabaseModule.CloseApplication = True
+        DatabaseModule.xmSysExit = True
         WorkspaceHelpers.SaveSettingsData()
         WorkspaceHelpers.SaveControlLayout()
         Me.Close()
@@ -172,7 +172,7 @@ Public Class frmSMExit
         'บันทึกชือแหล่งเก็บข้อมูลสำรอง
         Try
             Dim sql As String = "SELECT * FROM _UserSetting"
-            Dim adt As New OleDbDataAdapter(sql, DatabaseModule.DBConnect())
+            Dim adt As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             ' Without the command builder, adt.Update has no UPDATE command to run.
             Dim cmdBuilder As New OleDbCommandBuilder(adt)
             Dim dt As New DataTable
@@ -192,7 +192,7 @@ Public Class frmSMExit
 
     Private Sub frmSMExit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = System.Windows.Forms.Keys.F1 Then
-            WorkspaceHelpers.GotoFindHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = System.Windows.Forms.Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -200,7 +200,7 @@ Public Class frmSMExit
 
 #Region "'Sub ChangeInterfaceLanguage'ส่วนของการเปลี่ยนภาษาที่หน้าฟอร์ม"
     Public Sub ChangeInterfaceLanguage()
-        WorkspaceHelpers.ChangeFormInterface(Me)
+        WorkspaceHelpers.ApplyFormLanguage(Me)
     End Sub
 #End Region
 

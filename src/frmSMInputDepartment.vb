@@ -36,7 +36,7 @@ Public Class frmSMInputDepartment
     Handles MyBase.FormClosing
 
         ' This undoes the Add at the end of Load.
-        SolleVik.frmMainForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         SaveGridEdits(Me, dgvDepartment)
         SaveFormLocation(Me)
 
@@ -64,7 +64,7 @@ Public Class frmSMInputDepartment
 
 
         ChangeInterfaceLanguage()
-        SolleVik.frmMainForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
     End Sub
 
@@ -116,7 +116,7 @@ Public Class frmSMInputDepartment
     Handles Me.KeyDown
 
         If e.KeyCode = Keys.F1 Then
-            FastHelp()
+            OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             ToggleReportTypeAndCloseForms()
         End If
@@ -126,7 +126,7 @@ Public Class frmSMInputDepartment
     Public Sub ChangeInterfaceLanguage()
 
         Try
-            SetFormName(Me)
+            ApplyFormLanguage(Me)
             FormatGridColumns(Me, dgvDepartment)
         Catch
         End Try

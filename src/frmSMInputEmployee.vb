@@ -3,6 +3,10 @@ Option Compare Text
 Public Class frmSMInputEmployee
 
     Public CurrentOperation As String = ""
+    ' WorkspaceHelpers.ReportType values: "zh" simplified Chinese, "en" English ("zt" is the
+    ' traditional caption of the Case Else).
+    Private Const constChinese As String = "zh"
+    Private Const constEnglish As String = "en"
     ''' <summary>
     ''' Acts as an in/out value for the caller: element 0 holds the employee to pre-select on load
     ''' and receives the chosen ID on OK. It needs at least one element, and element 0 must not be
@@ -22,7 +26,7 @@ Public Class frmSMInputEmployee
 
     Private Sub frmSMInputEmployee_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Taken off the refresh list first; it is only added at the end of Load.
-        My.Forms.frmMain.mFormList.Remove(Me) '从刷新表中去掉本窗体
+        My.Forms.frmMDI.mFormList.Remove(Me) '从刷新表中去掉本窗体
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
 
         Helpers.WorkspaceHelpers.SaveFormLocation(Me)
@@ -54,7 +58,7 @@ Public Class frmSMInputEmployee
         ChangeInterfaceLanguage()
 
         ' Registered last, so the main form's refresh list only ever holds a fully loaded dialog.
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private dtvSpr As DataTable
@@ -219,7 +223,7 @@ Public Class frmSMInputEmployee
     ''' </summary>
     Private Sub frmSMInputEmployee_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.AboutHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -227,7 +231,7 @@ Public Class frmSMInputEmployee
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.SetDynControlText(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
         Catch
         End Try

@@ -39,7 +39,7 @@ Public Class frmSMInputGLCode
     ''' </summary>
     Private Sub frmSMInputGLCode_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'Xoa tham chieu form va event
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvAccountCode)
         Helpers.WorkspaceHelpers.SaveFormLocation(Me)
     End Sub
@@ -71,7 +71,7 @@ Public Class frmSMInputGLCode
         LoadRadioButtonText()
         Me.Focus()
         Me.TopMost = True
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnCodeClass_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCodeClass0.CheckedChanged, btnCodeClass1.CheckedChanged, btnCodeClass6.CheckedChanged, btnCodeClass5.CheckedChanged, btnCodeClass4.CheckedChanged, btnCodeClass3.CheckedChanged, btnCodeClass2.CheckedChanged
@@ -212,7 +212,7 @@ Public Class frmSMInputGLCode
             Next
             If Code.Length > 0 Then Code = Text2.TextHelper.LeftPart(Code, Code.Length - 1)
             Dim Sql As String = "SELECT DISTINCT GLCode FROM ChartOfAccounts WHERE VoucherDate>=#" & FromDate & "# AND GLCode IN (" & Code & ") AND IsDetail=-1"
-            Dim ChartOfAccountsAdapter As New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.WSConnection)
+            Dim ChartOfAccountsAdapter As New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.OpenUseConn())
             Dim ChartOfAccountsTable As New DataTable
             ChartOfAccountsAdapter.Fill(ChartOfAccountsTable)
             If ChartOfAccountsTable.Rows.Count = 0 Then
@@ -226,7 +226,7 @@ Public Class frmSMInputGLCode
             GLCodeList = Text2.TextHelper.LeftPart(GLCodeList, GLCodeList.Length - 1)
             'Them vao ma cha tim kiem 
             Sql = "SELECT DISTINCT SubGroup1 FROM ChartOfAccounts WHERE  GLCode IN (" & GLCodeList & ") AND IsDetail=-1 AND (SubGroup1  NOT IN (" & Code & "))"
-            Dim ChartOfAccountsAdapter1 As New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.WSConnection)
+            Dim ChartOfAccountsAdapter1 As New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.OpenUseConn())
             Dim ChartOfAccountsTable1 As New DataTable
             ChartOfAccountsAdapter1.Fill(ChartOfAccountsTable1)
             If ChartOfAccountsTable1.Rows.Count = 0 Then
@@ -239,7 +239,7 @@ Public Class frmSMInputGLCode
             Next
             Code = Text2.TextHelper.LeftPart(Code, Code.Length - 1)
             Sql = "SELECT TreeViewCode, Code, Caption, IsDetail, IsOwnerCode FROM DVCodeNumber WHERE TreeViewCode IN (" & Code & ") ORDER BY Code"
-            ChartOfAccountsAdapter = New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.WSConnection)
+            ChartOfAccountsAdapter = New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.OpenUseConn())
             ChartOfAccountsTable = New DataTable
             ChartOfAccountsAdapter.Fill(ChartOfAccountsTable)
             Dim DR2 As DataRow
@@ -536,7 +536,7 @@ Public Class frmSMInputGLCode
 
     Private Sub frmSMInputGLCode_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.Help_F1()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             ' KeyPreview is on, so F1 and F2 work whichever control has focus.
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
@@ -545,7 +545,7 @@ Public Class frmSMInputGLCode
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ChangeLanguageFormToolStripMenuItems(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvAccountCode)
         Catch
         End Try

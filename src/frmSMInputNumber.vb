@@ -1,6 +1,5 @@
 Imports DataConversion
 Imports Helpers
-Imports Shell
 
 Public Class frmSMInputNumber
     Private Sub btnEnter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles labelEnter.Click, btnEnter.Click
@@ -29,7 +28,7 @@ Public Class frmSMInputNumber
     Private Sub frmSMInputNumber_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         WorkspaceHelpers.SaveFormLocation(Me)
         ' Load adds this form to mFormList; this removes it again. Keep the two calls paired.
-        MyAccess.AppSession.GobjPermission.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmSMInputNumber_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -53,7 +52,7 @@ Public Class frmSMInputNumber
         Catch
         End Try
         ChangeInterfaceLanguage()
-        MyAccess.AppSession.GobjPermission.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 #Region "Processing text"
@@ -261,7 +260,7 @@ Public Class frmSMInputNumber
     Private Sub frmSMInputNumber_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is set, so these keys work even when a child control has focus.
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.HelpShow()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -272,7 +271,7 @@ Public Class frmSMInputNumber
     Public Sub ChangeInterfaceLanguage()
         Try
             ' If loading a language fails, the designer captions stay in place.
-            WorkspaceHelpers.LanguageForms(Me)   'Changing language of this form
+            WorkspaceHelpers.ApplyFormLanguage(Me)   'Changing language of this form
         Catch
         End Try
     End Sub

@@ -29,7 +29,7 @@ Partial Public Class frmSMInputRelateCompany
     Private Sub frmSMInputRelateCompany_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' The form unregisters itself from the session list that Load added it to. It saves both
         ' grids' column edits and the window position before closing.
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvCustomer)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvVendor)
         Helpers.WorkspaceHelpers.SaveFormLocation(Me)
@@ -54,7 +54,7 @@ Partial Public Class frmSMInputRelateCompany
 
         ChangeInterfaceLanguage()
         '将本FORM添加到 Form集合中
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub InitdgvUsers()
@@ -248,7 +248,7 @@ Partial Public Class frmSMInputRelateCompany
         ' These keys reach the form even while a grid or textbox has focus, because KeyPreview is
         ' on.
         If e.KeyCode = Windows.Forms.Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowADJFieldFrom()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Windows.Forms.Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -258,7 +258,7 @@ Partial Public Class frmSMInputRelateCompany
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ChangeControlLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             ' Column formatting is applied again after the control texts change.
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvCustomer)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvVendor)

@@ -30,7 +30,7 @@ Public Class frmSMInputUserDefine1
 
     Private Sub frmSMInputUserDefine1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Undoes the registration made at the end of Load.
-        FMDIMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
 
@@ -61,7 +61,7 @@ Public Class frmSMInputUserDefine1
         '' Change the language
         Me.ChangeInterfaceLanguage()
 
-        FMDIMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub LoadDgvDataSource()
@@ -225,7 +225,7 @@ Public Class frmSMInputUserDefine1
     ''' </summary>
     Private Sub frmSMInputUserDefine1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If

@@ -19,7 +19,7 @@ Public Class frmSMInputUserDefine2
     End Sub
 
     Private Sub frmSMInputPartNumber2_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Global.Shell.MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         ' Grid edits and the form location are saved on every close, whether or not a value was
         ' chosen.
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, Me.dgvDataList)
@@ -46,7 +46,7 @@ Public Class frmSMInputUserDefine2
 
         '支持国际化
         Call ChangeInterfaceLanguage()
-        Global.Shell.MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 
@@ -203,14 +203,14 @@ Public Class frmSMInputUserDefine2
 
     Private Sub frmQuotationInput_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Call Helpers.WorkspaceHelpers.ShowHelpForm()
+            Call Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
     End Sub
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ApplyCurrentCulture(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, Me.dgvDataList)
         Catch

@@ -24,7 +24,7 @@ Public Class frmSMLocalOption
         ChangeInterfaceLanguage()
     End Sub
     Private Sub frmSMLocalOption_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     ''' <summary>
@@ -53,12 +53,12 @@ Public Class frmSMLocalOption
             ' Setting these texts fires the TextChanged handlers, which colour the boxes and the
             ' preview grid. An exception in those handlers lands in this Catch and skips the lines
             ' below it, including the table fill.
-            Me.txtControlBorderColor.Text = WorkspaceHelpers.gControlBorderColor.ToArgb
+            Me.txtControlBorderColor.Text = WorkspaceHelpers.DetailLineColor.ToArgb
             Me.txtGridLineColor.Text = WorkspaceHelpers.GridLineColor.ToArgb
             Me.txtGridHeaderBackColor.Text = WorkspaceHelpers.HeaderBackColor.ToArgb
-            Me.txtGridSelectionBackColor.Text = WorkspaceHelpers.gGridSelectionBackColor.ToArgb
+            Me.txtGridSelectionBackColor.Text = WorkspaceHelpers.SelectionBackColor.ToArgb
             Me.txtGridTotalRowBackColor.Text = WorkspaceHelpers.HighlightColor.ToArgb
-            dadTable = New OleDbDataAdapter("Select * from [LocalOption]", DatabaseModule.GetLocalOptionConnection())
+            dadTable = New OleDbDataAdapter("Select * from [LocalOption]", DatabaseModule.OpenSysConn())
             ' The builder supplies the UPDATE command that dadTable.Update relies on in
             ' btnOK_Click.
             CB = New OleDbCommandBuilder(dadTable)
@@ -99,7 +99,7 @@ Public Class frmSMLocalOption
         Call ChangeInterfaceLanguage()
         Call WorkspaceHelpers.HideWaiting()
         ' This registration is undone in frmSMLocalOption_FormClosing.
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -110,7 +110,7 @@ Public Class frmSMLocalOption
         Try
             ' The settings table is saved before the LocalOption row. A later failure leaves the
             ' first save in place.
-            DatabaseModule.SettingsAdapter.Update(DatabaseModule.SettingsTable)
+            WorkspaceHelpers.SaveSettingsData()
             ' The colours are stored as ToArgb text. For example, RGB(189,107,9) with alpha 255 is
             ' 0xFFBD6B09, which is saved as "-4363511".
             Me.tblTable.Rows(0).Item("DesktopBackgroundPicture") = Me.txtDesktopBackgroundPicture.Text
@@ -131,10 +131,10 @@ Public Class frmSMLocalOption
             End If
             ' The shared colours change only after the database write succeeds. CInt accepts the
             ' negative ToArgb values because they already fit in an Int32.
-            WorkspaceHelpers.gControlBorderColor = Color.FromArgb(CInt(CLng(Me.txtControlBorderColor.Text)))
+            WorkspaceHelpers.DetailLineColor = Color.FromArgb(CInt(CLng(Me.txtControlBorderColor.Text)))
             WorkspaceHelpers.GridLineColor = Color.FromArgb(CInt(CLng(Me.txtGridLineColor.Text)))
             WorkspaceHelpers.HeaderBackColor = Color.FromArgb(CInt(CLng(Me.txtGridHeaderBackColor.Text)))
-            WorkspaceHelpers.gGridSelectionBackColor = Color.FromArgb(CInt(CLng(Me.txtGridSelectionBackColor.Text)))
+            WorkspaceHelpers.SelectionBackColor = Color.FromArgb(CInt(CLng(Me.txtGridSelectionBackColor.Text)))
             WorkspaceHelpers.HighlightColor = Color.FromArgb(CInt(CLng(Me.txtGridTotalRowBackColor.Text)))
             Call UsageTelemetry.LogUsage("Style")
             Me.Close()
@@ -320,7 +320,7 @@ Public Class frmSMLocalOption
     ''' </summary>
     Private Sub frmSMLocalOption_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -330,7 +330,7 @@ Public Class frmSMLocalOption
     ''' </summary>
     Public Sub ChangeInterfaceLanguage()
         Try
-            Call WorkspaceHelpers.ChangeInterfaceLanguage1(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

@@ -21,7 +21,7 @@ Partial Public Class frmSMNavigation
     Private Sub UnregisterOpenForm(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
         ' Takes FormClosing arguments, so the form leaves mFormList as it closes; otherwise the
         ' main window's list would keep holding this closed form.
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub HandleNavigationAction(ByVal sender As Object, ByVal e As System.EventArgs)

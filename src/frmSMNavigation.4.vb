@@ -159,7 +159,7 @@ Partial Public Class frmSMNavigation
         If Global.DataConversion.ImeHelper.ActivateMdiChildByName(My.Resources.Resource.StartupForm) = False Then
             Global.Helpers.WorkspaceHelpers.ShowWaiting(My.Resources.Resource.StartupForm)
             Global.Helpers.WorkspaceHelpers.GlJournalForm = New frmGLJournal
-            Global.Helpers.WorkspaceHelpers.GlJournalForm.MdiParent = Global.Shell.MyAccess.Forms.GetMainForm()
+            Global.Helpers.WorkspaceHelpers.GlJournalForm.MdiParent = My.Forms.frmMDI
             Global.Helpers.WorkspaceHelpers.GlJournalForm.Show()
 
             Dim today As DateTime
@@ -190,7 +190,7 @@ Partial Public Class frmSMNavigation
         ' A new instance is created on every click with no check for an open one, so several batch
         ' audit windows can be open at once.
         Dim frm As New frmGLJournal_batchAudit
-        frm.MdiParent = Global.Shell.MyAccess.Forms.GetMainForm()
+        frm.MdiParent = My.Forms.frmMDI
         frm.Show()
     End Sub
 
@@ -203,7 +203,7 @@ Partial Public Class frmSMNavigation
 
         ' A new instance is created on every click, as with batch audit.
         Dim frm As New frmGLJournal_batchPost
-        frm.MdiParent = Global.Shell.MyAccess.Forms.GetMainForm()
+        frm.MdiParent = My.Forms.frmMDI
         frm.Show()
     End Sub
 
@@ -215,7 +215,7 @@ Partial Public Class frmSMNavigation
         End If
 
         Dim frm As New frmGLJournal_query
-        frm.MdiParent = Global.Shell.MyAccess.Forms.GetMainForm()
+        frm.MdiParent = My.Forms.frmMDI
         frm.Show()
         ' This filter uses StartDate's year only, with no month, unlike the journal entry filter.
         frm.LoadParameterVoucher(My.Resources.Resource.UF_CommonTerm010 & Global.Configuration.DateRangeStore.StartDate.Year.ToString() & My.Resources.Resource.Common06)
@@ -260,7 +260,7 @@ Partial Public Class frmSMNavigation
         If Global.DataConversion.ImeHelper.ActivateMdiChildByName(My.Resources.Resource.FrmGLShowCodeBalance) = False Then
             Global.Helpers.WorkspaceHelpers.ShowWaiting(My.Resources.Resource.FrmGLShowCodeBalance)
             Global.Helpers.WorkspaceHelpers.GlShowCodeBalanceForm = New frmGLShowCodeBalance
-            Global.Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.MdiParent = Global.Shell.MyAccess.Forms.GetMainForm()
+            Global.Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.MdiParent = My.Forms.frmMDI
             Global.Helpers.WorkspaceHelpers.GlShowCodeBalanceForm.Show()
             ' Runs after Show, so the waiting indicator stays up while the form is created.
             Global.Helpers.WorkspaceHelpers.HideWaiting()

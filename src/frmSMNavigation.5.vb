@@ -96,7 +96,7 @@ Partial Public Class frmSMNavigation
             ' MdiParent must be set before Show. Otherwise the form opens as a separate
             ' top-level window, and the name lookup above would not find it among the main
             ' form's children next time.
-            Helpers.WorkspaceHelpers.UserDefineReportForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.UserDefineReportForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.UserDefineReportForm.Show()
             ' LoadReport runs after Show, so the data is loaded into a window that is already
             ' visible and parented. The argument 1 selects this entry's report and differs
@@ -115,7 +115,7 @@ Partial Public Class frmSMNavigation
         If DataConversion.ImeHelper.ActivateMdiChildByName(StringTable.StringTable.GetString(505212)) = False Then
             Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(505254))
             Helpers.WorkspaceHelpers.UserDefineReportForm = New frmUserDefineReport
-            Helpers.WorkspaceHelpers.UserDefineReportForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.UserDefineReportForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.UserDefineReportForm.Show()
             ' The only difference from the previous handler is the argument 2. The permission
             ' key, window name and waiting text are also separate, so each entry can be
@@ -135,7 +135,7 @@ Partial Public Class frmSMNavigation
         If DataConversion.ImeHelper.ActivateMdiChildByName(StringTable.StringTable.GetString(505350)) = False Then
             Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(505392))
             Helpers.WorkspaceHelpers.UserDefineReportForm = New frmUserDefineReport
-            Helpers.WorkspaceHelpers.UserDefineReportForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.UserDefineReportForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.UserDefineReportForm.Show()
             ' This entry passes 3. Keep the number in step with the entry if these handlers
             ' are merged or reordered.
@@ -155,7 +155,7 @@ Partial Public Class frmSMNavigation
         If DataConversion.ImeHelper.ActivateMdiChildByName(StringTable.StringTable.GetString(505458)) = False Then
             Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(505520))
             Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm = New frmCashFlow_distributeVoucher
-            Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.CashFlowDistributeVoucherForm.Show()
             ' Current-period data is loaded only when the window is first created.
             ' Reactivating an existing window leaves its data as it was.
@@ -174,7 +174,7 @@ Partial Public Class frmSMNavigation
         ' window is created.
         If DataConversion.ImeHelper.ActivateMdiChildByName(StringTable.StringTable.GetString(505634)) = False Then
             Helpers.WorkspaceHelpers.UserDefineReportManageForm = New frmUserDefineReport_manage
-            Helpers.WorkspaceHelpers.UserDefineReportManageForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.UserDefineReportManageForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.UserDefineReportManageForm.Show()
         End If
     End Sub
@@ -245,7 +245,7 @@ Partial Public Class frmSMNavigation
             ' The new window is stored in the shared field before it is shown, so other code
             ' can reach the instance after this handler returns.
             Helpers.WorkspaceHelpers.GlPeriodBrowseForm = New frmGLPeriod_browse
-            Helpers.WorkspaceHelpers.GlPeriodBrowseForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.GlPeriodBrowseForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.GlPeriodBrowseForm.Show()
         End If
     End Sub
@@ -264,7 +264,7 @@ Partial Public Class frmSMNavigation
         If DataConversion.ImeHelper.ActivateMdiChildByName(StringTable.StringTable.GetString(506114)) = False Then
             Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(506136))
             Helpers.WorkspaceHelpers.GlCodeForm = New frmGLCode
-            Helpers.WorkspaceHelpers.GlCodeForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.GlCodeForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.GlCodeForm.Show()
         End If
     End Sub

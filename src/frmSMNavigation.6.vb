@@ -37,9 +37,9 @@ Partial Public Class frmSMNavigation
             ' line.
             Helpers.WorkspaceHelpers.AssetForm = New frmAsset
             ' MdiParent has to be set before Show. Otherwise the form opens as a separate
-            ' top-level window outside frmMain, and the lookup by MDI child name would not find it
+            ' top-level window outside frmMDI, and the lookup by MDI child name would not find it
             ' on the next click.
-            Helpers.WorkspaceHelpers.AssetForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.AssetForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.AssetForm.Show()
         End If
 
@@ -82,7 +82,7 @@ Partial Public Class frmSMNavigation
 
         If DataConversion.ImeHelper.ActivateMdiChildByName("frmCustomer") = False Then
             Helpers.WorkspaceHelpers.CustomerForm = New frmCustomer
-            Helpers.WorkspaceHelpers.CustomerForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.CustomerForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.CustomerForm.Show()
         End If
 
@@ -102,7 +102,7 @@ Partial Public Class frmSMNavigation
 
         If DataConversion.ImeHelper.ActivateMdiChildByName("frmVendor") = False Then
             Helpers.WorkspaceHelpers.VendorForm = New frmVendor
-            Helpers.WorkspaceHelpers.VendorForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.VendorForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.VendorForm.Show()
         End If
 
@@ -122,7 +122,7 @@ Partial Public Class frmSMNavigation
 
         If DataConversion.ImeHelper.ActivateMdiChildByName("frmEmployee") = False Then
             Helpers.WorkspaceHelpers.EmployeeForm = New frmEmployee
-            Helpers.WorkspaceHelpers.EmployeeForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.EmployeeForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.EmployeeForm.Show()
         End If
 
@@ -142,7 +142,7 @@ Partial Public Class frmSMNavigation
 
         If DataConversion.ImeHelper.ActivateMdiChildByName("frmAuditItem_userDefine1") = False Then
             Helpers.WorkspaceHelpers.AuditItemUserDefine1Form = New frmAuditItem_userDefine1
-            Helpers.WorkspaceHelpers.AuditItemUserDefine1Form.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.AuditItemUserDefine1Form.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.AuditItemUserDefine1Form.Show()
         End If
 
@@ -162,7 +162,7 @@ Partial Public Class frmSMNavigation
 
         If DataConversion.ImeHelper.ActivateMdiChildByName("frmAuditItem_userDefine2") = False Then
             Helpers.WorkspaceHelpers.AuditItemUserDefine2Form = New frmAuditItem_userDefine2
-            Helpers.WorkspaceHelpers.AuditItemUserDefine2Form.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.AuditItemUserDefine2Form.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.AuditItemUserDefine2Form.Show()
         End If
 
@@ -183,7 +183,7 @@ Partial Public Class frmSMNavigation
 
         If DataConversion.ImeHelper.ActivateMdiChildByName("frmDepartment") = False Then
             Helpers.WorkspaceHelpers.DepartmentForm = New frmDepartment
-            Helpers.WorkspaceHelpers.DepartmentForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.DepartmentForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.DepartmentForm.Show()
         End If
 
@@ -223,7 +223,7 @@ Partial Public Class frmSMNavigation
 
         If DataConversion.ImeHelper.ActivateMdiChildByName("frmSMNote") = False Then
             Helpers.WorkspaceHelpers.NoteForm = New frmSMNote
-            Helpers.WorkspaceHelpers.NoteForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.NoteForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.NoteForm.Show()
         End If
 
@@ -238,7 +238,7 @@ Partial Public Class frmSMNavigation
 
         If DataConversion.ImeHelper.ActivateMdiChildByName("frmSMCalc") = False Then
             Helpers.WorkspaceHelpers.CalculatorForm = New frmSMCalc
-            Helpers.WorkspaceHelpers.CalculatorForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.CalculatorForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.CalculatorForm.Show()
         End If
 
@@ -253,7 +253,7 @@ Partial Public Class frmSMNavigation
 
         Dim frm As New frmSMInputDate
 
-        frm.MdiParent = My.Forms.frmMain
+        frm.MdiParent = My.Forms.frmMDI
         frm.Show()
 
     End Sub
@@ -364,7 +364,7 @@ Partial Public Class frmSMNavigation
             Helpers.WorkspaceHelpers.ShowWaiting("")
 
             Helpers.WorkspaceHelpers.OperationLogForm = New frmSMOperationLog
-            Helpers.WorkspaceHelpers.OperationLogForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.OperationLogForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.OperationLogForm.Show()
         End If
 
@@ -386,7 +386,7 @@ Partial Public Class frmSMNavigation
             Helpers.WorkspaceHelpers.ShowWaiting("")
 
             Helpers.WorkspaceHelpers.SystemErrorForm = New frmSMSysError
-            Helpers.WorkspaceHelpers.SystemErrorForm.MdiParent = My.Forms.frmMain
+            Helpers.WorkspaceHelpers.SystemErrorForm.MdiParent = My.Forms.frmMDI
             Helpers.WorkspaceHelpers.SystemErrorForm.Show()
         End If
 
@@ -424,13 +424,13 @@ Partial Public Class frmSMNavigation
     End Sub
 
     ''' <summary>
-    ''' Function : ฟังก์ชัน ปิดหน้าต่างทั้งหมด
+    ''' Function : opens the user manual (the help file)
     ''' </summary>
     Private Sub CloseAllWindows( _
     ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles btnHelpFile.Click, labelHelpFile.Click
 
-        Call Helpers.WorkspaceHelpers.CloseAllForm()
+        Call Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
 
     End Sub
 

@@ -3,7 +3,7 @@ Option Compare Text
 Public Class frmSMRegisterPay
 
     Private Sub frmSMRegisterPay_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Shell.MyAccess.AppSession.GetMainForm().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmRegisterPay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -22,7 +22,7 @@ Public Class frmSMRegisterPay
         Dim studentInfoSQL As String = ""
         Try
             studentInfoSQL = "select  *  from t_register_pay_info"
-            Dim oAdapter As New OleDb.OleDbDataAdapter(studentInfoSQL, AppConfig.DatabaseModule.GetConnection())
+            Dim oAdapter As New OleDb.OleDbDataAdapter(studentInfoSQL, AppConfig.DatabaseModule.OpenUseConn())
             Dim oTable As New DataTable()
             oAdapter.Fill(oTable)
             If oTable.Rows.Count > 0 Then
@@ -45,7 +45,7 @@ Public Class frmSMRegisterPay
 
         ' This is paired with the Remove in FormClosing. Keep both, or mFormList keeps a closed
         ' form.
-        Shell.MyAccess.AppSession.GetMainForm().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
 
@@ -113,7 +113,7 @@ Public Class frmSMRegisterPay
 
         Try
             Dim studentInfoSQL As String = "select * from t_register_pay_info"
-            Dim oAdapter As New OleDb.OleDbDataAdapter(studentInfoSQL, AppConfig.DatabaseModule.GetConnection())
+            Dim oAdapter As New OleDb.OleDbDataAdapter(studentInfoSQL, AppConfig.DatabaseModule.OpenUseConn())
             Dim oBuilder As New OleDb.OleDbCommandBuilder(oAdapter)
             Dim oTable As New DataTable()
             oAdapter.Fill(oTable)
@@ -264,7 +264,7 @@ Public Class frmSMRegisterPay
     ''' </summary>
     Private Sub frmRegisterPay_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
 
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
@@ -276,7 +276,7 @@ Public Class frmSMRegisterPay
     ''' </summary>
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ApplyInterfaceLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

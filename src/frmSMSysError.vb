@@ -4,7 +4,7 @@ Public Class frmSMSysError
     Private lastDgv As DataGridView
 
     Private Sub frmSMSysError_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Global.Shell.MyAccess.AppSession.GetCurrent().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDBList)
         ' Only the normal-state bounds are saved, so maximized or minimized sizes are never
         ' restored.
@@ -27,7 +27,7 @@ Public Class frmSMSysError
         ChangeInterfaceLanguage()
         Helpers.WorkspaceHelpers.HideWaiting()
         ' Added only after loading finishes; FormClosing removes it again.
-        Global.Shell.MyAccess.AppSession.GetCurrent().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub ShowDgvData()
@@ -38,7 +38,7 @@ Public Class frmSMSysError
         sql = "SELECT 事件编号,事件类型,事件发生时间,功能细节描述,事件等级,操作员 " & _
               "FROM 错误日志记录表"
 
-        da = New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnection())
+        da = New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         dt = New DataTable
         da.Fill(dt)
         Helpers.WorkspaceHelpers.StyleGridDefault(dgvDBList)
@@ -67,7 +67,7 @@ Public Class frmSMSysError
 
         Helpers.WorkspaceHelpers.ShowWaiting("错误日志记录表")
 
-        FinanceCommands.SqlExecutor.ExecuteSQLCommand("DELETE FROM 错误日志记录表", AppConfig.DatabaseModule.GetConnection())
+        FinanceCommands.SqlExecutor.SqlAction("DELETE FROM 错误日志记录表", AppConfig.DatabaseModule.OpenUseConn())
         Status.UsageTelemetry.LogUsage(Logging.AuditLog.FormatRecordText(347, "清空错误日志记录", "Clear Records"))
 
         '刷新显示
@@ -154,7 +154,7 @@ Public Class frmSMSysError
 
     Private Sub frmTempFile_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelp()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -162,7 +162,7 @@ Public Class frmSMSysError
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.ApplyInterfaceLanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDBList)
 
             btnExport.Text = Helpers.WorkspaceHelpers.GetReportValue(Me.Name, btnExport.Name)

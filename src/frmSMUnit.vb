@@ -14,7 +14,7 @@ Public Class frmSMUnit
     Private Sub frmSMUnit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' This form is taken out of the main form's list on close and added back only at the end
         ' of Load.
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         Call WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         If Me.WindowState = FormWindowState.Normal Then WorkspaceHelpers.SaveFormLocation(Me)
 
@@ -41,7 +41,7 @@ Public Class frmSMUnit
         Call Form_Refresh()
         Call ChangeInterfaceLanguage()
         Call WorkspaceHelpers.HideWaiting()
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     Private Sub Form_Refresh()
@@ -53,7 +53,7 @@ Public Class frmSMUnit
             query = "SELECT  UNIT_ID, DESCRIPTION, SORTING FROM SM_UNIT WHERE Active = true ORDER BY  SORTING, DESCRIPTION"
 
             '++++ For Data Adapter query
-            dBAhapter = New OleDbDataAdapter(query, DatabaseModule.GetConnection())
+            dBAhapter = New OleDbDataAdapter(query, DatabaseModule.OpenUseConn())
             '++++ For Data  Command Builder/Update Data
             mCommand = New OleDbCommandBuilder(dBAhapter)
             '++++ Create Data Table
@@ -95,13 +95,13 @@ Public Class frmSMUnit
     End Sub
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     Private Sub frmSMUnit_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.F1 Then Call WorkspaceHelpers.shwHelp()
+        If e.KeyCode = Keys.F1 Then Call WorkspaceHelpers.OpenHelpHTMLFile()
         If e.KeyCode = Keys.F2 Then Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
     End Sub
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     Public Sub ChangeInterfaceLanguage()
         Try
-            Call WorkspaceHelpers.changeControlsText(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
             Call WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
             btnRefresh.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnRefresh.Name)
             btnDelete.Text = WorkspaceHelpers.GetReportValue(Me.Name, btnDelete.Name)

@@ -13,6 +13,10 @@ Imports Text2
 
 Public Class frmSMUserDataFile_new
     Const mFileFilter As String = "'"""
+    ' The program's data folder (DatabaseModule.DATA_FILENAME lies in it). The file-registry query
+    ' is a hidden text, so it is empty.
+    Const g_DataPath As String = "\Data\"
+    Const g_SqlSmUserDataFileInfo As String = ""
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
@@ -20,7 +24,7 @@ Public Class frmSMUserDataFile_new
 
     Private Sub frmSMUserDataFile_new_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Load adds the form to this list and closing removes it again.
-        My.Forms.GetSysComm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmSMUserDataFile_new_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -67,7 +71,7 @@ Public Class frmSMUserDataFile_new
         End If
 
         ChangeInterfaceLanguage()
-        My.Forms.GetSysComm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnBrowseDataFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseDataFile.Click
@@ -113,7 +117,7 @@ Public Class frmSMUserDataFile_new
             ' Single quotes are doubled so that a path containing an apostrophe stays inside the
             ' SQL string literal.
             Dim xSqlString As String = g_SqlSmUserDataFileInfo & txtDataFile.Text.Replace("'", "''") & ";"
-            Dim xOleDbDataAdapter As New OleDbDataAdapter(xSqlString, DatabaseModule.GetSystemConnection())
+            Dim xOleDbDataAdapter As New OleDbDataAdapter(xSqlString, DatabaseModule.OpenSysConn())
             ' The builder supplies the insert and update commands that Update uses below.
             Dim xCmdBuilder As New OleDbCommandBuilder(xOleDbDataAdapter)
             Dim xDataTable As New DataTable
@@ -278,7 +282,7 @@ Public Class frmSMUserDataFile_new
     ''' One handler serves all four input boxes.
     ''' </summary>
     Private Sub txtUserName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFileName.KeyPress, txtConfirmPassword.KeyPress, txtPassword.KeyPress, txtUserName.KeyPress
-        WorkspaceHelpers.KeyDownSelectAll(e)
+        WorkspaceHelpers.CheckIsExcludeChar(e)
     End Sub
 
     Private Sub frmCreateFiles_Form2_Frame1_Form_Frame1_btnOK_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
@@ -287,14 +291,14 @@ Public Class frmSMUserDataFile_new
 
     Private Sub frmInputSmUserDataFileInfo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.OpenHelpMenu_btnMenuSMUserDataFile()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
     End Sub
 
     Public Sub ChangeInterfaceLanguage()
-        WorkspaceHelpers.ChangeFormLanguage(Me)
+        WorkspaceHelpers.ApplyFormLanguage(Me)
     End Sub
 
 

@@ -18,7 +18,7 @@ Partial Public Class frmSMUserDataFile_repair
                                   ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
 
         ' This removes the entry that HandleFormLoad adds; the two calls must stay paired.
-        Shell.MyAccess.AppSession.MainForm().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
 
@@ -43,7 +43,7 @@ Partial Public Class frmSMUserDataFile_repair
 
         ChangeInterfaceLanguage()
         Helpers.WorkspaceHelpers.HideWaiting()
-        Shell.MyAccess.AppSession.MainForm().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub BrowseOldDataFile(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) _
@@ -106,7 +106,7 @@ Partial Public Class frmSMUserDataFile_repair
 
         Helpers.WorkspaceHelpers.ShowWaiting("Make copy")
         ' The waiting indicator is hidden in both branches before a message box is shown.
-        If CopyFileContent(txtOldDataFile.Text, txtNewDataFile.Text) Then
+        If gCopyDataToNewColumns(txtOldDataFile.Text, txtNewDataFile.Text) Then
             Helpers.WorkspaceHelpers.HideWaiting()
             MsgBox(Logging.AuditLog.FormatRecordText(462, StringTable.StringTable.GetString(555294), StringTable.StringTable.GetString(555304)), MsgBoxStyle.Information, AppConfig.DatabaseModule.Title)
             ' Clearing both paths means a second click stops at the empty-source check instead of
@@ -167,7 +167,7 @@ Partial Public Class frmSMUserDataFile_repair
 
     Private Sub HandleKeyPress(ByVal eventSender As Object,
                                ByVal eventArgs As KeyPressEventArgs)
-        Helpers.WorkspaceHelpers.ProcessKeyPress(eventArgs)
+        Helpers.WorkspaceHelpers.ConvertEqualsKeyToShiftTab(eventArgs)
     End Sub
 
 
@@ -178,7 +178,7 @@ Partial Public Class frmSMUserDataFile_repair
     Private Sub HandleKeyDown(ByVal eventSender As Object,
                               ByVal eventArgs As KeyEventArgs)
         If eventArgs.KeyCode = System.Windows.Forms.Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelpContext()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf eventArgs.KeyCode = System.Windows.Forms.Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -186,6 +186,6 @@ Partial Public Class frmSMUserDataFile_repair
 
 
     Public Sub ChangeInterfaceLanguage()
-        Helpers.WorkspaceHelpers.SetLanguage(Me)
+        Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
     End Sub
 End Class

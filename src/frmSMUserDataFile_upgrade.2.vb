@@ -516,13 +516,13 @@ Partial Public Class frmSMUserDataFile_upgrade
                 newDr(StringTable.GetString(572980)) = oldDr(StringTable.GetString(573014))
                 newDr(StringTable.GetString(573048)) = oldDr(StringTable.GetString(573082))
                 ' This query runs once for every source row, so a table of 50 rows makes 50 round
-                ' trips on DatabaseModule.SystemConnection. Reassigning newsql here does not touch
+                ' trips on DatabaseModule.OpenSysConn(). Reassigning newsql here does not touch
                 ' newDa, which already holds its own command text from before the loop.
                 newsql = StringTable.GetString(573116)
                 ' The adapter and table are new objects on each iteration. This column's value
                 ' comes from the system database, not from oldDr, while the columns around it come
                 ' from the source row.
-                Dim sysDa As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(newsql, DatabaseModule.SystemConnection)
+                Dim sysDa As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(newsql, DatabaseModule.OpenSysConn())
                 Dim sysDt As DataTable = New DataTable()
                 sysDa.Fill(sysDt)
                 ' Rows(0) throws IndexOutOfRangeException if the system query returns no rows. The

@@ -9,6 +9,14 @@ Imports AppConfig
 Partial Public Class frmSMUserDataFile_upgrade
     Inherits System.Windows.Forms.Form
 
+    ' The user data file template beside the program (UpgradeUserDataFile copies the same one).
+    ' The messages are texts not in the tree, so they are empty.
+    Private Const SP_DB_UDF_Template_Path As String = "\UserDataFile\TemplateSolleVik.mdb"
+    Private Const msg14 As String = ""
+    Private Const msg15 As String = ""
+    Private Const msg16 As String = ""
+    Private Const msg17 As String = ""
+
 
     ''' <summary>
     ''' Copies the old data file into a fresh copy of the template in three phases. The phases are

@@ -13,8 +13,8 @@ Partial Class frmSMUserDataFile_upgrade
     End Sub
 
     Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        ' Removes the entry that OnFormLoad added to MainForm.mFormList.
-        MainForm.mFormList.Remove(Me)
+        ' Removes the entry that OnFormLoad added to frmMDI.mFormList.
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -33,7 +33,7 @@ Partial Class frmSMUserDataFile_upgrade
         Call WorkspaceHelpers.CenterControlsHorizontally(New Control() {labelOK, labelExit})
 
         Call ChangeInterfaceLanguage()
-        MainForm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub OnSelectOldFileClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectOldFile.Click
@@ -99,7 +99,7 @@ Partial Class frmSMUserDataFile_upgrade
                 ' this order.
                 nSrcFile = nDestFile
                 nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
-                If (ConvertFinance_v7_to_v8(nSrcFile, nDestFile)) Then
+                If (UpgradeDb(nSrcFile, nDestFile)) Then
                     nSrcFile = nDestFile
                     nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
                     If (UpgradeUserDataFile2(nSrcFile, nDestFile)) Then
@@ -118,7 +118,7 @@ Partial Class frmSMUserDataFile_upgrade
         ElseIf V = 6 Then
             nSrcFile = txtOldDataFile.Text
             nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
-            If (ConvertFinance_v7_to_v8(nSrcFile, nDestFile)) Then
+            If (UpgradeDb(nSrcFile, nDestFile)) Then
                 nSrcFile = nDestFile
                 nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
                 If (UpgradeUserDataFile2(nSrcFile, nDestFile)) Then
@@ -219,7 +219,7 @@ Partial Class frmSMUserDataFile_upgrade
 
     Private Sub OnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         ' Only keystrokes accepted by the numeric key filter reach the control.
-        WorkspaceHelpers.frmInputBox_KeyPressValidNumeric(e)
+        WorkspaceHelpers.OnlyNumericKeyPress(e)
 
 
     End Sub
@@ -232,14 +232,14 @@ Partial Class frmSMUserDataFile_upgrade
     Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         ' F1 opens help; F2 toggles the report type and closes forms.
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.HelpFile()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
     End Sub
 
     Public Sub ChangeInterfaceLanguage()
-        Call WorkspaceHelpers._ChangeInterfaceLanguage_AllControls(Me)
+        Call WorkspaceHelpers.ApplyFormLanguage(Me)
     End Sub
 
 End Class

@@ -8,9 +8,15 @@ Imports Status
 
 Public Class frmSMUserPermission
 
+    ' Button images sit in \button like frmSMUserPermission_newUser's icon_save.gif.
+    Private Const c_CheckAll As String = "\button\icon_checkall.gif"
+    Private Const c_CheckNone As String = "\button\icon_checknone.gif"
+    Private Const c_Save As String = "\button\icon_save.gif"
+    Private Const c_ToolIcon_SystemPermission As String = "\button\icon_systempermission.gif"
+
     Private Sub frmSMUserPermission_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Undoes the Add at the end of Load.
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmSMUserPermission_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -28,13 +34,13 @@ Public Class frmSMUserPermission
         UsageTelemetry.LogUsage(AuditLog.FormatRecordText(350, "", ""))
         ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub config_refreshUserList(ByVal usercode As String)
         Try
             Dim commandstr As String = "SELECT * FROM SM_User ORDER BY UserCode"
-            Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.GetConnectionString())
+            Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.OpenUseConn())
             Dim temptable As New DataTable
             da.Fill(temptable)
             dgvUserList.DataSource = temptable
@@ -65,7 +71,7 @@ Public Class frmSMUserPermission
     Private Sub config_RefreshUserPermissionView(ByVal usercode As String)
         Try
             Dim commandStr As String = "select * from sm_permission where usercode = ?"
-            Dim da As New OleDb.OleDbDataAdapter(commandStr, DatabaseModule.GetConnectionString())
+            Dim da As New OleDb.OleDbDataAdapter(commandStr, DatabaseModule.OpenUseConn())
             ' OleDb binds "?" markers by position, so the parameter name is not matched against
             ' the SQL.
             da.SelectCommand.Parameters.AddWithValue("usercode", If(usercode, ""))
@@ -92,7 +98,7 @@ Public Class frmSMUserPermission
 
     Private Sub frmSMUserPermission_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.ShowHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -100,7 +106,7 @@ Public Class frmSMUserPermission
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            WorkspaceHelpers.ResetFormProperties(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
             ' The labels join a fixed text with a name from the setup data, so they are rebuilt
             ' after ResetFormProperties.
             AuditItem_userDefine1_manage.Text = AuditLog.FormatRecordText(278, "", "") + SetupData.GetSetupValue()
@@ -155,7 +161,7 @@ Public Class frmSMUserPermission
 
             WorkspaceHelpers.ShowWaiting(usercode)
             Dim commandstr As String = "select * from sm_user where usercode = ?"
-            Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.GetConnectionString())
+            Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("usercode", usercode)
             Dim temptable As New DataTable
 
@@ -209,7 +215,7 @@ Public Class frmSMUserPermission
             Dim usercode As String = CStr(dgvUserList.CurrentRow.Cells("UserCode").Value)
 
             Dim commandstr As String = "select * from sm_permission where usercode = ?"
-            Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.GetConnectionString())
+            Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("usercode", If(usercode, ""))
             ' The builder supplies the UPDATE used at da.Update; it too relies on a key in
             ' sm_permission.

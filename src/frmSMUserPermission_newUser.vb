@@ -5,7 +5,7 @@ Public Class frmSMUserPermission_newUser
 #Region "Form - Event"
 
     Private Sub frmSMUserPermission_newUser_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Shell.MyAccess.AppSession.GetCurrent().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
     Private Sub frmSMUserPermission_newUser_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -22,7 +22,7 @@ Public Class frmSMUserPermission_newUser
         ChangeInterfaceLanguage()
         Helpers.WorkspaceHelpers.HideWaiting()
         ' The form is added to the session list here and removed in FormClosing.
-        Shell.MyAccess.AppSession.GetCurrent().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     ''' <summary>
     ''' KeyPreview is set on the form, so F1 and F2 reach this handler even when a text box has
@@ -30,7 +30,7 @@ Public Class frmSMUserPermission_newUser
     ''' </summary>
     Private Sub frmSMUserPermission_newUser_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Call Helpers.WorkspaceHelpers.FindData()
+            Call Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -42,7 +42,7 @@ Public Class frmSMUserPermission_newUser
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Call Helpers.WorkspaceHelpers.ChangeInterfaceLanguage(Me)
+            Call Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub
@@ -69,13 +69,13 @@ Public Class frmSMUserPermission_newUser
             ' The whole table is loaded only so NewRow has its schema. The command builder
             ' supplies the INSERT that Update runs.
             strSql = "SELECT * FROM tbSMUserPermission"
-            OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.GetConnection())
+            OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
             cb = New OleDb.OleDbCommandBuilder(OleDbDataAdapter)
             DataTable = New DataTable
             OleDbDataAdapter.Fill(DataTable)
             DataRow = DataTable.NewRow
             DataRow("mUserName") = strUserName.Text
-            DataRow("mUserPassword") = CryptoHelpers.PasswordHasher.Encrypt(strPassword.Text, "P_")
+            DataRow("mUserPassword") = CryptoHelpers.PasswordHasher.HashPassword(strPassword.Text, "P_")
             DataTable.Rows.Add(DataRow)
             ' The user row is committed here, on its own. An exception in the permission steps
             ' below leaves this row in place and goes to the Catch.
@@ -85,14 +85,14 @@ Public Class frmSMUserPermission_newUser
             ' becomes a permission row for the new user, unlocked. If there are none, the user
             ' gets no permission rows.
             strSql = "SELECT * FROM tbSMUserCompany WHERE mCompanyId = " & Security.RecordLookup.FilterValue & " AND mUserName ='****'"
-            OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.GetConnection())
+            OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
             cb = New OleDb.OleDbCommandBuilder(OleDbDataAdapter)
             DataTable = New DataTable
             OleDbDataAdapter.Fill(DataTable)
 
             strSql = "SELECT * FROM tbSMPermission"
             Dim xOleDbDataAdapter As OleDb.OleDbDataAdapter
-            xOleDbDataAdapter = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.GetConnection())
+            xOleDbDataAdapter = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
             cb = New OleDb.OleDbCommandBuilder(xOleDbDataAdapter)
             Dim xDataTable As DataTable
             xDataTable = New DataTable
@@ -144,7 +144,7 @@ Public Class frmSMUserPermission_newUser
             End If
 
             Dim strSql = "SELECT * FROM tbSMUserPermission WHERE mUserName = ?"
-            Dim OleDbDataAdapter As New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.GetConnection())
+            Dim OleDbDataAdapter As New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
             OleDbDataAdapter.SelectCommand.Parameters.AddWithValue("@mUserName", strUserName.Text)
             Dim DataTable As New DataTable
             OleDbDataAdapter.Fill(DataTable)
@@ -162,7 +162,7 @@ Public Class frmSMUserPermission_newUser
     End Function
 
     Private Sub Button_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles strPassword.KeyPress, strConfirmPassword.KeyPress, strUserName.KeyPress
-        Call Helpers.WorkspaceHelpers.KeyPressEnter(e)
+        Call Helpers.WorkspaceHelpers.EnterKeyToTab(e)
     End Sub
 
 #End Region

@@ -1,7 +1,7 @@
 Public Class frmSMSystemInformation
 
     Private Sub frmSMSystemInformation_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Global.Shell.MyAccess.AppSession.GetMainForm().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmSMSystemInformation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -39,7 +39,7 @@ Public Class frmSMSystemInformation
         ChangeInterfaceLanguage()
         Global.Helpers.WorkspaceHelpers.HideWaiting()
         ' The form joins mFormList last and leaves it in FormClosing; keep these paired.
-        Global.Shell.MyAccess.AppSession.GetMainForm().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     ''' <summary>
@@ -47,7 +47,7 @@ Public Class frmSMSystemInformation
     ''' </summary>
     Private Sub frmSMSystemInformation_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Call Global.Helpers.WorkspaceHelpers.HelpF1_PopupPDFGuideManual()
+            Call Global.Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call Global.Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -55,7 +55,7 @@ Public Class frmSMSystemInformation
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Global.Helpers.WorkspaceHelpers.LanguageControlReference(Me)
+            Global.Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub

@@ -10,7 +10,7 @@ Partial Public Class frmUserDefineReport
     Private Sub HandleFunctionKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         ' F3 is matched but has no action, so it is consumed here without effect.
         If e.KeyCode = Keys.F1 Then
-            FReportSetting()
+            OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             ToggleReportTypeAndCloseForms()
         ElseIf e.KeyCode = Keys.F3 Then
@@ -28,7 +28,7 @@ Partial Public Class frmUserDefineReport
         Try
             ' Runs first, so the menu captions set below take precedence over anything it set on
             ' the same items.
-            Call GFChangeLanguageToEnglish(Me)
+            Call ApplyFormLanguage(Me)
 
             btnFile.Text = GetReportValue(Me.Name, btnFile.Name)
             btnEdit.Text = GetReportValue(Me.Name, btnEdit.Name)
@@ -72,10 +72,10 @@ Partial Public Class frmUserDefineReport
     End Sub
 
     ''' <summary>
-    ''' Every keystroke in the cell box passes through SetKeyCode before it reaches the text.
+    ''' Every keystroke in the cell box passes through ConvertEqualsKeyToShiftTab before it reaches the text.
     ''' </summary>
     Private Sub HandleKeyPressFilter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCellValue.KeyPress
-        Call SetKeyCode(e)
+        Call ConvertEqualsKeyToShiftTab(e)
     End Sub
 
     ''' <summary>

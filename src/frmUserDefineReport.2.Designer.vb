@@ -4,7 +4,7 @@ Partial Class frmUserDefineReport
     Friend WithEvents panelCalc As Controls2.ExtraInfoPanel
     Friend WithEvents rbResult As System.Windows.Forms.RadioButton
     Friend WithEvents rbFormula As System.Windows.Forms.RadioButton
-    Friend WithEvents comboReportPeriod As PeriodComboBox
+    Friend WithEvents comboReportPeriod As OutlinedComboBox
     Friend WithEvents txtActiveCell As Controls2.InputTextBox
     Friend WithEvents btnCellFormulaWizard As System.Windows.Forms.Button
     Friend WithEvents txtCellValue As Controls2.InputTextBox

@@ -116,22 +116,28 @@ Partial Public Class frmUserDefineReport
         frmUserDefineReport_Resize(Me, New System.EventArgs())
     End Sub
 
+    ' Grid1 fills the client area to the right of its left edge and below the toolbars.
+    Private Sub frmUserDefineReport_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        Grid1.Width = Math.Max(0, Me.ClientSize.Width - Grid1.Left)
+        Grid1.Height = Math.Max(0, Me.ClientSize.Height - Grid1.Top)
+    End Sub
+
     Private Sub ConfirmSaveOnClose(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If mfModified Then
             Dim dr As DialogResult = MessageBox.Show(AuditLog.FormatRecordText(218, StringTable.StringTable.GetString(676016), StringTable.StringTable.GetString(676026)), DatabaseModule.Title, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             If dr = System.Windows.Forms.DialogResult.Yes Then
                 SaveReport()
-                m.mFormList.Remove(Me)
+                My.Forms.frmMDI.mFormList.Remove(Me)
             ElseIf dr = System.Windows.Forms.DialogResult.No Then
-                m.mFormList.Remove(Me)
+                My.Forms.frmMDI.mFormList.Remove(Me)
             ElseIf dr = System.Windows.Forms.DialogResult.Cancel Then
-                ' Cancel keeps the form open and still registered in m.mFormList, while Yes and No
+                ' Cancel keeps the form open and still registered in frmMDI.mFormList, while Yes and No
                 ' both unregister it. Closing the message box with its close button also returns
                 ' Cancel.
                 e.Cancel = True
             End If
         Else
-            m.mFormList.Remove(Me)
+            My.Forms.frmMDI.mFormList.Remove(Me)
         End If
         ' This runs on every branch, including Cancel. It stores bounds only in the Normal state,
         ' so maximised or minimised bounds are never saved.
@@ -160,7 +166,7 @@ Partial Public Class frmUserDefineReport
             Dim sSQL As String
             ' Ascending order lists the oldest period first in the combo.
             sSQL = "Select * From SMSCompanyReportPeriod Order By ReportDate Asc"
-            Dim oleDbDataAdapter1 As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.ConnOfStandardReportStructure())
+            Dim oleDbDataAdapter1 As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(sSQL, DatabaseModule.OpenSysConn())
             Dim t As DataTable
             t = New DataTable
             oleDbDataAdapter1.Fill(t)
@@ -185,7 +191,7 @@ Partial Public Class frmUserDefineReport
         WorkspaceHelpers.HideWaiting()
         ' The form is registered only once Load completes, and every branch of ConfirmSaveOnClose
         ' that lets it close removes it again.
-        m.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub InsertRowAbove(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -50,7 +50,7 @@ Partial Public Class frmUserDefineReport
             ' Insert entry into "Report"
             '-------------------------------
             strSQL = "SELECT * FROM Report"
-            da = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             ' The command builder must exist before Update so the adapter has an INSERT command
             ' for the added row.
             cdb = New OleDbCommandBuilder(da)
@@ -94,7 +94,7 @@ Partial Public Class frmUserDefineReport
             ' Insert entries into "Column"
             '-------------------------------
             strSQL = "SELECT * FROM Column"
-            da = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.GetConnection())
+            da = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             ' A new builder is needed because the adapter was replaced for the Column table.
             cdb = New OleDbCommandBuilder(da)
             tbl = New DataTable()

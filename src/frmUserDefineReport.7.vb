@@ -23,7 +23,7 @@ Partial Public Class frmUserDefineReport
 
             Dim strSQL As String = StringTable.StringTable.GetString(680596) & CStr(mintReportID)
 
-            Dim mdaAES As New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+            Dim mdaAES As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
 
             Dim dtbAES As New DataTable
 
@@ -52,7 +52,7 @@ Partial Public Class frmUserDefineReport
 
             strSQL = StringTable.StringTable.GetString(680864) & CStr(mintReportID) & StringTable.StringTable.GetString(681378)
 
-            Dim mdaSEC As New OleDbDataAdapter(strSQL, DatabaseModule.GetConnection())
+            Dim mdaSEC As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
 
             _formulaTable = New DataTable
 

@@ -38,7 +38,7 @@ Partial Public Class frmUserDefineReport
 
             'save design report file and model
             sSQL = "SELECT FileContent, NumberOfModels FROM UserDefineReportList WHERE ReportID =" & mintReportID
-            adp = New OleDbDataAdapter(sSQL, DatabaseModule.GetConnection())
+            adp = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             cb = New OleDbCommandBuilder(adp)
             rs = New DataTable
 
@@ -52,7 +52,7 @@ Partial Public Class frmUserDefineReport
 
             'Update model cells
             sSQL = "SELECT * FROM [UserDefineReport" & mintReportID & "]"
-            adp = New OleDbDataAdapter(sSQL, DatabaseModule.GetConnection())
+            adp = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             cb = New OleDbCommandBuilder(adp)
             rs = New DataTable
 

@@ -64,7 +64,7 @@ Partial Class frmUserDefineReport
         Me.btnCellFormulaWizard = New System.Windows.Forms.Button
         Me.btnCalculate = New System.Windows.Forms.Button
         Me.txtCellValue = New SolleVik.Controls2.InputTextBox
-        Me.comboReportPeriod = New PeriodComboBox
+        Me.comboReportPeriod = New OutlinedComboBox
         Me.labelReportPeriod = New System.Windows.Forms.Label
         Me.rbResult = New System.Windows.Forms.RadioButton
         Me.rbFormula = New System.Windows.Forms.RadioButton

@@ -73,7 +73,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
     End Sub
 
     Private Sub OnParamKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFormula.KeyPress
-        Helpers.WorkspaceHelpers.FilterKeyPress(e)
+        Helpers.WorkspaceHelpers.CheckIsExcludeChar(e)
     End Sub
 
     Private Sub OnFormulaKeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFormula.KeyUp
@@ -151,7 +151,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
     End Sub
 
     Private Sub OnFormClosingUntrack(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -165,7 +165,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
         Me.ChangeInterfaceLanguage()
         Helpers.WorkspaceHelpers.HideWaiting()
         ' This entry is removed again by OnFormClosingUntrack.
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
         ' If the report has no active cell or the read fails, the formula box stays empty.
         Try

@@ -16,7 +16,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
 
         strSQL1 = "Select * from ItemType"
 
-        a = New OleDbDataAdapter(strSQL1, DatabaseModule.accDBOpenRead())
+        a = New OleDbDataAdapter(strSQL1, DatabaseModule.OpenUseConn())
         rs = New DataTable()
 
         a.Fill(rs)
@@ -57,7 +57,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
 
         strSQL1 = "Select * from StepCode"
 
-        s = New OleDbDataAdapter(strSQL1, DatabaseModule.sysDBOpenRead())
+        s = New OleDbDataAdapter(strSQL1, DatabaseModule.OpenSysConn())
 
         rsStep = New DataTable()
 
@@ -115,7 +115,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
 
         strSQL1 = "Select * from CashFlow"
 
-        a = New OleDbDataAdapter(strSQL1, DatabaseModule.accDBOpenRead())
+        a = New OleDbDataAdapter(strSQL1, DatabaseModule.OpenUseConn())
         rs = New DataTable()
 
         a.Fill(rs)
@@ -142,7 +142,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
 
         strSQL1 = "Select * from CashFlowItem Order By seq"
 
-        a = New OleDbDataAdapter(strSQL1, DatabaseModule.sysDBOpenRead())
+        a = New OleDbDataAdapter(strSQL1, DatabaseModule.OpenSysConn())
         rs = New DataTable()
 
         a.Fill(rs)
@@ -165,7 +165,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
 
         strSQL1 = "Select * from MathFunction"
 
-        a = New OleDbDataAdapter(strSQL1, DatabaseModule.accDBOpenRead())
+        a = New OleDbDataAdapter(strSQL1, DatabaseModule.OpenUseConn())
         rs = New DataTable()
 
         a.Fill(rs)
@@ -191,7 +191,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
 
         strSQL1 = "Select * from MiscFunction"
 
-        a = New OleDbDataAdapter(strSQL1, DatabaseModule.accDBOpenRead())
+        a = New OleDbDataAdapter(strSQL1, DatabaseModule.OpenUseConn())
         rs = New DataTable()
 
         a.Fill(rs)
@@ -306,4 +306,25 @@ Partial Public Class frmUserDefineReport_formulaWizard
         InsertText(tempStr)
 
     End Sub
+    ' Step 1 of the wizard is the account range: both codes must be filled in.
+    Private Function isValidStep1() As Boolean
+        If strStartCode.Text.Length = 0 Then
+            strStartCode.Focus()
+            Return False
+        End If
+        If strEndCode.Text.Length = 0 Then
+            strEndCode.Focus()
+            Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Looks up one of the program's own texts by key. The texts are not in the source tree,
+    ''' so the result is an empty string.
+    ''' </summary>
+    Private Function rm(ByVal key As String) As String
+        Return String.Empty
+    End Function
+
 End Class

@@ -30,7 +30,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
    ''' </summary>
    Private Sub OnFormKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
       If e.KeyCode = Keys.F1 Then
-         Helpers.WorkspaceHelpers.ShowHelp()
+         Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
       ElseIf e.KeyCode = Keys.F2 Then
          Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
       End If
@@ -39,26 +39,26 @@ Partial Public Class frmUserDefineReport_formulaWizard
    Public Sub ChangeInterfaceLanguage()
       ' Any exception skips the remaining steps and never reaches the caller.
       Try
-         Helpers.WorkspaceHelpers.ApplyObjectCaptions(Me)
+         Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
          ' The report type picks which set of five statements runs.
          If Helpers.WorkspaceHelpers.ReportType = "" Then
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
          ElseIf Helpers.WorkspaceHelpers.ReportType = "" Then
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
          Else
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
-            FinanceCommands.SqlExecutor.ExecuteNonQuery("", AppConfig.DatabaseModule.GetConnection())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
+            FinanceCommands.SqlExecutor.SqlAction("", AppConfig.DatabaseModule.OpenUseConn())
          End If
 
       Catch

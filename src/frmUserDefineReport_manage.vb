@@ -12,7 +12,7 @@ Public Class frmUserDefineReport_manage
     End Sub
 
     Private Sub frmUserDefineReport_manage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        mMainFrm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
         ' Location is saved only in the Normal state, so minimized or maximized bounds are never
         ' stored.
@@ -35,7 +35,7 @@ Public Class frmUserDefineReport_manage
         Call WorkspaceHelpers.HideWaiting()
 
         ' Registered here and removed in FormClosing.
-        mMainFrm.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
 
         Call LoadReportList()
         UsageTelemetry.LogUsage(AuditLog.FormatRecordText(352, "屏幕快捷键说明：F1=增加行，F2=打开单据列表", ""))
@@ -44,7 +44,7 @@ Public Class frmUserDefineReport_manage
     Public Sub LoadReportList()
         Try
             Dim mSQLstring As String = "Select * From fn_user_reports "
-            Dim mDataAdapter As New OleDb.OleDbDataAdapter(mSQLstring, DatabaseModule.g_Conn)
+            Dim mDataAdapter As New OleDb.OleDbDataAdapter(mSQLstring, DatabaseModule.OpenUseConn())
             Dim mDataTable As New DataTable
             mDataAdapter.Fill(mDataTable)
             dgvDataList.DataSource = mDataTable
@@ -78,7 +78,7 @@ Public Class frmUserDefineReport_manage
         If ImeHelper.ActivateMdiChildByName("frmUserDefineReport") = False Then
             Call WorkspaceHelpers.ShowWaiting("frmUserDefineReport")
             WorkspaceHelpers.UserDefineReportForm = New frmUserDefineReport
-            WorkspaceHelpers.UserDefineReportForm.MdiParent = mMainFrm
+            WorkspaceHelpers.UserDefineReportForm.MdiParent = My.Forms.frmMDI
             WorkspaceHelpers.UserDefineReportForm.Show()
 
             Dim mReportID As Integer
@@ -102,7 +102,7 @@ Public Class frmUserDefineReport_manage
         If ImeHelper.ActivateMdiChildByName("frmUserDefineReport") = False Then
             Call WorkspaceHelpers.ShowWaiting("frmUserDefineReport")
             WorkspaceHelpers.UserDefineReportForm = New frmUserDefineReport
-            WorkspaceHelpers.UserDefineReportForm.MdiParent = mMainFrm
+            WorkspaceHelpers.UserDefineReportForm.MdiParent = My.Forms.frmMDI
             WorkspaceHelpers.UserDefineReportForm.Show()
             WorkspaceHelpers.UserDefineReportForm.LoadReport(mReportID)
         Else
@@ -134,7 +134,7 @@ Public Class frmUserDefineReport_manage
                 ' the DELETE from this SELECT, so that source must return its key columns or
                 ' Update fails.
                 Dim mSQLstring As String = "Select * From " & dgvDataList.CurrentRow.Cells(5).Value & ""
-                Dim mDataAdapter As New OleDb.OleDbDataAdapter(mSQLstring, DatabaseModule.g_Conn)
+                Dim mDataAdapter As New OleDb.OleDbDataAdapter(mSQLstring, DatabaseModule.OpenUseConn())
                 Dim mCommandBuilder As New OleDb.OleDbCommandBuilder(mDataAdapter)
                 Dim mDataTable As New DataTable
                 mDataAdapter.Fill(mDataTable)
@@ -165,7 +165,7 @@ Public Class frmUserDefineReport_manage
     ''' </summary>
     Private Sub frmUserDefineReport_manage_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown '增加快捷键功能
         If e.KeyCode = Keys.F1 Then 'F1
-            Call WorkspaceHelpers.F1_Command()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then 'F2
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -173,7 +173,7 @@ Public Class frmUserDefineReport_manage
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Call WorkspaceHelpers.ChangeControlLanguage(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
             Call WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
             Me.btnOpen.Text = WorkspaceHelpers.GetReportValue(Me.Name, Me.btnOpen.Name)
             Me.btnNew.Text = WorkspaceHelpers.GetReportValue(Me.Name, Me.btnNew.Name)

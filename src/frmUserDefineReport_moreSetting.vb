@@ -10,7 +10,7 @@ Public Class frmUserDefineReport_moreSetting
 
         ' Takes this form out of the main report form's list, so the list does not keep a closed
         ' form.
-        Shell.MyAccess.Forms.MainReportForm.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
 
@@ -219,7 +219,7 @@ Public Class frmUserDefineReport_moreSetting
     ''' </summary>
     Private Sub frmUserDefineReport_moreSetting_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowSummaryReport()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -228,7 +228,7 @@ Public Class frmUserDefineReport_moreSetting
     Public Sub ChangeInterfaceLanguage()
         ' If the language change fails, the form keeps its current texts and no error is shown.
         Try
-            Helpers.WorkspaceHelpers.ChangeUILanguage(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
 
         Catch eex As Exception
             Exit Sub

@@ -5,14 +5,13 @@ Imports DataConversion
 Imports FileTextHelpers
 Imports Helpers
 Imports Logging
-Imports Shell
 
 Public Class frmUserDefineReport_new
 
 
     Private Sub frmUserDefineReport_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Undoes the Add in Load, so the module's form list does not keep a form that has closed.
-        MyAccess.AppSession.GetCurrentModule().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmUserDefineReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -31,14 +30,14 @@ Public Class frmUserDefineReport_new
         ChangeInterfaceLanguage()
         Call WorkspaceHelpers.HideWaiting()
         'Add this form to the global form list
-        Call MyAccess.AppSession.GetCurrentModule().mFormList.Add(Me)
+        Call My.Forms.frmMDI.mFormList.Add(Me)
 
 
         Dim SQLStr As String
         ' Only active templates are offered as copy sources. New templates are saved with
         ' ActiveReport = False, so they do not show up here.
         SQLStr = "SELECT * FROM ReportNumber where ActiveReport = 1 "
-        Dim Reader As New OleDbDataAdapter(SQLStr, DatabaseModule.Cnn())
+        Dim Reader As New OleDbDataAdapter(SQLStr, DatabaseModule.OpenUseConn())
         Dim Data As New DataTable
         Reader.Fill(Data)
         ' Setting DataSource fires SelectedIndexChanged. The name suggestion is not applied here
@@ -66,7 +65,7 @@ Public Class frmUserDefineReport_new
                     Return False
                 End If
             ElseIf Me.labelImportExternalReport.Checked Then
-                If ImeHelper.EmptyString(txtFileName) Then
+                If ImeHelper.IsEmptyValue(txtFileName.Text) Then
                     MsgBox(AuditLog.FormatRecordText(243, "Bạn chưa chọn tên tập tin cần nhập từ bên ngoài ", ""), MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, DatabaseModule.Title)
                     btnInputFileName.Focus()
                     Return False
@@ -92,7 +91,7 @@ Public Class frmUserDefineReport_new
     ''' </summary>
     Private Sub frmUserDefineReport_Keydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Call WorkspaceHelpers.ToggleShortcuts()
+            Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             Call WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -100,7 +99,7 @@ Public Class frmUserDefineReport_new
 
     Public Sub ChangeInterfaceLanguage()
         Try
-            Call WorkspaceHelpers._ChangeInterfaceLanguage(Me)
+            Call WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
         End Try
     End Sub
@@ -180,7 +179,7 @@ Public Class frmUserDefineReport_new
         Dim SQLStr As String
 
         SQLStr = "SELECT * FROM ReportNumber"
-        Dim ReportNumberAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.Cnn())
+        Dim ReportNumberAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.OpenUseConn())
         Dim ReportNumberCommandBuilder As New OleDbCommandBuilder(ReportNumberAdapter)
         Dim ReportNumberTable As New DataTable
         ReportNumberAdapter.Fill(ReportNumberTable)
@@ -199,7 +198,7 @@ Public Class frmUserDefineReport_new
         reportNumberRow("ReportName2") = txtReportName.Text
         reportNumberRow("ReportName3") = txtReportName.Text
         SQLStr = "SELECT * FROM UserInfo"
-        Dim UserInfoAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.cnUser)
+        Dim UserInfoAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.OpenSysConn())
         Dim userinfoTable As New DataTable
         UserInfoAdapter.Fill(userinfoTable)
         ' This takes DatabaseName from the first UserInfo row. An empty UserInfo table throws
@@ -214,7 +213,7 @@ Public Class frmUserDefineReport_new
         ReportNumberAdapter.Update(ReportNumberTable)
 
         SQLStr = "SELECT * FROM ReportColType"
-        Dim colTypeAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.Cnn())
+        Dim colTypeAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.OpenUseConn())
         Dim colTypeCommandBuilder As New OleDbCommandBuilder(colTypeAdapter)
         Dim colTypeTable As New DataTable
         colTypeAdapter.Fill(colTypeTable)
@@ -240,7 +239,7 @@ Public Class frmUserDefineReport_new
         Dim SQLStr As String
 
         SQLStr = "SELECT * FROM ReportNumber"
-        Dim ReportNumberAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.Cnn())
+        Dim ReportNumberAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.OpenUseConn())
         Dim ReportNumberCommandBuilder As New OleDbCommandBuilder(ReportNumberAdapter)
         Dim ReportNumberTable As New DataTable
         ReportNumberAdapter.Fill(ReportNumberTable)
@@ -255,7 +254,7 @@ Public Class frmUserDefineReport_new
         ' ChkInput has already made sure SelectedValue is not Nothing. If the source row was
         ' deleted after the list loaded, Rows(0) below throws.
         SQLStr = "SELECT * FROM ReportNumber where ReportNumber=" & CInt(comboExistReport.SelectedValue)
-        Dim existReportNumberAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.Cnn())
+        Dim existReportNumberAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.OpenUseConn())
         Dim existReportNumberTable As New DataTable
         existReportNumberAdapter.Fill(existReportNumberTable)
 
@@ -279,14 +278,14 @@ Public Class frmUserDefineReport_new
         ' The whole table is filled only to get its schema for NewRow. Update resends none of the
         ' loaded rows.
         SQLStr = "SELECT * FROM ReportColType"
-        Dim colTypeAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.Cnn())
+        Dim colTypeAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.OpenUseConn())
         Dim colTypeCommandBuilder As New OleDbCommandBuilder(colTypeAdapter)
         Dim colTypeTable As New DataTable
         colTypeAdapter.Fill(colTypeTable)
 
         ' A source with no column rows produces a template with no columns.
         SQLStr = "SELECT * FROM ReportColType where ReportNumber=" & CInt(comboExistReport.SelectedValue)
-        Dim existColTypeAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.Cnn())
+        Dim existColTypeAdapter As New OleDbDataAdapter(SQLStr, DatabaseModule.OpenUseConn())
         Dim existColTypeTable As New DataTable
         existColTypeAdapter.Fill(existColTypeTable)
         Dim colRow As DataRow

@@ -4,7 +4,7 @@ Public Class frmVendor
     Private Sub frmVendor_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The form is added to this list only at the end of Load, so only fully loaded forms are
         ' ever in it.
-        My.Forms.frmMain.mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
 
         ' The window position is saved only in the Normal state, so maximized or minimized bounds
         ' are never stored.
@@ -45,7 +45,7 @@ Public Class frmVendor
 
         Helpers.WorkspaceHelpers.HideWaiting()
 
-        My.Forms.frmMain.mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
         mOperation = StringTable.StringTable.GetString(702392)
@@ -114,7 +114,7 @@ Public Class frmVendor
                 Dim mSqlValue As String = Replace(mResult, "'", "''")
 
                 Sql = StringTable.StringTable.GetString(702642) & mSqlValue & StringTable.StringTable.GetString(702764)
-                Dim daCheck As New OleDb.OleDbDataAdapter(Sql, AppConfig.DatabaseModule.ConnectionString())
+                Dim daCheck As New OleDb.OleDbDataAdapter(Sql, AppConfig.DatabaseModule.connstr)
 
                 Dim tblCheck As New DataTable
                 daCheck.Fill(tblCheck)
@@ -130,7 +130,7 @@ Public Class frmVendor
                 End If
 
                 Sql = StringTable.StringTable.GetString(702790) & mSqlValue & StringTable.StringTable.GetString(702878)
-                Dim da As New OleDb.OleDbDataAdapter(Sql, AppConfig.DatabaseModule.ConnectionString())
+                Dim da As New OleDb.OleDbDataAdapter(Sql, AppConfig.DatabaseModule.connstr)
                 ' The command builder derives the DELETE that da.Update sends from this SELECT, so
                 ' the query must return the table's key column.
                 Dim cb As New OleDb.OleDbCommandBuilder(da)
@@ -231,7 +231,7 @@ Public Class frmVendor
     End Sub
     Private Sub frmVendor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.ShowHelpFile()
+            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             ' KeyPreview lets the form see F1 and F2 before the grid does.
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
@@ -239,7 +239,7 @@ Public Class frmVendor
     End Sub
     Public Sub ChangeInterfaceLanguage()
         Try
-            Helpers.WorkspaceHelpers.TranslateInterface(Me)
+            Helpers.WorkspaceHelpers.ApplyFormLanguage(Me)
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDBList)
 
             btnNew.Text = Helpers.WorkspaceHelpers.GetReportValue(Me.Name, btnNew.Name)

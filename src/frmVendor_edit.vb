@@ -21,7 +21,7 @@ Public Class frmVendor_edit
     ''' </summary>
     Private Sub frmVendor_edit_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' --- Remove this form from the global form list ---
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Remove(Me)
+        My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
     Private Sub frmVendor_edit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -51,7 +51,7 @@ Public Class frmVendor_edit
         '--------------------------------------------------------------
         Dim strC As String
         strC = "Select * From Vendor_Loai"
-        Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(strC, DatabaseModule.GetConnection())
+        Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(strC, DatabaseModule.OpenUseConn())
         Dim dt As DataTable = New DataTable
         adapter.Fill(dt)
         ' Vendor_Loai must have "Text" and "Value" columns for the display and value members.
@@ -116,7 +116,7 @@ Public Class frmVendor_edit
         WorkspaceHelpers.HideWaiting()
 
         ' --- Add this form into the global form list ---
-        Shell.MyAccess.AppSession.GetInstance().mFormList.Add(Me)
+        My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click, labelSave.Click
@@ -171,7 +171,7 @@ Public Class frmVendor_edit
             ' code in sub
             Dim strC As String
             strC = "Select * From Vendor"
-            Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(strC, DatabaseModule.GetConnection())
+            Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(strC, DatabaseModule.OpenUseConn())
             ' The command builder derives the INSERT from this Select, so the Select must cover
             ' every column set below.
             Dim cb As OleDbCommandBuilder = New OleDbCommandBuilder(adapter)
@@ -232,7 +232,7 @@ Public Class frmVendor_edit
 
             Dim strC As String
             strC = "Select * From [Vendor] Where [VendorID] = ?"
-            Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(strC, DatabaseModule.GetConnection())
+            Dim adapter As OleDbDataAdapter = New OleDbDataAdapter(strC, DatabaseModule.OpenUseConn())
             ' OLE DB matches "?" placeholders by position. The parameter name is not used for the
             ' match.
             adapter.SelectCommand.Parameters.AddWithValue("@VendorID", strVendorID.Text)
@@ -321,7 +321,7 @@ Public Class frmVendor_edit
     Private Sub Form_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
             ' Help
-            WorkspaceHelpers.ShowFormHelp()
+            WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
             WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If
@@ -331,7 +331,7 @@ Public Class frmVendor_edit
         Try
             ' changing language
             '----------------------------------------------------------------------------------------------
-            WorkspaceHelpers.ChangeFormLanguage(Me)
+            WorkspaceHelpers.ApplyFormLanguage(Me)
         Catch
             ' do nothing
         End Try

@@ -37,12 +37,15 @@ Module DatabaseModule
     Public sysconn As System.Data.OleDb.OleDbConnection       '基础系统数据库连接，打开基础系统时即打开，不关闭
     Public SysDaObject As OleDbDataAdapter  '缓存数据集
     Public SysDatable As DataTable          '缓存数据对象
+    Public xmSysExit As Boolean             'True: closing the main window ends the program without asking (frmSMExit sets it when the user exits)
+    Public RestartRequired As Boolean       'set when the program must be started again (frmGLCloseCurrentPeriod_undo)
+    Public DBName As String                 'full path of the data file in use
     Public Function ReadMsgBoxCaption() As Boolean
         Try
             Dim mstr As String
             ' StartupPath has no trailing backslash and DATA_FILENAME starts with one, so "C:\App"
             ' gives "...C:\App\Data\Sample.efd".
-            mstr = "[显示对话框的上方标题]" + Application.StartupPath + DATA_FILENAME
+            mstr = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" + Application.StartupPath + DATA_FILENAME
             connstr = mstr
             Return True
         Catch
@@ -103,7 +106,7 @@ Module DatabaseModule
             sDbSysFileName = spath
             ' spath is a folder without a trailing backslash, e.g. "D:\Base" gives
             ' "D:\Base\Data\CashFlow.mdb".
-            tmpstr = "[基础设置数据库]" + spath + "\Data\CashFlow.mdb"
+            tmpstr = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" + spath + "\Data\CashFlow.mdb"
             connsysstr = tmpstr
             Return True
         Catch
@@ -271,6 +274,108 @@ Module DatabaseModule
         Catch
         End Try
         Return
+    End Sub
+
+    ''' <summary>
+    ''' At start (frmMDI_Load): the base system's path and its settings table ([系统设置表], read
+    ''' into SysDatable by InitSofeMasterDatabase). The base system is optional, so a missing file
+    ''' leaves SysDatable empty and still gives True.
+    ''' </summary>
+    Public Function GetCommonToolInformation() As Boolean
+        If Not SetSysPath(Application.StartupPath) Then Return False
+        InitSofeMasterDatabase()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' At start (frmMDI_Load): opens the data file (DATA_FILENAME beside the program) whose
+    ''' SYSTEMSETTING, USERLOGIN and settings tables frmMDI reads next. False when it cannot be
+    ''' opened (InitConn has then told the user).
+    ''' </summary>
+    Public Function GetSystemSetting() As Boolean
+        If Not ReadMsgBoxCaption() Then Return False
+        DBName = Application.StartupPath + DATA_FILENAME
+        Return InitConn()
+    End Function
+
+    ''' <summary>
+    ''' The data version of a data file. The version is not kept in the file: a file that reads as
+    ''' a data file of this program (it holds SYSTEMSETTING) is made from this version's template
+    ''' (VOUCHER_TEMPLET_NAME) and so has SCY_SOLLEVIK_VERSION. Any other file gives the text that
+    ''' frmSMUserDataFile_upgrade checks for.
+    ''' </summary>
+    Public Function GetDataVersion(ByVal sFileName As String) As String
+        Dim fileConn As New OleDbConnection("PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & sFileName)
+        Try
+            fileConn.Open()
+            Dim tmpAdapter As New OleDbDataAdapter("select * from SYSTEMSETTING", fileConn)
+            tmpAdapter.Fill(New DataTable)
+            Return SCY_SOLLEVIK_VERSION
+        Catch
+            Return "Fișierul nu este al software-ului SolleVik"
+        Finally
+            fileConn.Close()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' True when the file opens as a database.
+    ''' </summary>
+    Public Function DatabaseExists(ByVal sFileName As String) As Boolean
+        Dim fileConn As New OleDbConnection("PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & sFileName)
+        Try
+            fileConn.Open()
+            Return True
+        Catch
+            Return False
+        Finally
+            fileConn.Close()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The DatabaseName recorded in a file's UserInfo table, which a system database holds and a
+    ''' company data file does not. "" when the file has none or cannot be read.
+    ''' </summary>
+    Public Function GetDatabaseName(ByVal sFileName As String) As String
+        Dim fileConn As New OleDbConnection("PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & sFileName)
+        Try
+            fileConn.Open()
+            Dim tmpAdapter As New OleDbDataAdapter("select DatabaseName from UserInfo", fileConn)
+            Dim tmpDatatable As New DataTable
+            tmpAdapter.Fill(tmpDatatable)
+            If tmpDatatable.Rows.Count = 0 Then Return ""
+            Return DataConversion.ImeHelper.ToStringOrEmpty(tmpDatatable.Rows(0)("DatabaseName"))
+        Catch
+            Return ""
+        Finally
+            fileConn.Close()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The extension of a file name, with its dot (".mdb"); "" when it has none.
+    ''' </summary>
+    Public Function GetExtension(ByVal sFileName As String) As String
+        Return System.IO.Path.GetExtension(sFileName)
+    End Function
+
+    ''' <summary>
+    ''' The base system's database file, as SetSysPath names it.
+    ''' </summary>
+    Public Function SystemDatabaseFile() As String
+        Return sDbSysFileName + "\Data\CashFlow.mdb"
+    End Function
+
+    ''' <summary>
+    ''' Closes the job windows still open (those in frmMDI.mFormList), so that the account set now
+    ''' opened starts without the windows of the one used before. The list is copied first because
+    ''' each window takes itself out of it as it closes.
+    ''' </summary>
+    Public Sub CloseAllBars()
+        For Each openForm As Form In My.Forms.frmMDI.mFormList.ToArray()
+            openForm.Close()
+        Next
     End Sub
 End Module
 End Namespace

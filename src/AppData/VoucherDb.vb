@@ -20,10 +20,19 @@ Module VoucherDb
     Public AutoRecordEnabled As Boolean = True
     Public ShowErrorDialogs As Boolean = True
     Public PendingRemark As String = ""
+    ' 1/1/1900 is the "no data" date that DateRangeStore.LoadDateRange sets.
+    Private Const MinDate As String = "1/1/1900"
+    ' Column of the single-column MAX(SerialNo) result, and the FIXED_ASSTNO / COMPANY columns read below.
+    Private Const JOURNALNO As Integer = 0
+    Private Const CURSRNDT As String = "SerialNo"
+    Private Const TRULYENABLED As String = "TRULYENABLED"
+    Private Const REFRESHTIME As String = "REFRESHTIME"
+    Private Const EXCHANGERATE As String = "EXCHANGERATE"
+    Private Const DECIMALPLACES As String = "DECIMALPLACES"
     Public Function RecordExists(ByVal ItemCode As String) As Boolean
         Try
             Dim strSQL As String = "Select * from ItemMaster where ItemCode = ?"
-            Dim oleDat As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnData())
+            Dim oleDat As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleDat.SelectCommand.Parameters.AddWithValue("@ItemCode", If(ItemCode, ""))
             Dim oleTab As New DataTable
             oleDat.Fill(oleTab)
@@ -47,7 +56,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSerialNo As String = "GJE" & TextHelper.Right(CStr(strDate.Year), 2) & Format(strDate.Month, "00") & ""
             Dim strSQL As String = "Select MAX(SerialNo) from FIXED_ASSTNO where CurrentDate =#" & strSerialNo & "#"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnData())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleTab = New DataTable
             oleDat.Fill(oleTab)
             If oleTab.Rows.Count = 0 Then
@@ -65,7 +74,7 @@ Module VoucherDb
             Dim oleDat As OleDb.OleDbDataAdapter
             Dim oleTab As DataTable
             Dim strSQL As String = "" & strCode & ""
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnData())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleTab = New DataTable
             oleDat.Fill(oleTab)
             If oleTab.Rows.Count > 0 Then
@@ -86,7 +95,7 @@ Module VoucherDb
             Dim strSQL As String
             Dim strNumbers As String = ""
             strSQL = "Select * from FIXED_ASSTNO order By CurrentDate" & DateRangeStore.StartDate.ToString("") & ""
-            dbAdapter = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnVouchers)
+            dbAdapter = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             dt = New DataTable
             dbAdapter.Fill(dt)
             If dt.Rows.Count = 0 Then
@@ -119,7 +128,7 @@ Module VoucherDb
         If Not ImeHelper.ActivateMdiChildByName("") Then
             WorkspaceHelpers.ShowWaiting("SolleVik.frmGL.LoadVoucher " & temp)
             WorkspaceHelpers.GlJournalForm = New SolleVik.frmGLJournal
-            WorkspaceHelpers.GlJournalForm.MdiParent = My.Forms.FrmMain
+            WorkspaceHelpers.GlJournalForm.MdiParent = My.Forms.frmMDI
             WorkspaceHelpers.GlJournalForm.Show()
         End If
         WorkspaceHelpers.GlJournalForm.LoadSpecialVoucher(temp)
@@ -133,7 +142,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -150,7 +159,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -169,7 +178,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -186,7 +195,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -204,7 +213,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -221,7 +230,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -240,7 +249,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -257,7 +266,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -281,7 +290,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from TERMS where Term = ?"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnData())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleDat.SelectCommand.Parameters.AddWithValue("@Term", strTerms)
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
@@ -309,7 +318,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from Audit_Trail "
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnData())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -331,7 +340,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -348,7 +357,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from COMPANY"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -366,7 +375,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from User_Control"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -384,7 +393,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = "Select * from User_Control"
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnGeneral())
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -396,7 +405,7 @@ Module VoucherDb
     Public Function HasNonEmptyValue(ByVal strGroupCode As String) As Boolean
         Try
             Dim strSQL As String = "Select * from FA_Group_Code where GroupCode = ?"
-            Dim oleDat As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnData())
+            Dim oleDat As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleDat.SelectCommand.Parameters.AddWithValue("@GroupCode", If(strGroupCode, ""))
             Dim oleTab As New DataTable
             oleDat.Fill(oleTab)
@@ -417,7 +426,7 @@ Module VoucherDb
     Public Function ReadBooleanByCode(ByVal strCode As String) As Boolean
         Try
             Dim strSQL As String = "" & strCode & ""
-            Dim oleDat As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnData())
+            Dim oleDat As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim oleTab As New DataTable
             oleDat.Fill(oleTab)
             If oleTab.Rows.Count > 0 Then
@@ -437,7 +446,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = ""
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnSettings)
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenSysConn())
             oleTab = New DataTable
             oleDat.Fill(oleTab)
             If oleTab.Rows.Count > 0 Then
@@ -457,7 +466,7 @@ Module VoucherDb
             Dim oleTab As DataTable
             Dim strSQL As String
             strSQL = ""
-            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.mcnSettings)
+            oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenSysConn())
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)
             oleTab = New DataTable
             oleDat.Fill(oleTab)
@@ -474,8 +483,8 @@ Module VoucherDb
         Dim dtVouchers As DataTable
         Dim strCode, strSQL As String
         Dim strName As String = strOldName
-        cnGeneral = DatabaseModule.mcnGeneral()
-        cnData = DatabaseModule.mcnData()
+        cnGeneral = DatabaseModule.OpenUseConn()
+        cnData = DatabaseModule.OpenUseConn()
         Dim oleCba As OleDb.OleDbCommandBuilder
         Dim oleDat As OleDb.OleDbDataAdapter
         Dim lngPos As Long
@@ -489,7 +498,7 @@ Module VoucherDb
         Dim drPart, drRow As DataRow
         Try
             WorkspaceHelpers.ShowWaiting("SolleVik.frmCreditJournals.LoadJournal")
-            SqlExecutor.Execute("", DatabaseModule.mcnGeneral())
+            SqlExecutor.SqlAction("", DatabaseModule.OpenUseConn())
             strSQL = ""
             oleDat = New OleDb.OleDbDataAdapter(strSQL, cnGeneral)
             oleCba = New OleDb.OleDbCommandBuilder(oleDat)

@@ -43,7 +43,7 @@ Module DatabaseService
     Private Sub LoadStateParameter()
         Try
             Dim cn As String = "select paramest from parametros_estado"
-            Dim da As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(cn, AppConfig.DatabaseModule.GetConnection)
+            Dim da As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(cn, AppConfig.DatabaseModule.OpenUseConn())
             Dim ta As DataTable = New DataTable
             da.Fill(ta)
             If ta.Rows.Count > 0 Then
@@ -78,7 +78,7 @@ Module DatabaseService
 
         Try
             Dim cn As String = "select * from parametros_auditoria"
-            Dim da As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(cn, AppConfig.DatabaseModule.GetConnection)
+            Dim da As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(cn, AppConfig.DatabaseModule.OpenUseConn())
             Dim ta As DataTable = New DataTable
             da.Fill(ta)
             If ta.Rows.Count = 1 Then
@@ -106,7 +106,7 @@ Module DatabaseService
             ' OleDb binds "?" placeholders by position. The name given to AddWithValue is not used
             ' to match them.
             Dim Command1 As String = "select contador from tabconsecutivos where codigo=?"
-            Dim Adapter1 As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetConnection)
+            Dim Adapter1 As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Adapter1.SelectCommand.Parameters.AddWithValue("codigo", code)
             ' The command builder derives the update command from the select, so Adapter1.Update
             ' can write the changed column back.
@@ -135,7 +135,7 @@ Module DatabaseService
             If Not AppData.VoucherDb.HasNonEmptyValue(code) Then Return True
 
             Dim Command1 As String = "select ultima_vez_renovado from tabconsecutivos where codigo=?"
-            Dim Adapter1 As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetConnection)
+            Dim Adapter1 As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Adapter1.SelectCommand.Parameters.AddWithValue("codigo", code)
             Dim b1 As OleDb.OleDbCommandBuilder = New OleDb.OleDbCommandBuilder(Adapter1)
             Dim Table1 As DataTable = New DataTable
@@ -193,7 +193,7 @@ Module DatabaseService
         ' If the connection or transaction cannot be obtained, the method returns False without
         ' logging.
         Try
-            CnConContable = AppConfig.DatabaseModule.GetConnection
+            CnConContable = AppConfig.DatabaseModule.OpenUseConn()
             TrConContable = CnConContable.BeginTransaction
 
         Catch ex As Exception
@@ -378,7 +378,7 @@ Module DatabaseService
 
 
         Try
-            CnConContable = AppConfig.DatabaseModule.GetConnection
+            CnConContable = AppConfig.DatabaseModule.OpenUseConn()
             TrConContable = CnConContable.BeginTransaction
 
         Catch ex As Exception
@@ -537,7 +537,7 @@ Module DatabaseService
             Dim Command1 As String
 
             Command1 = "select * from tabconsecutivos where contador>0"
-            Dim Adapter1 As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetConnection)
+            Dim Adapter1 As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Dim Table1 As DataTable = New DataTable
             Adapter1.Fill(Table1)
             longitudcontrolnumero = DataConversion.ImeHelper.ToDoubleOrZero(Table1.Rows(0)("longitudcontrolnumero"))
@@ -546,7 +546,7 @@ Module DatabaseService
             longitudcontrolesp2 = DataConversion.ImeHelper.ToDoubleOrZero(Table1.Rows(0)("longitudcontrolesp2"))
 
             Command1 = "select * from lisdetallado"
-            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetConnection)
+            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Table1 = New DataTable
             Adapter1.Fill(Table1)
 
@@ -618,7 +618,7 @@ Module DatabaseService
                 End If
 
                 ' Option Compare Text makes this comparison ignore case.
-                If row("cuenta") <> Tracking.DatabaseHelper.GetAccountByCode(CStr(row("codigo"))) Then
+                If row("cuenta") <> Tracking.DatabaseHelper.GetCodeAtLevel(CStr(row("codigo"))) Then
                     Helpers.WorkspaceHelpers.HideWaiting()
                     MsgBox(Logging.AuditLog.FormatRecordText(90, CStr(row("codigo")), ""), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
 
@@ -668,18 +668,18 @@ Module DatabaseService
 
 
             Helpers.WorkspaceHelpers.ShowWaiting("Calculando saldos iniciales")
-            FinanceCommands.SqlExecutor.Execute(0, AppConfig.DatabaseModule.GetAuxConnection)
+            FinanceCommands.SqlExecutor.SqlAction(0, AppConfig.DatabaseModule.OpenUseConn())
             Helpers.WorkspaceHelpers.ShowWaiting("Calculando saldos iniciales.. Guardando (calculo)")
 
             ' Groups are read by account and code in RFCCUENTA order and capped at 30000 groups.
             ' Only FACTURA values containing "A" are summed.
             Command1 = "SELECT Top 30000 SUM(debito) as AUXDEBITO, SUM(credito) AS AUXCREDITO, SUM(debito_niif) AS AUSDEBITO_NIIF, SUM(credito_niif) AS AUSCREDITO_NIIF, SUM(debito_ext) AS AUXDEBITO_EXT, SUM(credito_ext) AS AUXCREDITO_EXT, SUM(debito_niif_ext) AS AUSDEBITO_NIIF_EXT, SUM(credito_niif_ext) AS AUSCREDITO_NIIF_EXT, rfccuenta, rfccodigo from D_ WHERE FACTURA LIKE '%A%' GROUP BY RFCCUENTA, rfccodigo ORDER BY RFCCUENTA"
-            Dim Adaptern As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetConnection)
+            Dim Adaptern As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Dim Tablen As New DataTable
             Adaptern.Fill(Tablen)
 
             Command1 = "select * from calculosaldosiniciales"
-            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetAuxConnection())
+            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Dim b1 As OleDb.OleDbCommandBuilder = New OleDb.OleDbCommandBuilder(Adapter1)
             Table1 = New DataTable
             Adapter1.Fill(Table1)
@@ -795,7 +795,7 @@ Module DatabaseService
 
             Helpers.WorkspaceHelpers.ShowWaiting("Calculando saldos iniciales.. actualización valores despreciables")
             Command1 = "select * from calculosaldosiniciales"
-            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetAuxConnection())
+            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             b2 = New OleDb.OleDbCommandBuilder(Adapter1)
             Dim Table3 As DataTable = New DataTable
             Adapter1.Fill(Table3)
@@ -815,7 +815,7 @@ Module DatabaseService
             Table3.AcceptChanges()
 
             Command1 = "select * from tabconsecutivos where contador>0"
-            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetConnection)
+            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Dim Table4 As DataTable = New DataTable
             Adapter1.Fill(Table4)
             ' Without a counter row there is nothing to compare, and the balance result is
@@ -828,7 +828,7 @@ Module DatabaseService
 
             Helpers.WorkspaceHelpers.ShowWaiting("Calculando saldos iniciales.. calculo saldos pasados")
             Command1 = "select sum(saldo_INIciales) AS SALDO from calculosaldosiniciales where codigo='" & CStr(rfcCuentaControl) & "'"
-            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetConnection)
+            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Table1 = New DataTable
             Adapter1.Fill(Table1)
             ' SUM over no matching rows still yields one row with a NULL SALDO, so this branch is
@@ -840,7 +840,7 @@ Module DatabaseService
             End If
 
             Command1 = "select sum(saldo_INIciales) AS SALDO from calculosaldosiniciales where codigo=?"
-            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.GetConnection)
+            Adapter1 = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Adapter1.SelectCommand.Parameters.AddWithValue("codigo", contador)
             Table1 = New DataTable
             Adapter1.Fill(Table1)
@@ -884,7 +884,7 @@ Module DatabaseService
         Dim bdTran As OleDb.OleDbTransaction
 
         Try
-            cn = AppConfig.DatabaseModule.GetConnection
+            cn = AppConfig.DatabaseModule.OpenUseConn()
 
             bdTran = cn.BeginTransaction
         Catch
@@ -1065,7 +1065,7 @@ Module DatabaseService
 
         Try
             Dim cmd As String = "select codigo from tab_consecutivos_reversos where desde <= ? and hasta >= ?"
-            Dim DA As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(cmd, AppConfig.DatabaseModule.GetConnection)
+            Dim DA As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(cmd, AppConfig.DatabaseModule.OpenUseConn())
             ' Both placeholders receive StartDate, in this order. The match is inclusive at both
             ' ends, so a range whose desde or hasta equals StartDate counts.
             DA.SelectCommand.Parameters.AddWithValue("desde", Configuration.DateRangeStore.StartDate)

@@ -21,7 +21,7 @@ Private Delegate Sub LoadCodesAltHandler()
     End Sub
     Public Sub LoadCodes()
         Dim strSQl = "SELECT * FROM TB90004"
-        Dim dadChihu As OleDbDataAdapter = New OleDbDataAdapter(strSQl, DatabaseModule.gDBttComon)
+        Dim dadChihu As OleDbDataAdapter = New OleDbDataAdapter(strSQl, DatabaseModule.OpenUseConn())
         Codes = New DataTable
         dadChihu.Fill(Codes)
     End Sub
@@ -31,7 +31,7 @@ Private Delegate Sub LoadCodesAltHandler()
     Public Function GetFirstCode() As String
         Try
             Dim strSQL As String = "Select Top (1) A0001 From TB20016 where A0002 =1"
-            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.gDBttComon)
+            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim dt As New DataTable
             da.Fill(dt)
             If dt.Rows.Count = 0 Then
@@ -69,7 +69,7 @@ Private Delegate Sub LoadCodesAltHandler()
     Public Function CodeExists(ByVal A0001 As String) As Boolean
         Try
             Dim strSQL As String = "select * from TB20016 where A0001 = ? and A0002 =1"
-            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.gDBttComon)
+            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("@A0001", A0001)
             Dim dt As New DataTable
             da.Fill(dt)

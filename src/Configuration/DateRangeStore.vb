@@ -14,7 +14,7 @@ Module DateRangeStore
     Public Function TryAddNextPeriod() As Boolean
         Try
             Dim strSQL As String = "select * from TB10001"
-            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.gDBttComon)
+            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             ' The builder supplies the insert command that da.Update needs for the added row.
             Dim cb As New OleDbCommandBuilder(da)
             Dim dt As New DataTable
@@ -37,7 +37,7 @@ Module DateRangeStore
     Public Function GetLastDate(ByVal D0001 As Date) As Date
         Try
             Dim strSQL As String = "select A0004 from TB10001 where A0004 > ? order by A0004"
-            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.gDBttComon)
+            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("@A0004", D0001)
             Dim dt As New DataTable
             da.Fill(dt)
@@ -53,7 +53,7 @@ Module DateRangeStore
     Public Sub LoadDateRange()
         Try
             Dim strSQL As String = "select * from TB10001"
-            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.gDBttComon)
+            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             Dim dt As New DataTable
             da.Fill(dt)
             If dt.Rows.Count > 0 Then

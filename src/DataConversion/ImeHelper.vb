@@ -197,7 +197,7 @@ Module ImeHelper
     End Function
     Public Function ActivateMdiChildByName(ByVal formName As String) As Boolean
         Dim child As Form
-        For Each child In My.Forms.MainForm.MdiChildren
+        For Each child In My.Forms.frmMDI.MdiChildren
             ' Option Compare Text makes this name match case-insensitive; only the first match is
             ' activated.
             If child.Name = formName Then

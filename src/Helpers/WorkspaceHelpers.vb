@@ -65,7 +65,7 @@ Module WorkspaceHelpers
 
   Public Function LoadItemTable() As Boolean
     Try
-      Dim cn As OleDb.OleDbConnection = DatabaseModule.GetConnection()
+      Dim cn As OleDb.OleDbConnection = DatabaseModule.OpenUseConn()
       LoadedItemTable = New DataTable
       Dim QueryString As String
       QueryString = "Select * from TblSetupOption"
@@ -426,7 +426,7 @@ Module WorkspaceHelpers
       DetailLineColor = Color.DimGray
       GridLineColor = Color.DimGray
       Dim theDataTable As New DataTable
-      Dim theOleDbDataAdapter As New OleDb.OleDbDataAdapter("select * from TblSetupOption where type='RGB' and index=1", DatabaseModule.GetConnection())
+      Dim theOleDbDataAdapter As New OleDb.OleDbDataAdapter("select * from TblSetupOption where type='RGB' and index=1", DatabaseModule.OpenUseConn())
       theOleDbDataAdapter.Fill(theDataTable)
       If theDataTable.Rows.Count > 0 Then
         'Setting user favor color which is loaded from SetupOption table
@@ -446,7 +446,7 @@ Module WorkspaceHelpers
 
 #Region " Set background image of the MDI client"
   ''' <summary>
-  ''' Only the first MdiClient found on frmMain is changed. A missing or unreadable image leaves the
+  ''' Only the first MdiClient found on frmMDI is changed. A missing or unreadable image leaves the
   ''' background unchanged.
   ''' </summary>
   Public Sub SetMdiBackground(ByVal backgroundImage_full_file_name As String)
@@ -454,7 +454,7 @@ Module WorkspaceHelpers
       ' Run Through the controls of the Form 
       ' Find the MdiClient Control 
       Dim aControl As Object
-      For Each aControl In My.Forms.frmMain.Controls
+      For Each aControl In My.Forms.frmMDI.Controls
         If TypeOf aControl Is MdiClient Then
           ' Change the Backgroung Image of the MdiControl 
           DirectCast(aControl, MdiClient).BackgroundImage = New Bitmap(backgroundImage_full_file_name)
@@ -478,7 +478,7 @@ Module WorkspaceHelpers
   ''' </summary>
   Public Function LoadSettingsData() As Boolean
     Try
-      Dim cn As OleDb.OleDbConnection = DatabaseModule.GetConnection()
+      Dim cn As OleDb.OleDbConnection = DatabaseModule.OpenUseConn()
       SettingsDataSet = New DataSet
       Dim queryString As String
       queryString = "Select * from TblSetupOption where type='form'"
@@ -493,7 +493,7 @@ Module WorkspaceHelpers
   ''' <summary>
   ''' Needs a 'form' row named after the form. With no row, the index error is caught, False is
   ''' returned and the form is left untouched. Top resets to 0 when it is more than 200 above
-  ''' frmMain's bottom limit: with frmMain 900 high, any Top over 700 becomes 0. Size is restored
+  ''' frmMDI's bottom limit: with frmMDI 900 high, any Top over 700 becomes 0. Size is restored
   ''' only when optionStretch is True, with a minimum of 200 x 100.
   ''' </summary>
   Public Function RestoreFormLocation(ByVal Getformdata As Form) As Boolean
@@ -503,7 +503,7 @@ Module WorkspaceHelpers
       With Getformdata
         .Left = frows(0)("optionLeft")
         .Top = frows(0)("optionTop")
-        If .Top > (My.Forms.frmMain.Height - 200) Then
+        If .Top > (My.Forms.frmMDI.Height - 200) Then
           .Top = 0
         End If
         If frows(0)("optionStretch") = True Then
@@ -586,12 +586,12 @@ Module WorkspaceHelpers
   End Sub
 
   ''' <summary>
-  ''' 1024 is returned only when enumerating frmMain's controls throws.
+  ''' 1024 is returned only when enumerating frmMDI's controls throws.
   ''' </summary>
   Public Function GetMdiClientWidth() As Integer
     Try
       Dim aControl As Object
-      For Each aControl In My.Forms.frmMain.Controls
+      For Each aControl In My.Forms.frmMDI.Controls
         If TypeOf aControl Is MdiClient Then
           Return DirectCast(aControl, MdiClient).Width
         End If
@@ -604,7 +604,7 @@ Module WorkspaceHelpers
   Public Function GetMdiClientHeight() As Integer
     Try
       Dim aControl As Object
-      For Each aControl In My.Forms.frmMain.Controls
+      For Each aControl In My.Forms.frmMDI.Controls
         If TypeOf aControl Is MdiClient Then
           Return DirectCast(aControl, MdiClient).Height
         End If
@@ -622,7 +622,7 @@ Module WorkspaceHelpers
 
   Public Function LoadControlLayout() As Boolean
     Try
-      Dim cn As OleDb.OleDbConnection = DatabaseModule.GetConnection()
+      Dim cn As OleDb.OleDbConnection = DatabaseModule.OpenUseConn()
       ControlLayoutTable = New DataTable
       Dim queryString As String
       queryString = "Select * from TblSetupOption where type='datagridview'"
@@ -992,6 +992,23 @@ Ctls() As Control) As Object
 
 #End Region
 
+  ''' <summary>
+  ''' The Excel number format of a grid column, from its display format ("N2" gives "#,##0.00").
+  ''' A missing column or another format falls back to "General".
+  ''' </summary>
+  Public Function GetExcelFormat(ByVal Dgv As DataGridView, ByVal fldname As String) As String
+    Try
+      Dim fmt As String = Dgv.Columns(fldname).DefaultCellStyle.Format
+      If fmt.StartsWith("N") Or fmt.StartsWith("F") Then
+        Dim digits As Integer = CInt(Val(fmt.Substring(1)))
+        Return IIf(fmt.StartsWith("N"), "#,##0", "0") & IIf(digits > 0, "." & New String("0"c, digits), "")
+      End If
+      Return "General"
+    Catch
+      Return "General"
+    End Try
+  End Function
+
 #Region "Use the = key to move back to the previous field"
   ''' <summary>
   ''' For use in KeyPress. "=" moves focus back as Shift+Tab would and is swallowed, so it is never
@@ -1005,18 +1022,43 @@ Ctls() As Control) As Object
   End Sub
 #End Region
 
+#Region "Key filters for KeyPress"
+  ''' <summary>Enter moves focus to the next field, as Tab would, and is swallowed.</summary>
+  Public Sub EnterKeyToTab(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    If e.KeyChar = Chr(13) Then
+      SendKeys.Send("{TAB}")
+      e.Handled = True
+    End If
+  End Sub
+
+  ''' <summary>Only digits, the decimal point, the minus sign and editing keys are typed.</summary>
+  Public Sub OnlyNumericKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = "." Or e.KeyChar = "-") Then
+      e.Handled = True
+    End If
+  End Sub
+
+  ''' <summary>Quotes, which would break the SQL the text goes into, are not typed.</summary>
+  Public Sub CheckIsExcludeChar(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    If e.KeyChar = "'" Or e.KeyChar = """" Then
+      e.Handled = True
+    End If
+  End Sub
+#End Region
+
 #Region " Language support "
   ''' <summary>
   ''' "zh" and "zt" select the simplified and traditional columns, and any other value falls to the
   ''' English branches. FormatGridColumns also accepts "en" explicitly.
   ''' </summary>
   Public ReportType As String = "zh"
+  Public CommonString As String = ""
   Public ReportTable As DataTable
   Public Sub LoadReportTable()
     Try
       Dim QueryString As String
       QueryString = "Select * from TblSetupOption where type='language'"
-      Dim theOleDbDataAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(QueryString, DatabaseModule.GetConnection())
+      Dim theOleDbDataAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(QueryString, DatabaseModule.OpenUseConn())
       ReportTable = New DataTable
       theOleDbDataAdapter.Fill(ReportTable)
     Catch
@@ -1110,7 +1152,7 @@ Ctls() As Control) As Object
     DatabaseModule.Title = _
     AuditLog.FormatRecordText(0L, String.Empty, "SolleVik") & " Contoso Ledger Corp."
     Try
-      For Each frm As Object In My.Forms.frmMain.mFormList
+      For Each frm As Object In My.Forms.frmMDI.mFormList
         frm.try_UpdateControlCaption()
       Next
     Catch
@@ -1195,6 +1237,20 @@ Ctls() As Control) As Object
   End Sub
 #End Region
 
+#Region "Opens the help file of the program"
+  Public Sub OpenHelpHTMLFile()
+    Dim HELPFILE As String = Application.StartupPath & "\Help\index.htm"
+    If FileHelper.FileExists(HELPFILE) = True Then
+      Try
+        Process.Start(HELPFILE)
+      Catch
+      End Try
+    Else
+      MessageBox.Show("Help file not exists !", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    End If
+  End Sub
+#End Region
+
 #Region " sound_effect"
   Public SoundEnabled As Boolean = True
   ''' <summary>
@@ -1205,7 +1261,7 @@ Ctls() As Control) As Object
     Try
       Dim aSqlStr As String
       aSqlStr = "Select * from TblSetupOption where type='general' and index='sound_effect_on'"
-      Dim apa As New OleDb.OleDbDataAdapter(aSqlStr, DatabaseModule.CurrentConnection)
+      Dim apa As New OleDb.OleDbDataAdapter(aSqlStr, DatabaseModule.OpenUseConn())
       Dim cbstnc As New OleDb.OleDbCommandBuilder(apa)
       Dim dt As New DataTable
       apa.Fill(dt)
@@ -1226,7 +1282,7 @@ Ctls() As Control) As Object
     Try
       Dim aSqlStr As String
       aSqlStr = "Select * from TblSetupOption where type='general' and index='sound_effect_on'"
-      Dim apa As New OleDb.OleDbDataAdapter(aSqlStr, DatabaseModule.CurrentConnection)
+      Dim apa As New OleDb.OleDbDataAdapter(aSqlStr, DatabaseModule.OpenUseConn())
       Dim dt As New DataTable
       apa.Fill(dt)
       If dt.Rows.Count >= 1 Then
@@ -1264,7 +1320,7 @@ Ctls() As Control) As Object
     Try
       Dim aSqlStr As String
       aSqlStr = "Select * from TblSetupOption where type='general' and index='display_dmy_in_last_year'"
-      Dim apa As New OleDb.OleDbDataAdapter(aSqlStr, DatabaseModule.CurrentConnection)
+      Dim apa As New OleDb.OleDbDataAdapter(aSqlStr, DatabaseModule.OpenUseConn())
       Dim cbstnc As New OleDb.OleDbCommandBuilder(apa)
       Dim dt As New DataTable
       apa.Fill(dt)
@@ -1281,7 +1337,7 @@ Ctls() As Control) As Object
     Try
       Dim aSqlStr As String
       aSqlStr = "Select * from TblSetupOption where type='general' and index='display_dmy_in_last_year'"
-      Dim apa As New OleDb.OleDbDataAdapter(aSqlStr, DatabaseModule.CurrentConnection)
+      Dim apa As New OleDb.OleDbDataAdapter(aSqlStr, DatabaseModule.OpenUseConn())
       Dim dt As New DataTable
       apa.Fill(dt)
       If dt.Rows.Count >= 1 Then
@@ -1301,7 +1357,7 @@ Ctls() As Control) As Object
   Public Sub CloseFormByName(ByVal ParentForm As String)
     Try
       Dim ayn As Object
-      For Each ayn In My.Forms.frmMain.mFormList
+      For Each ayn In My.Forms.frmMDI.mFormList
         If CType(ayn, Form).Name = ParentForm Then CType(ayn, Form).Close()
       Next
     Catch

@@ -27,7 +27,7 @@ Module DatabaseHelper
 
             l_sSQL = "SELECT * FROM PP_UserRights WHERE upper(LoginId) = ? ;"
 
-            l_adpAdapter = New OleDb.OleDbDataAdapter(l_sSQL, DatabaseModule.GetConnection())
+            l_adpAdapter = New OleDb.OleDbDataAdapter(l_sSQL, DatabaseModule.OpenUseConn())
             l_adpAdapter.SelectCommand.Parameters.AddWithValue("?", If(loginId, ""))
             l_dtTable = New DataTable
             l_adpAdapter.Fill(l_dtTable)
@@ -74,7 +74,7 @@ Module DatabaseHelper
 
             l_sSQL = "SELECT LoginId FROM PP_UserRights WHERE upper(ComputerName) = ? ;"
 
-            l_adpAdapter = New OleDb.OleDbDataAdapter(l_sSQL, DatabaseModule.GetConnection())
+            l_adpAdapter = New OleDb.OleDbDataAdapter(l_sSQL, DatabaseModule.OpenUseConn())
             l_adpAdapter.SelectCommand.Parameters.AddWithValue("?", If(computerName, ""))
             l_dtTable = New DataTable
             l_adpAdapter.Fill(l_dtTable)
@@ -164,7 +164,7 @@ Module DatabaseHelper
 
             l_sSQL = "SELECT * FROM " & tableName & ";"
 
-            l_adpAdapter = New OleDb.OleDbDataAdapter(l_sSQL, DatabaseModule.GetConnection())
+            l_adpAdapter = New OleDb.OleDbDataAdapter(l_sSQL, DatabaseModule.OpenUseConn())
             ' The command builder creates the UPDATE from this SELECT, which needs a primary key
             ' or unique column in the table.
             l_cbbBuild = New OleDb.OleDbCommandBuilder(l_adpAdapter)

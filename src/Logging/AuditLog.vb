@@ -17,7 +17,7 @@ Module AuditLog
         ' Failures are swallowed. If Fill fails, LoadedTable is left as a new empty table, so
         ' lookups return the "does not exist" text.
         Try
-            Dim _SQL As New OleDb.OleDbDataAdapter(My.Resources.cls, DatabaseModule.ConntoDBcodigos())
+            Dim _SQL As New OleDb.OleDbDataAdapter(My.Resources.cls, DatabaseModule.OpenUseConn())
             LoadedTable = New DataTable
             _SQL.Fill(LoadedTable)
         Catch
@@ -84,7 +84,7 @@ Module AuditLog
         Try
             WorkspaceHelpers.HideWaiting()
             Dim _Sql As String = "Select * from TB_MENSAGENS_BOX where BOX_TEXTO=110"
-            Dim _SQL_AD As New OleDb.OleDbDataAdapter(_Sql, DatabaseModule.ConntoDBcoluns())
+            Dim _SQL_AD As New OleDb.OleDbDataAdapter(_Sql, DatabaseModule.OpenUseConn())
             Dim _Cx_BD As New OleDb.OleDbCommandBuilder(_SQL_AD)
 
             _SQL_AD.Fill(_TabelaMsgBox)

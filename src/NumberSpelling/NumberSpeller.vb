@@ -23,7 +23,7 @@ Namespace Global.NumberSpelling
 
             Try
                 Dim sql As String = "SELECT sum(valor) AS total FROM transaccoes WHERE codw = ? AND tipo = 'saldo_inicial'"
-                Dim adapter As New OleDb.OleDbDataAdapter(sql, DatabaseModule.Conexao())
+                Dim adapter As New OleDb.OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
                 ' OLE DB binds "?" by position. A Nothing code is sent as an empty string rather
                 ' than DBNull.
                 adapter.SelectCommand.Parameters.AddWithValue("?", If(code, ""))
@@ -51,13 +51,13 @@ Namespace Global.NumberSpelling
 
         ''' <summary>
         ''' Does the same sum as QueryNumber, filtered by conta and read through
-        ''' DatabaseModule.Contex instead of Conexao().
+        ''' DatabaseModule.OpenUseConn(), as QueryNumber is.
         ''' </summary>
         Public Function QueryNumberAlternate(ByVal account As String) As Double
 
             Try
                 Dim sql As String = "SELECT sum(valor) AS total FROM transaccoes WHERE conta = ? AND tipo = 'saldo_inicial'"
-                Dim adapter As New OleDb.OleDbDataAdapter(sql, DatabaseModule.Contex)
+                Dim adapter As New OleDb.OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
                 adapter.SelectCommand.Parameters.AddWithValue("?", If(account, ""))
                 Dim tabela As New DataTable
                 Dim tota As Double
@@ -86,7 +86,7 @@ Namespace Global.NumberSpelling
 
             Try
                 Dim sql As String = "SELECT top 1 codw FROM codw order by codw desc"
-                Dim adapter As New OleDb.OleDbDataAdapter(sql, DatabaseModule.Conexao())
+                Dim adapter As New OleDb.OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
                 Dim tabela As New DataTable
 
                 adapter.Fill(tabela)

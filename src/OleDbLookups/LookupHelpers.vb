@@ -21,7 +21,7 @@ Partial Module LookupHelpers
         Try
             sql = StringTable.StringTable.GetString(784236) + CStr(id) + ""
 
-            Dim adapter As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnectionString())
+            Dim adapter As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
             Dim table As New DataTable
             adapter.Fill(table)
 
@@ -199,7 +199,7 @@ TodaListasByType_Fin:
 
         Try
             Dim sql As String = StringTable.StringTable.GetString(785506)
-            Dim adapter As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetSystemConnectionString())
+            Dim adapter As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.connsysstr)
             listTable = New DataTable
             adapter.Fill(listTable)
 
@@ -414,9 +414,9 @@ TodaListasByType_Fin:
             Dim sql As String
             If Len(code) > 0 Then
                 Dim fromDate As Date = CDate(Year(ReferenceDate) & StringTable.StringTable.GetString(786552))
-                Dim toDate As Date = Calendar.DateFormatter.AdjustDate(CDate(Year(ReferenceDate) & StringTable.StringTable.GetString(786568) & Month(ReferenceDate) & StringTable.StringTable.GetString(786574)))
+                Dim toDate As Date = Calendar.DateFormatter.LastDayOfMonth(CDate(Year(ReferenceDate) & StringTable.StringTable.GetString(786568) & Month(ReferenceDate) & StringTable.StringTable.GetString(786574)))
                 sql = StringTable.StringTable.GetString(786584) & fromDate.ToString(StringTable.StringTable.GetString(786730)) & StringTable.StringTable.GetString(786736) & toDate.ToString(StringTable.StringTable.GetString(786754)) & StringTable.StringTable.GetString(786760)
-                Dim adapter As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnectionString())
+                Dim adapter As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 Dim table As New DataTable
                 adapter.Fill(table)
                 Dim total As Double = 0
@@ -449,9 +449,9 @@ TodaListasByType_Fin:
             Dim sql As String
             If Len(code) > 0 Then
                 Dim fromDate As Date = ReferenceDate
-                Dim toDate As Date = Calendar.DateFormatter.AdjustDate(CDate(Year(ReferenceDate) & StringTable.StringTable.GetString(786908) & Month(ReferenceDate) & StringTable.StringTable.GetString(786914)))
+                Dim toDate As Date = Calendar.DateFormatter.LastDayOfMonth(CDate(Year(ReferenceDate) & StringTable.StringTable.GetString(786908) & Month(ReferenceDate) & StringTable.StringTable.GetString(786914)))
                 sql = StringTable.StringTable.GetString(786924) & fromDate.ToString(StringTable.StringTable.GetString(787070)) & StringTable.StringTable.GetString(787076) & toDate.ToString(StringTable.StringTable.GetString(787094)) & StringTable.StringTable.GetString(787100)
-                Dim adapter As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.GetConnectionString())
+                Dim adapter As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 Dim table As New DataTable
                 adapter.Fill(table)
                 Dim total As Double = 0
@@ -468,6 +468,25 @@ TodaListasByType_Fin:
             MsgBox(Err.Description)
             Return StringTable.StringTable.GetString(787232)
         End Try
+    End Function
+
+    ' The range tokens below are named by hidden texts, and the ranges they cover are not in the
+    ' tree. An argument that is already a number stands as it is; any other argument is handed
+    ' back, so EvaluateToken keeps the token as written.
+    Private Function EvaluateRangeA(ByVal code As String) As String
+        Return code
+    End Function
+
+    Private Function EvaluateRangeB(ByVal code As String) As String
+        Return code
+    End Function
+
+    Private Function EvaluateRangeC(ByVal code As String) As String
+        Return code
+    End Function
+
+    Private Function EvaluateShortRange(ByVal code As String) As String
+        Return code
     End Function
 
     Private Function CurrentDateTimeText() As String
@@ -564,6 +583,48 @@ TodaListasByType_Fin:
         End Try
     End Function
 #End Region
+
+    ''' <summary>
+    ''' Works out a report cell's formula. The text after its first character (the formula mark) is
+    ''' cut into tokens at the operators; each name, cell code or name(argument) is replaced through
+    ''' EvaluateToken and the expression is computed. While a token still gives no number (a cell
+    ''' whose own formula is not worked out yet), the formula comes back unchanged, so the caller's
+    ''' next pass tries it again.
+    ''' </summary>
+    Public Function EvaluateFormula(ByVal formula As String) As String
+        Dim body As String = Mid(Trim(formula), 2)
+        Dim expression As String = ""
+        Dim token As String = ""
+        Dim depth As Integer = 0
+        For Each c As Char In body
+            If depth > 0 Then
+                token = token & c
+                If c = "("c Then depth = depth + 1
+                If c = ")"c Then depth = depth - 1
+            ElseIf Char.IsLetterOrDigit(c) OrElse c = "_"c OrElse c = "."c Then
+                token = token & c
+            ElseIf c = "("c AndAlso token.Length > 0 AndAlso Not IsNumeric(token) Then
+                token = token & c
+                depth = 1
+            Else
+                expression = expression & If(token.Length = 0 OrElse IsNumeric(token), token, EvaluateToken(token)) & c
+                token = ""
+            End If
+        Next
+        expression = expression & If(token.Length = 0 OrElse IsNumeric(token), token, EvaluateToken(token))
+        Dim value As Object = DataConversion.ImeHelper.EvaluateExpression(expression)
+        If TypeOf value Is Decimal Then Return CStr(value)
+        Return formula
+    End Function
+
+    ''' <summary>
+    ''' A number held as text comes back in plain form, without blanks or thousands separators
+    ''' (" 1,250.50" gives "1250.5"), so that formulas can read it; other text comes back as it is.
+    ''' </summary>
+    Public Function FormatNumericValue(ByVal value As String) As String
+        If IsNumeric(value) Then Return CStr(CDec(value))
+        Return value
+    End Function
 
     ''' <summary>
     ''' Returns -1 when lookups are disabled for the code, otherwise 1.

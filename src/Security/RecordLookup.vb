@@ -15,7 +15,7 @@ Module RecordLookup
     Public Function LoadRows() As Boolean
 		Try
             Dim strSQL As String = "select * From TB10004 where A0001 = ? Order By A0001"
-            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.gDBttComon)
+            Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("@A0001", FilterValue)
             dt = New DataTable
             da.Fill(dt)

@@ -21,14 +21,14 @@ Module UsageTelemetry
             ' The select supplies the schema for the generated INSERT. BOX_TEXTO is not set on the
             ' new row.
             varSQL_Msgbox = "Select * from TB_MENSAGENS_BOX where BOX_TEXTO=1"
-            varSQLAdapter_Msgbox = New OleDb.OleDbDataAdapter(varSQL_Msgbox, DatabaseModule.ConntoDBcoluns())
+            varSQLAdapter_Msgbox = New OleDb.OleDbDataAdapter(varSQL_Msgbox, DatabaseModule.OpenUseConn())
             varSQLAdapter_Msgbox.Fill(TabelaMsgBox)
             vardataBaseCommand_Msgbox = New OleDb.OleDbCommandBuilder(varSQLAdapter_Msgbox)
             varNewRow_Msgbox = TabelaMsgBox.NewRow
 
             varNewRow_Msgbox.Item("MEMO1") = TextHelper.Truncate(varDescMsgbox, 250)
             ' If the filter value is empty, the lancamento resource text is stored instead.
-            varNewRow_Msgbox.Item("MEMO2") = IIf(ImeHelper.IsEmptyText(RecordLookup.FilterValue), My.Resources.lancamento, RecordLookup.FilterValue)
+            varNewRow_Msgbox.Item("MEMO2") = IIf(ImeHelper.IsEmptyValue(RecordLookup.FilterValue), My.Resources.lancamento, RecordLookup.FilterValue)
             varNewRow_Msgbox.Item("MEMO3") = Environment.UserName & " em " & Environment.MachineName
             varNewRow_Msgbox.Item("DATA") = Now()
             TabelaMsgBox.Rows.Add(varNewRow_Msgbox)
@@ -47,7 +47,7 @@ Module UsageTelemetry
             Dim varSQLAdapter_Msgbox As OleDb.OleDbDataAdapter
 
             varSQL_Msgbox = "Select * from TB_MENSAGENS_BOX"
-            varSQLAdapter_Msgbox = New OleDb.OleDbDataAdapter(varSQL_Msgbox, DatabaseModule.ConntoDBcoluns())
+            varSQLAdapter_Msgbox = New OleDb.OleDbDataAdapter(varSQL_Msgbox, DatabaseModule.OpenUseConn())
             varSQLAdapter_Msgbox.Fill(TabelaMsgBox)
 
             ' The whole table is loaded just to count its rows. At 10000 rows or more, rows below
@@ -55,7 +55,7 @@ Module UsageTelemetry
             ' 12000, every row under 7000 is removed.
             If TabelaMsgBox.Rows.Count >= MAXREGISTROS Then
                 varSQL_Msgbox = "Delete * FROM TB_MENSAGENS_BOX where BOX_ID < " & (TabelaMsgBox.Rows(0).Item("BOX_ID") - 5000L)
-                SqlExecutor.ExecutaComandosSQL(varSQL_Msgbox, DatabaseModule.ConntoDBcoluns())
+                SqlExecutor.SqlAction(varSQL_Msgbox, DatabaseModule.OpenUseConn())
             End If
 
         Catch

@@ -20,7 +20,7 @@ Module DatabaseHelper
     Public Sub LoadCodeTable()
         Try
             Dim dt As String = My.Resources.Resource23
-            CodeAdapter = New OleDbDataAdapter(dt, cn)
+            CodeAdapter = New OleDbDataAdapter(dt, OpenUseConn())
             Dim builder As New OleDbCommandBuilder(CodeAdapter)
             CodeTable = New DataTable
             CodeAdapter.Fill(CodeTable)
@@ -33,19 +33,19 @@ Module DatabaseHelper
     End Sub
     Public Sub RefreshLookupTable()
         Dim dt As String = My.Resources.Resource28
-        Dim ad As New OleDbDataAdapter(dt, cn)
+        Dim ad As New OleDbDataAdapter(dt, OpenUseConn())
         LookupTable = New DataTable
         ad.Fill(LookupTable)
     End Sub
     Public Function QueryLongValue() As Long
         Dim dt As String = My.Resources.Resource29
-        Dim ad As New OleDbDataAdapter(dt, cn)
+        Dim ad As New OleDbDataAdapter(dt, OpenUseConn())
         Dim tb As New DataTable
         ad.Fill(tb)
         If tb.Rows.Count > 0 Then Return ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource30)) Else Return 0
     End Function
     Public Function GetValueByNumber(ByVal number As Integer) As String
-        Dim dt As String = My.Resources.Resource31 & number, ad As New OleDbDataAdapter(dt, cn)
+        Dim dt As String = My.Resources.Resource31 & number, ad As New OleDbDataAdapter(dt, OpenUseConn())
         Dim tb As New DataTable : ad.Fill(tb)
         If tb.Rows.Count > 0 Then Return ImeHelper.ToStringOrEmpty(tb.Rows(0)(My.Resources.Resource32)) Else Return 0
     End Function
@@ -59,7 +59,7 @@ Module DatabaseHelper
     End Function
     Public Sub LoadSegmentLengths()
         Try
-            Dim tb As New DataTable, ad As New OleDbDataAdapter(My.Resources.Resource33, cn)
+            Dim tb As New DataTable, ad As New OleDbDataAdapter(My.Resources.Resource33, OpenUseConn())
             ad.Fill(tb)
             If tb.Rows.Count > 0 Then
                 FirstSegmentLength = CByte(ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource34)))
@@ -90,7 +90,7 @@ Module DatabaseHelper
             If code.Length = 0 Then Return ""
             If Len(code) <> FirstSegmentLength And Len(code) <> CByte(FirstSegmentLength + SecondSegmentLength) And Len(code) <> CByte(CByte(FirstSegmentLength + SecondSegmentLength) + ThirdSegmentLength) And Len(code) <> CByte(CByte(CByte(FirstSegmentLength + SecondSegmentLength) + ThirdSegmentLength) + FourthSegmentLength) Then Return ""
             Dim description As String = "", rowCode As String = "", found As Boolean = False, dt As String = My.Resources.Resource51 & Left(code, FirstSegmentLength) _
-                  & My.Resources.Resource52, ad As New OleDbDataAdapter(dt, cn), tb As New DataTable : ad.Fill(tb)
+                  & My.Resources.Resource52, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             For Each dr As DataRow In tb.Rows
                 rowCode = dr(My.Resources.Resource53)
                 If rowCode = Left(code, FirstSegmentLength) Then
@@ -111,7 +111,7 @@ Module DatabaseHelper
     End Function
     Public Function UpdateDescriptions(ByVal code As String) As Boolean
         Try
-            Dim dt As String = My.Resources.Resource63 & code & My.Resources.Resource64, ad As New OleDbDataAdapter(dt, cn), w As New OleDbCommandBuilder(ad), tb As New DataTable
+            Dim dt As String = My.Resources.Resource63 & code & My.Resources.Resource64, ad As New OleDbDataAdapter(dt, OpenUseConn()), w As New OleDbCommandBuilder(ad), tb As New DataTable
             ad.Fill(tb)
             For Each dr As DataRow In tb.Rows : dr(My.Resources.Resource65) = BuildSegmentDescription(dr(My.Resources.Resource66)) : Next
             ad.Update(tb) : Return True
@@ -145,7 +145,7 @@ Module DatabaseHelper
     End Function
     Public Function ContainsInAnyColumn(ByVal code As String) As Boolean
         Try
-            Dim dt As String = My.Resources.Resource85, ad As New OleDbDataAdapter(dt, cn), tb As New DataTable : ad.Fill(tb)
+            Dim dt As String = My.Resources.Resource85, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             For Each dr As DataRow In tb.Rows
                 If InStr(ImeHelper.ToStringOrEmpty(dr(My.Resources.Resource86)), My.Resources.Resource87 & code & My.Resources.Resource88, CompareMethod.Text) > 0 Then Return True
                 If InStr(ImeHelper.ToStringOrEmpty(dr(My.Resources.Resource89)), My.Resources.Resource90 & code & My.Resources.Resource91, CompareMethod.Text) > 0 Then Return True
@@ -197,7 +197,7 @@ Module DatabaseHelper
     Public Function GetSegmentLength(ByVal level As Integer) As Integer
         If level < 1 Or level > 4 Then Return 0
         Try
-            Dim dt As String = My.Resources.Resource191, ad As New OleDbDataAdapter(dt, cn), lengths As New DataTable : ad.Fill(lengths)
+            Dim dt As String = My.Resources.Resource191, ad As New OleDbDataAdapter(dt, OpenUseConn()), lengths As New DataTable : ad.Fill(lengths)
             Select Case level
                 Case 1
                     Return ImeHelper.ToDoubleOrZero(lengths.Rows(0)(My.Resources.Resource192))
@@ -278,7 +278,7 @@ Module DatabaseHelper
             Dim maxNumber As Long = 1
             Dim i, j As Long, numberFormat As String = "" : i = 0
             For j = 1 To digits : maxNumber = maxNumber * 10 : numberFormat = numberFormat & My.Resources.Resource209 : Next : maxNumber = maxNumber - 1
-            Dim dt As String = My.Resources.Resource210 & GetCodeAtLevel(code) & My.Resources.Resource211 & code.Length & My.Resources.Resource212, ad As New OleDbDataAdapter(dt, cn), tb As New DataTable : ad.Fill(tb)
+            Dim dt As String = My.Resources.Resource210 & GetCodeAtLevel(code) & My.Resources.Resource211 & code.Length & My.Resources.Resource212, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             For i = 1 To maxNumber
                 If i > tb.Rows.Count Then Return Format(i, numberFormat)
                 If i <> CLng(TextHelper.TakeRight(tb.Rows(i - 1)(My.Resources.Resource213), digits)) Then Return Format(i, numberFormat)
@@ -293,7 +293,7 @@ Module DatabaseHelper
             Dim maxNumber As Long = 1
             Dim i, j As Long, numberFormat As String = "" : i = 0
             For j = 1 To digits : maxNumber = maxNumber * 10 : numberFormat = numberFormat & My.Resources.Resource214 : Next : maxNumber = maxNumber - 1
-            Dim dt As String = My.Resources.Resource215 & code & My.Resources.Resource216 & (code.Length + digits) & My.Resources.Resource217, ad As New OleDbDataAdapter(dt, cn), tb As New DataTable : ad.Fill(tb)
+            Dim dt As String = My.Resources.Resource215 & code & My.Resources.Resource216 & (code.Length + digits) & My.Resources.Resource217, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             For i = 1 To maxNumber
                 If i > tb.Rows.Count Then Return Format(i, numberFormat)
                 If i <> CLng(TextHelper.TakeRight(tb.Rows(i - 1)(My.Resources.Resource218), digits)) Then Return Format(i, numberFormat)
@@ -303,7 +303,7 @@ Module DatabaseHelper
     End Function
     Public Function CodeExists(ByVal code As String) As Boolean
         Try
-            Dim dt As String = My.Resources.Resource219 & code & My.Resources.Resource220, ad As New OleDbDataAdapter(dt, cn), tb As New DataTable : ad.Fill(tb)
+            Dim dt As String = My.Resources.Resource219 & code & My.Resources.Resource220, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             If tb.Rows.Count = 0 Then Return False
             Return True
         Catch : Return False
@@ -318,7 +318,7 @@ Module DatabaseHelper
     End Function
     Public Function IsCodeUnique(ByVal code As String) As Boolean
         Try
-            Dim dt As String = My.Resources.Resource224 & code & My.Resources.Resource225, ad As New OleDbDataAdapter(dt, cn), tb As New DataTable : ad.Fill(tb)
+            Dim dt As String = My.Resources.Resource224 & code & My.Resources.Resource225, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             If tb.Rows.Count > 1 Then Return False Else Return True
         Catch : AuditLog.WriteAuditEntry(Err.Number, Err.Description, My.Resources.Resource226, MessageBoxIcon.Warning, False) : Return False
         End Try
@@ -344,9 +344,9 @@ Module DatabaseHelper
     End Function
     Public Function IsCodeInUse(ByVal code As String) As Boolean
         Try
-            Dim dt As String = My.Resources.Resource234 & code & My.Resources.Resource235, ad As New OleDbDataAdapter(dt, cn), tb As New DataTable : ad.Fill(tb)
+            Dim dt As String = My.Resources.Resource234 & code & My.Resources.Resource235, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             If tb.Rows.Count > 0 Then Return True
-            dt = My.Resources.Resource236 & code & My.Resources.Resource237 : ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb)
+            dt = My.Resources.Resource236 & code & My.Resources.Resource237 : ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb)
             If tb.Rows.Count > 0 Then Return True Else Return False
         Catch : AuditLog.WriteAuditEntry(Err.Number, Err.Description, My.Resources.Resource238, MessageBoxIcon.Warning, False) : Return False
         End Try
@@ -355,9 +355,9 @@ Module DatabaseHelper
         Dim dt As String = "", ad As OleDbDataAdapter, balance As Double = 0, tb As DataTable
         Try
             dt = My.Resources.Resource239 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat1) & My.Resources.Resource240 & code & My.Resources.Resource241
-            ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb) : If tb.Rows.Count = 0 Then balance = 0 Else balance = ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource242))
+            ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb) : If tb.Rows.Count = 0 Then balance = 0 Else balance = ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource242))
             If includeEntries = False Then Return balance
-            dt = My.Resources.Resource243 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat2) & My.Resources.Resource244 & code & My.Resources.Resource245 : ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb)
+            dt = My.Resources.Resource243 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat2) & My.Resources.Resource244 & code & My.Resources.Resource245 : ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb)
             If tb.Rows.Count > 0 Then balance = balance + ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource246)) - ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource247))
             Return balance
         Catch : Return 0
@@ -367,9 +367,9 @@ Module DatabaseHelper
         Dim dt As String = "", ad As OleDbDataAdapter, balance As Double = 0, tb As DataTable
         Try
             dt = My.Resources.Resource248 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat3) & My.Resources.Resource249 & code & My.Resources.Resource250
-            ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb) : If tb.Rows.Count = 0 Then balance = 0 Else balance = ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource251))
+            ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb) : If tb.Rows.Count = 0 Then balance = 0 Else balance = ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource251))
             If includeEntries = False Then Return balance
-            dt = My.Resources.Resource252 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat4) & My.Resources.Resource253 & code & My.Resources.Resource254 : ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb)
+            dt = My.Resources.Resource252 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat4) & My.Resources.Resource253 & code & My.Resources.Resource254 : ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb)
             If tb.Rows.Count > 0 Then balance = balance + ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource255)) - ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource256))
             Return balance
         Catch : Return 0
@@ -380,9 +380,9 @@ Module DatabaseHelper
         Try
             Dim dr As DataRow
             dt = My.Resources.Resource257 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat5) & My.Resources.Resource258 & code & My.Resources.Resource259
-            ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb) : If tb.Rows.Count = 0 Then balance = 0 Else balance = ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource260))
+            ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb) : If tb.Rows.Count = 0 Then balance = 0 Else balance = ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource260))
             If includeEntries = False Then Return balance
-            dt = My.Resources.Resource261 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat6) & My.Resources.Resource262 & code & My.Resources.Resource263 : ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb)
+            dt = My.Resources.Resource261 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat6) & My.Resources.Resource262 & code & My.Resources.Resource263 : ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb)
             For Each dr In tb.Rows
                 If Math.Abs(ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource264))) > 0.0001 Then
                     balance = balance + ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource265))
@@ -402,7 +402,7 @@ Module DatabaseHelper
     Public Function GetBalanceOnDate(ByVal dateValue As DateTime, ByVal code As String, ByVal isDebit As Boolean) As Double
         Try
             Dim dt As String = My.Resources.Resource268 & dateValue.ToString(My.Resources.DateFormat7) & My.Resources.Resource269 & code & My.Resources.Resource270
-            Dim ad As New OleDbDataAdapter(dt, cn), tb As New DataTable : ad.Fill(tb)
+            Dim ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             If tb.Rows.Count > 0 Then
                 If isDebit = True Then Return ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource271)) Else Return ImeHelper.ToDoubleOrZero(tb.Rows(0)(My.Resources.Resource272))
             Else
@@ -415,7 +415,7 @@ Module DatabaseHelper
         Try
             Dim ad As OleDbDataAdapter, total As Double = 0, tb As DataTable, dt As String
             dt = My.Resources.Resource274 & code & My.Resources.Resource275 & dateValue.ToString(My.Resources.DateFormat8) & My.Resources.Resource276
-            ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb)
+            ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb)
             For Each dr As DataRow In tb.Rows
                 total += (IIf(isDebit, ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource277)), ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource278))))
             Next : Return total
@@ -426,12 +426,97 @@ Module DatabaseHelper
         Try
             Dim ad As OleDbDataAdapter, total As Double = 0, tb As DataTable, dt As String
             dt = My.Resources.Resource280 & code & My.Resources.Resource281 & dateValue.ToString(My.Resources.DateFormat9) & My.Resources.Resource282
-            ad = New OleDbDataAdapter(dt, cn) : tb = New DataTable : ad.Fill(tb)
+            ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb)
             For Each dr As DataRow In tb.Rows
                 total += ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource283))
             Next : Return total
         Catch : AuditLog.WriteAuditEntry(Err.Number, Err.Description, My.Resources.Resource284, MessageBoxIcon.Warning, False) : Return 0
         End Try
+    End Function
+    ''' <summary>
+    ''' The balance of a code, with the codes under it, before dateValue: the debits less the
+    ''' credits of the voucher lines (tblVouchersSub) of every voucher (tblVouchers) dated before
+    ''' that day, so a credit balance comes back negative. useHomeCurrency takes the home-currency
+    ''' amounts, otherwise the foreign-currency amounts.
+    ''' </summary>
+    Public Function GetOpeningBalance(ByVal code As String, ByVal dateValue As Date, ByVal useHomeCurrency As Boolean) As Double
+        Try
+            Dim dt As String
+            If useHomeCurrency Then
+                dt = "SELECT SUM(s.dblDebitMoney) AS DebitTotal, SUM(s.dblCreditMoney) AS CreditTotal"
+            Else
+                dt = "SELECT SUM(s.dblDebitForeignMoney) AS DebitTotal, SUM(s.dblCreditForeignMoney) AS CreditTotal"
+            End If
+            dt = dt & " FROM tblVouchersSub AS s INNER JOIN tblVouchers AS v ON s.Journal = v.Journal" & _
+                      " WHERE s.strAccountCode LIKE ? AND v.dtmDate < ?"
+            Dim ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable
+            ad.SelectCommand.Parameters.AddWithValue("?", code & "%")
+            ad.SelectCommand.Parameters.AddWithValue("?", dateValue.Date)
+            ad.Fill(tb)
+            If tb.Rows.Count = 0 Then Return 0
+            Return ImeHelper.ToDoubleOrZero(tb.Rows(0)("DebitTotal")) - ImeHelper.ToDoubleOrZero(tb.Rows(0)("CreditTotal"))
+        Catch : AuditLog.WriteAuditEntry(Err.Number, Err.Description, "DatabaseHelper.GetOpeningBalance", MessageBoxIcon.Warning, False) : Return 0
+        End Try
+    End Function
+    ''' <summary>
+    ''' A detail code is one that no other code of the account table (會計科目設定) starts with:
+    ''' 1001 stops being a detail code once 100101 is added under it.
+    ''' </summary>
+    Public Function IsDetailCode(ByVal code As String) As Boolean
+        Try
+            Dim ad As New OleDbDataAdapter("SELECT [No] FROM 會計科目設定 WHERE [No] LIKE ? AND [No] <> ?", OpenUseConn()), tb As New DataTable
+            ad.SelectCommand.Parameters.AddWithValue("?", code & "%")
+            ad.SelectCommand.Parameters.AddWithValue("?", code)
+            ad.Fill(tb)
+            Return tb.Rows.Count = 0
+        Catch : AuditLog.WriteAuditEntry(Err.Number, Err.Description, "DatabaseHelper.IsDetailCode", MessageBoxIcon.Warning, False) : Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' The value SetFlagInTransaction keeps for a code: True while the code is a detail code
+    ''' (IsDetailCode), read inside the caller's transaction so that codes it has just deleted no
+    ''' longer count.
+    ''' </summary>
+    Public Function GetFlagInTransaction(ByVal code As String, ByVal connection As OleDb.OleDbConnection, ByVal transaction As OleDb.OleDbTransaction) As Boolean
+        Try
+            Dim ad As New OleDbDataAdapter(New OleDbCommand("SELECT [No] FROM 會計科目設定 WHERE [No] LIKE ? AND [No] <> ?", connection, transaction)), tb As New DataTable
+            ad.SelectCommand.Parameters.AddWithValue("?", code & "%")
+            ad.SelectCommand.Parameters.AddWithValue("?", code)
+            ad.Fill(tb)
+            Return tb.Rows.Count = 0
+        Catch : AuditLog.WriteAuditEntry(Err.Number, Err.Description, "DatabaseHelper.GetFlagInTransaction", MessageBoxIcon.Warning, False) : Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' The code as the account table keeps it: blanks and separators such as "." or "-" are
+    ''' dropped, so "1001.01" becomes "100101".
+    ''' </summary>
+    Public Function FormatAccountCode(ByVal code As String) As String
+        Dim formatted As String = ""
+        For Each c As Char In code
+            If Char.IsLetterOrDigit(c) Then formatted = formatted & c
+        Next
+        Return formatted
+    End Function
+    ''' <summary>
+    ''' The main (first-level) code a code belongs to: its first segment.
+    ''' </summary>
+    Public Function BuildMainCode(ByVal code As String) As String
+        Return Left(code, FirstSegmentLength)
+    End Function
+    ''' <summary>
+    ''' True when the code has the structure the segment lengths give: its length is that of a
+    ''' first-, second-, third- or fourth-level code. With segments 2, 2, 3, 3 the lengths 2, 4, 7
+    ''' and 10 pass.
+    ''' </summary>
+    Public Function CheckCodeItem(ByVal code As String) As Boolean
+        Dim length As Integer = 0
+        For Each segment As Integer In New Integer() {FirstSegmentLength, SecondSegmentLength, ThirdSegmentLength, FourthSegmentLength}
+            If segment = 0 Then Exit For
+            length = length + segment
+            If Len(code) = length Then Return True
+        Next
+        Return False
     End Function
 End Module
 End Namespace

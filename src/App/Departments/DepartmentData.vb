@@ -22,7 +22,7 @@ Module DepartmentData
     End Sub
     Public Sub FillDepartmentTable()
         Dim sql As String = StringTable.StringTable.GetTable(761768)
-        Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+        Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
         DepartmentTable = New DataTable
         adapter.Fill(DepartmentTable)
     End Sub
@@ -30,7 +30,7 @@ Module DepartmentData
         Try
             ' Single quotes are doubled so the code stays inside the SQL string literal.
             Dim sql As String = StringTable.StringTable.GetTable(761968) + Replace(code, "'", "''") + StringTable.StringTable.GetTable(762080)
-            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             Dim table As New DataTable
             adapter.Fill(table)
             If table.Rows.Count = 0 Then

@@ -25,7 +25,7 @@ Module PageData
     End Sub
     Public Sub FillPageTable()
         Dim sql As String = StringTable.StringTable.GetTable(759466)
-        Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+        Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
         ' The new table is published before Fill runs, so a reader during loading sees it empty or
         ' only partly filled.
         PageTable = New DataTable
@@ -34,7 +34,7 @@ Module PageData
     Public Function GetFirstPageValue() As String
         Try
             Dim sql As String = StringTable.StringTable.GetTable(759746)
-            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             Dim table As New DataTable
             adapter.Fill(table)
             If table.Rows.Count = 0 Then
@@ -66,7 +66,7 @@ Module PageData
             ' Single quotes are doubled here too, this time to keep the code inside a SQL string
             ' literal.
             Dim sql As String = StringTable.StringTable.GetTable(760222) + Replace(code, "'", "''") + StringTable.StringTable.GetTable(760318)
-            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             Dim table As New DataTable
             adapter.Fill(table)
             ' Any matching row counts, so duplicate codes still give True. A database error is

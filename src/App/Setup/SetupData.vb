@@ -23,7 +23,7 @@ Module SetupData
     End Sub
     Public Sub FillSetupTable()
         Dim sql As String = StringTable.StringTable.GetTable(760404)
-        Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+        Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
         SetupTable = New DataTable
         adapter.Fill(SetupTable)
     End Sub
@@ -38,7 +38,7 @@ Module SetupData
     End Sub
     Public Sub FillLookupTable()
         Dim sql As String = StringTable.StringTable.GetTable(760610)
-        Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+        Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
         LookupTable = New DataTable
         adapter.Fill(LookupTable)
     End Sub
@@ -46,7 +46,7 @@ Module SetupData
         Try
             ' Doubling single quotes keeps the code inside the SQL string literal.
             Dim sql As String = StringTable.StringTable.GetTable(760816) + Replace(code, "'", "''") + StringTable.StringTable.GetTable(760940)
-            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             Dim table As New DataTable
             adapter.Fill(table)
             If table.Rows.Count = 0 Then
@@ -63,7 +63,7 @@ Module SetupData
             ' Single quotes are doubled so the employee code stays inside the SQL literal. Any
             ' matching row gives True.
             Dim sql As String = StringTable.StringTable.GetTable(761076) + Replace(code, "'", "''") + StringTable.StringTable.GetTable(761200)
-            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             Dim table As New DataTable
             adapter.Fill(table)
             If table.Rows.Count = 0 Then
@@ -78,7 +78,7 @@ Module SetupData
     Public Function GetSetupValue() As String
         Try
             Dim sql As String = StringTable.StringTable.GetTable(761336)
-            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             Dim table As New DataTable
             adapter.Fill(table)
             If table.Rows.Count = 0 Then
@@ -98,7 +98,7 @@ Module SetupData
     Public Function GetSecondSetupValue() As String
         Try
             Dim sql As String = StringTable.StringTable.GetTable(761522)
-            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.GetConnectionString())
+            Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
             Dim table As New DataTable
             adapter.Fill(table)
             If table.Rows.Count = 0 Then

@@ -1,0 +1,3 @@
+Public Class frmAccountBook_BiCurrencyAccount
+    Inherits System.Windows.Forms.Form
+End Class

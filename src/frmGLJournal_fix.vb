@@ -1,0 +1,3 @@
+Public Class frmGLJournal_fix
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmSMCalc
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmSMLogin
+    Inherits System.Windows.Forms.Form
+End Class

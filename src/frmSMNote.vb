@@ -1,0 +1,3 @@
+Public Class frmSMNote
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmSMOperationLog
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,14 @@
+Public Class StartTests
+
+    <Fact>
+    Public Sub MainWindowHasItsMenus()
+        Using main As New SolleVik.frmMDI()
+            Assert.True(main.IsMdiContainer)
+            Assert.True(main.MenuStrip1.Items.Contains(main.btnFile))
+            Assert.True(main.MenuStrip1.Items.Contains(main.btnHelp))
+            Assert.True(main.btnFile.DropDownItems.Contains(main.MenuItem_OpenDataFile))
+            Assert.True(main.btnFile.DropDownItems.Contains(main.Menu_Exit))
+            Assert.True(main.btnHelp.DropDownItems.Contains(main.btnAboutThisSW))
+        End Using
+    End Sub
+End Class
