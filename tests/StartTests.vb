@@ -11,4 +11,11 @@ Public Class StartTests
             Assert.True(main.btnHelp.DropDownItems.Contains(main.btnAboutThisSW))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub DataFilesOpenAsTheStartDoes()
+        TestSession.OpenData()
+        Assert.Equal(ConnectionState.Open, AppConfig.DatabaseModule.OpenUseConn().State)
+        Assert.Equal(ConnectionState.Open, AppConfig.DatabaseModule.OpenSysConn().State)
+    End Sub
 End Class

@@ -458,26 +458,39 @@ Namespace Global.FlexCell
             If fileName Is Nothing Then Return False
             Const Scale As Single = 1.5F ' 150 dots per inch
             Dim paper As Size = PaperSizeHundredths()
-            Dim margin As Rectangle = New Rectangle(_margins.Left, _margins.Top, paper.Width - _margins.Left - _margins.Right, paper.Height - _margins.Top - _margins.Bottom)
-            Dim pages As List(Of Integer()) = PageBlocks(margin.Size)
             Dim jpegs As New List(Of Byte())
-            Dim pixels As New Size(CInt(paper.Width * Scale), CInt(paper.Height * Scale))
             Dim codec As System.Drawing.Imaging.ImageCodecInfo = Array.Find(System.Drawing.Imaging.ImageCodecInfo.GetImageEncoders(), Function(i) i.FormatID = System.Drawing.Imaging.ImageFormat.Jpeg.Guid)
             Using quality As New System.Drawing.Imaging.EncoderParameters(1)
                 quality.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, 90L)
-                For Each page As Integer() In pages
-                    Using bmp As New Bitmap(pixels.Width, pixels.Height), g As Graphics = Graphics.FromImage(bmp), ms As New System.IO.MemoryStream()
-                        g.Clear(Color.White)
-                        g.ScaleTransform(Scale, Scale)
-                        g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
-                        DrawPage(g, page, margin)
-                        bmp.Save(ms, codec, quality)
+                For Each page As Bitmap In PagePictures(Scale)
+                    Using ms As New System.IO.MemoryStream()
+                        page.Save(ms, codec, quality)
                         jpegs.Add(ms.ToArray())
                     End Using
+                    page.Dispose()
                 Next
             End Using
-            WritePdf(fileName, jpegs, pixels, New SizeF(paper.Width * 0.72F, paper.Height * 0.72F))
+            WritePdf(fileName, jpegs, New Size(CInt(paper.Width * Scale), CInt(paper.Height * Scale)), New SizeF(paper.Width * 0.72F, paper.Height * 0.72F))
             Return True
+        End Function
+
+        ''' <summary>The pages as they print, as pictures of scale pixels for each hundredth of an inch.</summary>
+        Private Function PagePictures(ByVal scale As Single) As List(Of Bitmap)
+            EndCurrentEdit()
+            Dim paper As Size = PaperSizeHundredths()
+            Dim margin As New Rectangle(_margins.Left, _margins.Top, paper.Width - _margins.Left - _margins.Right, paper.Height - _margins.Top - _margins.Bottom)
+            Dim pictures As New List(Of Bitmap)
+            For Each page As Integer() In PageBlocks(margin.Size)
+                Dim bmp As New Bitmap(CInt(paper.Width * scale), CInt(paper.Height * scale))
+                Using g As Graphics = Graphics.FromImage(bmp)
+                    g.Clear(Color.White)
+                    g.ScaleTransform(scale, scale)
+                    g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
+                    DrawPage(g, page, margin)
+                End Using
+                pictures.Add(bmp)
+            Next
+            Return pictures
         End Function
 
         ''' <summary>A PDF with one page for each JPEG picture, filling the page.</summary>
@@ -631,7 +644,33 @@ Namespace Global.FlexCell
             End Using
         End Sub
 
+        ''' <summary>
+        ''' Shows the pages as they will print. Where no printer is installed (System.Drawing.Printing
+        ''' then previews nothing) the same pages are shown as pictures.
+        ''' </summary>
         Public Sub PrintPreview()
+            If System.Drawing.Printing.PrinterSettings.InstalledPrinters.Count = 0 Then
+                Dim pages As List(Of Bitmap) = PagePictures(1.0F)
+                Using preview As New Form(), panel As New FlowLayoutPanel()
+                    preview.Text = ExportTitle()
+                    preview.StartPosition = FormStartPosition.CenterScreen
+                    preview.Size = New Size(900, 700)
+                    panel.Dock = DockStyle.Fill
+                    panel.AutoScroll = True
+                    panel.BackColor = SystemColors.AppWorkspace
+                    For Each page As Bitmap In pages
+                        Dim box As New PictureBox()
+                        box.Image = page
+                        box.SizeMode = PictureBoxSizeMode.AutoSize
+                        box.Margin = New Padding(12)
+                        panel.Controls.Add(box)
+                    Next
+                    preview.Controls.Add(panel)
+                    preview.ShowDialog(FindForm())
+                End Using
+                pages.ForEach(Sub(p) p.Dispose())
+                Return
+            End If
             Using doc As System.Drawing.Printing.PrintDocument = CreatePrintDocument(), dlg As New PrintPreviewDialog()
                 dlg.Document = doc
                 dlg.Text = doc.DocumentName
