@@ -30,7 +30,7 @@ Partial Public Class frmAccountBook_codeBalance
             xls.Visible = True
 
             ' Excel rejects sheet names longer than 31 characters.
-            xls.ActiveSheet.Name = TextHelper.LeftText(Text, 31)
+            xls.ActiveSheet.Name = TextHelper.Left(Text, 31)
             ' SummaryRow 0 is xlSummaryAbove, so the collapse button sits on the parent account
             ' row above each group instead of below it.
             xls.ActiveSheet.Outline.SummaryRow = 0

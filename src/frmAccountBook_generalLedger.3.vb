@@ -35,7 +35,7 @@ Partial Public Class frmAccountBook_generalLedger
             With ExcelApp
                 .Workbooks.Add()
                 .Visible = True
-                .ActiveSheet.Name = Text2.TextHelper.MidFrom(Me.Text, 31)
+                .ActiveSheet.Name = Text2.TextHelper.Left(Me.Text, 31)
                 ' 0 is xlSummaryAbove, so each outline group collapses under the bold row written
                 ' above its detail rows.
                 .ActiveSheet.Outline.SummaryRow = 0

@@ -102,7 +102,7 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
         Call WorkspaceHelpers.ShowWaiting(GetLiteralStr(90250))
         ' Every condition fragment ends with a four-character joiner, and this removes the last
         ' one. A 120-character filter is cut to length 116.
-        strDate = TextHelper.TruncateString(strDate, Len(strDate) - 4)
+        strDate = TextHelper.Left(strDate, Len(strDate) - 4)
         strSQL = GetLiteralStr(90274) + strDate
         ' Entries come from CnADOX_Source but are written into the temp database through
         ' DbDataAdapter_source.

@@ -33,7 +33,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             xl.Workbooks.Add() 'Tao Workbook
             xl.Visible = True 'Hien Workbook
             ' Excel rejects sheet names longer than 31 characters.
-            xl.ActiveSheet.Name = TextHelper.TruncateText(Text, 31)
+            xl.ActiveSheet.Name = TextHelper.Left(Text, 31)
             ' 0 is xlSummaryAbove, so the outline button of each row group sits on the marker row
             ' above the grouped rows rather than below them.
             xl.ActiveSheet.Outline.SummaryRow = 0

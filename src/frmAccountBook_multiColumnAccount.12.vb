@@ -40,7 +40,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             ' failure partway through.
             xlApp.Visible = True
             ' Excel sheet names are limited to 31 characters.
-            xlApp.ActiveSheet.Name = TextHelper.RemoveKeyAND(Text, 31)
+            xlApp.ActiveSheet.Name = TextHelper.Left(Text, 31)
             'Gan thuoc tinh trang in
             xlApp.ActiveSheet.PageSetup.Orientation = 0
             WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(145142))

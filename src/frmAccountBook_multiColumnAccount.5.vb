@@ -89,7 +89,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             strCondition = strCondition & StringTable.StringTable.GetString(124668)
         End If
         strCondition = strCondition & " and tellavex_Account_Code='" & _accountFilter & "' "
-        strCondition = StringTable.StringTable.GetString(124834) & Text2.TextHelper.LeftPart(strCondition, Len(strCondition) - 4)
+        strCondition = StringTable.StringTable.GetString(124834) & Text2.TextHelper.Left(strCondition, Len(strCondition) - 4)
         dbQuery = StringTable.StringTable.GetString(124850) & strCondition & StringTable.StringTable.GetString(125568)
         SD = New OleDbDataAdapter(dbQuery, AppConfig.DatabaseModule.OpenUseConn())
         rs = New DataTable
@@ -297,7 +297,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         For i = _dataTable.Columns.Count To 1 Step -1
             Dim dcColumn As DataColumn
             dcColumn = _dataTable.Columns(CInt(i - 1))
-            If Text2.TextHelper.LeftPart(dcColumn.ColumnName, 5) = "CODE" Then
+            If Text2.TextHelper.Left(dcColumn.ColumnName, 5) = "CODE" Then
                 _dataTable.Columns.Remove(dcColumn)
             End If
         Next

@@ -103,7 +103,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
          m_StrTemp = m_StrTemp & " AND REC_POST_FLAG ='" & M_lang(2782) & "'"
       End If
       m_StrTemp = m_StrTemp & _accountFilter
-      m_StrTemp = TextHelper.cATrb70R9(m_StrTemp, Len(m_StrTemp) - 4)
+      m_StrTemp = TextHelper.Left(m_StrTemp, Len(m_StrTemp) - 4)
       m_strSqlText = m_StrTemp & " ORDER BY REC_DATE, REC_UID, REC_CODE1, REC_CODE2, REC_CODE3, REC_CODE4, REC_CODE5"
 
       Dim m_da3 As OleDbDataAdapter = New OleDbDataAdapter(m_strSqlText, DatabaseModule.OpenUseConn())
@@ -338,7 +338,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
       For i As Long = _dataTable.Columns.Count To 1 Step -1
          Column = _dataTable.Columns(CInt(i - 1))
-         If TextHelper.cATrb70R9(Column.ColumnName, 5) = "REC_9" Then
+         If TextHelper.Left(Column.ColumnName, 5) = "REC_9" Then
             _dataTable.Columns.Remove(Column)
          End If
       Next

@@ -106,7 +106,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         lstrRelatedSQL &= " ) ORDER BY length,code"
         ' RightText drops the first four characters, the leading " AND" of the first condition. At
         ' least one code bound must be non-empty for this to yield a valid clause.
-        lstrRelatedSQL = " WHERE (" & Text2.TextHelper.RightText(lstrRelatedSQL, Len(lstrRelatedSQL) - 4)
+        lstrRelatedSQL = " WHERE (" & Text2.TextHelper.Right(lstrRelatedSQL, Len(lstrRelatedSQL) - 4)
 
         ' Sorted by length first, so shorter codes come before longer ones.
         lstrSQL = "SELECT code,[length],name,year,exp,measure FROM subject B" & lstrRelatedSQL
@@ -180,7 +180,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             lstrRelatedSQL = lstrRelatedSQL & " AND (con7='" & Replace(lDataRow.Item("con7").ToString(), "'", "''") & "')"
             ' Strips the leading " AND" in the same way. The closing bracket is added with ORDER
             ' BY below.
-            lstrRelatedSQL = " WHERE (" & Text2.TextHelper.RightText(lstrRelatedSQL, Len(lstrRelatedSQL) - 4)
+            lstrRelatedSQL = " WHERE (" & Text2.TextHelper.Right(lstrRelatedSQL, Len(lstrRelatedSQL) - 4)
             lstrSQL = "SELECT * FROM voucher" & lstrRelatedSQL & ") ORDER BY bookmark,type,voucher_no,entry"
 
             lDataAdapter6 = New OleDbDataAdapter(lstrSQL, AppConfig.DatabaseModule.OpenUseConn())

@@ -112,7 +112,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             strCcy = strCcy & StringId(179634)
         End If
         If Len(strCcy) > 0 Then
-            strCcy = StringId(179674) & TextHelper.LeftChars(strCcy, Len(strCcy) - 4)
+            strCcy = StringId(179674) & TextHelper.Left(strCcy, Len(strCcy) - 4)
         End If
 
 
@@ -189,7 +189,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
                 strTmpSQL = strTmpSQL & StringId(180722)
             End If
             strTmpSQL = strTmpSQL & StringId(180790) & rw1(StringId(180868)) & StringId(180896)
-            strTmpSQL = StringId(180916) & TextHelper.LeftChars(strTmpSQL, Len(strTmpSQL) - 4)
+            strTmpSQL = StringId(180916) & TextHelper.Left(strTmpSQL, Len(strTmpSQL) - 4)
 
             strTmpSQL_D = StringId(180932) & strTmpSQL & StringId(181698)
             adoDt_4_D = New OleDbDataAdapter(strTmpSQL_D, DatabaseModule.OpenUseConn())

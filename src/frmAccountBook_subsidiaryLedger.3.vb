@@ -40,7 +40,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             app.Visible = True
             ' Excel rejects sheet names longer than 31 characters, so the form caption is cut to
             ' fit.
-            app.ActiveSheet.Name = Text2.TextHelper.SafeLeft(Text, 31)
+            app.ActiveSheet.Name = Text2.TextHelper.Left(Text, 31)
             ' Summary rows above the detail put each group's collapse button on the account title
             ' row, which sits above its lines.
             app.ActiveSheet.Outline.SummaryRow = Excel.XlSummaryRow.xlSummaryAbove
@@ -139,9 +139,9 @@ Partial Public Class frmAccountBook_subsidiaryLedger
                     ' nested level. i holds the run's first row and stays 0 while no run is open.
                     ' The run closes on the first following line without "*", so the group covers
                     ' rows i to l - 1.
-                    If Text2.TextHelper.SafeLeft(ImeHelper.ToStringOrEmpty(r("text")), 1) = "*" And i = 0 Then
+                    If Text2.TextHelper.Left(ImeHelper.ToStringOrEmpty(r("text")), 1) = "*" And i = 0 Then
                         i = l
-                    ElseIf Not (Text2.TextHelper.SafeLeft(ImeHelper.ToStringOrEmpty(r("text")), 1) = "*") And i > 0 Then
+                    ElseIf Not (Text2.TextHelper.Left(ImeHelper.ToStringOrEmpty(r("text")), 1) = "*") And i > 0 Then
                         sRange = i & ":" & (l - 1)
                         app.ActiveSheet.Range(sRange).Rows.Group()
                         i = 0

@@ -80,7 +80,7 @@ Public Class frmAccountBook_userDefineItem
         End If
 
         strSQLDR = strSQLDR & "" & s_startDate & "" & s_endDate & ""
-        strSQLDR = Text2.TextHelper.LeftChars(strSQLDR, Len(strSQLDR) - 4)
+        strSQLDR = Text2.TextHelper.Left(strSQLDR, Len(strSQLDR) - 4)
         strSQLDR = strSQLDR & "" & strDRTable & ""
 
         objDADR = New OleDbDataAdapter(strSQLDR, AppConfig.DatabaseModule.OpenUseConn())
@@ -347,11 +347,11 @@ Public Class frmAccountBook_userDefineItem
             '格式化显示
             If dgvItemList.Columns(e.ColumnIndex).Name = "" Then
                 Dim Code As String = CStr(dgvItemList.Rows(e.RowIndex).Cells("").Value)
-                If Text2.TextHelper.LeftChars(Code, 3) = "" Then
+                If Text2.TextHelper.Left(Code, 3) = "" Then
                     e.Value = CodeTableLoader.CodeTableLoader.GetNameByCode(Code)
-                ElseIf Text2.TextHelper.LeftChars(Code, 3) = "" Then
+                ElseIf Text2.TextHelper.Left(Code, 3) = "" Then
                     e.Value = CodeTableLoaderAlt.CodeTableLoaderAlt.GetNameByCode(Code)
-                ElseIf Text2.TextHelper.LeftChars(Code, 3) = "" Then
+                ElseIf Text2.TextHelper.Left(Code, 3) = "" Then
                     e.Value = App.Pages.PageData.GetPageText(Code)
                 End If
             End If

@@ -47,7 +47,7 @@ Public Class frmAccountBook_voucherSummary
                 Case 3
                     strSQL1 = strSQL1 & " and [voucher_record].[记账] = false"
             End Select
-            strSQL1 = "" & TextHelper.TakeChars(strSQL1, Len(strSQL1) - 4)
+            strSQL1 = "" & TextHelper.Left(strSQL1, Len(strSQL1) - 4)
             strSQL = "" & DatabaseHelper.FirstSegmentLength & _
                      "select DISTINCT voucher_record.凭证号,voucher_record.制单人,voucher_record.involvedate,voucher_record.附件数 from voucher_record where " & _
                      strSQL1 & " group by voucher_record.凭证号 ,voucher_record.involvedate,voucher_record.制单人 order by cDate(voucher_record.involvedate),voucher_record.凭证号 " & _

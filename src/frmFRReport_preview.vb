@@ -152,7 +152,7 @@ Partial Public Class frmFRReport_preview
 
                 ' A name that does not end in ".frd" gets the suffix, so "report" becomes
                 ' "report.frd". Because of Option Compare Text, ".FRD" also counts as a match.
-                If (Text2.TextHelper.RightPart(sFileNameExt, 4) = ".frd") Then
+                If (Text2.TextHelper.Right(sFileNameExt, 4) = ".frd") Then
                 Else
                     sFileNameExt = sFileNameExt & ".frd"
                 End If

@@ -245,7 +245,7 @@ Public Class frmFRVoucher_preview
 
                     ' Option Compare Text makes this comparison case-insensitive, so names ending
                     ' in ".frv" also match. Any other name gets ".frv" appended.
-                    If TextHelper.GetRight(strFileNameToSave, 4) = ".FRV" Then
+                    If TextHelper.Right(strFileNameToSave, 4) = ".FRV" Then
                         strFileToSave = strFileNameToSave
                     Else
                         strFileToSave = strFileNameToSave & ".frv"

@@ -40,7 +40,7 @@ Public Class frmGLCode
     Private Sub btnCodeClass_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCodeClass0.CheckedChanged, btnCodeClass1.CheckedChanged, btnCodeClass2.CheckedChanged, btnCodeClass3.CheckedChanged, btnCodeClass4.CheckedChanged, btnCodeClass5.CheckedChanged, btnCodeClass6.CheckedChanged
         Dim rdo As RadioButton = CType(sender, RadioButton)
         If rdo.Checked = True Then
-            Me.xCodeClass = TextHelper.RightPart(rdo.Name, 1)
+            Me.xCodeClass = TextHelper.Right(rdo.Name, 1)
             Call RefreshCodeView()
         End If
     End Sub

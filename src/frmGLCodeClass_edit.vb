@@ -170,7 +170,7 @@ Public Class frmGLCodeClass_edit
             Else
                 ' Codes are capped at 50 characters, so a 60-character code keeps only its first
                 ' 50.
-                KeepDataGrid(csSelec) = TextHelper.Truncate(CStr(KeepDataGrid(csSelec)), 50)
+                KeepDataGrid(csSelec) = TextHelper.Left(CStr(KeepDataGrid(csSelec)), 50)
             End If
         Next
 

@@ -452,7 +452,7 @@ Public Class frmGLCode_edit
                 Call MsgBox(Logging.AuditLog.FormatRecordText(176, StringTable.StringTable.GetString(319860), StringTable.StringTable.GetString(319870)), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
                 strCodeName.Focus()
                 Return False
-            ElseIf Text2.TextHelper.IsDuplicateName(strCodeName.Text, gc科目設定) = True Then
+            ElseIf Text2.TextHelper.IsNameExist(strCodeName.Text, gc科目設定) = True Then
                 Helpers.WorkspaceHelpers.HideWaiting()
                 Call MsgBox(Logging.AuditLog.FormatRecordText(602, gc科目設定, StringTable.StringTable.GetString(319896)), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
                 strCodeName.Focus()

@@ -70,8 +70,8 @@ Partial Class frmGLJournal_edit
                     ' Builds the prefix from the last two digits of the year (2024 gives "24")
                     ' and the formatted month. It is compared with the first five characters
                     ' of the voucher number.
-                    strPrefix = StringTable.StringTable.GetString(399222) & Text2.TextHelper.RightChars(CStr(CDate(dtmDate.Text).Year), 2) & Format(CDate(dtmDate.Text).Month, StringTable.StringTable.GetString(399228))
-                    If strPrefix <> Text2.TextHelper.LeftChars(strJournalID.Text, 5) Then
+                    strPrefix = StringTable.StringTable.GetString(399222) & Text2.TextHelper.Right(CStr(CDate(dtmDate.Text).Year), 2) & Format(CDate(dtmDate.Text).Month, StringTable.StringTable.GetString(399228))
+                    If strPrefix <> Text2.TextHelper.Left(strJournalID.Text, 5) Then
                         ' The message quotes characters 2-3 and 4-5 of the voucher number.
                         MessageBox.Show(StringTable.StringTable.GetString(399236) & Mid(strJournalID.Text, 2, 2) & StringTable.StringTable.GetString(399258) & Mid(strJournalID.Text, 4, 2) & StringTable.StringTable.GetString(399264), AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         dtmDate.Focus()

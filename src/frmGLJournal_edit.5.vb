@@ -48,7 +48,7 @@ Partial Public Class frmGLJournal_edit
             NewDataRow.Item(Global.StringTable.StringTable.GetString(400338)) = Calendar.DateFormatter.FormatDate(CDate(dtmDate.Text))
             ' Only the database copy is cut to 75 characters. The open list row below gets the
             ' full remark.
-            NewDataRow.Item(Global.StringTable.StringTable.GetString(400368)) = Text2.TextHelper.TruncateText(strRemark.Text, 75)
+            NewDataRow.Item(Global.StringTable.StringTable.GetString(400368)) = Text2.TextHelper.Left(strRemark.Text, 75)
             ' Text that is not a number is stored as 0.
             NewDataRow.Item(Global.StringTable.StringTable.GetString(400390)) = Global.DataConversion.ImeHelper.ToNumberOrDefault(intAttachVoucherNumber_header.Text, 0)
             NewDataRow.Item(Global.StringTable.StringTable.GetString(400438)) = System.DBNull.Value

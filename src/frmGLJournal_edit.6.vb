@@ -52,7 +52,7 @@ Partial Public Class frmGLJournal_edit
          mDr.Item(StringTable.StringTable.GetString(402512)) = strJournalID.Text
          mDr.Item(StringTable.StringTable.GetString(402540)) = CDate(dtmDate.Text)
          mDr.Item(StringTable.StringTable.GetString(402558)) = Calendar.DateFormatter.GetPeriod(CDate(dtmDate.Text))
-         mDr.Item(StringTable.StringTable.GetString(402588)) = Text2.TextHelper.TruncateText(strRemark.Text, 75)
+         mDr.Item(StringTable.StringTable.GetString(402588)) = Text2.TextHelper.Left(strRemark.Text, 75)
          ' A blank or non-numeric attachment count is stored as 0.
          mDr.Item(StringTable.StringTable.GetString(402610)) = DataConversion.ImeHelper.ToNumberOrDefault(intAttachVoucherNumber_header.Text, 0)
          mDr.Item(StringTable.StringTable.GetString(402658)) = DBNull.Value

@@ -245,7 +245,7 @@ Public Class frmSMCurrency
             If r.RowState <> DataRowState.Deleted Then
                 ' Codes are trimmed, upper-cased and cut to 3 characters, so " usd" is stored as
                 ' "USD". The empty check below runs on this result.
-                r.Item("CurrencyID") = TextHelper.TruncateString(TextHelper.TrimAll(ImeHelper.ToStringOrEmpty(r.Item("CurrencyID"))).ToUpper(), 3)
+                r.Item("CurrencyID") = TextHelper.Left(TextHelper.TrimAll(ImeHelper.ToStringOrEmpty(r.Item("CurrencyID"))).ToUpper(), 3)
                 If ImeHelper.ToStringOrEmpty(r.Item("CurrencyID")).Length = 0 Then
                     MessageBox.Show(AuditLog.FormatRecordText(597, CommonAccountStringDefault.RequiredFieldNull, WorkspaceHelpers.CommonString), _
                                     DatabaseModule.Title, _
@@ -253,7 +253,7 @@ Public Class frmSMCurrency
                                     MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                r.Item("CurrencyIDPredefined") = TextHelper.TruncateString(ImeHelper.ToStringOrEmpty(r.Item("CurrencyIDPredefined")), 20)
+                r.Item("CurrencyIDPredefined") = TextHelper.Left(ImeHelper.ToStringOrEmpty(r.Item("CurrencyIDPredefined")), 20)
                 ' Values that cannot be converted become 0, so the next check rejects them.
                 r.Item("ExchangeRate") = ImeHelper.ToDoubleOrZero(r.Item("ExchangeRate"))
                 ' Rejects zero, negative and near-zero rates, anything below 0.0000001.
@@ -264,7 +264,7 @@ Public Class frmSMCurrency
                                     MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                r.Item("CurrencyName") = TextHelper.TruncateString(ImeHelper.ToStringOrEmpty(r.Item("CurrencyName")), 50)
+                r.Item("CurrencyName") = TextHelper.Left(ImeHelper.ToStringOrEmpty(r.Item("CurrencyName")), 50)
             End If
         Next r
 

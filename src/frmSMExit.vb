@@ -68,12 +68,12 @@ Public Class frmSMExit
             ' "Ledger(2)", and the cut at "(" then leaves "Ledger". A name shorter than four
             ' characters fails here, and the Catch leaves the box empty, which btnBackup_Click
             ' rejects.
-            BackupFileName = TextHelper.LeftPart(BackupFileName, BackupFileName.Length - 4)
+            BackupFileName = TextHelper.Left(BackupFileName, BackupFileName.Length - 4)
             iPos = InStr(BackupFileName, "(", CompareMethod.Text)
             ' InStr returns 0 when there is no "(". Position 1 is also skipped so the name never
             ' becomes empty.
             If iPos > 1 Then
-                BackupFileName = TextHelper.LeftPart(BackupFileName, iPos - 1)
+                BackupFileName = TextHelper.Left(BackupFileName, iPos - 1)
             End If
             ' Appends " yyyyMMdd HHmm" with a 24-hour clock, so backups from different minutes get
             ' different names.
@@ -141,7 +141,7 @@ Public Class frmSMExit
         Dim strFullFileName As String = txtBackupPath.Text & "\" & txtBackupFileName.Text
         ' Under Option Compare Text, a name already ending in ".MDB" is not given a second
         ' extension.
-        If TextHelper.RightPart(strFullFileName, 4) <> ".mdb" Then
+        If TextHelper.Right(strFullFileName, 4) <> ".mdb" Then
             strFullFileName = strFullFileName & ".mdb"
         End If
 

@@ -80,7 +80,7 @@ Public Class frmSMInputGLCode
             ' The class number is the last character of the button name, so "btnCodeClass4" gives
             ' "4". Renaming a button breaks this. Unchecking the previous button also raises this
             ' event, and only the newly checked one acts.
-            RadioButtonCheckedName = Text2.TextHelper.RightPart(rbutton.Name, 1)
+            RadioButtonCheckedName = Text2.TextHelper.Right(rbutton.Name, 1)
             btnCodeClass0_CheckedChanged()
         End If
     End Sub
@@ -204,13 +204,13 @@ Public Class frmSMInputGLCode
                 Pos = 0
                 Pos = InStr(tempGLCodeParent, ",", CompareMethod.Text)
                 If Pos > 0 Then
-                    Code = Code & ",'" & Text2.TextHelper.LeftPart(tempGLCodeParent, Pos - 1) & "'"
-                    tempGLCodeParent = Text2.TextHelper.RightPart(tempGLCodeParent, tempGLCodeParent.Length - Pos)
+                    Code = Code & ",'" & Text2.TextHelper.Left(tempGLCodeParent, Pos - 1) & "'"
+                    tempGLCodeParent = Text2.TextHelper.Right(tempGLCodeParent, tempGLCodeParent.Length - Pos)
                 Else
                     Exit For 'Thoat vonglap
                 End If
             Next
-            If Code.Length > 0 Then Code = Text2.TextHelper.LeftPart(Code, Code.Length - 1)
+            If Code.Length > 0 Then Code = Text2.TextHelper.Left(Code, Code.Length - 1)
             Dim Sql As String = "SELECT DISTINCT GLCode FROM ChartOfAccounts WHERE VoucherDate>=#" & FromDate & "# AND GLCode IN (" & Code & ") AND IsDetail=-1"
             Dim ChartOfAccountsAdapter As New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.OpenUseConn())
             Dim ChartOfAccountsTable As New DataTable
@@ -223,7 +223,7 @@ Public Class frmSMInputGLCode
             For Each DR3 In ChartOfAccountsTable.Rows
                 GLCodeList = GLCodeList & "" & DR3("GLCode") & ","
             Next
-            GLCodeList = Text2.TextHelper.LeftPart(GLCodeList, GLCodeList.Length - 1)
+            GLCodeList = Text2.TextHelper.Left(GLCodeList, GLCodeList.Length - 1)
             'Them vao ma cha tim kiem 
             Sql = "SELECT DISTINCT SubGroup1 FROM ChartOfAccounts WHERE  GLCode IN (" & GLCodeList & ") AND IsDetail=-1 AND (SubGroup1  NOT IN (" & Code & "))"
             Dim ChartOfAccountsAdapter1 As New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.OpenUseConn())
@@ -237,7 +237,7 @@ Public Class frmSMInputGLCode
             For Each DR1 In ChartOfAccountsTable1.Rows
                 Code = Code & ",'" & DR1("SubGroup1") & "'"
             Next
-            Code = Text2.TextHelper.LeftPart(Code, Code.Length - 1)
+            Code = Text2.TextHelper.Left(Code, Code.Length - 1)
             Sql = "SELECT TreeViewCode, Code, Caption, IsDetail, IsOwnerCode FROM DVCodeNumber WHERE TreeViewCode IN (" & Code & ") ORDER BY Code"
             ChartOfAccountsAdapter = New OleDbDataAdapter(Sql, AppConfig.DatabaseModule.OpenUseConn())
             ChartOfAccountsTable = New DataTable
@@ -384,7 +384,7 @@ Public Class frmSMInputGLCode
                 ' sides before matching.
                 If IsNumeric(FilterText) Then
                     For Each DR As DataRow In DVTable.Rows
-                        DR("CodeNumber") = Text2.TextHelper.FilterCodeNumber(DataConversion.ImeHelper.ToPinyinInitials(CStr(DR("Code"))), FilterText)
+                        DR("CodeNumber") = Text2.TextHelper.PinYinMatch(DataConversion.ImeHelper.ToPinyinInitials(CStr(DR("Code"))), FilterText)
                         DR.AcceptChanges()
                     Next
                 ElseIf Text2.TextHelper.IsStrLatinChar(FilterText) Then

@@ -97,7 +97,7 @@ Partial Public Class frmSMInputRelateCompany
                 companySource.Sort = StringTable.StringTable.GetString(771728)
             Else
                 For Each dr In companyTable.Rows
-                    dr(StringTable.StringTable.GetString(771766)) = Text2.TextHelper.MatchPinyin(DataConversion.ImeHelper.ToPinyinInitials(CStr(dr(StringTable.StringTable.GetString(771812)))), strPinyin)
+                    dr(StringTable.StringTable.GetString(771766)) = Text2.TextHelper.PinYinMatch(DataConversion.ImeHelper.ToPinyinInitials(CStr(dr(StringTable.StringTable.GetString(771812)))), strPinyin)
                     ' Accepting each row keeps the score write from marking the row as modified.
                     dr.AcceptChanges()
                 Next dr
@@ -122,7 +122,7 @@ Partial Public Class frmSMInputRelateCompany
                 companySource_V.Sort = StringTable.StringTable.GetString(771990)
             Else
                 For Each dr In companyTable_V.Rows
-                    dr(StringTable.StringTable.GetString(772024)) = Text2.TextHelper.MatchPinyin(DataConversion.ImeHelper.ToPinyinInitials(CStr(dr(StringTable.StringTable.GetString(772070)))), strPinyin)
+                    dr(StringTable.StringTable.GetString(772024)) = Text2.TextHelper.PinYinMatch(DataConversion.ImeHelper.ToPinyinInitials(CStr(dr(StringTable.StringTable.GetString(772070)))), strPinyin)
                     dr.AcceptChanges()
                 Next dr
                 companySource_V.Sort = StringTable.StringTable.GetString(772096)

@@ -89,8 +89,8 @@ Public Class frmSMInputUserDefine2
                 For Each PRow In mdtSourceShortcutKey.Rows
                     ' Rows are ranked by the summed match score of their pinyin initials, highest
                     ' first; rows with score zero still stay in the list.
-                    PRow("PinYin") = Text2.TextHelper.MatchScore(DataConversion.ImeHelper.ToPinyinInitials(CType(PRow("UserDefine2"), String)), prstr) _
-                    + Text2.TextHelper.MatchScore(DataConversion.ImeHelper.ToPinyinInitials(CType(PRow("UserDefine2"), String)), prstr)
+                    PRow("PinYin") = Text2.TextHelper.PinYinMatch(DataConversion.ImeHelper.ToPinyinInitials(CType(PRow("UserDefine2"), String)), prstr) _
+                    + Text2.TextHelper.PinYinMatch(DataConversion.ImeHelper.ToPinyinInitials(CType(PRow("UserDefine2"), String)), prstr)
                     ' This keeps the score writes from leaving the rows marked modified. They only
                     ' touch the copy made in subBinding, never LookupTable itself.
                     PRow.AcceptChanges()

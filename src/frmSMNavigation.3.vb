@@ -209,7 +209,7 @@ Partial Public Class frmSMNavigation
 
         ' GetRight takes the last two characters of the control name. Any control wired here must
         ' end in its two-digit section number.
-        _activeItem = Text2.TextHelper.GetRight(CType(e, Label).Name, 2)
+        _activeItem = Text2.TextHelper.Right(CType(e, Label).Name, 2)
         RefreshMenuState()
 
     End Sub
@@ -218,7 +218,7 @@ Partial Public Class frmSMNavigation
 
         ' MouseMove fires on every pointer move, so this refresh runs many times while the mouse
         ' stays over an item.
-        _currentInput = Text2.TextHelper.GetRight(CType(e, Label).Name, 2)
+        _currentInput = Text2.TextHelper.Right(CType(e, Label).Name, 2)
         RefreshMenuState()
 
     End Sub

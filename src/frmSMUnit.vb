@@ -165,7 +165,7 @@ Public Class frmSMUnit
             If row.RowState <> DataRowState.Deleted Then
                 ' The unit code is rebuilt from the description on every save, with 20 passed as
                 ' the limit, so any code typed into the grid is overwritten.
-                row("UNIT_NO") = TextHelper.getLeftWord(ImeHelper.ToStringOrEmpty(row("DESCRIPTION")), 20)
+                row("UNIT_NO") = TextHelper.Left(ImeHelper.ToStringOrEmpty(row("DESCRIPTION")), 20)
                 ' Save stops at the first row with an empty description, and nothing is sent to
                 ' the database. Rows already visited keep their rebuilt code in the table.
                 If ImeHelper.ToStringOrEmpty(row("Description")).Length = 0 Then
@@ -173,7 +173,7 @@ Public Class frmSMUnit
                     Exit Sub
                 Else
                     ' An empty Active value is stored as DBNull, not as an empty string.
-                    row("Active") = ImeHelper.EmptyStringToDbNull(TextHelper.getLeftWord(ImeHelper.ToStringOrEmpty(row("Active")), 10))
+                    row("Active") = ImeHelper.EmptyStringToDbNull(TextHelper.Left(ImeHelper.ToStringOrEmpty(row("Active")), 10))
                 End If
             End If
         Next row

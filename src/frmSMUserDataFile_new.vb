@@ -61,7 +61,7 @@ Public Class frmSMUserDataFile_new
                     If txtDataFile.Text.Length > 0 Then
                         ' The length passed is the extracted name's length minus the four
                         ' characters of ".mdb", so the name field gets the bare file name.
-                        txtFileName.Text = TextHelper.RTrim(FileHelper.ExtractBetweenLastMarkers(txtDataFile.Text), FileHelper.ExtractBetweenLastMarkers(txtDataFile.Text).Length - 4)
+                        txtFileName.Text = TextHelper.Left(FileHelper.ExtractBetweenLastMarkers(txtDataFile.Text), FileHelper.ExtractBetweenLastMarkers(txtDataFile.Text).Length - 4)
                     End If
                 Else
                     Me.Close()
@@ -93,7 +93,7 @@ Public Class frmSMUserDataFile_new
                     txtDataFile.Text = xFile & ".mdb"
                 End If
                 If txtDataFile.Text.Length > 0 Then
-                    txtFileName.Text = TextHelper.RTrim(FileHelper.ExtractBetweenLastMarkers(txtDataFile.Text), FileHelper.ExtractBetweenLastMarkers(txtDataFile.Text).Length - 4)
+                    txtFileName.Text = TextHelper.Left(FileHelper.ExtractBetweenLastMarkers(txtDataFile.Text), FileHelper.ExtractBetweenLastMarkers(txtDataFile.Text).Length - 4)
                 End If
             Else
                 ' Cancelling this dialog closes the whole form, not just the dialog.

@@ -63,7 +63,7 @@ Partial Class frmSMUserDataFile_upgrade
 
             If (dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
                 Dim sFile As String = dlg.FileName
-                If (Text2.TextHelper.GetRight(sFile, 4) = "ef_.mdb") Then
+                If (Text2.TextHelper.Right(sFile, 4) = "ef_.mdb") Then
                     txtNewDataFile.Text = sFile
                 Else
                     txtNewDataFile.Text = sFile & ".mdb"

@@ -344,11 +344,11 @@ Partial Public Class frmUserDefineReport
         For Each sTemplate In aCellList
             ' The row is everything after the first character, so it can have one or two digits
             ' within the 99-row cap.
-            iRow = CInt(Text2.TextHelper.YaD6A1CX7(sTemplate, sTemplate.Length - 1))
+            iRow = CInt(Text2.TextHelper.Right(sTemplate, sTemplate.Length - 1))
             ' The column is held in a Char, so this step handles only single-character column
             ' addresses. The 26-column cap in InsertColumnAtSelection keeps addresses in that
             ' form.
-            iCol = Text2.TextHelper.cATrb70R9(sTemplate, 1)
+            iCol = Text2.TextHelper.Left(sTemplate, 1)
 
             For i As Int16 = 1 To Grid1.Rows - 1
                 For j As Int16 = 1 To Grid1.Cols - 1

@@ -30,7 +30,7 @@ Partial Public Class frmUserDefineReport
             ' Cancel returns an empty string, which the length check below turns into an exit
             ' before any file or record is written.
             strReportName = InputBox(Logging.AuditLog.FormatRecordText(205, "New user report name:", "New user report name:"), AppConfig.DatabaseModule.Title, strReportName)
-            strReportName = Text2.TextHelper.ShortenString(strReportName, 250)
+            strReportName = Text2.TextHelper.Left(strReportName, 250)
             If strReportName.Length = 0 Then Exit Sub
 
             Helpers.WorkspaceHelpers.ShowWaiting("Saving designed report to file...")

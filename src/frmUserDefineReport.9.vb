@@ -110,7 +110,7 @@ Partial Public Class frmUserDefineReport
                         If s = StringTable.GetString(684894) Then _isBusy = True
                         If Len(s) > 0 Then
 
-                            If TextHelper.LeftText(VB.Trim(s), 1) = StringTable.GetString(684910) Then        'Check whether column cell is formula
+                            If TextHelper.Left(VB.Trim(s), 1) = StringTable.GetString(684910) Then        'Check whether column cell is formula
                                 sCalculate = LookupHelpers.EvaluateFormula(s)                 'calculate column formula
                                 ' The result replaces the formula, so the next pass only sees it
                                 ' as a formula if the result itself starts with the marker.

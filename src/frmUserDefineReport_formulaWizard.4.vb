@@ -14,7 +14,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
          listMiscFunction.Items(0).Selected = True
          Exit Sub
       Else
-         If Text2.TextHelper.RightString(txtFormula.Text, 1) = "" Then
+         If Text2.TextHelper.Right(txtFormula.Text, 1) = "" Then
             MsgBox("No more inputs", MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
             Exit Sub
          Else

@@ -697,7 +697,7 @@ Module DatabaseService
                 Dim DRsaldos As DataRow = Table1.NewRow
 
                 DRsaldos("codigo") = DR("rfccodigo")
-                DRsaldos("cuenta") = Text2.TextHelper.Truncate(Tracking.DatabaseHelper.GetLookupName(CStr(DR("rfccodigo"))), 250)
+                DRsaldos("cuenta") = Text2.TextHelper.Left(Tracking.DatabaseHelper.GetLookupName(CStr(DR("rfccodigo"))), 250)
                 If DataConversion.ImeHelper.ToDoubleOrZero(DR("AUXDEBITO")) = 0 Then
                     DRsaldos("debito") = DBNull.Value
                     DRsaldos("debito_niif") = DBNull.Value

@@ -769,7 +769,7 @@ Ctls() As Control) As Object
       Xapp.Visible = True
       ' Excel limits sheet names to 31 characters, so the text is cut to fit before it is used as
       ' the sheet name.
-      Xapp.ActiveSheet.Name = TextHelper.Truncate(CellFitStyle, 31)
+      Xapp.ActiveSheet.Name = TextHelper.Left(CellFitStyle, 31)
       Xapp.ActiveSheet.Cells(XlTitleRowLineNum, 1) = DatabaseService.GetLoadedValue()
       Xapp.ActiveSheet.Cells(XlTitleRowLineNum + 1, 1) = CellFitStyle
       Dim iRowIDX As Integer = XlTitleRowLineNum + 3

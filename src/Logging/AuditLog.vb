@@ -92,7 +92,7 @@ Module AuditLog
             Dim _NewRow_Msgbox As DataRow = _TabelaMsgBox.NewRow
             _NewRow_Msgbox.Item("BOX_TEXTO") = p_CodMsgHist
             ' MEMO1 is capped at 250 characters.
-            _NewRow_Msgbox.Item("MEMO1") = TextHelper.Truncate(p_MsgOrigem, 250)
+            _NewRow_Msgbox.Item("MEMO1") = TextHelper.Left(p_MsgOrigem, 250)
             _NewRow_Msgbox.Item("MEMO2") = p_MsgDestino
             _NewRow_Msgbox.Item("MEMO3") = Environment.UserName & " em " & Environment.MachineName
             _NewRow_Msgbox.Item("USUARIO") = RecordLookup.FilterValue

@@ -168,7 +168,7 @@ TodaListasByType_Fin:
     ''' </summary>
     Public Function IsLookupCandidate(ByVal X_Sigla_Funcion As String) As Boolean
 
-        If Text2.TextHelper.LeftPart(Trim(X_Sigla_Funcion), 1) <> StringTable.StringTable.GetString(785220) Then
+        If Text2.TextHelper.Left(Trim(X_Sigla_Funcion), 1) <> StringTable.StringTable.GetString(785220) Then
             IsLookupCandidate = False
             Exit Function
         End If
@@ -251,15 +251,15 @@ TodaListasByType_Fin:
             ' Two- and three-character cell codes are resolved before any named prefix is checked.
             If IsCodeFormat(Texto) Then
                 Return ResolveArrayReference(Texto)
-            ElseIf Text2.TextHelper.LeftPart(Texto, 25).ToUpper = UCase(StringTable.StringTable.GetString(785912)) Then
+            ElseIf Text2.TextHelper.Left(Texto, 25).ToUpper = UCase(StringTable.StringTable.GetString(785912)) Then
                 Return StartDateText()
-            ElseIf Text2.TextHelper.LeftPart(Texto, 23).ToUpper = UCase(StringTable.StringTable.GetString(785966)) Then
+            ElseIf Text2.TextHelper.Left(Texto, 23).ToUpper = UCase(StringTable.StringTable.GetString(785966)) Then
                 Return EndDateText()
-            ElseIf Text2.TextHelper.LeftPart(Texto, 18).ToUpper = UCase(StringTable.StringTable.GetString(786016)) Then
+            ElseIf Text2.TextHelper.Left(Texto, 18).ToUpper = UCase(StringTable.StringTable.GetString(786016)) Then
                 Return FilterValueText()
-            ElseIf Text2.TextHelper.LeftPart(Texto, 14).ToUpper = UCase(StringTable.StringTable.GetString(786056)) Then
+            ElseIf Text2.TextHelper.Left(Texto, 14).ToUpper = UCase(StringTable.StringTable.GetString(786056)) Then
                 Return LoadedValueText()
-            ElseIf Text2.TextHelper.LeftPart(Texto, 11).ToUpper = UCase(StringTable.StringTable.GetString(786088)) Then
+            ElseIf Text2.TextHelper.Left(Texto, 11).ToUpper = UCase(StringTable.StringTable.GetString(786088)) Then
                 ' Skips the 11-character prefix plus one more character, and the next line drops
                 ' the last character. What is left is the argument. For a 20-character token this
                 ' keeps characters 13 to 19, seven in all.
@@ -277,7 +277,7 @@ TodaListasByType_Fin:
                     Return Texto
                 End If
 
-            ElseIf Text2.TextHelper.LeftPart(Texto, 7).ToUpper = StringTable.StringTable.GetString(786146) Then
+            ElseIf Text2.TextHelper.Left(Texto, 7).ToUpper = StringTable.StringTable.GetString(786146) Then
                 ' The other argument branches follow the same pattern: the prefix plus one
                 ' character and the final character are cut off before the argument is evaluated.
                 Dim value As String = Right(Texto, Len(Texto) - 8)
@@ -292,7 +292,7 @@ TodaListasByType_Fin:
                     Return Texto
                 End If
 
-            ElseIf Text2.TextHelper.LeftPart(Texto, 8).ToUpper = StringTable.StringTable.GetString(786196) Then
+            ElseIf Text2.TextHelper.Left(Texto, 8).ToUpper = StringTable.StringTable.GetString(786196) Then
                 Dim value As String = Right(Texto, Len(Texto) - 9)
                 value = Left(value, Len(value) - 1)
                 value = SumFromReferenceDate(value)
@@ -305,7 +305,7 @@ TodaListasByType_Fin:
                     Return Texto
                 End If
 
-            ElseIf Text2.TextHelper.LeftPart(Texto, 10).ToUpper = StringTable.StringTable.GetString(786248) Then
+            ElseIf Text2.TextHelper.Left(Texto, 10).ToUpper = StringTable.StringTable.GetString(786248) Then
                 Dim value As String = Right(Texto, Len(Texto) - 11)
                 value = Left(value, Len(value) - 1)
                 value = EvaluateRangeA(value)
@@ -318,7 +318,7 @@ TodaListasByType_Fin:
                     Return Texto
                 End If
 
-            ElseIf Text2.TextHelper.LeftPart(Texto, 10).ToUpper = StringTable.StringTable.GetString(786304) Then
+            ElseIf Text2.TextHelper.Left(Texto, 10).ToUpper = StringTable.StringTable.GetString(786304) Then
                 Dim value As String = Right(Texto, Len(Texto) - 11)
                 value = Left(value, Len(value) - 1)
                 value = EvaluateRangeB(value)
@@ -331,7 +331,7 @@ TodaListasByType_Fin:
                     Return Texto
                 End If
 
-            ElseIf Text2.TextHelper.LeftPart(Texto, 10).ToUpper = StringTable.StringTable.GetString(786360) Then
+            ElseIf Text2.TextHelper.Left(Texto, 10).ToUpper = StringTable.StringTable.GetString(786360) Then
                 Dim value As String = Right(Texto, Len(Texto) - 11)
                 value = Left(value, Len(value) - 1)
                 value = EvaluateRangeC(value)
@@ -344,9 +344,9 @@ TodaListasByType_Fin:
                     Return Texto
                 End If
 
-            ElseIf Text2.TextHelper.LeftPart(Texto, 7).ToUpper = StringTable.StringTable.GetString(786416) Then
+            ElseIf Text2.TextHelper.Left(Texto, 7).ToUpper = StringTable.StringTable.GetString(786416) Then
                 Return CurrentDateText()
-            ElseIf Text2.TextHelper.LeftPart(Texto, 6).ToUpper = StringTable.StringTable.GetString(786434) Then
+            ElseIf Text2.TextHelper.Left(Texto, 6).ToUpper = StringTable.StringTable.GetString(786434) Then
                 Dim value As String = Right(Texto, Len(Texto) - 7)
                 value = Left(value, Len(value) - 1)
                 value = EvaluateShortRange(value)
@@ -359,7 +359,7 @@ TodaListasByType_Fin:
                     Return Texto
                 End If
 
-            ElseIf Text2.TextHelper.LeftPart(Texto, 6).ToUpper = StringTable.StringTable.GetString(786482) Then
+            ElseIf Text2.TextHelper.Left(Texto, 6).ToUpper = StringTable.StringTable.GetString(786482) Then
                 Return CurrentDateTimeText()
             End If
 
@@ -533,10 +533,10 @@ TodaListasByType_Fin:
 
             Select Case Len(Texto)
                 Case 2
-                    value = DataConversion.ImeHelper.ToStringOrEmpty(ReferenceTable.Rows.Item(CInt(Right(Texto, 1)) - 1).Item(StringTable.StringTable.GetString(787332) + Text2.TextHelper.LeftPart(Texto, 1)))
+                    value = DataConversion.ImeHelper.ToStringOrEmpty(ReferenceTable.Rows.Item(CInt(Right(Texto, 1)) - 1).Item(StringTable.StringTable.GetString(787332) + Text2.TextHelper.Left(Texto, 1)))
 
                 Case 3
-                    value = DataConversion.ImeHelper.ToStringOrEmpty(ReferenceTable.Rows.Item(CInt(Right(Texto, 2)) - 1).Item(StringTable.StringTable.GetString(787346) + Text2.TextHelper.LeftPart(Texto, 1)))
+                    value = DataConversion.ImeHelper.ToStringOrEmpty(ReferenceTable.Rows.Item(CInt(Right(Texto, 2)) - 1).Item(StringTable.StringTable.GetString(787346) + Text2.TextHelper.Left(Texto, 1)))
 
             End Select
 

@@ -26,7 +26,7 @@ Module UsageTelemetry
             vardataBaseCommand_Msgbox = New OleDb.OleDbCommandBuilder(varSQLAdapter_Msgbox)
             varNewRow_Msgbox = TabelaMsgBox.NewRow
 
-            varNewRow_Msgbox.Item("MEMO1") = TextHelper.Truncate(varDescMsgbox, 250)
+            varNewRow_Msgbox.Item("MEMO1") = TextHelper.Left(varDescMsgbox, 250)
             ' If the filter value is empty, the lancamento resource text is stored instead.
             varNewRow_Msgbox.Item("MEMO2") = IIf(ImeHelper.IsEmptyValue(RecordLookup.FilterValue), My.Resources.lancamento, RecordLookup.FilterValue)
             varNewRow_Msgbox.Item("MEMO3") = Environment.UserName & " em " & Environment.MachineName

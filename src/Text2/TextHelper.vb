@@ -13,145 +13,28 @@ Public NotInheritable Class TextHelper
     Private Sub New()
     End Sub
 
-#Region " Left, Right, Mid "
-    Private Shared Function FirstChars(ByVal text As String, ByVal length As Integer) As String
+#Region " Left, Right "
+    Public Shared Function Left(ByVal text As String, ByVal length As Integer) As String
         If text Is Nothing OrElse length <= 0 Then Return ""
         If length >= text.Length Then Return text
         Return text.Substring(0, length)
     End Function
 
-    Private Shared Function LastChars(ByVal text As String, ByVal length As Integer) As String
+    Public Shared Function Right(ByVal text As String, ByVal length As Integer) As String
         If text Is Nothing OrElse length <= 0 Then Return ""
         If length >= text.Length Then Return text
         Return text.Substring(text.Length - length)
     End Function
-
-    Public Shared Function Left(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function LeftPart(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function LeftChars(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function LeftText(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function SafeLeft(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function TakeLeft(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function TakeChars(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function getLeftWord(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function Truncate(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function TruncateString(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function TruncateText(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function ShortenString(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function cATrb70R9(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    ''' <summary>
-    ''' Callers pass Len - 4 to drop a trailing " AND" and 31 to fit an Excel sheet name.
-    ''' </summary>
-    Public Shared Function RemoveKeyAND(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    ''' <summary>
-    ''' Keeps the first length characters, so RTrim(name, Len - 4) cuts off a ".mdb" extension.
-    ''' </summary>
-    Public Shared Function RTrim(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    ''' <summary>
-    ''' The part of the text from its start, at most length characters (used for the 31-character
-    ''' Excel sheet name).
-    ''' </summary>
-    Public Shared Function MidFrom(ByVal text As String, ByVal length As Integer) As String
-        Return FirstChars(text, length)
-    End Function
-
-    Public Shared Function Right(ByVal text As String, ByVal length As Integer) As String
-        Return LastChars(text, length)
-    End Function
-
-    Public Shared Function RightPart(ByVal text As String, ByVal length As Integer) As String
-        Return LastChars(text, length)
-    End Function
-
-    Public Shared Function RightChars(ByVal text As String, ByVal length As Integer) As String
-        Return LastChars(text, length)
-    End Function
-
-    Public Shared Function RightText(ByVal text As String, ByVal length As Integer) As String
-        Return LastChars(text, length)
-    End Function
-
-    Public Shared Function RightString(ByVal text As String, ByVal length As Integer) As String
-        Return LastChars(text, length)
-    End Function
-
-    Public Shared Function GetRight(ByVal text As String, ByVal length As Integer) As String
-        Return LastChars(text, length)
-    End Function
-
-    Public Shared Function TakeRight(ByVal text As String, ByVal length As Integer) As String
-        Return LastChars(text, length)
-    End Function
-
-    ''' <summary>
-    ''' The caller takes everything after the first character of a cell address such as "A12".
-    ''' </summary>
-    Public Shared Function YaD6A1CX7(ByVal text As String, ByVal length As Integer) As String
-        Return LastChars(text, length)
-    End Function
 #End Region
 
 #Region " Repeat, pad "
-    Private Shared Function Repeat(ByVal text As String, ByVal count As Integer) As String
+    Public Shared Function RepeatString(ByVal text As String, ByVal count As Integer) As String
         If text Is Nothing OrElse count <= 0 Then Return ""
         Dim sb As New System.Text.StringBuilder(text.Length * count)
         For i As Integer = 1 To count
             sb.Append(text)
         Next
         Return sb.ToString()
-    End Function
-
-    Public Shared Function RepeatString(ByVal text As String, ByVal count As Integer) As String
-        Return Repeat(text, count)
-    End Function
-
-    Public Shared Function RepeatText(ByVal text As String, ByVal count As Integer) As String
-        Return Repeat(text, count)
     End Function
 
     ''' <summary>
@@ -288,7 +171,7 @@ Public NotInheritable Class TextHelper
     ''' </summary>
     Public Shared Function GetSpellCode(ByVal text As String, ByVal length As Integer) As String
         If text Is Nothing Then Return ""
-        Return FirstChars(DataConversion.ImeHelper.ToPinyinInitials(text), length)
+        Return Left(DataConversion.ImeHelper.ToPinyinInitials(text), length)
     End Function
 #End Region
 
@@ -299,14 +182,6 @@ Public NotInheritable Class TextHelper
     Public Shared Function IsNameExist(ByVal text As String, ByVal characters As String) As Boolean
         If String.IsNullOrEmpty(text) OrElse String.IsNullOrEmpty(characters) Then Return False
         Return text.IndexOfAny(characters.ToCharArray()) >= 0
-    End Function
-
-    ''' <summary>
-    ''' True when the name holds any of the characters that the given setting reserves.
-    ''' </summary>
-    Public Shared Function IsDuplicateName(ByVal name As String, ByVal characters As String) As Boolean
-        If String.IsNullOrEmpty(name) OrElse String.IsNullOrEmpty(characters) Then Return False
-        Return name.IndexOfAny(characters.ToCharArray()) >= 0
     End Function
 
     Public Shared Function HasChineseChar(ByVal text As String) As Boolean
@@ -359,18 +234,6 @@ Public NotInheritable Class TextHelper
 
     Public Shared Function PinYinMatch(ByVal text As String, ByVal find As String) As Double
         Return HitRate(text, find)
-    End Function
-
-    Public Shared Function MatchPinyin(ByVal text As String, ByVal find As String) As Double
-        Return HitRate(text, find)
-    End Function
-
-    Public Shared Function MatchScore(ByVal text As String, ByVal find As String) As Double
-        Return HitRate(text, find)
-    End Function
-
-    Public Shared Function FilterCodeNumber(ByVal code As String, ByVal find As String) As Double
-        Return HitRate(code, find)
     End Function
 
     ''' <summary>

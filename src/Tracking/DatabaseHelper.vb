@@ -105,7 +105,7 @@ Module DatabaseHelper
                 If rowCode = code Then found = True
             Next
             If description = "" OrElse found = False Then description = "" : Return ""
-            description = TextHelper.TakeLeft(description, Len(description) - 1) : Return description
+            description = TextHelper.Left(description, Len(description) - 1) : Return description
         Catch : Return ""
         End Try
     End Function
@@ -217,13 +217,13 @@ Module DatabaseHelper
         If level < 1 Or level > 4 Then Return ""
         Select Case level
             Case 1
-                Return TextHelper.RepeatText(My.Resources.Resource196, FirstSegmentLength)
+                Return TextHelper.RepeatString(My.Resources.Resource196, FirstSegmentLength)
             Case 2
-                Return TextHelper.RepeatText(My.Resources.Resource197, SecondSegmentLength)
+                Return TextHelper.RepeatString(My.Resources.Resource197, SecondSegmentLength)
             Case 3
-                Return TextHelper.RepeatText(My.Resources.Resource198, ThirdSegmentLength)
+                Return TextHelper.RepeatString(My.Resources.Resource198, ThirdSegmentLength)
             Case 4
-                Return TextHelper.RepeatText(My.Resources.Resource199, FourthSegmentLength)
+                Return TextHelper.RepeatString(My.Resources.Resource199, FourthSegmentLength)
             Case Else
                 Return ""
         End Select
@@ -267,7 +267,7 @@ Module DatabaseHelper
                     prefixLength = CByte(CByte(FirstSegmentLength + SecondSegmentLength) + ThirdSegmentLength)
                 Case Else : Return ""
             End Select
-            Return TextHelper.TakeLeft(code, prefixLength)
+            Return TextHelper.Left(code, prefixLength)
         Catch : Return ""
         End Try
     End Function
@@ -281,7 +281,7 @@ Module DatabaseHelper
             Dim dt As String = My.Resources.Resource210 & GetCodeAtLevel(code) & My.Resources.Resource211 & code.Length & My.Resources.Resource212, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             For i = 1 To maxNumber
                 If i > tb.Rows.Count Then Return Format(i, numberFormat)
-                If i <> CLng(TextHelper.TakeRight(tb.Rows(i - 1)(My.Resources.Resource213), digits)) Then Return Format(i, numberFormat)
+                If i <> CLng(TextHelper.Right(tb.Rows(i - 1)(My.Resources.Resource213), digits)) Then Return Format(i, numberFormat)
             Next : Return ""
         Catch : Return ""
         End Try
@@ -296,7 +296,7 @@ Module DatabaseHelper
             Dim dt As String = My.Resources.Resource215 & code & My.Resources.Resource216 & (code.Length + digits) & My.Resources.Resource217, ad As New OleDbDataAdapter(dt, OpenUseConn()), tb As New DataTable : ad.Fill(tb)
             For i = 1 To maxNumber
                 If i > tb.Rows.Count Then Return Format(i, numberFormat)
-                If i <> CLng(TextHelper.TakeRight(tb.Rows(i - 1)(My.Resources.Resource218), digits)) Then Return Format(i, numberFormat)
+                If i <> CLng(TextHelper.Right(tb.Rows(i - 1)(My.Resources.Resource218), digits)) Then Return Format(i, numberFormat)
             Next : Return ""
         Catch : Return ""
         End Try
