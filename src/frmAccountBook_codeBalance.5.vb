@@ -60,18 +60,18 @@ Partial Public Class frmAccountBook_codeBalance
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub OpenFilterDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenFilterDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim mfrm As New frmAccountBook_codeBalance_filter(StartDate, EndDate, BalanceType, _codeGrade, _includeSubordinate, _groupByTotal)
         mfrm.ShowDialog()
     End Sub
 
-    Private Sub HandleCalcClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleCalcClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         Call WorkspaceHelpers.ShowWaiting("Dữ liệu đang được tính toán !")
         Call CalcShowResult(StartDate, EndDate, BalanceType, _codeGrade, _includeSubordinate, _groupByTotal)
         Call WorkspaceHelpers.HideWaiting()
     End Sub
 
-    Private Sub btnSubsidiaryLedger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSubsidiaryLedger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubsidiaryLedger.Click
         If Not RecordLookup.ContainsValue("505020") Then
             ' The waiting indicator is hidden first so it does not stay up behind the warning.
             Call WorkspaceHelpers.HideWaiting()

@@ -112,12 +112,12 @@ Partial Public Class frmAccountBook_multiColumnAccount
     End Sub
 
     Private Sub OnLoadStageTick(sender As Object, e As EventArgs) Handles btnExportGroup.Click
-        ' _currentIndex picks the export layout. Index 0 uses the second layout, 1 and 2
+        ' _currentIndex picks the export layout. Index 0 uses the second layout, 1 the third and 2
         ' the base one, and any other value exports nothing.
         If _currentIndex = 0 Then
             ExportAccountBookToExcel2()
         ElseIf _currentIndex = 1 Then
-            ExportAccountBookToExcel()
+            OutputToExcel()
         ElseIf _currentIndex = 2 Then
             ExportAccountBookToExcel()
         End If

@@ -176,7 +176,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             app.ActiveSheet.Columns("D:D").ColumnWidth = dgvDataList.Columns("Text").Width / WorkspaceHelpers.ScaleFactor
             app.ActiveSheet.Columns("E:E").ColumnWidth = dgvDataList.Columns("Debit").Width / WorkspaceHelpers.ScaleFactor
             app.ActiveSheet.Columns("F:F").ColumnWidth = dgvDataList.Columns("Credit").Width / WorkspaceHelpers.ScaleFactor
-            app.ActiveSheet.Columns("G:G").ColumnWidth = dgvDataList.Columns("Code").Width / WorkspaceHelpers.ScaleFactor
+            app.ActiveSheet.Columns("G:G").ColumnWidth = dgvDataList.Columns("code").Width / WorkspaceHelpers.ScaleFactor
             app.ActiveSheet.Columns("H:H").ColumnWidth = dgvDataList.Columns("mrj3").Width / WorkspaceHelpers.ScaleFactor
 
             WorkspaceHelpers.ShowWaiting("در حال ارائه گزارش در نرم افزار اکسل")

@@ -213,18 +213,19 @@ Partial Public Class frmAsset_edit
         End Select
     End Sub
 
-    ' Adds the card as a new AssetCardTable row under the code in strAssetID. The other columns
-    ' carry the names the asset list shows (LoadAssetFromGrid reads them back). Blank dates and
-    ' numbers are stored as DBNull. A failure is logged and gives False.
+    ' Adds the card as a new tblAssetList row under the code in strAssetID (AssetCardTable, which
+    ' the duplicate check reads, is that table's codes). The columns carry the names the asset list
+    ' shows (LoadAssetFromGrid reads them back). Blank dates and numbers are stored as DBNull. A
+    ' failure is logged and gives False.
     Private Function SaveEditResult() As Boolean
         Try
-            Dim adapter As New OleDbDataAdapter("SELECT * FROM AssetCardTable WHERE AssetCardID = ?", AppConfig.DatabaseModule.OpenUseConn())
-            adapter.SelectCommand.Parameters.AddWithValue("@AssetCardID", strAssetID.Text)
+            Dim adapter As New OleDbDataAdapter("SELECT * FROM tblAssetList WHERE 资产编号 = ?", AppConfig.DatabaseModule.OpenUseConn())
+            adapter.SelectCommand.Parameters.AddWithValue("@AssetID", strAssetID.Text)
             Dim builder As New OleDbCommandBuilder(adapter)
             Dim table As New DataTable
             adapter.Fill(table)
             Dim row As DataRow = table.NewRow()
-            row("AssetCardID") = strAssetID.Text
+            row("资产编号") = strAssetID.Text
             row("资产名称") = strAssetName.Text
             row("资产类型") = strAssetType.Text
             row("八位型号") = strModelNumber.Text
@@ -248,7 +249,7 @@ Partial Public Class frmAsset_edit
             row("String1") = String1.Text
             row("String2") = String2.Text
             row("备注") = strRemark.Text
-            row("是否已经减少") = False
+            row("permission reduced") = False
             table.Rows.Add(row)
             adapter.Update(table)
             Return True
@@ -262,14 +263,14 @@ Partial Public Class frmAsset_edit
     ' Gives False when that card is no longer there or the save fails.
     Private Function EditResult() As Boolean
         Try
-            Dim adapter As New OleDbDataAdapter("SELECT * FROM AssetCardTable WHERE AssetCardID = ?", AppConfig.DatabaseModule.OpenUseConn())
-            adapter.SelectCommand.Parameters.AddWithValue("@AssetCardID", DataConversion.ImeHelper.ToStringOrEmpty(Helpers.WorkspaceHelpers.AssetForm.dgvDataList.CurrentRow.Cells("资产编号").Value))
+            Dim adapter As New OleDbDataAdapter("SELECT * FROM tblAssetList WHERE 资产编号 = ?", AppConfig.DatabaseModule.OpenUseConn())
+            adapter.SelectCommand.Parameters.AddWithValue("@AssetID", DataConversion.ImeHelper.ToStringOrEmpty(Helpers.WorkspaceHelpers.AssetForm.dgvDataList.CurrentRow.Cells("资产编号").Value))
             Dim builder As New OleDbCommandBuilder(adapter)
             Dim table As New DataTable
             adapter.Fill(table)
             If table.Rows.Count <> 1 Then Return False
             Dim row As DataRow = table.Rows(0)
-            row("AssetCardID") = strAssetID.Text
+            row("资产编号") = strAssetID.Text
             row("资产名称") = strAssetName.Text
             row("资产类型") = strAssetType.Text
             row("八位型号") = strModelNumber.Text

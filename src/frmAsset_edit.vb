@@ -77,6 +77,8 @@ Partial Class frmAsset_edit
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        AddHandler Me.Load, AddressOf LoadAssetFromGrid
+        AddHandler Me.FormClosing, AddressOf HandleFormClosing
     End Sub
 
 End Class

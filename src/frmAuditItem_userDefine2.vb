@@ -9,7 +9,7 @@ Imports AppConfig
 
 Public Class frmAuditItem_userDefine2
 
-    Public mOperation As String   '窗体操作 new edit
+    Public mOperation As String   '窗体操作 add edit
 
     Private Sub frmAuditItem_userDefine2_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
@@ -63,7 +63,7 @@ Public Class frmAuditItem_userDefine2
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
         '编辑
         mOperation = "edit"
-        ' mOperation holds "new" or "edit" only while the modal dialog is open and is cleared when
+        ' mOperation holds "add" or "edit" only while the modal dialog is open and is cleared when
         ' it returns.
         Dim vdlgDlg As New frmAuditItem_userDefine2_edit()
         vdlgDlg.ShowDialog()
@@ -81,7 +81,7 @@ Public Class frmAuditItem_userDefine2
         End If
 
         '新增记录。
-        mOperation = "new"
+        mOperation = "add"
         Dim vdlgDlg As New frmAuditItem_userDefine2_edit()
         vdlgDlg.ShowDialog()
         mOperation = ""

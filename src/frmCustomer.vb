@@ -7,8 +7,8 @@ Option Explicit On
 ''' </summary>
 Public Class frmCustomer
     ''' <summary>
-    ''' Holds "NEW" or "EDIT" only while frmCustomer_edit is open modally. It is cleared to "" as
-    ''' soon as the dialog closes.
+    ''' Holds "c" (new) or "u" (edit), the modes frmCustomer_edit reads, only while that dialog is
+    ''' open modally. It is cleared to "" as soon as the dialog closes.
     ''' </summary>
     Public mOperation As String
 
@@ -52,7 +52,7 @@ Public Class frmCustomer
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
-        mOperation = "EDIT"
+        mOperation = "u"
         Dim frm As New frmCustomer_edit : frm.ShowDialog()
         mOperation = ""
     End Sub
@@ -67,7 +67,7 @@ Public Class frmCustomer
             Exit Sub
         End If
 
-        mOperation = "NEW"
+        mOperation = "c"
         Dim frm As New frmCustomer_edit : frm.ShowDialog()
         mOperation = ""
     End Sub
@@ -80,7 +80,7 @@ Public Class frmCustomer
 
         If dgvDBList.RowCount = 0 Then Exit Sub
 
-        mOperation = "EDIT"
+        mOperation = "u"
         Dim frm As New frmCustomer_edit : frm.ShowDialog()
         mOperation = ""
     End Sub
@@ -98,13 +98,14 @@ Public Class frmCustomer
                 MsgBox(Logging.AuditLog.FormatRecordText(270), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title) : Exit Sub
             End If
 
-            Dim keyValue As String = dgvDBList.CurrentRow.Cells("identification").Value
+            ' The customer's code, customer_id, as frmCustomer_edit keys customers and the grid rows.
+            Dim keyValue As String = dgvDBList.CurrentRow.Cells("customer_id").Value
 
             ' verifica la integridad referencial antes de eliminar
             Dim sql As String = "select c.id from move_accounts c " & _
                 "where c.customer_id = ?"
             Dim dta As New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
-            ' A null identification is sent as "", so the check and the delete both look up an
+            ' A null code is sent as "", so the check and the delete both look up an
             ' empty key.
             dta.SelectCommand.Parameters.AddWithValue("?", If(keyValue, ""))
             Dim DT As New DataTable() : dta.Fill(DT)
@@ -120,7 +121,7 @@ Public Class frmCustomer
             End If
 
             ' realiza el borrado
-            sql = "select * from customers where identification = ?"
+            sql = "select * from customers where customer_id = ?"
             dta = New OleDb.OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
             dta.SelectCommand.Parameters.AddWithValue("?", If(keyValue, ""))
             ' The builder generates the DELETE command from this single-table SELECT.
@@ -133,7 +134,7 @@ Public Class frmCustomer
             ' actualiza la memoria
             Status.UsageTelemetry.LogUsage(Logging.AuditLog.FormatRecordText(290, keyValue))
             ' Single quotes are doubled for the Select filter, so a'b becomes 'a''b'.
-            Dim rows() As DataRow = CodeTableLoader.CodeTableLoader.Codes.Select("identification = '" & Replace(keyValue, "'", "''") & "'")
+            Dim rows() As DataRow = CodeTableLoader.CodeTableLoader.Codes.Select("customer_id = '" & Replace(keyValue, "'", "''") & "'")
             ' AcceptChanges removes the row completely instead of leaving it marked as Deleted.
             rows(0).Delete() : CodeTableLoader.CodeTableLoader.Codes.AcceptChanges()
         Catch ex As Exception

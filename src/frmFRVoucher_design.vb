@@ -6,8 +6,8 @@ Public Class frmFRVoucher_design
     Inherits System.Windows.Forms.Form
 
     Private ReadOnly m_strFileName As String
-    Private WithEvents txtDefinition As New System.Windows.Forms.TextBox
-    Private WithEvents btnSave As New System.Windows.Forms.Button
+    Friend WithEvents txtDefinition As New System.Windows.Forms.TextBox
+    Friend WithEvents btnSave As New System.Windows.Forms.Button
     Private WithEvents btnClose As New System.Windows.Forms.Button
 
     Public Sub New()

@@ -41,10 +41,11 @@ Public Class frmGLCloseCurrentPeriod_undo
         'load caption form
         ChangeInterfaceLanguage()
         WorkspaceHelpers.HideWaiting()
-        My.Forms.frmMDI.mFormList.Add(Me)
         WorkspaceHelpers.CloseFormByName(Me.Name & "_btnOK")
         WorkspaceHelpers.CloseFormByName(Me.Name & "_btnCancel")
         WorkspaceHelpers.CloseFormByName(Me.Name)
+        ' Added after the calls above, so closing the forms of this name leaves this one open.
+        My.Forms.frmMDI.mFormList.Add(Me)
         ' load the account period
         Try
             cancelOperation = False

@@ -36,7 +36,7 @@ Public Class frmGLCode_default
         Dim drData As DataRow
 
         strSQL = "SELECT intClassPKey,strClassCode," & _
-            "CONCAT(strClassCode,' - ',strClassName) AS strClassCodeClass_desc " & _
+            "strClassCode & ' - ' & strClassName AS strClassCodeClass_desc " & _
             "FROM Account_Class WHERE intClassType=4 ORDER BY strClassCodeClass_desc"
         daData = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         dtData = New DataTable

@@ -410,7 +410,7 @@ Partial Class frmGLInformation
         Me.strVoucherNumber.Size = New System.Drawing.Size(91, 18)
         Me.strVoucherNumber.TabIndex = 66
         Me.strVoucherNumber.TabStop = False
-        Me.strVoucherNumber.Text = "åºç¨±å"
+        Me.strVoucherNumber.Text = "0"
         Me.strVoucherNumber.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.strVoucherNumber.WordWrap = False
         '

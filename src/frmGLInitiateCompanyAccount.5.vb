@@ -108,7 +108,7 @@ Partial Public Class frmGLInitiateCompanyAccount
         End Try
     End Function
 
-    Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
@@ -116,11 +116,11 @@ Partial Public Class frmGLInitiateCompanyAccount
         End If
     End Sub
 
-    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
-    Private Sub frmGLInitiateCompanyAccount_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmGLInitiateCompanyAccount_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim busiTypeAdap As OleDb.OleDbDataAdapter
         Dim busiTypeDataTable As DataTable
         Dim busiTypeStr As String
@@ -154,6 +154,9 @@ Partial Public Class frmGLInitiateCompanyAccount
         'Bind combo business type
         busiTypeStr = "Select *,(Case when @Language = 0 then BusinessTypeCode +' - '  +BusinessTypeNameVN else BusinessTypeCode +' - '  +BusinessTypeNameEN end) as DisplayText from tblMNCBusinessType "
         busiTypeAdap = New OleDb.OleDbDataAdapter(busiTypeStr, AppConfig.DatabaseModule.OpenSysConn())
+        ' @Language picks the name shown: 0 the Vietnamese one, else the English one. The program's
+        ' languages (WorkspaceHelpers.ReportType "zh", "zt") are neither, so the English name.
+        busiTypeAdap.SelectCommand.Parameters.AddWithValue("@Language", 1)
         busiTypeDataTable = New DataTable
         busiTypeAdap.Fill(busiTypeDataTable)
 

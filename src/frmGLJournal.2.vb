@@ -8,7 +8,7 @@ Imports Status
 Partial Public Class frmGLJournal
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormClosingSaveLayout(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosingSaveLayout(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Forms.frmMDI.mFormList.Remove(Me)
 
 
@@ -31,7 +31,7 @@ Partial Public Class frmGLJournal
         End If
     End Sub
 
-    Private Sub InitializeFormContents(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub InitializeFormContents(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         WorkspaceHelpers.RestoreFormLocation(Me)
 
         Dim strTemp As String

@@ -261,9 +261,10 @@ Partial Public Class frmGLJournal
         Dim mFilter As New frmGLJournal_filter
         ' Reload the sub-form according to filter criteria
         Try
-            ' Only an OK result reloads, using the dialog's mstrFilterCriteria.
+            ' Only an OK result reloads, using the dialog's mstrFilterCriteria. Its clauses start
+            ' with " and " (none for all vouchers), so they follow a condition that is always true.
             If mFilter.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                LoadParameterVoucher(mFilter.mstrFilterCriteria)
+                LoadParameterVoucher("1 = 1" & mFilter.mstrFilterCriteria)
                 mFilter.Close()
             End If
         Catch

@@ -4,10 +4,12 @@ Partial Public Class frmGLJournal
     Inherits System.Windows.Forms.Form
 
 #Region "Variables"
-    ' Editor modes handed to frmGLJournal_edit through mOperation (its .14.vb part tests these).
-    Friend Const sInsert As String = "Addnew"
-    Friend Const sUpdate As String = "Edit"
-    Friend Const sDuplicate As String = "Duplicated"
+    ' Editor modes handed to frmGLJournal_edit through mOperation, as its Load (.2.vb) tells them
+    ' apart: "New" starts an empty voucher, "CopyAdd" keeps this voucher's number and date (edit),
+    ' "PasteAdd" copies its lines under a new number (duplicate).
+    Friend Const sInsert As String = "New"
+    Friend Const sUpdate As String = "CopyAdd"
+    Friend Const sDuplicate As String = "PasteAdd"
 #End Region
 
 #Region "Custom column header"

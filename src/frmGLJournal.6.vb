@@ -220,7 +220,7 @@ Partial Public Class frmGLJournal
     Private Sub OnColumnVisibilityToggled(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim toggledItem As ToolStripMenuItem = sender
-            Dim fieldRows As System.Data.DataRow() = Helpers.WorkspaceHelpers.LoadedItemTable.Select("FieldID=" & "'" & toggledItem.Tag)
+            Dim fieldRows As System.Data.DataRow() = Helpers.WorkspaceHelpers.LoadedItemTable.Select("FieldID=" & "'" & toggledItem.Tag & "'")
             ' The flag is saved through the adapter before the grid changes. If the save throws,
             ' the column keeps its old visibility.
             fieldRows(0)("FieldTF") = toggledItem.Checked
@@ -253,7 +253,7 @@ Partial Public Class frmGLJournal
     ''' <summary>
     ''' F1 shows help and F2 toggles the report language. Other keys pass through unchanged.
     ''' </summary>
-    Private Sub OnShortcutKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnShortcutKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then

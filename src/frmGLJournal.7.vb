@@ -72,7 +72,7 @@ Partial Public Class frmGLJournal
 #Region " 分割条位置自动适应 "
 
 #Region " 分割条重新定位事件 "
-    Private Sub OnFormResize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' The splitter follows the list's right edge, then the list width is read back from it, so
         ' the two stay aligned after the resize.
         labelSplitter.Left = dgvVoucherList.Width

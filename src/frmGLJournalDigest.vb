@@ -63,7 +63,8 @@ Public Class frmGLJournalDigest
             Dim mSQLStr As String
             Dim oleDBcmdBuilder As OleDbCommandBuilder
 
-            mSQLStr = "select cDigest from digest"
+            ' iLastUpdateDate is selected too: saving writes each digest's spell code into it.
+            mSQLStr = "select cDigest, iLastUpdateDate from digest"
             ' A new adapter and table are built on every reload. If this fails, the grid keeps its
             ' previous data source.
             DADataList = New OleDbDataAdapter(mSQLStr, DatabaseModule.OpenUseConn())

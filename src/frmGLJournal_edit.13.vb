@@ -102,7 +102,7 @@ Partial Public Class frmGLJournal_edit
     Private Sub RefreshForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvVoucherContent.Scroll
         Me.Refresh()
     End Sub
-    Private Sub LayoutErrorLabels(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LayoutErrorLabels(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.Refresh()
         LayoutFooterControls()
         Try
@@ -148,7 +148,7 @@ Partial Public Class frmGLJournal_edit
     Private Sub SaveShowErrorNoticeSetting(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkShowErrorNotice.CheckedChanged
         Helpers.WorkspaceHelpers.SaveShowExtraSetting(checkShowErrorNotice.Checked)
     End Sub
-    Private Sub OnFormKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub OnFormKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then

@@ -35,7 +35,7 @@ Partial Public Class frmGLJournal_edit
     Friend WithEvents memory2Load As System.Windows.Forms.Label
     Friend WithEvents memory2Save As System.Windows.Forms.Label
 
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Paired with the Add at the end of loading, so the main form's list drops this form when
         ' it closes.
         My.Forms.frmMDI.mFormList.Remove(Me)
@@ -46,7 +46,7 @@ Partial Public Class frmGLJournal_edit
         WorkspaceHelpers.SaveFormLocation(Me)
     End Sub
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             WorkspaceHelpers.RestoreFormLocation(Me)
             ' Lets the form repaint at its restored position before the slower image and grid

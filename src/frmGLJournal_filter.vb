@@ -256,7 +256,8 @@ Public Class frmGLJournal_filter
             Next
 
             If strCriteria.Length > 0 Then
-                strCriteria = Text2.TextHelper.Right(strCriteria, Len(strCriteria) - 1)
+                ' Drops the trailing comma of the list.
+                strCriteria = Text2.TextHelper.Left(strCriteria, Len(strCriteria) - 1)
 
                 strCriteria = " and upper(journalid) in (" & strCriteria & ")"
             Else

@@ -84,7 +84,7 @@ Partial Public Class frmGLJournal_query
 
     ''' <summary>
     ''' Pending cell edits are committed before and after the loop so that every row, including the
-    ''' one being edited, ends up holding the new IsSelected value.
+    ''' one being edited, ends up holding the new SelectStatus value.
     ''' </summary>
     Private Sub CheckAllRows(ByVal e As Object, ByVal m As System.EventArgs) Handles btnSelectAll.Click
         Try
@@ -94,7 +94,7 @@ Partial Public Class frmGLJournal_query
         End Try
         Dim dgvr As DataGridViewRow
         For Each dgvr In Me.dgvDataList_main.Rows
-            dgvr.Cells("IsSelected").Value = True
+            dgvr.Cells("SelectStatus").Value = True
         Next
         Try
             Me.dgvDataList_main.EndEdit()
@@ -110,7 +110,7 @@ Partial Public Class frmGLJournal_query
         End Try
         Dim dgvr As DataGridViewRow
         For Each dgvr In Me.dgvDataList_main.Rows
-            dgvr.Cells("IsSelected").Value = False
+            dgvr.Cells("SelectStatus").Value = False
         Next
         Try
             Me.dgvDataList_main.EndEdit()
@@ -156,7 +156,7 @@ Partial Public Class frmGLJournal_query
             ' Selected rows are counted first, so nothing is shown and the warning appears when
             ' none are ticked.
             For Each drTmp In Me.dgvDataList_main.Rows
-                If drTmp.Cells("IsSelected").Value = True Then cntTotal += 1
+                If drTmp.Cells("SelectStatus").Value = True Then cntTotal += 1
             Next
             If cntTotal = 0 Then
                 Helpers.WorkspaceHelpers.HideWaiting()
@@ -167,7 +167,7 @@ Partial Public Class frmGLJournal_query
 
             strVoucherID_list = ""
             For Each drTmp In Me.dgvDataList_main.Rows
-                If drTmp.Cells("IsSelected").Value = True Then
+                If drTmp.Cells("SelectStatus").Value = True Then
                     ' The ID list keeps a trailing comma, so IDs 12 and 15 give "12,15,".
                     strVoucherID_list = strVoucherID_list & drTmp.Cells("ItemID").Value & ","
                     cntProcessed += 1
@@ -226,7 +226,7 @@ Partial Public Class frmGLJournal_query
             cntProcessed = 0
             intNo = 0
             For Each drTmp In Me.dgvDataList_main.Rows
-                If drTmp.Cells("IsSelected").Value = True Then cntTotal += 1
+                If drTmp.Cells("SelectStatus").Value = True Then cntTotal += 1
             Next
             If cntTotal = 0 Then
                 Helpers.WorkspaceHelpers.HideWaiting()
@@ -237,7 +237,7 @@ Partial Public Class frmGLJournal_query
 
             strVoucherID_list = ""
             For Each drTmp In Me.dgvDataList_main.Rows
-                If drTmp.Cells("IsSelected").Value = True Then
+                If drTmp.Cells("SelectStatus").Value = True Then
                     strVoucherID_list = strVoucherID_list & drTmp.Cells("ItemID").Value & ","
                     cntProcessed += 1
                     intNo = CInt(cntProcessed * 100 / cntTotal)

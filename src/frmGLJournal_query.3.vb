@@ -67,8 +67,8 @@ Partial Public Class frmGLJournal_query
     Private Sub ExportFromFastReport(ByVal FileName As String)
         Try
             Try
-                ' Commits a checkbox edit still in progress so the row ticked last counts as DCHON
-                ' = True; errors are ignored so the print still runs.
+                ' Commits a checkbox edit still in progress so the row ticked last counts as
+                ' SelectStatus = True; errors are ignored so the print still runs.
                 dgvDataList_main.EndEdit()
                 Me.Validate()
             Catch
@@ -81,7 +81,7 @@ Partial Public Class frmGLJournal_query
             Dim count As Integer = 0
             Dim percent As Integer = 0
             For Each row As DataGridViewRow In dgvDataList_main.Rows
-                If row.Cells("DCHON").Value = True Then
+                If row.Cells("SelectStatus").Value = True Then
                     countRow += 1
                 End If
             Next
@@ -100,7 +100,7 @@ Partial Public Class frmGLJournal_query
             ' Second pass over the same rows, now that countRow is known, so each ticked row moves
             ' the bar by its share of the total. Codes are appended in grid order.
             For Each row As DataGridViewRow In dgvDataList_main.Rows
-                If row.Cells("DCHON").Value = True Then
+                If row.Cells("SelectStatus").Value = True Then
                     st_tranCode = st_tranCode & row.Cells("XSTATUSCODE").Value & ""
                     count += 1
                     ' / yields a Double that is rounded when stored in the Integer, so with 3

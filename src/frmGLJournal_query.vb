@@ -7,7 +7,7 @@ Partial Public Class frmGLJournal_query
 
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Forms.frmMDI.mFormList.Remove(Me)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDataList_main)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvDataList_detail)
@@ -21,7 +21,7 @@ Partial Public Class frmGLJournal_query
         End If
     End Sub
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Helpers.WorkspaceHelpers.RestoreFormLocation(Me)
 
         Try
@@ -60,8 +60,9 @@ Partial Public Class frmGLJournal_query
     Private Sub OpenFilterDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim frmX As New frmGLJournal_filter
         Try
+            ' The filter's clauses start with " and " (none for all vouchers).
             If frmX.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Call LoadParameterVoucher(frmX.mstrFilterCriteria)
+                Call LoadParameterVoucher("1 = 1" & frmX.mstrFilterCriteria)
                 frmX.Close()
             End If
         Catch ex As Exception
@@ -90,6 +91,8 @@ Partial Public Class frmGLJournal_query
         dtcol.ColumnName = "SelectStatus"
         dtcol.DataType = GetType(Boolean)
         dtcol.DefaultValue = False
+        ' The query's numeric SelectStatus gives way to the Boolean one the tick box needs.
+        dtb.Columns.Remove("SelectStatus")
         dtb.Columns.Add(dtcol)
         Me.dgvDataList_main.DataSource = dtb
 
@@ -131,7 +134,7 @@ Partial Public Class frmGLJournal_query
 #Region "Toolbar"
 
     'Using short cut keys
-    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then

@@ -10,8 +10,9 @@ Public Class frmGLSetup
     Private Function checkIfOk(ByVal s As Byte) As Boolean
         Select Case s
             Case 1
+                ' The company is kept in the base system, where frmSMCompanySetup (btn1) saves it.
                 Dim sql As String = "SELECT * FROM SMCompany"
-                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
+                Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenSysConn())
                 Dim table As New DataTable
                 adapter.Fill(table)
 
@@ -422,9 +423,8 @@ Public Class frmGLSetup
         Dim adapter As OleDbDataAdapter
         Dim commandBuilder As OleDbCommandBuilder
 
-        ' This reads the Info table rather than GLSetup, so the stepdoneon written below goes to
-        ' the first Info row.
-        Dim sql As String = "SELECT * FROM Info"
+        ' Step 6 is recorded in its GLSetup row like the other steps, so createForm shows it done.
+        Dim sql As String = "SELECT * FROM GLSetup WHERE Stepnumber = 6"
         adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
         commandBuilder = New OleDbCommandBuilder(adapter)
         table = New DataTable
@@ -476,7 +476,7 @@ Public Class frmGLSetup
             Exit Sub
         End If
 
-        If DateTime.Compare(Configuration.DateRangeStore.StartDate, CDate("")) = 0 Then
+        If DateTime.Compare(Configuration.DateRangeStore.StartDate, Nothing) = 0 Then
             Helpers.WorkspaceHelpers.HideWaiting()
             MsgBox(Logging.AuditLog.FormatRecordText(101, "This button is disabled between 10th Dec and 10th Jan since this is designed to be used when a company has ended it's fiscal year.", ""), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
             Exit Sub
@@ -503,9 +503,16 @@ Public Class frmGLSetup
         End If
 
         Helpers.WorkspaceHelpers.ShowWaiting("")
-        ' This step writes no GLSetup date. Success is shown by opening navigation as an MDI child
-        ' of frmMDI and closing this form.
+        ' Success is recorded as step 7 in GLSetup, so that the login opens navigation from now on,
+        ' and shown by opening navigation as an MDI child of frmMDI and closing this form.
         If AppData2.DatabaseService.PostAccumulatedBalances() Then
+            sql = "SELECT * FROM GLSetup WHERE Stepnumber = 7"
+            adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
+            Dim commandBuilder As New OleDbCommandBuilder(adapter)
+            table = New DataTable
+            adapter.Fill(table)
+            table.Rows(0).Item("stepdoneon") = Today
+            adapter.Update(table)
             AppData2.DatabaseService.RunStartupChecks()
             Status.UsageTelemetry.LogUsage(Logging.AuditLog.FormatRecordText(504, "", ""))
             Helpers.WorkspaceHelpers.HideWaiting()

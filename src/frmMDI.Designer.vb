@@ -45,6 +45,9 @@ Partial Class frmMDI
         Me.timerAnimation = New System.Windows.Forms.Timer(Me.components)
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.btnOpenDataFileFolder = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem_NewDataFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem_RepairDataFile = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem_UpgradeDataFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuStrip1.SuspendLayout()
         Me.ToolStrip1.SuspendLayout()
         Me.StatusStrip1.SuspendLayout()
@@ -61,7 +64,7 @@ Partial Class frmMDI
         '
         'btnFile
         '
-        Me.btnFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem_OpenDataFile, Me.btnOpenDataFileFolder, Me.Menu_Exit})
+        Me.btnFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem_OpenDataFile, Me.MenuItem_NewDataFile, Me.MenuItem_RepairDataFile, Me.MenuItem_UpgradeDataFile, Me.btnOpenDataFileFolder, Me.Menu_Exit})
         Me.btnFile.Name = "btnFile"
         Me.btnFile.Size = New System.Drawing.Size(41, 20)
         Me.btnFile.Text = "File"
@@ -71,6 +74,24 @@ Partial Class frmMDI
         Me.MenuItem_OpenDataFile.Name = "MenuItem_OpenDataFile"
         Me.MenuItem_OpenDataFile.Size = New System.Drawing.Size(226, 22)
         Me.MenuItem_OpenDataFile.Text = "Open Datafile"
+        '
+        'MenuItem_NewDataFile
+        '
+        Me.MenuItem_NewDataFile.Name = "MenuItem_NewDataFile"
+        Me.MenuItem_NewDataFile.Size = New System.Drawing.Size(226, 22)
+        Me.MenuItem_NewDataFile.Text = "New Datafile"
+        '
+        'MenuItem_RepairDataFile
+        '
+        Me.MenuItem_RepairDataFile.Name = "MenuItem_RepairDataFile"
+        Me.MenuItem_RepairDataFile.Size = New System.Drawing.Size(226, 22)
+        Me.MenuItem_RepairDataFile.Text = "Repair Datafile"
+        '
+        'MenuItem_UpgradeDataFile
+        '
+        Me.MenuItem_UpgradeDataFile.Name = "MenuItem_UpgradeDataFile"
+        Me.MenuItem_UpgradeDataFile.Size = New System.Drawing.Size(226, 22)
+        Me.MenuItem_UpgradeDataFile.Text = "Upgrade Datafile"
         '
         'Menu_Exit
         '
@@ -253,4 +274,7 @@ Partial Class frmMDI
     Friend WithEvents btnNews As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents btnOpenDataFileFolder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem_NewDataFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem_RepairDataFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem_UpgradeDataFile As System.Windows.Forms.ToolStripMenuItem
 End Class

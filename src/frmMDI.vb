@@ -199,6 +199,7 @@ Public Class frmMDI
         WorkspaceHelpers.LoadSettingsData()
         WorkspaceHelpers.LoadControlLayout()
         WorkspaceHelpers.LoadReportTable()
+        WorkspaceHelpers.LoadThemeColors()
 
         StatusLabelLeft.Text = "Command Object Configuration ..."
         System.Windows.Forms.Application.DoEvents()
@@ -238,6 +239,23 @@ Public Class frmMDI
         Dim D As frmSMLogin = New frmSMLogin
         D.ShowDialog()
 
+    End Sub
+
+    ' The data-file maintenance dialogs: a new data file with its owner, a damaged file copied into
+    ' a new one, an older file brought to this version.
+    Private Sub MenuItem_NewDataFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MenuItem_NewDataFile.Click
+        Dim D As New frmSMUserDataFile_new
+        D.ShowDialog()
+    End Sub
+
+    Private Sub MenuItem_RepairDataFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MenuItem_RepairDataFile.Click
+        Dim D As New frmSMUserDataFile_repair
+        D.ShowDialog()
+    End Sub
+
+    Private Sub MenuItem_UpgradeDataFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MenuItem_UpgradeDataFile.Click
+        Dim D As New frmSMUserDataFile_upgrade
+        D.ShowDialog()
     End Sub
 #End Region
 

@@ -540,6 +540,8 @@ Public Class frmSMInputGLCode
         ElseIf e.KeyCode = Keys.F2 Then
             ' KeyPreview is on, so F1 and F2 work whichever control has focus.
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
+        ElseIf e.Control AndAlso e.KeyCode = Keys.P Then
+            CtrlP_Click(sender, e)
         End If
     End Sub
 

@@ -18,7 +18,7 @@ Partial Public Class frmSMNavigation
 
     End Sub
 
-    Private Sub UnregisterOpenForm(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub UnregisterOpenForm(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Takes FormClosing arguments, so the form leaves mFormList as it closes; otherwise the
         ' main window's list would keep holding this closed form.
         My.Forms.frmMDI.mFormList.Remove(Me)

@@ -4,6 +4,7 @@ Partial Class frmSMNavigation
     Friend WithEvents FunctionIcon0607 As System.Windows.Forms.Button
     Friend WithEvents FunctionIcon0107 As System.Windows.Forms.Button
     Friend WithEvents FunctionIcon0405 As System.Windows.Forms.Button
+    Friend WithEvents FunctionIcon0507 As System.Windows.Forms.Button
     Friend WithEvents FunctionIcon0608 As System.Windows.Forms.Button
     Friend WithEvents FunctionGroup07 As System.Windows.Forms.Panel
     Friend WithEvents FunctionGroup02 As System.Windows.Forms.Panel

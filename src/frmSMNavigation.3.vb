@@ -10,7 +10,7 @@ Partial Public Class frmSMNavigation
     ''' build the menu, then open the balance view and set the report preview. Only some steps sit
     ''' in a Try, so a failure elsewhere leaves the waiting indicator on screen.
     ''' </summary>
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 #Region " Moved Here From Open Company "
         ' Errors here are ignored so that a failure to show the main menu or toolbar does not stop

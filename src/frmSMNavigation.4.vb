@@ -18,36 +18,36 @@ Partial Public Class frmSMNavigation
     Private Sub RefreshMenuState()
         ResetMenuColors()
         If _currentInput <> "" Then
-            ' ResetMenuColors has just set this panel to rctMenuBG2's color. Borders 1 and 2 are
+            ' ResetMenuColors has just set this icon to rctMenuBG2's color. Borders 1 and 2 are
             ' placed around the group link only when that color is not (240, 243, 249).
-            If Me.Controls("panel" & _currentInput).BackColor <> Color.FromArgb(240, 243, 249) Then
-                MMBorder1.Top = Me.Controls("lnk" & _currentInput).Top
-                MMBorder2.Top = MMBorder1.Top + Me.Controls("lnk" & _currentInput).Height
+            If Me.Controls("MMI" & _currentInput).BackColor <> Color.FromArgb(240, 243, 249) Then
+                MMBorder1.Top = Me.Controls("MMT" & _currentInput).Top
+                MMBorder2.Top = MMBorder1.Top + Me.Controls("MMT" & _currentInput).Height
                 MMBorder1.Visible = True
                 MMBorder2.Visible = True
             End If
         End If
         If _activeItem <> "" Then
-            ' ResetMenuColors never touches lnkSub controls. Once a sub link is magenta, this
-            ' block is skipped on later calls, and borders 3 and 4 keep their last position.
-            If Me.Controls("lnkSub" & _activeItem).ForeColor <> Color.FromArgb(255, 0, 255) Then
-                Me.Controls("lnkSub" & _activeItem).ForeColor = Color.FromArgb(255, 0, 255)
-                Me.Controls("lnkSub" & _activeItem).BackColor = Color.FromArgb(240, 243, 249)
-                Me.Controls("lnkSub" & _activeItem).BackColor = Color.FromArgb(210, 221, 249)
-                MMBorder3.Top = Me.Controls("lnkSub" & _activeItem).Top
-                MMBorder4.Top = MMBorder3.Top + Me.Controls("lnkSub" & _activeItem).Height
+            ' ResetMenuColors has just turned every group link grey, so only the active group's
+            ' link is magenta and borders 3 and 4 follow it.
+            If Me.Controls("MMT" & _activeItem).ForeColor <> Color.FromArgb(255, 0, 255) Then
+                Me.Controls("MMT" & _activeItem).ForeColor = Color.FromArgb(255, 0, 255)
+                Me.Controls("MMT" & _activeItem).BackColor = Color.FromArgb(240, 243, 249)
+                Me.Controls("MMT" & _activeItem).BackColor = Color.FromArgb(210, 221, 249)
+                MMBorder3.Top = Me.Controls("MMT" & _activeItem).Top
+                MMBorder4.Top = MMBorder3.Top + Me.Controls("MMT" & _activeItem).Height
                 MMBorder3.Visible = True
                 MMBorder4.Visible = True
             End If
         End If
 
         Dim I As Integer
-        ' All eight MM controls get the same bounds, so they overlap in one area.
+        ' All eight function groups get the same bounds, so they overlap in one area.
         For I = 1 To 8
-            Me.Controls("MM" & I).Left = 214
-            Me.Controls("MM" & I).Top = 9
-            Me.Controls("MM" & I).Width = 440
-            Me.Controls("MM" & I).Height = 380
+            Me.Controls("FunctionGroup0" & I).Left = 214
+            Me.Controls("FunctionGroup0" & I).Top = 9
+            Me.Controls("FunctionGroup0" & I).Width = 440
+            Me.Controls("FunctionGroup0" & I).Height = 380
         Next
 
         ' _activeItem must equal one of the FunctionGroup resource strings. Under Option Compare
@@ -130,11 +130,11 @@ Partial Public Class frmSMNavigation
     End Sub
 
     Private Sub ResetMenuColors()
-        ' Requires controls panel1..panel8 and lnk1..lnk8 to exist.
+        ' Requires the group icons MMI01..MMI08 and the group links MMT01..MMT08.
         For c As Short = 1 To 8
-            Me.Controls("panel" & CStr(c)).BackColor = rctMenuBG2.BackColor
-            Me.Controls("lnk" & CStr(c)).ForeColor = Color.FromArgb(60, 60, 60)
-            Me.Controls("lnk" & CStr(c)).BackColor = rctMenuBG1.BackColor
+            Me.Controls("MMI0" & CStr(c)).BackColor = rctMenuBG2.BackColor
+            Me.Controls("MMT0" & CStr(c)).ForeColor = Color.FromArgb(60, 60, 60)
+            Me.Controls("MMT0" & CStr(c)).BackColor = rctMenuBG1.BackColor
         Next
     End Sub
 

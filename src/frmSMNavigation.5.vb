@@ -308,5 +308,16 @@ Partial Public Class frmSMNavigation
 
     End Sub
 
+    ''' <summary>
+    ''' 期初数据: the opening balances, opened as the default instance, whose current row
+    ''' frmGLInitialData_auditItem reads.
+    ''' </summary>
+    Private Sub OpenGLInitialData(ByVal e As Object, ByVal m As System.EventArgs) Handles FunctionIcon0507.Click
+        If DataConversion.ImeHelper.ActivateMdiChildByName("frmGLInitialData") = False Then
+            My.Forms.frmGLInitialData.MdiParent = My.Forms.frmMDI
+            My.Forms.frmGLInitialData.Show()
+        End If
+    End Sub
+
 
 End Class

@@ -424,13 +424,13 @@ Partial Public Class frmSMNavigation
     End Sub
 
     ''' <summary>
-    ''' Function : opens the user manual (the help file)
+    ''' Function : ฟังก์ชัน ปิดหน้าต่างทั้งหมด
     ''' </summary>
     Private Sub CloseAllWindows( _
     ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles btnHelpFile.Click, labelHelpFile.Click
 
-        Call Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
+        Call AppConfig.DatabaseModule.CloseAllBars()
 
     End Sub
 

@@ -77,6 +77,7 @@ Partial Class frmSMNavigation
         Me.FunctionIcon0401 = New System.Windows.Forms.Label()
         Me.FunctionText0401 = New System.Windows.Forms.Label()
         Me.FunctionIcon0405 = New System.Windows.Forms.Button()
+        Me.FunctionIcon0507 = New System.Windows.Forms.Button()
         Me.FunctionGroup08 = New System.Windows.Forms.Panel()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.FunctionIcon0807 = New System.Windows.Forms.Label()
@@ -179,6 +180,7 @@ Partial Class frmSMNavigation
         '
         'FunctionGroup05
         '
+        Me.FunctionGroup05.Controls.Add(Me.FunctionIcon0507)
         Me.FunctionGroup05.Controls.Add(Me.FunctionIcon0506)
         Me.FunctionGroup05.Controls.Add(Me.FunctionText0506)
         Me.FunctionGroup05.Controls.Add(Me.Label5)
@@ -196,6 +198,17 @@ Partial Class frmSMNavigation
         Me.FunctionGroup05.Name = "FunctionGroup05"
         Me.FunctionGroup05.Size = New System.Drawing.Size(27, 25)
         Me.FunctionGroup05.TabIndex = 36
+        '
+        'FunctionIcon0507
+        '
+        Me.FunctionIcon0507.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.FunctionIcon0507.Location = New System.Drawing.Point(6, 340)
+        Me.FunctionIcon0507.Name = "FunctionIcon0507"
+        Me.FunctionIcon0507.Size = New System.Drawing.Size(150, 23)
+        Me.FunctionIcon0507.TabStop = False
+        Me.FunctionIcon0507.Text = "   期初数据"
+        Me.FunctionIcon0507.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.FunctionIcon0507.UseVisualStyleBackColor = True
         '
         'FunctionIcon0506
         '

@@ -49,8 +49,9 @@ Public Class frmSMUnit
             Dim mCommand As OleDbCommandBuilder
             Dim query As String
 
-            ' Inactive units are never loaded, so they cannot be edited or deleted here.
-            query = "SELECT  UNIT_ID, DESCRIPTION, SORTING FROM SM_UNIT WHERE Active = true ORDER BY  SORTING, DESCRIPTION"
+            ' Inactive units are never loaded, so they cannot be edited or deleted here. UNIT_NO and
+            ' Active are loaded too, because a new row's defaults and Save set them.
+            query = "SELECT  UNIT_ID, UNIT_NO, DESCRIPTION, SORTING, Active FROM SM_UNIT WHERE Active = true ORDER BY  SORTING, DESCRIPTION"
 
             '++++ For Data Adapter query
             dBAhapter = New OleDbDataAdapter(query, DatabaseModule.OpenUseConn())

@@ -19,7 +19,7 @@ Partial Public Class frmSMUserDataFile_repair
 
         Try
             'copy tabel structure
-            Dim outdatafile As String = Application.StartupPath & "\DATA\SM_New_template.mdb"
+            Dim outdatafile As String = Application.StartupPath & "\Data\SM_New_template.mdb"
             ' MyFileName is only read after this block succeeds, because the Catch returns
             ' before any later use.
             MyFileName = txtNewDataFile.Text

@@ -72,7 +72,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
         End Try
     End Sub
 
-    Private Sub OnParamKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFormula.KeyPress
+    Private Sub OnParamKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFormula.KeyPress, txtAbsPrm.KeyPress, txtEndCell.KeyPress, txtEndCode.KeyPress, txtMathPrm1.KeyPress, txtMathPrm2.KeyPress, txtMathPrm3.KeyPress, txtMathPrm4.KeyPress, txtMathPrm5.KeyPress, txtMathPrm6.KeyPress, txtPeriod.KeyPress, txtStartCell.KeyPress, txtStartCode.KeyPress, txtYear.KeyPress
         Helpers.WorkspaceHelpers.CheckIsExcludeChar(e)
     End Sub
 
@@ -150,11 +150,11 @@ Partial Public Class frmUserDefineReport_formulaWizard
         Me.Close()
     End Sub
 
-    Private Sub OnFormClosingUntrack(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosingUntrack(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             btnOK.Image = Image.FromFile(Application.StartupPath + "\pic\OK.ico")
             btnCancel.Image = Image.FromFile(Application.StartupPath + "\pic\cancel.ico")

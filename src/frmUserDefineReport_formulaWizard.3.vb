@@ -319,6 +319,32 @@ Partial Public Class frmUserDefineReport_formulaWizard
         Return True
     End Function
 
+    ' The code range buttons pick the account with the program's code list. The hidden boxes keep
+    ' the codes the formula is built from; the boxes beside the buttons show code and name.
+    Private Sub OnInputStartCodeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInputStartCode.Click
+        strStartCode.Text = Tracking.DatabaseHelper.PromptForGlCode(strStartCode.Text, Me)
+    End Sub
+
+    Private Sub OnInputEndCodeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInputEndCode.Click
+        strEndCode.Text = Tracking.DatabaseHelper.PromptForGlCode(strEndCode.Text, Me)
+    End Sub
+
+    Private Sub OnStartCodeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles strStartCode.TextChanged
+        If strStartCode.TextLength > 0 Then
+            txtStartCode.Text = strStartCode.Text & Accounting.Constants.slash & Tracking.DatabaseHelper.GetLookupDescription(strStartCode.Text)
+        Else
+            txtStartCode.Text = ""
+        End If
+    End Sub
+
+    Private Sub OnEndCodeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles strEndCode.TextChanged
+        If strEndCode.TextLength > 0 Then
+            txtEndCode.Text = strEndCode.Text & Accounting.Constants.slash & Tracking.DatabaseHelper.GetLookupDescription(strEndCode.Text)
+        Else
+            txtEndCode.Text = ""
+        End If
+    End Sub
+
     ''' <summary>
     ''' Looks up one of the program's own texts by key. The texts are not in the source tree,
     ''' so the result is an empty string.

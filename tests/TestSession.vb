@@ -18,7 +18,16 @@ Friend Module TestSession
         End Get
     End Property
 
+    ' An exception inside a window message (a paint, a timer) would otherwise open Mono's exception
+    ' dialog and stop the run; the tests keep it here instead.
+    Public ReadOnly UiErrors As New List(Of Exception)
+    Private _guarded As Boolean
+
     Public Sub FreshData()
+        If Not _guarded Then
+            AddHandler Application.ThreadException, Sub(sender, e) UiErrors.Add(e.Exception)
+            _guarded = True
+        End If
         If DatabaseModule.conn IsNot Nothing Then DatabaseModule.conn.Close()
         If DatabaseModule.sysconn IsNot Nothing Then DatabaseModule.sysconn.Close()
         DatabaseModule.conn = Nothing
@@ -39,5 +48,37 @@ Friend Module TestSession
         FreshData()
         Assert.True(DatabaseModule.GetCommonToolInformation())
         Assert.True(DatabaseModule.GetSystemSetting())
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program as the user does, on fresh data files: a new main window
+    ''' (My.Forms.frmMDI) is shown, whose Load runs the first run (its message box is answered) and
+    ''' shows the login, where the user name and password are typed and OK pressed. Returns once the
+    ''' login has closed: with the owner ("Owner", "1") on the set-up sample account set, the function
+    ''' panel (WorkspaceHelpers.NavigationForm) is then open in the main window. Only for a login that
+    ''' succeeds: a refused one keeps the login open.
+    ''' </summary>
+    Public Sub LogIn(ByVal user As String, ByVal password As String)
+        FreshData()
+        Security.RecordLookup.FilterValue = ""
+        SolleVik.My.MyProject.Forms.frmMDI = Nothing
+        Dim typed As Boolean
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If open.GetType().Name = "MessageBoxForm" Then
+                                           open.DialogResult = DialogResult.OK
+                                       ElseIf TypeOf open Is SolleVik.frmSMLogin AndAlso open.Visible AndAlso Not typed Then
+                                           typed = True
+                                           Dim login As SolleVik.frmSMLogin = CType(open, SolleVik.frmSMLogin)
+                                           login.txtUserName.Text = user
+                                           login.txtPassword.Text = password
+                                           login.BeginInvoke(New MethodInvoker(AddressOf login.btnOK.PerformClick))
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        SolleVik.My.MyProject.Forms.frmMDI.Show()
+        timer.Dispose()
     End Sub
 End Module

@@ -40,12 +40,14 @@ Module DatabaseModule
     Public xmSysExit As Boolean             'True: closing the main window ends the program without asking (frmSMExit sets it when the user exits)
     Public RestartRequired As Boolean       'set when the program must be started again (frmGLCloseCurrentPeriod_undo)
     Public DBName As String                 'full path of the data file in use
-    Public Function ReadMsgBoxCaption() As Boolean
+    Public Function ReadMsgBoxCaption(Optional ByVal sFileName As String = "") As Boolean
         Try
             Dim mstr As String
-            ' StartupPath has no trailing backslash and DATA_FILENAME starts with one, so "C:\App"
-            ' gives "...C:\App\Data\Sample.efd".
-            mstr = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" + Application.StartupPath + DATA_FILENAME
+            ' Without a file name (the start) the program's own data file is used. StartupPath has no
+            ' trailing backslash and DATA_FILENAME starts with one, so "C:\App" gives
+            ' "...C:\App\Data\Sample.efd". The login passes the data file the user chose.
+            If sFileName.Length = 0 Then sFileName = Application.StartupPath + DATA_FILENAME
+            mstr = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" + sFileName
             connstr = mstr
             Return True
         Catch
@@ -299,18 +301,18 @@ Module DatabaseModule
     End Function
 
     ''' <summary>
-    ''' The data version of a data file. The version is not kept in the file: a file that reads as
-    ''' a data file of this program (it holds SYSTEMSETTING) is made from this version's template
-    ''' (VOUCHER_TEMPLET_NAME) and so has SCY_SOLLEVIK_VERSION. Any other file gives the text that
-    ''' frmSMUserDataFile_upgrade checks for.
+    ''' The data version kept in a data file (SYSTEMSETTING.DATAVERSION; a file made from this
+    ''' version's template holds SCY_SOLLEVIK_VERSION, an older one an older version, e.g. "5").
+    ''' Any other file gives the text that frmSMUserDataFile_upgrade checks for.
     ''' </summary>
     Public Function GetDataVersion(ByVal sFileName As String) As String
         Dim fileConn As New OleDbConnection("PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & sFileName)
         Try
             fileConn.Open()
-            Dim tmpAdapter As New OleDbDataAdapter("select * from SYSTEMSETTING", fileConn)
-            tmpAdapter.Fill(New DataTable)
-            Return SCY_SOLLEVIK_VERSION
+            Dim tmpAdapter As New OleDbDataAdapter("select DATAVERSION from SYSTEMSETTING", fileConn)
+            Dim tmpDatatable As New DataTable
+            tmpAdapter.Fill(tmpDatatable)
+            Return DataConversion.ImeHelper.ToStringOrEmpty(tmpDatatable.Rows(0)("DATAVERSION"))
         Catch
             Return "Fișierul nu este al software-ului SolleVik"
         Finally

@@ -59,7 +59,8 @@ Module VoucherDb
             oleDat = New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             oleTab = New DataTable
             oleDat.Fill(oleTab)
-            If oleTab.Rows.Count = 0 Then
+            ' MAX over no rows gives one row holding Null: the month's first number.
+            If oleTab.Rows.Count = 0 OrElse IsDBNull(oleTab.Rows(0).Item(JOURNALNO)) Then
                 Return strSerialNo & "0001"
             End If
             Return strSerialNo & Format(CDbl(TextHelper.Right(CStr(oleTab.Rows(0).Item(JOURNALNO)), 4)) + 1, "0000")

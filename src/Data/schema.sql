@@ -16,12 +16,15 @@
 -- ===== Start and infrastructure =====
 
 -- frmMDI_Load: Rows(0) is read on every start; FIRSTRUN set makes the first run add the owner.
+-- DATAVERSION: the data version of the file (DatabaseModule.GetDataVersion); an older file holds
+-- an older version, which frmSMUserDataFile_upgrade brings to this one.
 CREATE TABLE [SYSTEMSETTING] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [FIRSTRUN] BIT,
-    [CSVFILEBACKUPPATH] TEXT COLLATE NOCASE
+    [CSVFILEBACKUPPATH] TEXT COLLATE NOCASE,
+    [DATAVERSION] TEXT COLLATE NOCASE
 );
-INSERT INTO [SYSTEMSETTING] ([ID], [FIRSTRUN], [CSVFILEBACKUPPATH]) VALUES (1, 1, NULL);
+INSERT INTO [SYSTEMSETTING] ([ID], [FIRSTRUN], [CSVFILEBACKUPPATH], [DATAVERSION]) VALUES (1, 1, NULL, '9.0');
 
 -- frmMDI first run adds ('<program>\DATA\default.mdb', 'Owner', '1', Now).
 CREATE TABLE [USERLOGIN] (
@@ -181,6 +184,8 @@ CREATE TABLE [TblSetupOption] (
     [窗体名称] TEXT COLLATE NOCASE,
     [语言字段] TEXT COLLATE NOCASE
 );
+-- frmSMNote keeps the note in this row's option column.
+INSERT INTO [TblSetupOption] ([type], [index]) VALUES ('general', 'note');
 
 -- Configuration.DateRangeStore: the accounting periods (A0001 start, A0004 end).
 CREATE TABLE [TB10001] (
@@ -195,8 +200,25 @@ CREATE TABLE [TB10004] (
     [A0002] TEXT COLLATE NOCASE,
     [A0003] BIT
 );
+-- The owner that frmMDI's first run adds holds every right the code checks: the function panel's
+-- keys (those held in hidden texts come out as ''), and the keys the jobs check.
+INSERT INTO [TB10004] ([A0001], [A0002], [A0003]) VALUES
+    ('Owner', '', 1), ('Owner', '13', 1), ('Owner', '0506', 1),
+    ('Owner', '0601', 1), ('Owner', '0602', 1), ('Owner', '0603', 1), ('Owner', '0604', 1),
+    ('Owner', '0605', 1), ('Owner', '0606', 1), ('Owner', '0607', 1), ('Owner', '0608', 1),
+    ('Owner', '0701', 1), ('Owner', '0704', 1), ('Owner', '0705', 1), ('Owner', '0802', 1),
+    ('Owner', '0803', 1), ('Owner', '0804', 1), ('Owner', '0805', 1), ('Owner', '0807', 1),
+    ('Owner', 'AccessNotepad', 1), ('Owner', 'CanEditData', 1), ('Owner', 'MachineId', 1),
+    ('Owner', 'btnNew', 1), ('Owner', 'btnEdit', 1), ('Owner', 'btnDelete', 1),
+    ('Owner', 'Customers_NEW', 1), ('Owner', 'Customers_CHANGE', 1), ('Owner', 'Customers_DELETE', 1),
+    ('Owner', 'GeneralJournalsPost', 1), ('Owner', 'GL_BILL_OF_ACCOUNT_LOCATE', 1),
+    ('Owner', 'GLJOURNAL_DISTRI_VOUCHER', 1), ('Owner', 'GeneralLedger', 1), ('Owner', '505020', 1),
+    ('Owner', '1123', 1), ('Owner', '10109', 1), ('Owner', '11793543', 1), ('Owner', '332745239', 1),
+    ('Owner', '494810729', 1), ('Owner', '577738874', 1), ('Owner', '727638363', 1),
+    ('Owner', '貨幣設定', 1), ('Owner', '單位設定', 1);
 
--- CodeTableLoader / CodeTableLoaderAlt: code formats and the code list.
+-- CodeTableLoader / CodeTableLoaderAlt: code formats and the code list (TB90004, the grid of the
+-- customer and vendor lists, whose dialogs set the customer and vendor columns of its rows).
 CREATE TABLE [TB10009] (
     [A0001] TEXT COLLATE NOCASE,
     [A0002] INT
@@ -217,8 +239,13 @@ CREATE TABLE [TB90004] (
     [Điện thoại] TEXT COLLATE NOCASE,
     [Website] TEXT COLLATE NOCASE,
     [Ghi chú] TEXT COLLATE NOCASE,
-    [identification] TEXT COLLATE NOCASE,
-    [customer_id] INT
+    [customer_id] TEXT COLLATE NOCASE,
+    [abbreviation] TEXT COLLATE NOCASE,
+    [fullname] TEXT COLLATE NOCASE,
+    [customer_type] TEXT COLLATE NOCASE,
+    [address] TEXT COLLATE NOCASE,
+    [phone] TEXT COLLATE NOCASE,
+    [note] TEXT COLLATE NOCASE
 );
 
 -- DatabaseModule's cash-flow settings (CopyDataFromTable, FindSourceGraph).
@@ -422,8 +449,9 @@ CREATE TABLE [ACCOUNTS] (
     [ACCOUNT_NO] TEXT COLLATE NOCASE,
     [ACCOUNT_TYPE_ID] INT
 );
--- DatabaseService  [builder ins?]
+-- DatabaseService (PostAccumulatedBalances builds its delete and update commands: a key is needed)
 CREATE TABLE [ACUMULACION_RESUMEN] (
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [acumulado] DOUBLE,
     [codigo] TEXT COLLATE NOCASE,
     [credito] DOUBLE,
@@ -469,13 +497,17 @@ CREATE TABLE [Audit_Trail] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT
 );
 -- frmAuditItem_UserDefineName,frmAuditItem_userDefine2_edit  [builder upd]
+-- frmAuditItem_userDefine2_edit adds and updates the items (type 1); frmAuditItem_UserDefineName
+-- reads and updates the names of the two user-defined items in the first row, which it never adds.
 CREATE TABLE [auditItem] (
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [DESCRIPTION] TEXT COLLATE NOCASE,
     [type] INT,
     [userDefine1Name] TEXT COLLATE NOCASE,
-    [userDefine2] TEXT COLLATE NOCASE PRIMARY KEY,
+    [userDefine2] TEXT COLLATE NOCASE UNIQUE,
     [userDefine2Name] TEXT COLLATE NOCASE
 );
+INSERT INTO [auditItem] ([ID], [type]) VALUES (1, 0);
 -- DatabaseService  [builder ins+upd]
 CREATE TABLE [calculosaldosiniciales] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -509,12 +541,13 @@ CREATE TABLE [CASH_CURRENCY] (
     [CU_HomeCurrency] INT,
     [CU_Name] TEXT COLLATE NOCASE
 );
--- frmUserDefineReport_formulaWizard
+-- frmUserDefineReport_formulaWizard, frmCashFlow_distributeVoucher: the cash-flow items
 CREATE TABLE [CashFlow] (
     [CFCO] TEXT COLLATE NOCASE,
-    [CFCOAMT] TEXT COLLATE NOCASE,
+    [CFCOAMT] DOUBLE,
     [CFND] TEXT COLLATE NOCASE
 );
+INSERT INTO [CashFlow] ([CFCO], [CFND]) VALUES ('11', '營業活動之現金流入'), ('12', '營業活動之現金流出'), ('21', '投資活動之現金流入'), ('22', '投資活動之現金流出'), ('31', '籌資活動之現金流入'), ('32', '籌資活動之現金流出');
 -- frmUserDefineReport_formulaWizard
 CREATE TABLE [CashFlowItem] (
     [CFITCO] TEXT COLLATE NOCASE,
@@ -563,15 +596,17 @@ CREATE TABLE [Column] (
     [Description9] TEXT COLLATE NOCASE,
     [ReportID] INT
 );
--- frmAccountBook_trialBalance_filter
-CREATE TABLE [COMMON] (
-    [DateCommon] DATETIME
-);
 -- VoucherDb  [builder upd]
 CREATE TABLE [COMPANY] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [Serial] TEXT COLLATE NOCASE
+    [Serial] TEXT COLLATE NOCASE,
+    [TRULYENABLED] BIT,
+    [REFRESHTIME] INT,
+    [EXCHANGERATE] DOUBLE,
+    [DECIMALPLACES] INT
 );
+-- The voucher settings row VoucherDb reads and saves (Rows(0)), holding the values it falls back to.
+INSERT INTO [COMPANY] ([ID], [Serial], [TRULYENABLED], [REFRESHTIME], [EXCHANGERATE], [DECIMALPLACES]) VALUES (1, 'True', 1, 40, 4, 5);
 -- frmAccountBook_qtyGeneralLedger_filter
 CREATE TABLE [conSelectRangeDate] (
     [conRangeDate] DATETIME
@@ -617,8 +652,16 @@ CREATE TABLE [Customer] (
     [CostCode] TEXT COLLATE NOCASE
 );
 -- frmCustomer  [builder del]
+-- frmCustomer_edit (insert, update) and frmCustomer (delete), by customer_id
 CREATE TABLE [customers] (
-    [identification] TEXT COLLATE NOCASE PRIMARY KEY
+    [customer_id] TEXT COLLATE NOCASE PRIMARY KEY,
+    [abbreviation] TEXT COLLATE NOCASE,
+    [fullname] TEXT COLLATE NOCASE,
+    [customer_type] TEXT COLLATE NOCASE,
+    [address] TEXT COLLATE NOCASE,
+    [phone] TEXT COLLATE NOCASE,
+    [website] TEXT COLLATE NOCASE,
+    [note] TEXT COLLATE NOCASE
 );
 -- frmAccountBook_codeBalance  [builder ins]
 CREATE TABLE [DailyBalance] (
@@ -684,21 +727,24 @@ CREATE TABLE [Employee type] (
 -- frmSMCheckAccountData  [builder upd]
 CREATE TABLE [Entry] (
     [entry_account_id] INT,
-    [entry_account_id_len] TEXT COLLATE NOCASE,
+    [entry_account_id_len] INT,
     [entry_id] INTEGER PRIMARY KEY AUTOINCREMENT,
     [entry_item_id] INT,
     [entry_item_id_len] TEXT COLLATE NOCASE,
-    [entry_item_valid] TEXT COLLATE NOCASE,
+    [entry_item_valid] BIT,
     [entry_document_id] INT
 );
 -- VoucherDb
 CREATE TABLE [FA_Group_Code] (
     [GroupCode] TEXT COLLATE NOCASE
 );
--- frmGLInitialData_TrialBalance
-CREATE TABLE [facTrialBalance] (
-    [ID] INTEGER PRIMARY KEY AUTOINCREMENT
-);
+-- frmGLInitialData_TrialBalance: the opening trial balance, the opening balances of the last-level
+-- accounts in t_gl_initial_data on their side (d_c true: debit).
+CREATE VIEW [facTrialBalance] AS
+    SELECT [subj_code], [subj_name_c],
+        CASE WHEN [d_c] IN ('True', '1', '-1') THEN [g_year1period1] END AS [debit],
+        CASE WHEN [d_c] IN ('True', '1', '-1') THEN NULL ELSE [g_year1period1] END AS [credit]
+    FROM [t_gl_initial_data] WHERE [is_last_level] <> 0 ORDER BY [subj_code];
 -- VoucherDb
 CREATE TABLE [FIXED_ASSTNO] (
     [CurrentDate] DATETIME,
@@ -708,10 +754,6 @@ CREATE TABLE [FIXED_ASSTNO] (
 CREATE TABLE [FMConfig] (
     [free_forward_close] DATETIME
 );
--- frmUserDefineReport_manage
-CREATE TABLE [fn_user_reports] (
-    [report_name] TEXT COLLATE NOCASE
-);
 -- frmFRReport_preview  [builder upd]
 CREATE TABLE [FormatPrintReports] (
     [DefaultReportData] TEXT COLLATE NOCASE,
@@ -719,6 +761,12 @@ CREATE TABLE [FormatPrintReports] (
     [ReportData] TEXT COLLATE NOCASE,
     [ReportName] TEXT COLLATE NOCASE PRIMARY KEY
 );
+-- One layout per report name the account books' print buttons pass (ShowReport); the layout is
+-- FastReport XML whose first connection the preview points at the data file.
+INSERT INTO [FormatPrintReports] ([ReportName], [Description], [ReportData], [DefaultReportData])
+SELECT column1, column1, l, l FROM (VALUES ('rptGeneralLedger.frx'), ('T04/Report_accountBook_codeBalance.frx'), ('Pub99001_reports\threeremain1.frf'),
+    ('rptBook_AccountBook_subsidiaryLedger'), ('rptBook_AccountBook_subsidiaryLedger_PageBreak'), ('AccountBook_qtySubsidiaryLedger'), ('AccountBook_qtySubsidiaryLedger_pagebreak')),
+    (SELECT '<?xml version="1.0" encoding="utf-8"?><Report><Dictionary><OleDbDataConnection Name="Connection" ConnectionString=""/></Dictionary></Report>' AS l);
 -- frmGLJournal_filter
 CREATE TABLE [FXACCN] (
     [AccountID] INT,
@@ -736,7 +784,23 @@ CREATE TABLE [FXDEPT] (
 );
 -- frmGLJournal_filter
 CREATE TABLE [FXJOURD] (
-    [journalid] TEXT COLLATE NOCASE
+    [journalid] TEXT COLLATE NOCASE,
+    [accountingdate] DATETIME,
+    [remark] TEXT COLLATE NOCASE,
+    [docmaker] TEXT COLLATE NOCASE,
+    [docauditor] TEXT COLLATE NOCASE,
+    [digest] TEXT COLLATE NOCASE,
+    [accountid] TEXT COLLATE NOCASE,
+    [currencyid] TEXT COLLATE NOCASE,
+    [companyid] TEXT COLLATE NOCASE,
+    [departmentid] INT,
+    [employeeid] TEXT COLLATE NOCASE,
+    [userdefine1] TEXT COLLATE NOCASE,
+    [userdefine2] TEXT COLLATE NOCASE,
+    [debitamount] DOUBLE,
+    [debitammount2] DOUBLE,
+    [creditamount] DOUBLE,
+    [creditammount2] DOUBLE
 );
 -- frmGLCloseForwardProfit
 CREATE TABLE [GeneralCodeF] (
@@ -771,7 +835,7 @@ CREATE TABLE [GeneralF] (
     [GeneralDate] DATETIME,
     [PostDate] DATETIME,
     [Posted] BIT,
-    [PostID] INT,
+    [PostID] TEXT COLLATE NOCASE,
     [strDigest] TEXT COLLATE NOCASE,
     [Supervisor] BIT,
     [TCLAmount] INT,
@@ -800,8 +864,8 @@ CREATE TABLE [GeneralTemp] (
     [ExchangeRate] DOUBLE,
     [LastBal] DOUBLE,
     [TCLAmount] DOUBLE,
-    [TCRAmount] INT,
-    [TDRAmount] INT
+    [TCRAmount] DOUBLE,
+    [TDRAmount] DOUBLE
 );
 -- frmGLJournal_batchPost
 CREATE TABLE [GL_Activity_Log_VW] (
@@ -967,10 +1031,11 @@ CREATE TABLE [GLAccBook] (
     [mc] TEXT COLLATE NOCASE,
     [md] TEXT COLLATE NOCASE
 );
--- frmGLSetup
-CREATE TABLE [GLAccount] (
-    [IsOperating] BIT
-);
+-- frmGLSetup step 2: the account set's home currency, which frmGLInitiateCompanyAccount (the step's
+-- dialog) writes active into SysCurrencyTB (from a business template) or CASH_CURRENCY (from an old
+-- data file).
+CREATE VIEW [GLAccount] AS SELECT [CurrencyCode], [CurrencyStatus] AS [IsOperating] FROM [SysCurrencyTB]
+    UNION ALL SELECT [CU_CurrencyCode], [CU_Active] FROM [CASH_CURRENCY];
 -- frmGLJournal_edit_getBalance,frmGLSetup
 CREATE TABLE [GLCode] (
     [cCode] TEXT COLLATE NOCASE,
@@ -998,13 +1063,20 @@ CREATE TABLE [GLJournal] (
     [VoucherNo] TEXT COLLATE NOCASE,
     [凭证ID] INT,
     [凭证日期] DATETIME,
-    [凭证编号] TEXT COLLATE NOCASE
+    [凭证编号] TEXT COLLATE NOCASE,
+    [CodeID] TEXT COLLATE NOCASE,
+    [strJournalID] TEXT COLLATE NOCASE,
+    [journalid] TEXT COLLATE NOCASE,
+    [accountingdate] DATETIME,
+    [Audit] TEXT COLLATE NOCASE,
+    [PostedDate] DATETIME,
+    [IsPosted] BIT,
+    [GLBatchEntryID_init] TEXT COLLATE NOCASE,
+    [AuthEmp] TEXT COLLATE NOCASE
 );
--- frmGLSetup
-CREATE TABLE [GLPeriod] (
-    [IsClosed] BIT,
-    [IsCurrentPeriod] BIT
-);
+-- frmGLSetup step 3 and finish: the period that frmGLPeriod (the step's dialog) keeps in DateDefault,
+-- current and not closed.
+CREATE VIEW [GLPeriod] AS SELECT *, 1 AS [IsCurrentPeriod], 0 AS [IsClosed] FROM [DateDefault];
 -- frmGLCloseCurrentPeriod  [builder upd]
 CREATE TABLE [GLVoucher] (
     [account_period_uid] TEXT COLLATE NOCASE PRIMARY KEY,
@@ -1034,6 +1106,8 @@ CREATE TABLE [ItemType] (
     [Step] TEXT COLLATE NOCASE,
     [StepCode] TEXT COLLATE NOCASE
 );
+-- ITCO is one of the item types the wizard's Enter button turns into a formula keyword.
+INSERT INTO [ItemType] ([ITCO], [ITND]) VALUES ('Column', 'Amount and movement'), ('ColumnName', 'Amount and name'), ('CashFlow', 'Cash flow'), ('CashFlowItem', 'Cash flow item'), ('AMTfDate', 'Amount by date'), ('AMTfAcc', 'Amount by account');
 -- frmSMAdjustCodeStructure  [builder upd]
 CREATE TABLE [JOURN_ENTRY_SUBACCS] (
     [JOURN_ENTRY_SUBACCS_ID] TEXT COLLATE NOCASE PRIMARY KEY,
@@ -1080,6 +1154,8 @@ CREATE TABLE [MathFunction] (
     [MFCODE] TEXT COLLATE NOCASE,
     [MFND] TEXT COLLATE NOCASE
 );
+-- MFCO is the function as g/ExpressionEvaluator reads it, MFCODE the number of its parameters.
+INSERT INTO [MathFunction] ([MFCO], [MFND], [MFCODE]) VALUES ('ROUND', 'Round', '2'), ('TRUNC', 'Truncate', '1'), ('ABS', 'Absolute value', '1'), ('SUM', 'Sum', '0'), ('AVG', 'Average', '0'), ('MAX', 'Maximum', '0'), ('MIN', 'Minimum', '0'), ('ROOT', 'Square root', '1');
 -- frmAsset_edit
 CREATE TABLE [MeasureUnitTable] (
     [Content] TEXT COLLATE NOCASE,
@@ -1092,9 +1168,10 @@ CREATE TABLE [MiscFunction] (
     [MFNM] TEXT COLLATE NOCASE,
     [MFPARA] TEXT COLLATE NOCASE
 );
+INSERT INTO [MiscFunction] ([MFNM], [MFMETHOD], [MFPARA]) VALUES ('IFF', 'IFF', 'condition,value if 1,value if not'), ('NIFF', 'NIFF', 'condition'), ('ALL_0', 'ALL_0', 'values'), ('NOT_ALL_0', 'NOT_ALL_0', 'values');
 -- frmCustomer
 CREATE TABLE [move_accounts] (
-    [customer_id] INT,
+    [customer_id] TEXT COLLATE NOCASE,
     [id] INT
 );
 -- frmSMCheckAccountData  [builder ins+upd]
@@ -1128,7 +1205,8 @@ CREATE TABLE [parametros_niif] (
 -- frmGLPeriod_browse
 CREATE TABLE [Period] (
     [Period] DOUBLE,
-    [StartDate] DATETIME
+    [StartDate] DATETIME,
+    [EndDate] DATETIME
 );
 -- frmSMCompanySetup  [builder ins+upd]
 CREATE TABLE [PrintCheckSetup] (
@@ -1192,8 +1270,9 @@ CREATE TABLE [ReportColType] (
     [VerticalAlignment] TEXT COLLATE NOCASE,
     [Wordwrap] TEXT COLLATE NOCASE
 );
--- frmUserDefineReport_new  [builder ins]
+-- frmUserDefineReport_new, frmUserDefineReport_manage  [builder ins+del]
 CREATE TABLE [ReportNumber] (
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [ActiveReport] BIT,
     [CompanyCode] INT,
     [DatabaseName] TEXT COLLATE NOCASE,
@@ -1205,13 +1284,21 @@ CREATE TABLE [ReportNumber] (
     [ReportNumber] INT,
     [TableName] TEXT COLLATE NOCASE
 );
+INSERT INTO [ReportNumber] ([ID], [ActiveReport], [CompanyCode], [ReportName], [ReportName1], [ReportName2], [ReportName3], [ReportNumber], [TableName]) VALUES (1, 1, 2000, '财务报表', '财务报表', '财务报表', '财务报表', 1, '');
+-- frmUserDefineReport_manage: the report list. Column 0 is the report's number, 2 flags the
+-- system reports, 3 and 4 name the report's table, 5 is the source its delete runs against.
+CREATE VIEW [fn_user_reports] AS SELECT [ReportNumber], [ReportName] AS [report_name], [ActiveReport], [DatabaseName], [TableName], 'ReportNumber WHERE ID = ' || [ID] AS [DeleteSource] FROM [ReportNumber];
 -- frmSMCurrency  [builder upd]
 CREATE TABLE [SM_Currency] (
     [CurrencyID] TEXT COLLATE NOCASE PRIMARY KEY,
     [CurrencyIDPredefined] TEXT COLLATE NOCASE,
     [CurrencyName] TEXT COLLATE NOCASE,
     [ExchangeRate] DOUBLE,
-    [IsBaseCurrency] BIT
+    [IsBaseCurrency] BIT,
+    [DataTypeId] INT,
+    [IsOutOfSysFlag] INT,
+    [CreateDateTime] DATETIME,
+    [LastUpdateDateTime] DATETIME
 );
 -- frmSMUserPermission  [builder upd]
 CREATE TABLE [sm_permission] (
@@ -1232,9 +1319,8 @@ CREATE TABLE [SM_User] (
     [usercode] TEXT COLLATE NOCASE PRIMARY KEY
 );
 -- frmGLSetup
-CREATE TABLE [SMCompany] (
-    [ID] INTEGER PRIMARY KEY AUTOINCREMENT
-);
+-- The company that frmSMCompanySetup keeps in PrintCheckSetup.
+CREATE VIEW [SMCompany] AS SELECT * FROM [PrintCheckSetup];
 -- frmUserDefineReport
 CREATE TABLE [SMSCompanyReportPeriod] (
     [ReportDate] DATETIME,
@@ -1369,7 +1455,7 @@ CREATE TABLE [SysCurrencyTB] (
 );
 -- frmGLCode_default  [builder ins+upd]
 CREATE TABLE [System_Default] (
-    [intAccountClassPKey] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [intAccountClassPKey] INT PRIMARY KEY,
     [strGLAdjustExchange] TEXT COLLATE NOCASE,
     [strGLCloseRevenueExpense] TEXT COLLATE NOCASE
 );
@@ -1423,7 +1509,7 @@ CREATE TABLE [tab_consecutivos_reversos] (
 CREATE TABLE [tabconsecutivos] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [codigo] TEXT COLLATE NOCASE,
-    [contador] INT,
+    [contador] TEXT COLLATE NOCASE,
     [longitudcontrolesp1] DOUBLE,
     [longitudcontrolesp2] DOUBLE,
     [longitudcontrolnumero] DOUBLE,
@@ -1444,15 +1530,40 @@ CREATE TABLE [tbAccounts] (
 CREATE TABLE [tbDepartments] (
     [DepartmentName] TEXT COLLATE NOCASE PRIMARY KEY
 );
--- frmAsset_delete  [builder del+upd]
+-- frmAsset, frmAsset_edit, frmAsset_delete: the asset cards  [builder ins+del+upd]
 CREATE TABLE [tblAssetList] (
     [permission reduced] BIT,
     [Reduce date] DATETIME,
     [Reduce description] TEXT COLLATE NOCASE,
     [Reduce responsible person] TEXT COLLATE NOCASE,
     [Reduce type] TEXT COLLATE NOCASE,
-    [资产编号] TEXT COLLATE NOCASE PRIMARY KEY
+    [资产编号] TEXT COLLATE NOCASE PRIMARY KEY,
+    [资产名称] TEXT COLLATE NOCASE,
+    [资产类型] TEXT COLLATE NOCASE,
+    [八位型号] TEXT COLLATE NOCASE,
+    [八位厂家] TEXT COLLATE NOCASE,
+    [厂商] TEXT COLLATE NOCASE,
+    [建造日期] DATETIME,
+    [数量] DOUBLE,
+    [计量单位] TEXT COLLATE NOCASE,
+    [单价] DOUBLE,
+    [入账日期] DATETIME,
+    [使用年限] DOUBLE,
+    [折旧方式] TEXT COLLATE NOCASE,
+    [资产原值] DOUBLE,
+    [净残值率] DOUBLE,
+    [净残值] DOUBLE,
+    [增加方式] TEXT COLLATE NOCASE,
+    [目前状况] TEXT COLLATE NOCASE,
+    [存放地点] TEXT COLLATE NOCASE,
+    [使用部门] TEXT COLLATE NOCASE,
+    [保存责任人] TEXT COLLATE NOCASE,
+    [String1] TEXT COLLATE NOCASE,
+    [String2] TEXT COLLATE NOCASE,
+    [备注] TEXT COLLATE NOCASE
 );
+-- frmAsset_edit: its duplicate-code check reads the asset cards' codes under this name.
+CREATE VIEW [AssetCardTable] AS SELECT [资产编号] AS [AssetCardID] FROM [tblAssetList];
 -- frmFRVoucher_preview
 CREATE TABLE [tblCompanies] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT
@@ -1485,24 +1596,51 @@ CREATE TABLE [tblMNCBusinessType] (
     [BusinessTypeNameVN] TEXT COLLATE NOCASE,
     [Language] INT
 );
+-- The setup wizard's step 2 needs one business type to choose (its template row below).
+INSERT INTO [tblMNCBusinessType] ([BusinessTypeCode], [BusinessTypeNameEN], [BusinessTypeNameVN], [Language]) VALUES ('1', 'General', 'General', 0);
 -- frmAsset_delete
 CREATE TABLE [tblStaffInfoList] (
     [ID] INT,
     [Name] TEXT COLLATE NOCASE
 );
 -- frmSMChangePassword  [builder upd]
+-- frmSMChangePassword: the logged-in user's row; the owner's password '1' (as frmMDI's first run
+-- gives it), kept as PasswordHasher.HashPassword('1', 'YOUR_ENCRYPTION_KEY').
 CREATE TABLE [tblUserCreation] (
     [UserName] TEXT COLLATE NOCASE PRIMARY KEY,
     [UserPassword] TEXT COLLATE NOCASE
 );
+INSERT INTO [tblUserCreation] ([UserName], [UserPassword]) VALUES ('Owner', '927e88f61408053c3893c742febeb80c032526898df199b2da395acd08d96742');
 -- frmFRVoucher_preview,frmGLJournal  [builder del+upd]
 CREATE TABLE [tblVouchers] (
     [blnIsDeleted] BIT,
     [Journal] TEXT COLLATE NOCASE,
     [strReportCopies] TEXT COLLATE NOCASE,
     [strReportRecordsInPage] TEXT COLLATE NOCASE,
-    [strVoucherID] TEXT COLLATE NOCASE PRIMARY KEY
+    [strVoucherID] TEXT COLLATE NOCASE PRIMARY KEY,
+    [dtmDate] DATETIME
 );
+-- frmAccountBook_trialBalance_filter: the months that have vouchers, each as its first day
+CREATE VIEW [COMMON] AS SELECT DISTINCT substr([dtmDate], 1, 7) || '-01' AS [DateCommon] FROM [tblVouchers] WHERE [dtmDate] IS NOT NULL;
+-- frmFRVoucher_preview keeps each voucher layout's copies and lines per page here, under the layout
+-- name: the layouts the print menus of the voucher list (frmGLJournal) and the voucher query
+-- (frmGLJournal_query) name.
+INSERT INTO [tblVouchers] ([strVoucherID], [blnIsDeleted], [strReportCopies], [strReportRecordsInPage])
+SELECT column1, 0, '1', '10' FROM (VALUES
+    ('0'), ('1'), ('2'), ('3'), ('4'), ('5'), ('6'), ('7'), ('8'), ('13'), ('14'), ('16'), ('18'),
+    ('19'), ('20'), ('21'), ('23'), ('99'), ('CASH_FLOW_STATEMENT'), ('Chung tu nhat ky chung'),
+    ('gl_analyze_byacct1'), ('gl_analyze_bysakd'), ('gl_analyze_bytk1_vcct'),
+    ('gl_chide_byacct_fund'), ('gl_chide_bytk_vcct'), ('gl_Tradeacct1'), ('PAY_ORDER_IN_VND'),
+    ('PAY_ORDER_IN_VUSD'), ('template_bctk'), ('voucher_A.Voucher_data'),
+    ('voucher_A.Voucher_data_Body'), ('VOUCHER_GL_ENGLISH_GENERAL'),
+    ('VOUCHER_GL_ENGLISH_INVOICE_GENERAL'), ('VOUCHER_GL_ENGLISH_INVOICE_XLII'),
+    ('VOUCHER_GL_VIETNAMESE_ACCOUNTS'), ('VOUCHER_GL_VIETNAMESE_BANK'),
+    ('VOUCHER_GL_VIETNAMESE_BILL_NO_PRICE'), ('VOUCHER_GL_VIETNAMESE_CASH'),
+    ('VOUCHER_GL_VIETNAMESE_DEBT_COLLECTION'), ('VOUCHER_GL_VIETNAMESE_FEE_RENTAL'),
+    ('VOUCHER_GL_VIETNAMESE_LABOR_FEE'), ('VOUCHER_GL_VIETNAMESE_LOAN'),
+    ('VOUCHER_GL_VIETNAMESE_REIMBURSEMENT'), ('voucher_I'), ('voucher_I_en.VoucherDetail'),
+    ('voucher_I_vn.ChungTu'), ('voucher_II'), ('voucher_III'), ('voucher_IV'), ('voucher_IX'),
+    ('voucher_V'), ('voucher_VI'), ('voucher_VII'), ('voucher_VIII'));
 -- frmFRVoucher_preview  [builder upd]
 CREATE TABLE [tblVouchers_Reports] (
     [blnIsDeleted] BIT,
@@ -1511,9 +1649,22 @@ CREATE TABLE [tblVouchers_Reports] (
     [strReportName] TEXT COLLATE NOCASE,
     [strVoucherName] TEXT COLLATE NOCASE PRIMARY KEY
 );
--- frmGLJournal  [builder del]
+-- The same voucher layouts' FastReport XML, whose first connection the preview points at the data file.
+INSERT INTO [tblVouchers_Reports] ([strVoucherName], [strReportName], [blnIsDeleted], [strDefinition], [strDefinition_Default])
+SELECT column1, column1, 0, l, l FROM (SELECT [strVoucherID] AS column1 FROM [tblVouchers] WHERE [strReportCopies] IS NOT NULL),
+    (SELECT '<?xml version="1.0" encoding="utf-8"?><Report><Dictionary><OleDbDataConnection Name="Connection" ConnectionString=""/></Dictionary></Report>' AS l);
+-- frmGLJournal  [builder del]; Tracking.DatabaseHelper, frmAccountBook_trialBalance/_dailyAccount/_BiCurrencyAccount (the lines of a voucher); frmCashFlow_distributeVoucher (CFCO: a cash line's CashFlow item)
 CREATE TABLE [tblVouchersSub] (
-    [Journal] TEXT COLLATE NOCASE PRIMARY KEY
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [Journal] TEXT COLLATE NOCASE,
+    [strAccountCode] TEXT COLLATE NOCASE,
+    [strDigest] TEXT COLLATE NOCASE,
+    [strCurrencyID] TEXT COLLATE NOCASE,
+    [dblDebitMoney] DOUBLE,
+    [dblCreditMoney] DOUBLE,
+    [dblDebitForeignMoney] DOUBLE,
+    [dblCreditForeignMoney] DOUBLE,
+    [CFCO] TEXT COLLATE NOCASE
 );
 -- frmSMUserPermission_newUser  [builder ins]
 CREATE TABLE [tbSMPermission] (
@@ -1574,14 +1725,20 @@ CREATE TABLE [TERMS] (
 CREATE TABLE [Tfi_GLBook] (
     [DateDoc] DATETIME,
     [DocNum] TEXT COLLATE NOCASE,
-    [VoucherType] TEXT COLLATE NOCASE
+    [VoucherType] TEXT COLLATE NOCASE,
+    [ItemID] TEXT COLLATE NOCASE,
+    [XSTATUSCODE] TEXT COLLATE NOCASE,
+    [journalid] TEXT COLLATE NOCASE,
+    [accountingdate] DATETIME
 );
 -- frmGLJournal_query
 CREATE TABLE [Tfi_GLBook_Detail] (
     [DateDoc] DATETIME,
     [DocNum] TEXT COLLATE NOCASE,
     [Tfi_GLBook_Detail_AutoId] INT,
-    [VoucherType] TEXT COLLATE NOCASE
+    [VoucherType] TEXT COLLATE NOCASE,
+    [journalid] TEXT COLLATE NOCASE,
+    [accountingdate] DATETIME
 );
 -- frmAccountBook_qtyGeneralLedger
 CREATE TABLE [tfin_AccountBook] (
@@ -1609,6 +1766,8 @@ CREATE TABLE [tlbGLBusinessTemplate] (
     [intThirdLength] INT,
     [intThirdLength_Default] INT
 );
+-- The code lengths of business type 1, as the dialog's defaults (4, 2, 2).
+INSERT INTO [tlbGLBusinessTemplate] ([intBusinessCode], [intFirstLength], [intSecondLength], [intSecondLength_Default], [intThirdLength], [intThirdLength_Default]) VALUES (1, 4, 2, 2, 2, 2);
 -- frmGLInitiateCompanyAccount
 CREATE TABLE [tlbGLBusinessTemplate_Detail] (
     [intBusinessCode] INT,
@@ -1685,8 +1844,9 @@ CREATE TABLE [TvouchersUI] (
 -- VoucherDb  [builder upd]
 CREATE TABLE [User_Control] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
-    [Allow] TEXT COLLATE NOCASE
+    [Allow] BIT
 );
+INSERT INTO [User_Control] ([ID], [Allow]) VALUES (1, 1);
 -- frmUserDefineReport  [builder upd]
 CREATE TABLE [UserDefineReportList] (
     [FileContent] TEXT COLLATE NOCASE,
@@ -1828,9 +1988,9 @@ CREATE TABLE [會計科目設定] (
     [DebitOrCredit] BIT,
     [Dept] BIT,
     [Employ] BIT,
-    [ExchangeRate] INT,
+    [ExchangeRate] DOUBLE,
     [Locked] BIT,
-    [No] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [No] TEXT COLLATE NOCASE PRIMARY KEY,
     [OriginalCurrency] TEXT COLLATE NOCASE,
     [QuantityPrice] BIT,
     [type] TEXT COLLATE NOCASE,
@@ -1838,12 +1998,14 @@ CREATE TABLE [會計科目設定] (
     [幣別] TEXT COLLATE NOCASE,
     [科目] TEXT COLLATE NOCASE
 );
--- frmCashFlow_setup  [builder ins?]
+-- frmCashFlow_setup (現金流量匯類科目 1 marks a cash account), frmCashFlow_distributeVoucher  [builder upd]
 CREATE TABLE [現金流量] (
-    [判別欄位] TEXT COLLATE NOCASE,
+    [判別欄位] BIT,
     [屬性] TEXT COLLATE NOCASE,
-    [會計科目代號] TEXT COLLATE NOCASE,
-    [會計科目名稱] TEXT COLLATE NOCASE
+    [會計科目代號] TEXT COLLATE NOCASE PRIMARY KEY,
+    [會計科目名稱] TEXT COLLATE NOCASE,
+    [現金流量匯類科目] INT,
+    [流量碼規則] TEXT COLLATE NOCASE
 );
 -- frmAccountBook_multiColumnAccount
 CREATE TABLE [科目員数表] (
@@ -2507,3 +2669,29 @@ CREATE TABLE [User_Register_Log] (
     [USER_REGISTER_LOG_NEW_USER] TEXT COLLATE NOCASE,
     [USER_REGISTER_LOG_USER_DETAILS] TEXT COLLATE NOCASE
 );
+
+-- The sample account set (Data/Sample.efd only): set up as after the wizard. The statements apply
+-- only to the file named Sample.efd (SQLite's own name of the main database), so the templates made
+-- from this script stay not set up and a new data file still opens the wizard. Steps 1 to 7 are
+-- recorded (so the login opens the function panel); the home currency and code lengths of step 2,
+-- the period of step 3 (January of the year the file is made) also as the current period that
+-- DateRangeStore reads, and a small chart of accounts.
+UPDATE [GLSetup] SET [stepdoneon] = strftime('%Y-01-01 00:00:00', 'now')
+    WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
+INSERT INTO [SysCurrencyTB] ([CurrencyCode], [CurrencyName], [intCurrencyUnitCount], [bolMultiBy], [CurrencyStatus], [intOrderNum])
+    SELECT 'VND', 'Vietnam Dong', 1, 1, 1, 1 WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
+INSERT INTO [ParameterSetupTB] ([BusinessTypeCode], [FirstGradeLength], [SecondGradeLength], [ThirdGradeLength], [ForthGradeLength])
+    SELECT '1', '4', '2', '2', '2' WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
+INSERT INTO [DateDefault] ([YearStartDate], [YearEndDate])
+    SELECT strftime('%Y-01-01 00:00:00', 'now'), strftime('%Y-01-31 00:00:00', 'now') WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
+INSERT INTO [TB10001] ([A0001], [A0004])
+    SELECT strftime('%Y-01-01 00:00:00', 'now'), strftime('%Y-01-31 00:00:00', 'now') WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
+INSERT INTO [會計科目設定] ([No], [科目], [type], [Class], [DebitOrCredit], [幣別], [AdjustExchange], [QuantityPrice], [單位], [Company], [Dept], [Employ], [Custom1], [Custom2], [Locked])
+    SELECT [No], [科目], [type], '1', [DebitOrCredit], 'VND', 0, 0, '', 0, 0, 0, 0, 0, 1
+    FROM (SELECT '1111' AS [No], 'Cash' AS [科目], '1' AS [type], 1 AS [DebitOrCredit]
+          UNION ALL SELECT '1121', 'Bank', '1', 1
+          UNION ALL SELECT '3311', 'Payables', '2', 0
+          UNION ALL SELECT '4111', 'Owner''s capital', '3', 0
+          UNION ALL SELECT '5111', 'Sales', '4', 0
+          UNION ALL SELECT '6421', 'Expenses', '5', 1)
+    WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';

@@ -105,6 +105,16 @@ Public Class ExpressionEvaluator
             FunctionName = Find_F(expr2)
             If FunctionName <> Nothing Then 'Function was found then exit
                 expr2 = expr2.Substring(FunctionName.Length, expr2.Length - FunctionName.Length)
+                ' A named function's opening bracket goes with its name, so what follows is its
+                ' argument list up to the closing bracket, as EVAL_X reads it.
+                If Find_P(FunctionName) = MAX_LEVEL AndAlso expr2.TrimStart().StartsWith("(") Then expr2 = expr2.TrimStart().Substring(1)
+                Exit While
+            End If
+            ' A bracket with nothing before it groups like SIGN, the function that returns its
+            ' argument: "(1+2)*3" is read as "SIGN(1+2)*3".
+            If expr2.Chars(0) = "("c AndAlso Arg.Trim() = String.Empty Then
+                FunctionName = "SIGN"
+                expr2 = expr2.Substring(1)
                 Exit While
             End If
             ' found new arg 
@@ -249,7 +259,7 @@ Public Class ExpressionEvaluator
                 If Find_P(x2) = MAX_LEVEL Then
 
                     Dim di As Integer = Find_Right_Bracket(x3)
-                    x4 += x3.Substring(0, di + 1)
+                    x4 += "(" & x3.Substring(0, di + 1)
                     x3 = x3.Substring(di + 1)
                 End If
                 Next_F_A(x3, t7, x2, x3)

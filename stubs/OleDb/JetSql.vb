@@ -36,6 +36,8 @@ Namespace Global.System.Data.OleDb
                 text = Regex.Replace(text, "(?<![<>!=])=\s*FALSE\b", "= 0", RegexOptions.IgnoreCase)
             End If
             text = text.Replace("&", "||")
+            ' Jet takes a name it does not know, such as @Language, as a parameter bound by position.
+            text = Regex.Replace(text, "@[A-Za-z_]\w*", "?")
             text = Regex.Replace(text, "\bN(?=" & StringStart & ")", "")
             text = Regex.Replace(text, "\bNot\s+IsNull\b(?!\s*\()", "IS NOT NULL", RegexOptions.IgnoreCase)
             text = Regex.Replace(text, "\bIsNull\s*\(", "JETISNULL(", RegexOptions.IgnoreCase)

@@ -28,7 +28,18 @@ Namespace Global.System.Data.OleDb
             Me.Transaction = transaction
         End Sub
 
+        ''' <summary>
+        ''' An empty statement runs nothing, as SQLite's own sqlite3_exec takes it: Fill gives no rows
+        ''' and ExecuteNonQuery changes none.
+        ''' </summary>
+        Friend ReadOnly Property RunsNothing As Boolean
+            Get
+                Return Generated Is Nothing AndAlso Connection IsNot Nothing AndAlso String.IsNullOrWhiteSpace(CommandText)
+            End Get
+        End Property
+
         Public Function ExecuteNonQuery() As Integer
+            If RunsNothing Then Return 0
             Dim command As SqliteCommand = ToSqlite()
             Try
                 Return command.ExecuteNonQuery()

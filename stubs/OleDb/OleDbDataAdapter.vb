@@ -28,14 +28,18 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Function Fill(ByVal dataTable As DataTable) As Integer
+            If SelectCommand IsNot Nothing AndAlso SelectCommand.RunsNothing Then Return 0
             Return Run(Function(adapter) adapter.Fill(dataTable), False)
         End Function
 
         Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
+            If SelectCommand IsNot Nothing AndAlso SelectCommand.RunsNothing Then Return 0
             Return Run(Function(adapter) adapter.Fill(dataSet, srcTable), False)
         End Function
 
         Public Function Update(ByVal dataTable As DataTable) As Integer
+            ' As with OleDb, a table with no changed row sends nothing.
+            If dataTable.GetChanges() Is Nothing Then Return 0
             Return Run(Function(adapter) adapter.Update(dataTable), True)
         End Function
 

@@ -1,0 +1,243 @@
+Imports AppConfig
+Imports Helpers
+Imports SolleVik
+
+''' <summary>
+''' The account books, each opened through its filter form as the function panel does, on a data
+''' file with four posted vouchers (lines in tblVouchersSub):
+''' J003 2024-02-20 Dr 1001 200 / Cr 4001 200; J001 2024-03-05 Dr 1001 1000 / Cr 4001 1000;
+''' J002 2024-03-10 Dr 100201 500 / Cr 1001 500; J004 2024-03-12 Dr 100201 USD 10 (250) / Cr 4001 250.
+''' </summary>
+Public Class BooksTests
+
+    ''' <summary>
+    ''' An OleDb command or adapter of the program's own OleDb stand-in (its type names are also the
+    ''' framework's, so they are taken from the program's assembly).
+    ''' </summary>
+    Private Shared Function Make(ByVal typeName As String, ByVal sql As String) As Object
+        Dim connection As Object = DatabaseModule.OpenUseConn()
+        Return Activator.CreateInstance(connection.GetType().Assembly.GetType("System.Data.OleDb." & typeName), sql, connection)
+    End Function
+
+    Private Shared Sub Execute(ByVal sql As String, ParamArray values() As Object)
+        Dim command As Object = Make("OleDbCommand", sql)
+        For Each value As Object In values
+            command.Parameters.AddWithValue("?", value)
+        Next
+        command.ExecuteNonQuery()
+    End Sub
+
+    Private Shared Sub Line(ByVal journal As String, ByVal code As String, ByVal debit As Double, ByVal credit As Double, Optional ByVal currency As String = "", Optional ByVal foreign As Double = 0)
+        Execute("INSERT INTO tblVouchersSub (Journal, strAccountCode, strDigest, strCurrencyID, dblDebitMoney, dblCreditMoney, dblDebitForeignMoney, dblCreditForeignMoney) VALUES (?, ?, ?, ?, ?, ?, ?, ?)",
+                journal, code, "line of " & journal, currency, debit, credit, IIf(debit > 0, foreign, 0), IIf(credit > 0, foreign, 0))
+    End Sub
+
+    Private Shared Sub PostVouchers()
+        TestSession.OpenData()
+        For Each account As String() In {New String() {"1001", "1"}, New String() {"1002", "1"}, New String() {"100201", "2"}, New String() {"4001", "1"}, New String() {"5001", "1"}}
+            Execute("INSERT INTO 會計科目設定 ([No], [科目], [Class]) VALUES (?, ?, ?)", CLng(account(0)), "account " & account(0), account(1))
+        Next
+        For Each voucher As Object() In {New Object() {"J003", #2/20/2024#}, New Object() {"J001", #3/5/2024#}, New Object() {"J002", #3/10/2024#}, New Object() {"J004", #3/12/2024#}}
+            Execute("INSERT INTO tblVouchers (strVoucherID, Journal, dtmDate, blnIsDeleted) VALUES (?, ?, ?, 0)", voucher(0), voucher(0), voucher(1))
+        Next
+        Execute("INSERT INTO SM_Currency (CurrencyID, CurrencyName, ExchangeRate, IsBaseCurrency) VALUES (?, ?, ?, ?)", "USD", "US dollar", 25, False)
+        Line("J003", "1001", 200, 0) : Line("J003", "4001", 0, 200)
+        Line("J001", "1001", 1000, 0) : Line("J001", "4001", 0, 1000)
+        Line("J002", "100201", 500, 0) : Line("J002", "1001", 0, 500)
+        Line("J004", "100201", 250, 0, "USD", 10) : Line("J004", "4001", 0, 250, "USD", 10)
+        ' The user may open the subsidiary ledger from the general ledger (10109) and the balance table (505020).
+        For Each permission As String In {"10109", "505020"}
+            Execute("INSERT INTO TB10004 (A0001, A0002, A0003) VALUES (?, ?, ?)", "Owner", permission, True)
+        Next
+        Security.RecordLookup.FilterValue = "Owner"
+        Security.RecordLookup.LoadRows()
+        ' The list of open windows and the grid colours, which the main window sets when it loads.
+        Global.SolleVik.My.MyProject.Forms.frmMDI.mFormList = New ArrayList
+        WorkspaceHelpers.LoadThemeColors()
+        WorkspaceHelpers.SubsidiaryLedgerForm = Nothing
+    End Sub
+
+    ''' <summary>The place and text of the last error the program logged (TB_MENSAGENS_BOX).</summary>
+    Private Shared Function LastLoggedError() As String
+        Dim table As New DataTable
+        Make("OleDbDataAdapter", "SELECT MEMO2, MEMO1 FROM TB_MENSAGENS_BOX ORDER BY BOX_ID DESC").Fill(table)
+        If table.Rows.Count = 0 Then Return ""
+        Return table.Rows(0)("MEMO2") & ": " & table.Rows(0)("MEMO1")
+    End Function
+
+    Private Shared Function Rows(ByVal grid As DataGridView) As DataRowCollection
+        Return CType(grid.DataSource, DataTable).Rows
+    End Function
+
+    <Fact>
+    Public Sub GeneralLedgerReachesItsHiddenSqlAndItsDrillDownFindsNoRow()
+        PostVouchers()
+        Using filter As New frmAccountBook_generalLedger_filter()
+            filter.Show()
+            filter.txtStartDate.Text = "2024-03-01"
+            filter.txtEndDate.Text = "2024-03-31"
+            filter.comboCodeGrade.Text = "2"
+            filter.btnFilter.PerformClick()
+            ' The ledger's SQL and column names are GetLiteralStr texts: the first statement that is
+            ' not empty holds only the visible dates.
+            Assert.Contains("frmAccountBook_generalLedger_filter.btnFilter_Click: SQLite error", LastLoggedError())
+            WorkspaceHelpers.GeneralLedgerForm.btnSubsidiaryLedger.PerformClick()
+            Assert.Null(WorkspaceHelpers.SubsidiaryLedgerForm)
+            WorkspaceHelpers.GeneralLedgerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SubsidiaryLedgerReachesItsHiddenSql()
+        PostVouchers()
+        Using filter As New frmAccountBook_subsidiaryLedger_filter("2024-03-01", "2024-03-31", frmAccountBook_generalLedger_filter.HomeCurrency, "1001", "1001", True, False, False, False, False)
+            filter.Show()
+            Assert.Equal("1001", filter.txtStartCode.Text)
+            filter.btnFilter.PerformClick()
+            Assert.Contains("frmAccountBook_subsidiaryLedger_filter.btnFilter_Click: SQLite error", LastLoggedError())
+            WorkspaceHelpers.SubsidiaryLedgerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CodeBalanceStopsAtSqlServersConvertAndItsDrillDownFindsNoRow()
+        PostVouchers()
+        Using filter As New frmAccountBook_codeBalance_filter()
+            filter.Show()
+            filter.txtStartDate.Text = "2024-03-01"
+            filter.txtEndDate.Text = "2024-03-31"
+            filter.btnFilter.PerformClick()
+            ' Calc_GroupByTotal's select on acc_transaction uses convert(datetime, ..., 103).
+            Assert.Contains("frmAccountBook_codeBalance_filter.btnFilter_Click: SQLite error" & vbCrLf & "no such column: datetime", LastLoggedError())
+            Assert.Equal(0, WorkspaceHelpers.CodeBalanceForm.dgvDataList.RowCount)
+            WorkspaceHelpers.CodeBalanceForm.btnSubsidiaryLedger.PerformClick()
+            Assert.Null(WorkspaceHelpers.SubsidiaryLedgerForm)
+            WorkspaceHelpers.CodeBalanceForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DailyReportReachesItsHiddenSql()
+        PostVouchers()
+        Using filter As New frmAccountBook_dailyReport_filter()
+            filter.Show()
+            filter.txtDate.Text = "2024-03-05"
+            filter.btnFilter.PerformClick()
+            ' Its SQL is StringTable text: what is left of it is the date and code fragments.
+            Assert.Contains("frmAccountBook_dailyReport_filter.btnFilter_Click: SQLite error", LastLoggedError())
+            WorkspaceHelpers.DailyReportForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrialBalanceDebitsEqualCreditsAndAnEmptyMonthTotalsZero()
+        PostVouchers()
+        Using filter As New frmAccountBook_trialBalance_filter()
+            filter.Show()
+            filter.comboStartDate.SelectedValue = "2024-03"
+            filter.comboCodeGrade.Text = "2"
+            filter.btnFilter.PerformClick()
+        End Using
+        Dim book As frmAccountBook_trialBalance = WorkspaceHelpers.TrialBalanceForm
+        Dim table As DataRowCollection = Rows(book.dgvDataList)
+        Assert.Equal(New String() {"1001", "1002", "100201", "4001"}, (From r As DataRow In table Where Not IsDBNull(r("Code")) Order By CStr(r("Code")) Select CStr(r("Code"))).ToArray())
+        Dim total As DataRow = table(table.Count - 1)
+        Assert.Equal(200.0, total("OpeningDebit")) : Assert.Equal(200.0, total("OpeningCredit"))
+        Assert.Equal(1750.0, total("Debit")) : Assert.Equal(1750.0, total("Credit"))
+        Assert.Equal(1450.0, total("ClosingDebit")) : Assert.Equal(1450.0, total("ClosingCredit"))
+
+        book.CalcShowResult("2024-01", 2, frmAccountBook_generalLedger_filter.HomeCurrency)
+        table = Rows(book.dgvDataList)
+        Assert.Equal(1, table.Count)
+        Assert.Equal(0.0, table(0)("Debit")) : Assert.Equal(0.0, table(0)("ClosingCredit"))
+        book.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DailyAccountRunsTheBalanceAndAnAccountWithoutLinesShowsOnlyTotals()
+        PostVouchers()
+        Using filter As New frmAccountBook_dailyAccount_filter("2024-03-01", "2024-03-31", "1001")
+            filter.Show()
+            filter.btnFilter.PerformClick()
+        End Using
+        Dim book As frmAccountBook_dailyAccount = WorkspaceHelpers.DailyAccountForm
+        Dim table As DataRowCollection = Rows(book.dgvDataList)
+        Assert.Equal(New Object() {200.0, 1200.0, 700.0, 700.0}, (From r As DataRow In table Select r("Balance")).ToArray())
+        Assert.Equal(New Object() {DBNull.Value, "J001", "J002", DBNull.Value}, (From r As DataRow In table Select r("Journal")).ToArray())
+        Assert.Equal(1000.0, table(3)("Debit")) : Assert.Equal(500.0, table(3)("Credit"))
+
+        book.CalcShowResult("2024-03-01", "2024-03-31", "5001")
+        Assert.Equal(2, Rows(book.dgvDataList).Count)
+        Assert.Equal(0.0, Rows(book.dgvDataList)(1)("Debit"))
+        book.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BiCurrencyAccountShowsBothAmountsAndAnotherCurrencyShowsOnlyTotals()
+        PostVouchers()
+        Using filter As New frmAccountBook_BiCurrencyAccount_filter("2024-03-01", "2024-03-31", "1002", "USD")
+            filter.Show()
+            filter.btnFilter.PerformClick()
+        End Using
+        Dim book As frmAccountBook_BiCurrencyAccount = WorkspaceHelpers.BiCurrencyAccountForm
+        Dim table As DataRowCollection = Rows(book.dgvDataList)
+        Assert.Equal(3, table.Count)
+        Assert.Equal("J004", table(1)("Journal"))
+        Assert.Equal(10.0, table(1)("DebitForeign")) : Assert.Equal(250.0, table(1)("Debit"))
+        Assert.Equal(10.0, table(2)("BalanceForeign")) : Assert.Equal(250.0, table(2)("Balance"))
+
+        book.CalcShowResult("2024-03-01", "2024-03-31", "1002", "EUR")
+        Assert.Equal(2, Rows(book.dgvDataList).Count)
+        Assert.Equal(0.0, Rows(book.dgvDataList)(1)("Debit"))
+        book.Close()
+    End Sub
+
+    <Fact>
+    Public Sub QuantityGeneralLedgerReachesItsHiddenSql()
+        PostVouchers()
+        Using filter As New frmAccountBook_qtyGeneralLedger_filter()
+            filter.Show()
+            filter.btnFilter.PerformClick()
+            ' Its work table's select is empty text, which the first Update cannot write through.
+            Assert.Contains("frmAccountBook_qtyGeneralLedger_filter.fL7db5ubri: The command's CommandText", LastLoggedError())
+            WorkspaceHelpers.QuantityGeneralLedgerForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub QuantitySubsidiaryLedgerStopsBeforeItsVisibleSql()
+        PostVouchers()
+        Using filter As New frmAccountBook_qtySubsidiaryLedger_filter("2024-03-01", "2024-03-31", "1001", "1001", False)
+            filter.Show()
+            filter.btnFilter.PerformClick()
+            ' The filter's list of dates (T_Opened_Year through MySQL's Date_Format) stays empty.
+            Assert.Contains("frmAccountBook_qtySubsidiaryLedger_filter->Filtering: Conversion from string """" to type 'Date'", LastLoggedError())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MultiColumnLedgerStopsAtItsHiddenColumnLayout()
+        PostVouchers()
+        ' The filter refuses every code: its CodeExists check is hidden SQL (a message box), so the
+        ' ledger is driven with the arguments the filter would pass.
+        Dim book As New frmAccountBook_multiColumnAccount()
+        book.Show()
+        book.CalcShowResult("2024-03-01", "2024-03-31", "1001", 0, 2, False, False)
+        ' BuildMultiColumnTable's select of the ledger's columns is StringTable text.
+        Assert.StartsWith("frmAccountBook_multiColumnAccount: SQLite error", LastLoggedError())
+        Assert.Equal(0, book.dgvDataList.RowCount)
+        book.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UserDefinedItemAnalysisReachesItsHiddenSql()
+        PostVouchers()
+        Using filter As New frmAccountBook_userDefineItem_filter("2024-03-01", "2024-03-31", 1, False)
+            filter.Show()
+            filter.btnFilter.PerformClick()
+            ' The item-type list's value column is StringTable text, so its value is the whole row.
+            Assert.Contains("Conversion from type 'DataRowView' to type 'Integer'", LastLoggedError())
+        End Using
+    End Sub
+
+End Class

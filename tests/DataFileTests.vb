@@ -1,0 +1,236 @@
+Imports System.IO
+Imports SolleVik
+
+''' <summary>
+''' The data-file jobs of the File menu (new, repair, upgrade) and the opening balances of the
+''' function panel, each driven through its form; the data files are read back with sqlite3.
+''' </summary>
+Public Class DataFileTests
+
+    ''' <summary>
+    ''' Answers the modal boxes and dialogs the code shows while a test waits on it: message boxes
+    ''' are counted and answered Yes; a dialog whose type name is given gets its action run, and is
+    ''' closed on the next tick (the program idles in between).
+    ''' </summary>
+    Private NotInheritable Class ModalAnswerer
+        Implements IDisposable
+        Public Boxes As Integer
+        Private ReadOnly _dialog As String
+        Private ReadOnly _action As Action(Of Form)
+        Private ReadOnly _done As New List(Of Form)
+        Private _busy As Boolean
+        Private WithEvents _timer As New Timer With {.Interval = 200}
+
+        Public Sub New(Optional ByVal dialog As String = "MessageBoxForm", Optional ByVal action As Action(Of Form) = Nothing)
+            _dialog = dialog
+            _action = action
+            _timer.Start()
+        End Sub
+
+        Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
+            For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                Dim name As String = open.GetType().Name
+                If name = "MessageBoxForm" Then
+                    Boxes += 1
+                    open.DialogResult = DialogResult.Yes
+                ElseIf name = _dialog AndAlso Not _done.Contains(open) Then
+                    _done.Add(open)
+                    _busy = True
+                    _action(open)
+                    _busy = False
+                ElseIf name = _dialog AndAlso Not _busy Then
+                    open.DialogResult = DialogResult.Yes
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _timer.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Runs SQL on a data file with the sqlite3 command; the rows come back one a line.</summary>
+    Private Shared Function Query(ByVal file As String, ByVal sql As String) As String()
+        Dim start As New ProcessStartInfo("sqlite3", "-bail """ & file & """ """ & sql & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim p As Process = Process.Start(start)
+        Dim output As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Assert.Equal(0, p.ExitCode)
+        Return output.Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    Private Shared ReadOnly Property MainFile As String
+        Get
+            Return Path.Combine(TestSession.ProgramFolder, "Data/Sample.efd")
+        End Get
+    End Property
+
+    ' The data files a test makes, in a folder beside the program that each test empties first.
+    Private Shared ReadOnly Property TestFolder As String
+        Get
+            Return Path.Combine(TestSession.ProgramFolder, "DataFileTests")
+        End Get
+    End Property
+
+    Private Shared Function NewPath(ByVal name As String) As String
+        Return Path.Combine(TestFolder, name & "_" & Guid.NewGuid().ToString("N") & ".mdb")
+    End Function
+
+    Private Shared Function CopyOfTemplate(ByVal name As String) As String
+        Dim file As String = NewPath(name)
+        IO.File.Copy(Path.Combine(TestSession.ProgramFolder, "Data/ef_data.mdb"), file)
+        Return file
+    End Function
+
+    Private Shared Sub OpenSession()
+        TestSession.OpenData()
+        If Directory.Exists(TestFolder) Then Directory.Delete(TestFolder, True)
+        Directory.CreateDirectory(TestFolder)
+        Global.SolleVik.My.MyProject.Forms.frmMDI.mFormList = New ArrayList
+        ' As the start and the setup wizard's last step leave them: grid colours, the period.
+        Helpers.WorkspaceHelpers.LoadThemeColors()
+        AppData2.DatabaseService.RunStartupChecks()
+    End Sub
+
+    Private Shared Function NewDataFileForm(ByVal file As String, ByVal user As String, ByVal password As String) As frmSMUserDataFile_new
+        Dim form As New frmSMUserDataFile_new
+        ' With the path already set, the form opens without its save dialog.
+        form.txtDataFile.Text = file
+        form.txtFileName.Text = Path.GetFileNameWithoutExtension(file)
+        form.txtUserName.Text = user
+        form.txtPassword.Text = password
+        form.txtConfirmPassword.Text = password
+        form.Show()
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub NewDataFileGetsItsOwnerAndPassword()
+        OpenSession()
+        ' As the login leaves it: the job is reached by the logged-in owner.
+        Security.RecordLookup.FilterValue = "Owner"
+        Dim file As String = NewPath("ef_new")
+        Dim form As frmSMUserDataFile_new = NewDataFileForm(file, "alice", "s3cret")
+        form.btnOK.PerformClick()
+
+        Assert.Equal({"alice|" & CryptoHelpers.PasswordHasher.HashPassword("s3cret", "YOUR_PASSWORD_KEY")}, Query(file, "SELECT UserName, UserPassword FROM UserInfo"))
+        ' The administrator rights row goes to the logged-in user, as the code takes it.
+        Assert.Equal({"Owner"}, Query(file, "SELECT UserID FROM SysUserPopedom"))
+        ' Registering the file in the system database stops at its hidden query (the path alone
+        ' is no statement); the form stays open.
+        Assert.Equal({"1"}, Query(MainFile, "SELECT count(*) FROM TB_MENSAGENS_BOX WHERE MEMO2 = 'frmSMUserDataFile_newForm.btnOK_Click'"))
+        Assert.True(form.Visible)
+        form.Close()
+        ' The owner logs in to the new file.
+        Assert.True(New frmSMLogin().IsValidUser(file, "alice", "s3cret"))
+        Assert.False(New frmSMLogin().IsValidUser(file, "alice", "wrong"))
+    End Sub
+
+    <Fact>
+    Public Sub NewDataFileRefusesAnEmptyOrQuotedUserName()
+        OpenSession()
+        For Each user As String In {"", "o'neil"}
+            Dim file As String = NewPath("ef_refused")
+            Dim form As frmSMUserDataFile_new = NewDataFileForm(file, user, "pw")
+            Using answerer As New ModalAnswerer()
+                form.btnOK.PerformClick()
+                Assert.Equal(1, answerer.Boxes)
+            End Using
+            Assert.False(IO.File.Exists(file))
+            form.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RepairCopiesTheRowsIntoTheNewFile()
+        OpenSession()
+        Dim damaged As String = CopyOfTemplate("ef_damaged")
+        Query(damaged, "INSERT INTO tbl_returnInfo (ReportID, ReportInfo, ReportValue) VALUES (1, 'info', 'value')")
+        Dim repaired As String = NewPath("ef_repaired")
+        Dim form As New frmSMUserDataFile_repair
+        form.txtNewDataFile.Text = repaired
+        Dim copy As Reflection.MethodInfo = GetType(frmSMUserDataFile_repair).GetMethod("gCopyDataToNewColumns", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using answerer As New ModalAnswerer()
+            Assert.True(CBool(copy.Invoke(form, {damaged, repaired})))
+            Assert.Equal(0, answerer.Boxes)
+        End Using
+        ' The new file is the template with the columns the visible ALTER TABLEs change (the hidden
+        ' statements run nothing), its fresh parameters row and the rows of the damaged file's tables.
+        Dim columns As String() = Query(repaired, "SELECT name FROM pragma_table_info('tbl_AccountsParameters')")
+        Assert.Contains("FieldFont3", columns)
+        Assert.DoesNotContain("FieldWidth1", columns)
+        Assert.Contains("ExpenseID", Query(repaired, "SELECT name FROM pragma_table_info('tbl_employee_Worked_Days')"))
+        Assert.Equal({"0"}, Query(repaired, "SELECT SelectedFilter FROM tbl_AccountsParameters"))
+        Assert.Equal({"1|info|value"}, Query(repaired, "SELECT ReportID, ReportInfo, ReportValue FROM tbl_returnInfo"))
+    End Sub
+
+    <Fact>
+    Public Sub UpgradeOfAVersion5FileStopsAtTheFirstStepsHiddenColumns()
+        OpenSession()
+        Dim older As String = CopyOfTemplate("ef_old")
+        Query(older, "UPDATE SYSTEMSETTING SET DATAVERSION = '5'")
+        Query(older, "INSERT INTO User_Register_Log (USER_REGISTER_LOG_NEW_USER) VALUES ('bob')")
+        Assert.Equal("5", AppConfig.DatabaseModule.GetDataVersion(older))
+        Dim upgraded As String = NewPath("ef_upgraded")
+        Dim temporary As String = Path.Combine(TestSession.ProgramFolder, "finance")
+        Dim before As Integer = If(Directory.Exists(temporary), Directory.GetFiles(temporary).Length, 0)
+        Dim form As New frmSMUserDataFile_upgrade
+        form.txtOldDataFile.Text = older
+        form.txtNewDataFile.Text = upgraded
+        form.Show()
+        ' The question, the first step's error and the "not upgraded" message.
+        Using answerer As New ModalAnswerer()
+            form.btnOK.PerformClick()
+            Assert.Equal(3, answerer.Boxes)
+        End Using
+        ' The first step (5 to 6) copied its template to a temporary file and the register log into
+        ' it, then stopped at the next table's hidden column names.
+        Dim made As String() = Directory.GetFiles(temporary)
+        Assert.Equal(before + 1, made.Length)
+        Assert.Equal({"bob"}, Query(made.OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last(), "SELECT LOG_METHOD FROM User_Register_Log"))
+        Assert.False(IO.File.Exists(upgraded))
+        form.Close()
+    End Sub
+
+    Private Shared Function OpenInitialData(ByVal ParamArray accounts As String()) As frmGLInitialData
+        OpenSession()
+        For Each account As String In accounts
+            Query(MainFile, "INSERT INTO t_gl_initial_data (subj_code, subj_name_c, is_last_level, d_c, g_year1period1) VALUES (" & account & ")")
+        Next
+        Dim form As frmGLInitialData = Global.SolleVik.My.MyProject.Forms.frmGLInitialData
+        form.Show()
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub OpeningBalancesAreMadeReadyAndShown()
+        Dim form As frmGLInitialData = OpenInitialData("'1001', 'Cash', 1, 'True', 250", "'10', 'Assets', 0, 'True', 250")
+        ' The rows are made ready and saved: a parent account carries no amount and no side.
+        Assert.Equal({"10||", "1001|True|250.0"}, Query(MainFile, "SELECT subj_code, d_c, g_year1period1 FROM t_gl_initial_data ORDER BY subj_code"))
+        ' The audit month's hidden query gives no row (month 0); the grid shows the rows.
+        Assert.Equal(2, form.dgvDataList.RowCount)
+        Assert.Equal({"0"}, Query(MainFile, "SELECT count(*) FROM TB_MENSAGENS_BOX WHERE MEMO2 = 'frmGLInitialDataLoadData.'"))
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OpeningTrialBalanceIsCheckedAndExported()
+        Dim form As frmGLInitialData = OpenInitialData("'1001', 'Cash', 1, 'True', 250", "'2001', 'Loans', 1, 'False', 250")
+        Dim exports As String = Directory.CreateDirectory(Path.Combine(TestSession.ProgramFolder, "ouTPutDATa")).FullName
+        Dim shown As Integer = 0
+        Dim check As Action(Of Form) =
+            Sub(dialog)
+                Dim trial As frmGLInitialData_TrialBalance = CType(dialog, frmGLInitialData_TrialBalance)
+                shown = trial.dgvDataList.RowCount
+                trial.btnExportExcel.PerformClick()
+            End Sub
+        Using answerer As New ModalAnswerer("frmGLInitialData_TrialBalance", check)
+            form.btnCheck.PerformClick()
+        End Using
+        Assert.Equal(2, shown)
+        Dim sheet As String = IO.File.ReadAllText(Directory.GetFiles(exports, "*.csv").OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last())
+        Assert.Contains("1001", sheet)
+        Assert.Contains("Loans", sheet)
+        form.Close()
+    End Sub
+End Class

@@ -1,0 +1,567 @@
+Imports System.IO
+Imports System.Reflection
+Imports AppConfig
+Imports SolleVik
+
+''' <summary>
+''' The jobs of the function panel's groups 06 (master data) and 08 (users and system), the pickers
+''' and the help items, each run through the program's own forms as far as their visible code
+''' reaches, then read back from the data files or the forms.
+''' </summary>
+Public Class MasterTests
+
+    ' Fresh data opened as the start does, with what the start and the login leave behind: the
+    ' main window's list of open forms, the grid colours, the owner logged in with the owner's
+    ' rights, and the customer and vendor code lists.
+    Private Shared Sub Start()
+        TestSession.OpenData()
+        SolleVik.My.MyProject.Forms.frmMDI.mFormList = New ArrayList()
+        Helpers.WorkspaceHelpers.LoadThemeColors()
+        Helpers.WorkspaceHelpers.LoadItemTable()
+        Security.RecordLookup.FilterValue = "Owner"
+        Security.RecordLookup.LoadRows()
+        AppData2.DatabaseService.RunStartupChecks()
+        ' The code and name lists the function panel's Load reads, as far as their queries are
+        ' visible (several are hidden texts).
+        Try
+            AppData2.DatabaseService.InitializeDatabase()
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+
+    Private Shared Sub Execute(ByVal sql As String)
+        Assert.True(FinanceCommands.SqlExecutor.SqlAction(sql, DatabaseModule.OpenUseConn()), sql)
+    End Sub
+
+    Private Shared Function Query(ByVal sql As String) As DataTable
+        Return FinanceCommands.SqlExecutor.gSelectData_toDatatable(sql, DatabaseModule.OpenUseConn())
+    End Function
+
+    ' The errors the code logged (AuditLog.WriteAuditEntry: the error, then where it stopped).
+    Private Shared Function Logged() As String
+        Return String.Join("|", Query("SELECT MEMO1 || ' @ ' || MEMO2 FROM TB_MENSAGENS_BOX WHERE BOX_TEXTO <> 0").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+    End Function
+
+    ' Runs open, which shows the dialog of the type named modally, and act on that dialog once it
+    ' is up (from its modal loop, not from a DoEvents inside its Load); a failure in act closes the
+    ' dialog and fails the test.
+    Private Shared Sub Modal(ByVal typeName As String, ByVal act As Action(Of Form), ByVal open As Action)
+        Dim failure As Exception = Nothing
+        Dim shown As Boolean
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   If New Diagnostics.StackTrace().ToString().Contains("DoEvents") Then Return
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.Visible AndAlso f.GetType().Name = typeName Then
+                                           timer.Stop()
+                                           shown = True
+                                           Try
+                                               act(f)
+                                           Catch ex As Exception
+                                               failure = ex
+                                               f.Close()
+                                           End Try
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            open()
+        Finally
+            timer.Dispose()
+        End Try
+        If failure IsNot Nothing Then Throw New Exception(typeName & ": " & failure.Message, failure)
+        Assert.True(shown, typeName & " was not shown")
+    End Sub
+
+    ' The same for a message box, answered with the result given; the count of boxes goes up.
+    Private Shared Sub Answer(ByVal result As DialogResult, ByVal open As Action, Optional ByVal count As Integer = 1)
+        Dim boxes As Integer
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
+                                           boxes += 1
+                                           f.DialogResult = result
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            open()
+        Finally
+            timer.Dispose()
+        End Try
+        Assert.Equal(count, boxes)
+    End Sub
+
+    Private Shared Function Exported(ByVal before As String()) As String
+        Application.RaiseIdle(EventArgs.Empty)
+        Dim made As String() = Directory.GetFiles(ExportFolder, "*.csv").Except(before).ToArray()
+        Assert.Equal(1, made.Length)
+        Return File.ReadAllText(made(0))
+    End Function
+
+    Private Shared ReadOnly Property ExportFolder As String
+        Get
+            Return Directory.CreateDirectory(Path.Combine(TestSession.ProgramFolder, "ouTPutDATa")).FullName
+        End Get
+    End Property
+
+    ' ----- 0602 customers -----
+
+    Private Shared Function OpenCustomers() As frmCustomer
+        Execute("INSERT INTO customers (customer_id, fullname) VALUES ('C001', 'Acme Trading')")
+        Execute("INSERT INTO TB90004 (C0002, customer_id, fullname) VALUES (1, 'C001', 'Acme Trading')")
+        CodeTableLoader.CodeTableLoader.LoadCodes()
+        Dim list As New frmCustomer
+        list.Show()
+        Return list
+    End Function
+
+    <Fact>
+    Public Sub CustomersListAndExport()
+        Start()
+        Using list As frmCustomer = OpenCustomers()
+            Assert.Equal(1, list.dgvDBList.RowCount)
+            Dim before As String() = Directory.GetFiles(ExportFolder, "*.csv")
+            list.btnExportToExcel.PerformClick()
+            Assert.Contains("Acme Trading", Exported(before))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewCustomerIsSavedWithTheProposedCode()
+        Start()
+        Using list As frmCustomer = OpenCustomers()
+            Modal("frmCustomer_edit", Sub(f)
+                                          Dim editor As frmCustomer_edit = CType(f, frmCustomer_edit)
+                                          editor.strFullName.Text = "Bolt Supplies"
+                                          editor.strPhone.Text = "555-0100"
+                                          editor.btnSave.PerformClick()
+                                      End Sub, AddressOf list.btnNew.PerformClick)
+            Assert.Equal(2, list.dgvDBList.RowCount)
+        End Using
+        Dim saved As DataTable = Query("SELECT customer_id, phone FROM customers WHERE fullname = 'Bolt Supplies'")
+        ' With no code in TB10009 the code proposed is GetFirstCode's "####-###".
+        Assert.Equal("####-###", saved.Rows(0)(0))
+        Assert.Equal("555-0100", saved.Rows(0)(1))
+    End Sub
+
+    <Fact>
+    Public Sub EditCustomer()
+        Start()
+        Using list As frmCustomer = OpenCustomers()
+            Modal("frmCustomer_edit", Sub(f)
+                                          Dim editor As frmCustomer_edit = CType(f, frmCustomer_edit)
+                                          Assert.Equal("Acme Trading", editor.strFullName.Text)
+                                          editor.strAddress.Text = "1 Harbour Road"
+                                          editor.btnSave.PerformClick()
+                                      End Sub, AddressOf list.btnEdit.PerformClick)
+            Assert.Equal("1 Harbour Road", list.dgvDBList.Rows(0).Cells("address").Value)
+        End Using
+        Assert.Equal("1 Harbour Road", Query("SELECT address FROM customers WHERE customer_id = 'C001'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteCustomer()
+        Start()
+        Using list As frmCustomer = OpenCustomers()
+            Answer(DialogResult.Yes, AddressOf list.btnDelete.PerformClick)
+            Assert.Equal(0, list.dgvDBList.RowCount)
+        End Using
+        Assert.Equal(0, Query("SELECT * FROM customers").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerInUseIsNotDeleted()
+        Start()
+        Execute("INSERT INTO move_accounts (id, customer_id) VALUES (1, 'C001')")
+        Using list As frmCustomer = OpenCustomers()
+            Answer(DialogResult.OK, AddressOf list.btnDelete.PerformClick)
+            Assert.Equal(1, list.dgvDBList.RowCount)
+        End Using
+        Assert.Equal(1, Query("SELECT * FROM customers").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub NewCustomerWithoutNameOrWithATakenCodeIsRefused()
+        Start()
+        Execute("INSERT INTO TB10009 (A0001, A0002) VALUES ('C001', 1)")
+        Using list As frmCustomer = OpenCustomers()
+            Modal("frmCustomer_edit", Sub(f)
+                                          Dim editor As frmCustomer_edit = CType(f, frmCustomer_edit)
+                                          ' The code proposed is the one TB10009 holds.
+                                          Assert.Equal("C001", editor.strCustomerID.Text)
+                                          Answer(DialogResult.OK, AddressOf editor.btnSave.PerformClick)
+                                          editor.strFullName.Text = "Bolt Supplies"
+                                          Answer(DialogResult.OK, AddressOf editor.btnSave.PerformClick)
+                                          editor.Close()
+                                      End Sub, AddressOf list.btnNew.PerformClick)
+        End Using
+        Assert.Equal(1, Query("SELECT * FROM customers").Rows.Count)
+    End Sub
+
+    ' Clicks an item of the function panel, as the user does; the panel's licence timer is stopped
+    ' first, so the registration dialog does not come up over a dialog the item opens.
+    Private Shared Sub PanelClick(ByVal item As Func(Of frmSMNavigation, Control))
+        Using nav As New frmSMNavigation
+            nav.timerSetRegisterPayStatus.Enabled = False
+            Click(item(nav))
+        End Using
+    End Sub
+
+    Private Shared Sub Click(ByVal item As Control)
+        item.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub PressKey(ByVal form As Form, ByVal key As Keys)
+        form.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {New KeyEventArgs(key)})
+    End Sub
+
+    ' ----- 0601 company information -----
+
+    <Fact>
+    Public Sub CompanyInformationIsSavedAndANameIsRequired()
+        Start()
+        Modal("frmSMCompanySetup", Sub(f)
+                                       Dim setup As frmSMCompanySetup = CType(f, frmSMCompanySetup)
+                                       Answer(DialogResult.OK, AddressOf setup.btnSave.PerformClick)
+                                       setup.strCompanyName.Text = "Contoso Ledger Corp"
+                                       setup.strCity.Text = "Lisbon"
+                                       setup.btnSave.PerformClick()
+                                   End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0601))
+        Dim saved As DataTable = FinanceCommands.SqlExecutor.gSelectData_toDatatable("SELECT CompanyName, City FROM PrintCheckSetup", DatabaseModule.OpenSysConn())
+        Assert.Equal("Contoso Ledger Corp", saved.Rows(0)(0))
+        Assert.Equal("Lisbon", saved.Rows(0)(1))
+    End Sub
+
+    ' ----- 0603 vendors -----
+
+    <Fact>
+    Public Sub VendorsListAndExportTheirDialogStopsAtItsHiddenMode()
+        Start()
+        Execute("INSERT INTO TB90004 (C0002, VendorID, strFull) VALUES (2, 'V001', 'Northwind Paper')")
+        CodeTableLoaderAlt.CodeTableLoaderAlt.LoadCodes()
+        Using list As New frmVendor
+            list.Show()
+            Assert.Equal(1, list.dgvDBList.RowCount)
+            Dim before As String() = Directory.GetFiles(ExportFolder, "*.csv")
+            list.btnExportToExcel.PerformClick()
+            Assert.Contains("Northwind Paper", Exported(before))
+            ' The mode frmVendor hands its dialog is a hidden text (frmVendor.vb:67), which none of
+            ' the dialog's modes matches, so the dialog closes as it opens and nothing is written.
+            list.btnNew.PerformClick()
+        End Using
+        Assert.Equal(0, Query("SELECT * FROM Vendor").Rows.Count)
+    End Sub
+
+    ' ----- 0604 employees, 0605 user-defined item 1, 0607 departments -----
+
+    <Fact>
+    Public Sub EmployeeItemOneAndDepartmentListsStopAtTheirHiddenQueries()
+        Start()
+        Using employees As New frmEmployee, items As New frmAuditItem_userDefine1, departments As New frmDepartment
+            employees.Show()
+            items.Show()
+            departments.Show()
+            Assert.Equal(0, employees.dgvDBList.RowCount + items.dgvDBList.RowCount + departments.dgvDBList.RowCount)
+            ' Their dialogs' modes are hidden or blank texts too: each closes as it opens.
+            employees.btnNew.PerformClick()
+            items.btnNew.PerformClick()
+            departments.btnNew.PerformClick()
+        End Using
+        Assert.Equal(0, Query("SELECT * FROM Employee").Rows.Count + Query("SELECT * FROM 质量单位").Rows.Count + Query("SELECT * FROM tbDepartments").Rows.Count)
+    End Sub
+
+    ' ----- 0606 user-defined item 2 -----
+
+    <Fact>
+    Public Sub NewItemTwoIsSavedAsFarAsItsHiddenList()
+        Start()
+        Using list As New frmAuditItem_userDefine2
+            list.Show()
+            Modal("frmAuditItem_userDefine2_edit", Sub(f)
+                                                       Dim editor As frmAuditItem_userDefine2_edit = CType(f, frmAuditItem_userDefine2_edit)
+                                                       editor.strUserDefine2.Text = "W01"
+                                                       editor.strDescription.Text = "Stock count"
+                                                       editor.btnSave.PerformClick()
+                                                       editor.Close()
+                                                   End Sub, AddressOf list.btnNew.PerformClick)
+        End Using
+        Assert.Equal("Stock count", Query("SELECT DESCRIPTION FROM AuditItem WHERE userDefine2 = 'W01'").Rows(0)(0))
+        ' The list's own rows come from a hidden query (SetupData.vb:40), so the list cannot take
+        ' the new row and the dialog reports it.
+        Assert.Contains("frmAuditItem_userDefine2_edit", Logged())
+    End Sub
+
+    <Fact>
+    Public Sub RenameTheUserDefinedItems()
+        Start()
+        Using nav As New frmSMNavigation, dialog As New frmAuditItem_UserDefineName
+            nav.timerSetRegisterPayStatus.Enabled = False
+            Helpers.WorkspaceHelpers.NavigationForm = nav
+            dialog.Show()
+            dialog.strUserDefine1Name.Text = "Project"
+            dialog.strUserDefine2Name.Text = "Work item"
+            dialog.btnSave.PerformClick()
+        End Using
+        Dim names As DataTable = Query("SELECT userDefine1Name, userDefine2Name FROM auditItem")
+        Assert.Equal("Project", names.Rows(0)(0))
+        Assert.Equal("Work item", names.Rows(0)(1))
+    End Sub
+
+    ' ----- 0608 units of measure -----
+
+    <Fact>
+    Public Sub AddAUnit()
+        Start()
+        Execute("INSERT INTO SM_UNIT (UNIT_NO, DESCRIPTION, SORTING, Active) VALUES ('Box', 'Box', '1', 1)")
+        Modal("frmSMUnit", Sub(f)
+                               Dim units As frmSMUnit = CType(f, frmSMUnit)
+                               Dim grid As DataGridView = units.dgvDataList
+                               Assert.Equal(1, CType(grid.DataSource, DataTable).Rows.Count)
+                               ' A unit typed into the grid's new row, active as the row's
+                               ' defaults make it (Mono's grid does not take typing from code).
+                               Dim typed As DataRow = CType(grid.DataSource, DataTable).NewRow()
+                               typed("DESCRIPTION") = "Kilogram"
+                               typed("SORTING") = "2"
+                               typed("Active") = True
+                               CType(grid.DataSource, DataTable).Rows.Add(typed)
+                               units.btnSave.PerformClick()
+                               ' Saved and loaded again, the unit's code made from its name.
+                               Assert.Equal(2, CType(units.dgvDataList.DataSource, DataTable).Rows.Count)
+                               units.Close()
+                           End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0608))
+        Dim saved As DataTable = Query("SELECT UNIT_NO, Active FROM SM_UNIT WHERE DESCRIPTION = 'Kilogram'")
+        Assert.Equal("Kilogram", saved.Rows(0)(0))
+        Assert.Equal(True, saved.Rows(0)(1))
+    End Sub
+
+    ' ----- pickers -----
+
+    <Fact>
+    Public Sub CustomerAndVendorPickerListsBothAndSearchesAsYouType()
+        Start()
+        Execute("INSERT INTO TB90004 (C0002, customer_id, fullname) VALUES (1, 'C001', 'Acme Trading')")
+        CodeTableLoader.CodeTableLoader.LoadCodes()
+        CodeTableLoaderAlt.CodeTableLoaderAlt.LoadCodes()
+        Dim picked As String = ""
+        Modal("frmSMInputRelateCompany", Sub(f)
+                                             Dim picker As frmSMInputRelateCompany = CType(f, frmSMInputRelateCompany)
+                                             Assert.Equal(1, picker.dgvCustomer.RowCount)
+                                             Assert.Equal(1, picker.dgvVendor.RowCount)
+                                             ' The score column the search fills is named by a
+                                             ' hidden text (frmSMInputRelateCompany.vb:100).
+                                             picker.txtPinYin_Customer.Text = "a"
+                                             Assert.Contains("Column ''", Logged())
+                                             ' OK reads the tab names from hidden texts too
+                                             ' (line 280), so no code is handed back.
+                                             Answer(DialogResult.OK, AddressOf picker.btnOK.PerformClick)
+                                             picker.Close()
+                                         End Sub, Sub() picked = CodeTableLoader.CodeTableLoader.SelectCompany("C001"))
+        Assert.Equal("C001", picked)
+    End Sub
+
+    <Fact>
+    Public Sub OtherPickersOpenOverTheirHiddenLists()
+        Start()
+        Dim picked As New List(Of String)
+        Dim act As Action(Of Form) = Sub(f)
+                                         Dim search As Control = f.Controls.Find("txtPinYin", True).FirstOrDefault()
+                                         If search IsNot Nothing Then search.Text = "1"
+                                         f.Close()
+                                     End Sub
+        Modal("frmSMInputDepartment", act, Sub() picked.Add(App.Departments.DepartmentData.EditDepartment("D1")))
+        Modal("frmSMInputEmployee", act, Sub() picked.Add(App.Pages.PageData.ShowEmployeeInput("E1")))
+        Modal("frmSMInputUserDefine1", act, Sub() picked.Add(App.Setup.SetupData.EditUserDefine1("U1")))
+        Modal("frmSMInputUserDefine2", act, Sub() picked.Add(App.Setup.SetupData.EditUserDefine2("U2")))
+        Modal("frmSMInputGLCode", act, Sub() picked.Add(Tracking.DatabaseHelper.PromptForGlCode("1001", Nothing)))
+        ' Nothing picked: each hands back the code it was given.
+        Assert.Equal({"D1", "E1", "U1", "U2", "1001"}, picked.ToArray())
+    End Sub
+
+    ' ----- 0801 change one's own password -----
+
+    <Fact>
+    Public Sub ChangeOwnPasswordRefusesAWrongOldOne()
+        Start()
+        Modal("frmSMChangePassword", Sub(f)
+                                         Dim dialog As frmSMChangePassword = CType(f, frmSMChangePassword)
+                                         Assert.Equal("Owner", dialog.txtUserName.Text)
+                                         dialog.txtOldPassword.Text = "9"
+                                         dialog.txtNewPassword.Text = "2"
+                                         dialog.txtConfirmPassword.Text = "2"
+                                         Answer(DialogResult.OK, AddressOf dialog.btnSave.PerformClick)
+                                         Assert.Equal(CryptoHelpers.PasswordHasher.HashPassword("1", "YOUR_ENCRYPTION_KEY"), Query("SELECT UserPassword FROM tblUserCreation WHERE UserName = 'Owner'").Rows(0)(0))
+                                         dialog.txtOldPassword.Text = "1"
+                                         Answer(DialogResult.OK, AddressOf dialog.btnSave.PerformClick)
+                                     End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0801))
+        Assert.Equal(CryptoHelpers.PasswordHasher.HashPassword("2", "YOUR_ENCRYPTION_KEY"), Query("SELECT UserPassword FROM tblUserCreation WHERE UserName = 'Owner'").Rows(0)(0))
+    End Sub
+
+    ' ----- 0802 users and permissions -----
+
+    <Fact>
+    Public Sub AddedUserLogsInAndIsRefusedWhatWasNotGranted()
+        Start()
+        Using manager As New frmSMUserPermission
+            manager.Show()
+            Modal("frmSMUserPermission_newUser", Sub(f)
+                                                     Dim dialog As frmSMUserPermission_newUser = CType(f, frmSMUserPermission_newUser)
+                                                     dialog.strUserName.Text = "clerk"
+                                                     dialog.strPassword.Text = "pw"
+                                                     dialog.strConfirmPassword.Text = "pw"
+                                                     dialog.btnSave.PerformClick()
+                                                     dialog.Close()
+                                                 End Sub, AddressOf manager.btnNewUser.PerformClick)
+        End Using
+        Using login As New frmSMLogin
+            Assert.True(login.IsValidUser(DatabaseModule.DBName, "clerk", "pw"))
+            Assert.False(login.IsValidUser(DatabaseModule.DBName, "clerk", "PW"))
+        End Using
+        Security.RecordLookup.FilterValue = "clerk"
+        Security.RecordLookup.LoadRows()
+        Assert.False(Security.RecordLookup.ContainsValue("0802"))
+    End Sub
+
+    <Fact>
+    Public Sub TickRightsSaveAndDeleteAUser()
+        Start()
+        Execute("INSERT INTO SM_User (usercode) VALUES ('Owner'), ('clerk')")
+        Execute("INSERT INTO sm_permission (usercode, permission_code, permission_value) VALUES ('clerk', 'SMLocalOption', 0), ('clerk', 'SMSysError', 1)")
+        Using manager As New frmSMUserPermission
+            manager.Show()
+            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("UserCode").Value) = "clerk").Cells("UserCode")
+            Assert.True(manager.SMSysError.Checked)
+            manager.SMLocalOption.Checked = True
+            manager.btnSave.PerformClick()
+            Assert.Equal(2, Query("SELECT * FROM sm_permission WHERE usercode = 'clerk' AND permission_value = 1").Rows.Count)
+            Answer(DialogResult.Yes, AddressOf manager.btnDeleteUser.PerformClick)
+            Assert.Equal(1, manager.dgvUserList.RowCount)
+        End Using
+        Assert.Equal("Owner", Query("SELECT usercode FROM SM_User").Rows.Cast(Of DataRow)().Single()(0))
+    End Sub
+
+    ' ----- 0803 local display options -----
+
+    <Fact>
+    Public Sub LocalOptionsAreKept()
+        Start()
+        Dim picture As String = Path.Combine(TestSession.ProgramFolder, "desk.bmp")
+        Using image As New Bitmap(4, 4)
+            image.Save(picture)
+        End Using
+        Modal("frmSMLocalOption", Sub(f)
+                                      Dim options As frmSMLocalOption = CType(f, frmSMLocalOption)
+                                      Click(options.Style2)
+                                      options.txtDesktopBackgroundPicture.Text = picture
+                                      options.btnOK.PerformClick()
+                                  End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0803))
+        Assert.Equal(Color.FromArgb(110, 195, 201).ToArgb(), Helpers.WorkspaceHelpers.HeaderBackColor.ToArgb())
+        ' Kept in the local options of the base system file; the next run shows the picture again.
+        Dim kept As DataTable = FinanceCommands.SqlExecutor.gSelectData_toDatatable("SELECT DesktopBackgroundPicture, GridHeaderBackColor FROM LocalOption", DatabaseModule.OpenSysConn())
+        Assert.Equal(picture, kept.Rows(0)(0))
+        Assert.Equal(CStr(Color.FromArgb(110, 195, 201).ToArgb()), kept.Rows(0)(1))
+        Using again As New frmSMLocalOption
+            again.Show()
+            Assert.Equal(picture, again.txtDesktopBackgroundPicture.Text)
+        End Using
+    End Sub
+
+    ' ----- 0805 system error log -----
+
+    <Fact>
+    Public Sub ErrorLogViewExportClear()
+        Start()
+        Execute("INSERT INTO 错误日志记录表 (事件编号, 事件类型, 事件发生时间, 功能细节描述, 事件等级, 操作员) VALUES ('E1', 'DB', '2024-03-01 10:00:00', 'Disk full', 'High', 'Owner')")
+        Using log As New frmSMSysError
+            log.Show()
+            Assert.Equal(1, log.dgvDBList.RowCount)
+            Dim before As String() = Directory.GetFiles(ExportFolder, "*.csv")
+            log.btnExport.PerformClick()
+            Assert.Contains("Disk full", Exported(before))
+            Answer(DialogResult.Yes, AddressOf log.btnClear.PerformClick)
+            Assert.Equal(0, log.dgvDBList.RowCount)
+        End Using
+        Assert.Equal(0, Query("SELECT * FROM 错误日志记录表").Rows.Count)
+    End Sub
+
+    ' ----- 0806 registration -----
+
+    <Fact>
+    Public Sub RegistrationShowsTheMachineCodeAndIsRefused()
+        Start()
+        Using dialog As New frmSMRegisterPay
+            dialog.Show()
+            Dim waited As DateTime = Now
+            While dialog.txtComputerID.Text = "" AndAlso Now < waited.AddSeconds(5)
+                Application.DoEvents()
+            End While
+            Assert.Equal(PermissionGuard.CacheRefresher.GetMachineId(), dialog.txtComputerID.Text)
+            dialog.txtRegisterID.Text = "ORDER-1"
+            dialog.txtPayStartDate.Text = "2024/01/01"
+            dialog.txtPayEndDate.Text = "2024/12/31"
+            dialog.txtPayCode.Text = "PAY1"
+            Answer(DialogResult.Yes, AddressOf dialog.btnRegisterPay.PerformClick)
+            ' The stand-in registration server finds no such order.
+            Assert.StartsWith("软件找不到订单", dialog.labelRegisterStatusDesc.Text)
+        End Using
+        Assert.Equal("ORDER-1", Query("SELECT c_register_id FROM t_register_pay_info").Rows(0)(0))
+        Assert.False(Registration.LicenseState.IsRegistered())
+    End Sub
+
+    <Fact>
+    Public Sub TheRegistrationNagAppearsAtStart()
+        Start()
+        Using nav As New frmSMNavigation
+            Modal("frmSMRegisterPay", Sub(f) f.Close(), Sub() nav.GetType().GetMethod("OnLoadCheckRegistration", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nav, {Nothing, EventArgs.Empty}))
+        End Using
+    End Sub
+
+    ' ----- 0807 system information -----
+
+    <Fact>
+    Public Sub SystemInformation()
+        Start()
+        Modal("frmSMSystemInformation", Sub(f)
+                                            Dim info As frmSMSystemInformation = CType(f, frmSMSystemInformation)
+                                            Assert.Equal("Owner", info.txtCurrentUser.Text)
+                                            Assert.Equal(Environment.MachineName, info.txtComputerName.Text)
+                                            Assert.Equal(Screen.PrimaryScreen.Bounds.Width & " x " & Screen.PrimaryScreen.Bounds.Height, info.txtResolution.Text)
+                                            info.Close()
+                                        End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0807))
+    End Sub
+
+    ' ----- help, about, web links, F2 -----
+
+    <Fact>
+    Public Sub AboutAndItsWebLinkWhoseFailureTheCodeCatches()
+        Start()
+        Using about As New frmSMAbout
+            about.Show()
+            ' Mono's Process.Start of a URL throws even where xdg-open is present; the link's own
+            ' Catch takes it and the window stays as it is.
+            Click(about.labelWebSiteValue)
+            Assert.True(about.Visible)
+            about.btnOK.PerformClick()
+            Assert.False(about.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HelpWithoutItsFileSaysSoAndF2SwitchesTheLanguage()
+        Start()
+        Using about As New frmSMAbout
+            about.Show()
+            Answer(DialogResult.OK, Sub() PressKey(about, Keys.F1))
+            Dim before As String = Helpers.WorkspaceHelpers.ReportType
+            PressKey(about, Keys.F2)
+            Assert.NotEqual(before, Helpers.WorkspaceHelpers.ReportType)
+            PressKey(about, Keys.F2)
+            Assert.Equal(before, Helpers.WorkspaceHelpers.ReportType)
+        End Using
+    End Sub
+
+End Class
