@@ -41,7 +41,7 @@ Partial Public Class frmSMNavigation
         End If
     End Sub
 
-    Private Sub frmSMNavigation_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmSMNavigation_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         If e.KeyCode = Keys.F1 Then
             Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then

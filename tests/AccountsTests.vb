@@ -232,12 +232,12 @@ Public Class AccountsTests
         Assert.Equal(2L, CLng(Query("SELECT entry_account_id_len FROM Entry WHERE entry_id = 7").Rows(0)(0)))
     End Sub
 
-    ' 0405/0503: the revenue-and-expense classes are listed; the chosen one is kept for the
-    ' carry-forward.
+    ' 0405/0503: the revenue-and-expense classes of the data file (4 and 5; an asset class is not
+    ' offered) are listed; the chosen one is kept for the carry-forward.
     <Fact>
     Public Sub DefaultAccountsKeepTheChosenClass()
         Start()
-        Execute("INSERT INTO Account_Class (intClassPKey, intClassType, strClassCode, strClassName) VALUES (5, 4, '5', 'Revenue'), (6, 4, '6', 'Expense'), (1, 1, '1', 'Assets')")
+        Execute("INSERT INTO Account_Class (intClassPKey, intClassType, strClassCode, strClassName) VALUES (1, 1, '1', 'Assets')")
         Using defaults As New frmGLCode_default
             defaults.Show()
             Assert.True(defaults.Visible)

@@ -198,8 +198,9 @@ Public Class BooksTests
         Using filter As New frmAccountBook_qtyGeneralLedger_filter()
             filter.Show()
             filter.btnFilter.PerformClick()
-            ' Its work table's select is empty text, which the first Update cannot write through.
-            Assert.Contains("frmAccountBook_qtyGeneralLedger_filter.fL7db5ubri: The command's CommandText", LastLoggedError())
+            ' Its work table's select is empty text: with nothing to write the filter goes on, and the
+            ' ledger stops at its own hidden SQL.
+            Assert.Contains("frmAccountBook_qtyGeneralLedger.CalcShowResult", LastLoggedError())
             WorkspaceHelpers.QuantityGeneralLedgerForm.Close()
         End Using
     End Sub

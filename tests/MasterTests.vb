@@ -96,6 +96,28 @@ Public Class MasterTests
         Assert.Equal(count, boxes)
     End Sub
 
+    ' Runs open, whose dialog of the type named is expected to close as it opens; one left open is
+    ' closed and fails the test.
+    Private Shared Sub ClosesAsItOpens(ByVal typeName As String, ByVal open As Action)
+        Dim leftOpen As Boolean
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.Visible AndAlso f.GetType().Name = typeName Then
+                                           leftOpen = True
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            open()
+        Finally
+            timer.Dispose()
+        End Try
+        Assert.False(leftOpen, typeName & " stayed open")
+    End Sub
+
     Private Shared Function Exported(ByVal before As String()) As String
         Application.RaiseIdle(EventArgs.Empty)
         Dim made As String() = Directory.GetFiles(ExportFolder, "*.csv").Except(before).ToArray()
@@ -252,7 +274,7 @@ Public Class MasterTests
             Assert.Contains("Northwind Paper", Exported(before))
             ' The mode frmVendor hands its dialog is a hidden text (frmVendor.vb:67), which none of
             ' the dialog's modes matches, so the dialog closes as it opens and nothing is written.
-            list.btnNew.PerformClick()
+            ClosesAsItOpens("frmVendor_edit", AddressOf list.btnNew.PerformClick)
         End Using
         Assert.Equal(0, Query("SELECT * FROM Vendor").Rows.Count)
     End Sub
@@ -268,9 +290,9 @@ Public Class MasterTests
             departments.Show()
             Assert.Equal(0, employees.dgvDBList.RowCount + items.dgvDBList.RowCount + departments.dgvDBList.RowCount)
             ' Their dialogs' modes are hidden or blank texts too: each closes as it opens.
-            employees.btnNew.PerformClick()
-            items.btnNew.PerformClick()
-            departments.btnNew.PerformClick()
+            ClosesAsItOpens("frmEmployee_edit", AddressOf employees.btnNew.PerformClick)
+            ClosesAsItOpens("frmAuditItem_userDefine1_edit", AddressOf items.btnNew.PerformClick)
+            ClosesAsItOpens("frmDepartment_edit", AddressOf departments.btnNew.PerformClick)
         End Using
         Assert.Equal(0, Query("SELECT * FROM Employee").Rows.Count + Query("SELECT * FROM 质量单位").Rows.Count + Query("SELECT * FROM tbDepartments").Rows.Count)
     End Sub
@@ -416,6 +438,11 @@ Public Class MasterTests
                                                      dialog.btnSave.PerformClick()
                                                      dialog.Close()
                                                  End Sub, AddressOf manager.btnNewUser.PerformClick)
+            ' The user is saved; the rights template is then looked up by the user's name as the
+            ' company (frmSMUserPermission_newUser.vb:87), which the SQL refuses, so the user gets no
+            ' rights, and the list (of SM_User) does not show the user.
+            Assert.Contains("newUser", Logged())
+            Assert.Equal(0, manager.dgvUserList.RowCount)
         End Using
         Using login As New frmSMLogin
             Assert.True(login.IsValidUser(DatabaseModule.DBName, "clerk", "pw"))
@@ -430,9 +457,10 @@ Public Class MasterTests
     Public Sub TickRightsSaveAndDeleteAUser()
         Start()
         Execute("INSERT INTO SM_User (usercode) VALUES ('Owner'), ('clerk')")
-        Execute("INSERT INTO sm_permission (usercode, permission_code, permission_value) VALUES ('clerk', 'SMLocalOption', 0), ('clerk', 'SMSysError', 1)")
+        Execute("INSERT INTO sm_permission (usercode, permission_code, permission_value) VALUES ('clerk', 'SMLocalOption', 0), ('clerk', 'SMSysError', 1), ('Owner', 'SMLocalOption', 1)")
         Using manager As New frmSMUserPermission
             manager.Show()
+            Assert.DoesNotContain("refreshUserList", Logged())
             manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("UserCode").Value) = "clerk").Cells("UserCode")
             Assert.True(manager.SMSysError.Checked)
             manager.SMLocalOption.Checked = True

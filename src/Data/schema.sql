@@ -405,13 +405,17 @@ CREATE TABLE [Account] (
     [SegMask] TEXT COLLATE NOCASE,
     [TranDate] DATETIME
 );
--- frmGLCode_default
+-- frmGLCode_default lists the classes of type 4 (revenue and expense; its Load needs one) for the
+-- carry-forward: in the set-up data file, the classes 4 and 5 of its small chart of accounts.
 CREATE TABLE [Account_Class] (
     [intClassPKey] INT,
     [intClassType] INT,
     [strClassCode] TEXT COLLATE NOCASE,
     [strClassName] TEXT COLLATE NOCASE
 );
+INSERT INTO [Account_Class] ([intClassPKey], [intClassType], [strClassCode], [strClassName])
+    SELECT * FROM (SELECT 4, 4, '4', 'Revenue' UNION ALL SELECT 5, 4, '5', 'Expenses')
+    WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
 -- frmAccountBook_subsidiaryLedger
 CREATE TABLE [AccountCodes] (
     [code] TEXT COLLATE NOCASE,
@@ -1301,10 +1305,12 @@ CREATE TABLE [SM_Currency] (
     [LastUpdateDateTime] DATETIME
 );
 -- frmSMUserPermission  [builder upd]
+-- frmSMUserPermission: one row per user and right (the right is named after its check box).
 CREATE TABLE [sm_permission] (
-    [permission_code] TEXT COLLATE NOCASE PRIMARY KEY,
+    [permission_code] TEXT COLLATE NOCASE,
     [permission_value] BIT,
-    [usercode] TEXT COLLATE NOCASE
+    [usercode] TEXT COLLATE NOCASE,
+    PRIMARY KEY ([usercode], [permission_code])
 );
 -- frmSMUnit  [builder ins+upd]
 CREATE TABLE [SM_UNIT] (
@@ -1315,8 +1321,9 @@ CREATE TABLE [SM_UNIT] (
     [UNIT_NO] TEXT COLLATE NOCASE
 );
 -- frmSMUserPermission  [builder del]
+-- frmSMUserPermission: the user list, whose grid column it names UserCode.
 CREATE TABLE [SM_User] (
-    [usercode] TEXT COLLATE NOCASE PRIMARY KEY
+    [UserCode] TEXT COLLATE NOCASE PRIMARY KEY
 );
 -- frmGLSetup
 -- The company that frmSMCompanySetup keeps in PrintCheckSetup.

@@ -1137,7 +1137,7 @@ Ctls() As Control) As Object
   ''' <summary>
   ''' Switches between "zh" and "zt". Any other value becomes "zht", which the Case Else branches
   ''' treat as English. Each form in mFormList is called late-bound, so the first form without
-  ''' try_UpdateControlCaption ends the loop.
+  ''' ChangeInterfaceLanguage ends the loop.
   ''' </summary>
   Public Sub ToggleReportTypeAndCloseForms()
     If ReportType = "zh" Then
@@ -1153,7 +1153,7 @@ Ctls() As Control) As Object
     AuditLog.FormatRecordText(0L, String.Empty, "SolleVik") & " Contoso Ledger Corp."
     Try
       For Each frm As Object In My.Forms.frmMDI.mFormList
-        frm.try_UpdateControlCaption()
+        frm.ChangeInterfaceLanguage()
       Next
     Catch
     End Try
