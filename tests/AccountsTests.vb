@@ -34,14 +34,6 @@ Public Class AccountsTests
         Helpers.WorkspaceHelpers.GlCodeForm = Nothing
     End Sub
 
-    Private Shared Sub Execute(ByVal sql As String)
-        Assert.True(FinanceCommands.SqlExecutor.SqlAction(sql, DatabaseModule.OpenUseConn()), sql)
-    End Sub
-
-    Private Shared Function Query(ByVal sql As String) As DataTable
-        Return FinanceCommands.SqlExecutor.gSelectData_toDatatable(sql, DatabaseModule.OpenUseConn())
-    End Function
-
     ' Answers every message box that shows, with the given button, and counts them.
     Private NotInheritable Class BoxAnswerer
         Implements IDisposable

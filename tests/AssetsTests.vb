@@ -24,14 +24,6 @@ Public Class AssetsTests
         Security.RecordLookup.LoadRows()
     End Sub
 
-    Private Shared Sub Execute(ByVal sql As String)
-        Assert.True(FinanceCommands.SqlExecutor.SqlAction(sql, DatabaseModule.OpenUseConn()), sql)
-    End Sub
-
-    Private Shared Function Query(ByVal sql As String) As DataTable
-        Return FinanceCommands.SqlExecutor.gSelectData_toDatatable(sql, DatabaseModule.OpenUseConn())
-    End Function
-
     ' A card booked three months ago: 1200 over 12 months, no salvage, so 100 a month.
     Private Shared Sub InsertCard(ByVal code As String)
         Execute(CARD_COLUMNS & "('" & code & "', '电脑', '办公设备', '" & Today.AddMonths(-3).ToString("yyyy-MM-dd") & " 00:00:00', 12, 1200, 0, '', 0)")

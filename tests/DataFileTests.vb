@@ -49,16 +49,6 @@ Public Class DataFileTests
         End Sub
     End Class
 
-    ''' <summary>Runs SQL on a data file with the sqlite3 command; the rows come back one a line.</summary>
-    Private Shared Function Query(ByVal file As String, ByVal sql As String) As String()
-        Dim start As New ProcessStartInfo("sqlite3", "-bail """ & file & """ """ & sql & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Dim p As Process = Process.Start(start)
-        Dim output As String = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Assert.Equal(0, p.ExitCode)
-        Return output.Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-    End Function
-
     Private Shared ReadOnly Property MainFile As String
         Get
             Return Path.Combine(TestSession.ProgramFolder, "Data/Sample.efd")

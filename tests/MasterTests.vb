@@ -29,14 +29,6 @@ Public Class MasterTests
         End Try
     End Sub
 
-    Private Shared Sub Execute(ByVal sql As String)
-        Assert.True(FinanceCommands.SqlExecutor.SqlAction(sql, DatabaseModule.OpenUseConn()), sql)
-    End Sub
-
-    Private Shared Function Query(ByVal sql As String) As DataTable
-        Return FinanceCommands.SqlExecutor.gSelectData_toDatatable(sql, DatabaseModule.OpenUseConn())
-    End Function
-
     ' The errors the code logged (AuditLog.WriteAuditEntry: the error, then where it stopped).
     Private Shared Function Logged() As String
         Return String.Join("|", Query("SELECT MEMO1 || ' @ ' || MEMO2 FROM TB_MENSAGENS_BOX WHERE BOX_TEXTO <> 0").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
@@ -584,6 +576,8 @@ Public Class MasterTests
         Using about As New frmSMAbout
             about.Show()
             Answer(DialogResult.OK, Sub() PressKey(about, Keys.F1))
+            ' The program's own default; an earlier start may have set it from the system language.
+            Helpers.WorkspaceHelpers.ReportType = "zh"
             Dim before As String = Helpers.WorkspaceHelpers.ReportType
             PressKey(about, Keys.F2)
             Assert.NotEqual(before, Helpers.WorkspaceHelpers.ReportType)

@@ -22,14 +22,6 @@ Public Class PrintTests
         AppData2.DatabaseService.RunStartupChecks()
     End Sub
 
-    Private Shared Sub Execute(ByVal sql As String)
-        Assert.True(FinanceCommands.SqlExecutor.SqlAction(sql, DatabaseModule.OpenUseConn()))
-    End Sub
-
-    Private Shared Function Query(ByVal sql As String) As DataTable
-        Return FinanceCommands.SqlExecutor.gSelectData_toDatatable(sql, DatabaseModule.OpenUseConn())
-    End Function
-
     ' The export hands the workbook to the user; the Excel stand-in writes it when the program is
     ' next idle. Returns the lines of the one CSV file the export made.
     Private Shared Function ExportedLines(ByVal before As String()) As String()

@@ -81,4 +81,23 @@ Friend Module TestSession
         SolleVik.My.MyProject.Forms.frmMDI.Show()
         timer.Dispose()
     End Sub
+
+    ''' <summary>Runs SQL on the open data file through the program's own SqlExecutor.</summary>
+    Public Sub Execute(ByVal sql As String)
+        Assert.True(FinanceCommands.SqlExecutor.SqlAction(sql, DatabaseModule.OpenUseConn()), sql)
+    End Sub
+
+    Public Function Query(ByVal sql As String) As DataTable
+        Return FinanceCommands.SqlExecutor.gSelectData_toDatatable(sql, DatabaseModule.OpenUseConn())
+    End Function
+
+    ''' <summary>Runs SQL on a data file with the sqlite3 command; the rows come back one a line.</summary>
+    Public Function Query(ByVal file As String, ByVal sql As String) As String()
+        Dim start As New ProcessStartInfo("sqlite3", "-bail """ & file & """ """ & sql & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim p As Process = Process.Start(start)
+        Dim output As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Assert.Equal(0, p.ExitCode)
+        Return output.Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
 End Module

@@ -25,14 +25,6 @@ Public Class VoucherTests
         AppData2.DatabaseService.RunStartupChecks()
     End Sub
 
-    Private Shared Sub Execute(ByVal sql As String)
-        Assert.True(FinanceCommands.SqlExecutor.SqlAction(sql, DatabaseModule.OpenUseConn()), sql)
-    End Sub
-
-    Private Shared Function Query(ByVal sql As String) As DataTable
-        Return FinanceCommands.SqlExecutor.gSelectData_toDatatable(sql, DatabaseModule.OpenUseConn())
-    End Function
-
     ' Runs act on the dialog of type T once it shows (from a modal ShowDialog started next), from
     ' the dialog's own message loop rather than from a DoEvents inside its Load.
     Private Shared Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
