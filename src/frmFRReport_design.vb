@@ -15,7 +15,12 @@ Public Class frmFRReport_design
     End Sub
 
     Public Sub New(ByVal reportName As String)
-        m_strFileName = Application.StartupPath & "\FormatPrint\" & reportName & ".frd"
+        Me.New(reportName, Application.StartupPath & "\FormatPrint\" & reportName & ".frd")
+    End Sub
+
+    ' frmFRVoucher_design is the same editor over the voucher layout file.
+    Protected Sub New(ByVal reportName As String, ByVal fileName As String)
+        m_strFileName = fileName
         Me.Text = reportName
         Me.Size = New System.Drawing.Size(800, 600)
         Me.StartPosition = FormStartPosition.CenterParent
