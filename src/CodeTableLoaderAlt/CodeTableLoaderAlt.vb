@@ -37,7 +37,7 @@ Private Delegate Sub LoadCodesAltHandler()
             If dt.Rows.Count = 0 Then
                 Return "####-###"
             Else
-                Return TextHelper.FormatCode(CStr(dt.Rows(0).Item("A0001")))
+                Return TextHelper.TrimAll(CStr(dt.Rows(0).Item("A0001")))
             End If
         Catch
             AuditLog.WriteAuditEntry(Err.Number, AuditLog.FormatRecordText(151, "Lỗi truy xuất dữ liệu", "") & ":" & vbCrLf & Err.Description, "TB90004", MessageBoxIcon.Exclamation, False)

@@ -153,19 +153,6 @@ Public NotInheritable Class TextHelper
         Return year
     End Function
 
-    Public Shared Function FormatCode(ByVal code As String) As String
-        If code Is Nothing Then Return ""
-        Return code.Trim()
-    End Function
-
-    ''' <summary>
-    ''' A database value as text: DBNull and Nothing give "".
-    ''' </summary>
-    Public Shared Function ConvertText(ByVal value As Object) As String
-        If value Is Nothing OrElse IsDBNull(value) Then Return ""
-        Return CStr(value)
-    End Function
-
     ''' <summary>
     ''' The pinyin initials of the text, at most length characters.
     ''' </summary>
@@ -212,7 +199,7 @@ Public NotInheritable Class TextHelper
         Dim table As New DataTable
         adapter.Fill(table)
         For Each row As DataRow In table.Rows
-            If ConvertText(row.Item(0)) = value Then Return True
+            If DataConversion.ImeHelper.ToStringOrEmpty(row.Item(0)) = value Then Return True
         Next
         Return False
     End Function

@@ -40,7 +40,7 @@ Module PageData
             If table.Rows.Count = 0 Then
                 Return StringTable.StringTable.GetTable(759888)
             End If
-            Return TextHelper.ConvertText(table.Rows(0).Item(StringTable.StringTable.GetTable(759910)))
+            Return ImeHelper.ToStringOrEmpty(table.Rows(0).Item(StringTable.StringTable.GetTable(759910)))
         Catch
             AuditLog.WriteAuditEntry(Err.Number, AuditLog.FormatRecordText(151, StringTable.StringTable.GetTable(759940), StringTable.StringTable.GetTable(759950)) + StringTable.StringTable.GetTable(759960) + Err.Description, StringTable.StringTable.GetTable(759966), MessageBoxIcon.Exclamation, False)
             Return ""
