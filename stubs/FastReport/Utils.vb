@@ -3,11 +3,7 @@
 Namespace Global.FastReport.Utils
 
     Public Enum UIStyle
-        VisualStudio2005
-        Office2003
         Office2007Blue
-        Office2007Silver
-        Office2007Black
     End Enum
 
     ' Res holds the texts of FastReport's own windows. The stand-in's preview has no texts of its

@@ -378,12 +378,6 @@ Namespace Global.FlexCell
             Return Nothing
         End Function
 
-        Friend ReadOnly Property Merges() As List(Of GridMergeArea)
-            Get
-                Return _merges
-            End Get
-        End Property
-
         ''' <summary>Joins the block into one cell (taking in any merge it touches); the first cell's text stays, the others are emptied.</summary>
         Friend Sub Merge(ByVal r1 As Integer, ByVal c1 As Integer, ByVal r2 As Integer, ByVal c2 As Integer)
             EndCurrentEdit()
@@ -423,18 +417,6 @@ Namespace Global.FlexCell
 #End Region
 
 #Region " Selection "
-
-        Friend ReadOnly Property ActiveRow() As Integer
-            Get
-                Return _activeRow
-            End Get
-        End Property
-
-        Friend ReadOnly Property ActiveCol() As Integer
-            Get
-                Return _activeCol
-            End Get
-        End Property
 
         ''' <summary>The selected block, grown to whole merges.</summary>
         Friend Sub GetSelection(ByRef r1 As Integer, ByRef c1 As Integer, ByRef r2 As Integer, ByRef c2 As Integer)
