@@ -1,18 +1,9 @@
-' Print-format designer opened by frmFRReport_preview's Design button with the report name. The
-' report designer itself is not rebuilt: the form shows the layout file that the preview wrote from
-' FormatPrintReports.ReportData (FormatPrint\<name>.frd) as text, and Save writes it back for the
-' preview to store.
+' Print-format designer opened by frmFRReport_preview's Design button with the report name: the
+' form shows the layout file that the preview wrote from FormatPrintReports.ReportData
+' (FormatPrint\<name>.frd) as text, and Save writes it back for the preview to store.
 Public Class frmFRReport_design
-    Inherits System.Windows.Forms.Form
 
     Private ReadOnly m_strFileName As String
-    Friend WithEvents txtDefinition As New System.Windows.Forms.TextBox
-    Friend WithEvents btnSave As New System.Windows.Forms.Button
-    Private WithEvents btnClose As New System.Windows.Forms.Button
-
-    Public Sub New()
-        Me.New("")
-    End Sub
 
     Public Sub New(ByVal reportName As String)
         Me.New(reportName, Application.StartupPath & "\FormatPrint\" & reportName & ".frd")
@@ -20,28 +11,9 @@ Public Class frmFRReport_design
 
     ' frmFRVoucher_design is the same editor over the voucher layout file.
     Protected Sub New(ByVal reportName As String, ByVal fileName As String)
+        InitializeComponent()
         m_strFileName = fileName
         Me.Text = reportName
-        Me.Size = New System.Drawing.Size(800, 600)
-        Me.StartPosition = FormStartPosition.CenterParent
-
-        txtDefinition.Multiline = True
-        txtDefinition.ScrollBars = ScrollBars.Both
-        txtDefinition.WordWrap = False
-        txtDefinition.Font = New System.Drawing.Font(System.Drawing.FontFamily.GenericMonospace, 9.0!)
-        txtDefinition.Dock = DockStyle.Fill
-
-        Dim pnlButtons As New FlowLayoutPanel
-        pnlButtons.Dock = DockStyle.Bottom
-        pnlButtons.FlowDirection = FlowDirection.RightToLeft
-        pnlButtons.AutoSize = True
-        btnClose.Text = "Close"
-        btnSave.Text = "Save"
-        pnlButtons.Controls.Add(btnClose)
-        pnlButtons.Controls.Add(btnSave)
-
-        Me.Controls.Add(txtDefinition)
-        Me.Controls.Add(pnlButtons)
     End Sub
 
     Private Sub frmFRReport_design_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
