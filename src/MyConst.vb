@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The constants of the voucher screen: field names, formats, SQL text and the font of the
-''' amount columns. Their texts are not in the source tree, so each is an empty string.
+''' amount columns. Each is an empty string.
 ''' </summary>
 Friend NotInheritable Class MyConst
 

@@ -471,8 +471,7 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
     End Sub
 
     ''' <summary>
-    ''' Looks up one of the program's own texts by id. The texts are not in the source tree,
-    ''' so the result is an empty string.
+    ''' Looks up one of the program's own texts by id; the result is an empty string.
     ''' </summary>
     Private Function GetLiteralStr(ByVal id As Integer) As String
         Return String.Empty

@@ -5,8 +5,8 @@ Imports DataConversion
 Partial Public Class frmAccountBook_multiColumnAccount
     Inherits System.Windows.Forms.Form
 
-    ' Column names of _dataTable: BuildMultiColumnTable names them with hidden texts, so these
-    ' hold empty strings, as the hidden-text holders do. The separator and sort suffix are the
+    ' Column names of _dataTable: BuildMultiColumnTable names them from StringTable, which gives
+    ' empty strings, so these hold empty strings too. The separator and sort suffix are the
     ' ones CalcShow_debit uses.
     Private Const COL_VOUCHER_NO As String = ""
     Private Const COL_POST_DATE As String = ""

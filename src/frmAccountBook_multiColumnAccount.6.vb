@@ -11,8 +11,8 @@ Partial Public Class frmAccountBook_multiColumnAccount
     Inherits System.Windows.Forms.Form
     '设置DataTable的列明
     '扩展列的数字集
-    ' The SQL pieces are hidden texts (BuildMultiColumnTable and EnsureAccountRow build the same
-    ' queries from StringTable), so they hold empty strings. CalcShow_all passes "" to
+    ' The SQL pieces hold empty strings, as StringTable gives BuildMultiColumnTable and
+    ' EnsureAccountRow for the same queries. CalcShow_all passes "" to
     ' FormatRecordText(183, ...) as well.
     Private Const sqlNameString1 As String = ""
     Private Const sqlNameString2 As String = ""

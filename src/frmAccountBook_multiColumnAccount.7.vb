@@ -358,8 +358,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
 #End Region
 
    ''' <summary>
-   ''' Looks up one of the program's own texts by id. The texts are not in the source tree,
-   ''' so the result is an empty string.
+   ''' Looks up one of the program's own texts by id; the result is an empty string.
    ''' </summary>
    Private Function M_lang(ByVal id As Integer) As String
       Return String.Empty

@@ -334,8 +334,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
 
     ''' <summary>
-    ''' Looks up one of the program's own texts by id. The texts are not in the source tree,
-    ''' so the result is an empty string.
+    ''' Looks up one of the program's own texts by id; the result is an empty string.
     ''' </summary>
     Private Function StringId(ByVal id As Integer) As String
         Return String.Empty

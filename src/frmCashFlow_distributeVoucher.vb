@@ -112,7 +112,7 @@ Public Class frmCashFlow_distributeVoucher
     End Sub
 
     ''' <summary>
-    ''' The item picked in the list is kept as its code: where the grid (Mono's) takes the name
+    ''' The item picked in the list is kept as its code: where the grid takes the name
     ''' shown, the name is turned into its item's code.
     ''' </summary>
     Private Sub dgvDataList_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDataList.CellValueChanged

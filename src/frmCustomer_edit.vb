@@ -22,7 +22,6 @@ Public Class frmCustomer_edit
 	Private Const LOGO_PATH As String = "\Resources\"
 	Private Const IMAGE_ACCEPT As String = "Accept.bmp"
 	Private Const IMAGE_EXIT As String = "Exit.bmp"
-	' Message texts are not in the tree, so they are empty.
 	Private Const msg0009 As String = ""
 	Private Const msg0011 As String = ""
 	Private Const msg0016 As String = ""

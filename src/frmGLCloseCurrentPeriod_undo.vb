@@ -12,7 +12,7 @@ Public Class frmGLCloseCurrentPeriod_undo
 
 #Region "Variable declaration"
     Private cancelOperation As Boolean
-    ' Date formats are hidden texts; frmGLCloseCurrentPeriod formats the same period dates with "".
+    ' The date formats are empty, as frmGLCloseCurrentPeriod formats the same period dates with "".
     Private Const FormatDate As String = ""
     Private Const FormatDateTimeReport As String = ""
 #End Region

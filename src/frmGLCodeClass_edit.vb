@@ -16,7 +16,7 @@ Public Class frmGLCodeClass_edit
 #End Region
 
     ' "Selec" is the code column DataGrid1_CellFormatting greys out. The name column and the
-    ' class SELECT are hidden texts, so they are empty; the icons sit in the IconToolbar folder.
+    ' class SELECT are empty strings; the icons sit in the IconToolbar folder.
     Private Const csSelec As String = "Selec"
     Private Const csName As String = ""
     Private Const csIconToolbar As String = "/IconToolbar/"

@@ -4,8 +4,8 @@ Imports System.Data.OleDb
 
 Public Class frmGLCode_edit
 
-    ' frmGLCode sets CurrentOperation from hidden texts, so the modes compared with it are empty
-    ' strings, as are the message and caption texts below.
+    ' frmGLCode sets CurrentOperation from StringTable's empty texts, so the modes compared with it
+    ' are empty strings, as are the message and caption texts below.
     Private Const cEdo_OperationMode_View As String = ""
     Private Const cEdo_OperationMode_Edit As String = ""
     Private Const cEdo_OperationMode_Add_SubCode As String = ""
@@ -18,7 +18,7 @@ Public Class frmGLCode_edit
     Private Const cmErrMsg318 As String = ""
     Private Const cmFormName306 As String = ""
     Private Const cmCodeName As String = ""
-    ' Characters reserved in account names (none are given in the tree).
+    ' Characters reserved in account names: none.
     Private Const gc科目設定 As String = ""
     ' Permission names of the currency and unit editors, named like their tables.
     Private Const gc貨幣設定 As String = "貨幣設定"

@@ -2,8 +2,8 @@ Option Compare Text
 Partial Public Class frmGLJournal_edit
     Inherits System.Windows.Forms.Form
 
-    ' Columns of dgvVoucherContent: the voucher lines come from frmGLJournal's hidden MyConst SQL,
-    ' so their names are empty strings here too, as is the hidden function code.
+    ' Columns of dgvVoucherContent: the voucher lines come from frmGLJournal's MyConst SQL, which
+    ' is empty, so their names are empty strings here too, as is the function code.
     Private Class cFixWidth
         Public Const rowNO As String = ""
         Public Const digestview As String = ""

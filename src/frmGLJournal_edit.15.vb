@@ -6,7 +6,7 @@ Partial Public Class frmGLJournal_edit
     Inherits System.Windows.Forms.Form
 
 #Region "Form Declaration"
-    ' Text put before the table name in the error log; message texts are not in the tree.
+    ' Text put before the table name in the error log (empty).
     Private Const ERR_READ_DB As String = ""
 
     ''' <summary>

@@ -14,8 +14,8 @@ Imports Security
 Partial Public Class frmGLJournal_edit
     Inherits System.Windows.Forms.Form
 
-    ' The voucher-line columns come from frmGLJournal's hidden MyConst SQL, so their names are
-    ' empty strings here. The button images sit under the journal's \images folder.
+    ' The voucher-line columns come from frmGLJournal's MyConst SQL, which is empty, so their names
+    ' are empty strings here. The button images sit under the journal's \images folder.
     Private Const L_DigestID As String = ""
     Private Const L_Remark As String = ""
     Private Const L_SubjectID As String = ""

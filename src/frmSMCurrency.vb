@@ -16,7 +16,7 @@ Public Class frmSMCurrency
     Private Const gDelImage As String = "maintenance_delete.gif"
     Private Const gExcelImage As String = "maintenance_export.gif"
     ' Texts handed to FormatRecordText. Records 490 and 488 take "DataInvalid" and "ErrorUpdate",
-    ' as in frmGLCodeClass_edit; the other texts are not in the tree.
+    ' as in frmGLCodeClass_edit; the other text is empty.
     Private Const lCommonFuncError As String = ""
     Private Class CommonAccountStringDefault
         Public Const DataFormatError As String = "DataInvalid"

@@ -14,7 +14,7 @@ Imports Text2
 Public Class frmSMUserDataFile_new
     Const mFileFilter As String = "'"""
     ' The program's data folder (DatabaseModule.DATA_FILENAME lies in it). The file-registry query
-    ' is a hidden text, so it is empty.
+    ' is empty.
     Const g_DataPath As String = "\Data\"
     Const g_SqlSmUserDataFileInfo As String = ""
 

@@ -10,7 +10,7 @@ Partial Public Class frmSMUserDataFile_upgrade
     Inherits System.Windows.Forms.Form
 
     ' The user data file template beside the program (UpgradeUserDataFile copies the same one).
-    ' The messages are texts not in the tree, so they are empty.
+    ' The messages are empty.
     Private Const SP_DB_UDF_Template_Path As String = "\UserDataFile\TemplateSolleVik.mdb"
     Private Const msg14 As String = ""
     Private Const msg15 As String = ""

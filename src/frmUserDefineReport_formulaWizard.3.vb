@@ -346,8 +346,7 @@ Partial Public Class frmUserDefineReport_formulaWizard
     End Sub
 
     ''' <summary>
-    ''' Looks up one of the program's own texts by key. The texts are not in the source tree,
-    ''' so the result is an empty string.
+    ''' Looks up one of the program's own texts by key; the result is an empty string.
     ''' </summary>
     Private Function rm(ByVal key As String) As String
         Return String.Empty

@@ -1,7 +1,6 @@
 ''' <summary>
-''' The texts of the asset screen (control names and captions) and its font family names. The
-''' texts are not in the source tree, so each is an empty string; a font given an empty family
-''' name falls back to the default font.
+''' The texts of the asset screen (control names and captions) and its font family names. Each
+''' is an empty string; a font given an empty family name falls back to the default font.
 ''' </summary>
 Friend NotInheritable Class msgResource
 

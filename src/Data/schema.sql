@@ -2,7 +2,7 @@
 -- The build runs this one script to make every data file the code opens by name: Data\Sample.efd,
 -- Data\CashFlow.mdb, the templates ef_data.mdb, DATA\SM_New_template.mdb, UserDataFile.mdb,
 -- UserDataFile\TemplateSolleVik.mdb and Resource\FinanceDataTemplet9.eft.
--- It holds the tables and columns the code's visible SQL and DataRow code name. Types as the
+-- It holds the tables and columns the code's SQL and DataRow code name. Types as the
 -- stand-in reads them: TEXT (COLLATE NOCASE, as Jet compares text), INT (Jet Long), DOUBLE, CURRENCY,
 -- DATETIME (stored as 'yyyy-MM-dd HH:mm:ss'), BIT (Jet Yes/No, read back as Boolean). A table whose
 -- rows the code updates or deletes through OleDbCommandBuilder has a primary key; where the code
@@ -201,7 +201,7 @@ CREATE TABLE [TB10004] (
     [A0003] BIT
 );
 -- The owner that frmMDI's first run adds holds every right the code checks: the function panel's
--- keys (those held in hidden texts come out as ''), and the keys the jobs check.
+-- keys (those the panel reads from StringTable come out as ''), and the keys the jobs check.
 INSERT INTO [TB10004] ([A0001], [A0002], [A0003]) VALUES
     ('Owner', '', 1), ('Owner', '13', 1), ('Owner', '0506', 1),
     ('Owner', '0601', 1), ('Owner', '0602', 1), ('Owner', '0603', 1), ('Owner', '0604', 1),

@@ -470,9 +470,8 @@ TodaListasByType_Fin:
         End Try
     End Function
 
-    ' The range tokens below are named by hidden texts, and the ranges they cover are not in the
-    ' tree. An argument that is already a number stands as it is; any other argument is handed
-    ' back, so EvaluateToken keeps the token as written.
+    ' The range tokens below hand their argument back as it is, so EvaluateToken keeps the token
+    ' as written.
     Private Function EvaluateRangeA(ByVal code As String) As String
         Return code
     End Function

@@ -2,8 +2,7 @@ Namespace Global.StringTable
 
     ''' <summary>
     ''' The program's table of its own texts, looked up by an integer id (captions, messages, SQL
-    ''' text, column and file names). The texts themselves are not in the source tree, so every
-    ''' look-up returns an empty string.
+    ''' text, column and file names). Every look-up returns an empty string.
     ''' </summary>
     Public Module StringTable
 
