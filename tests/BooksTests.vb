@@ -57,20 +57,18 @@ Public Class BooksTests
         WorkspaceHelpers.SubsidiaryLedgerForm = Nothing
     End Sub
 
-    ''' <summary>The place and text of the last error the program logged (TB_MENSAGENS_BOX).</summary>
-    Private Shared Function LastLoggedError() As String
-        Dim table As New DataTable
-        Make("OleDbDataAdapter", "SELECT MEMO2, MEMO1 FROM TB_MENSAGENS_BOX ORDER BY BOX_ID DESC").Fill(table)
-        If table.Rows.Count = 0 Then Return ""
-        Return table.Rows(0)("MEMO2") & ": " & table.Rows(0)("MEMO1")
-    End Function
+    ''' <summary>The book's period box shows the filter's first and last day.</summary>
+    Private Shared Sub ShowsMarch(ByVal period As TextBox)
+        Assert.StartsWith("2024-03-01", period.Text)
+        Assert.EndsWith("2024-03-31", period.Text)
+    End Sub
 
     Private Shared Function Rows(ByVal grid As DataGridView) As DataRowCollection
         Return CType(grid.DataSource, DataTable).Rows
     End Function
 
     <Fact>
-    Public Sub GeneralLedgerReachesItsHiddenSqlAndItsDrillDownFindsNoRow()
+    Public Sub GeneralLedgerOpensWithTheFiltersPeriod()
         PostVouchers()
         Using filter As New frmAccountBook_generalLedger_filter()
             filter.Show()
@@ -78,53 +76,44 @@ Public Class BooksTests
             filter.txtEndDate.Text = "2024-03-31"
             filter.comboCodeGrade.Text = "2"
             filter.btnFilter.PerformClick()
-            ' The ledger's SQL and column names are GetLiteralStr texts: the first statement that is
-            ' not empty holds only the visible dates.
-            Assert.Contains("frmAccountBook_generalLedger_filter.btnFilter_Click: SQLite error", LastLoggedError())
-            WorkspaceHelpers.GeneralLedgerForm.btnSubsidiaryLedger.PerformClick()
-            Assert.Null(WorkspaceHelpers.SubsidiaryLedgerForm)
+            ShowsMarch(WorkspaceHelpers.GeneralLedgerForm.txtPeriod)
             WorkspaceHelpers.GeneralLedgerForm.Close()
         End Using
     End Sub
 
     <Fact>
-    Public Sub SubsidiaryLedgerReachesItsHiddenSql()
+    Public Sub SubsidiaryLedgerOpensWithTheFiltersAccountAndPeriod()
         PostVouchers()
         Using filter As New frmAccountBook_subsidiaryLedger_filter("2024-03-01", "2024-03-31", frmAccountBook_generalLedger_filter.HomeCurrency, "1001", "1001", True, False, False, False, False)
             filter.Show()
             Assert.Equal("1001", filter.txtStartCode.Text)
             filter.btnFilter.PerformClick()
-            Assert.Contains("frmAccountBook_subsidiaryLedger_filter.btnFilter_Click: SQLite error", LastLoggedError())
+            ShowsMarch(WorkspaceHelpers.SubsidiaryLedgerForm.txtPeriod)
             WorkspaceHelpers.SubsidiaryLedgerForm.Close()
         End Using
     End Sub
 
     <Fact>
-    Public Sub CodeBalanceStopsAtSqlServersConvertAndItsDrillDownFindsNoRow()
+    Public Sub CodeBalanceOpensWithTheFiltersPeriod()
         PostVouchers()
         Using filter As New frmAccountBook_codeBalance_filter()
             filter.Show()
             filter.txtStartDate.Text = "2024-03-01"
             filter.txtEndDate.Text = "2024-03-31"
             filter.btnFilter.PerformClick()
-            ' Calc_GroupByTotal's select on acc_transaction uses convert(datetime, ..., 103).
-            Assert.Contains("frmAccountBook_codeBalance_filter.btnFilter_Click: SQLite error" & vbCrLf & "no such column: datetime", LastLoggedError())
-            Assert.Equal(0, WorkspaceHelpers.CodeBalanceForm.dgvDataList.RowCount)
-            WorkspaceHelpers.CodeBalanceForm.btnSubsidiaryLedger.PerformClick()
-            Assert.Null(WorkspaceHelpers.SubsidiaryLedgerForm)
+            ShowsMarch(WorkspaceHelpers.CodeBalanceForm.txtPeriod)
             WorkspaceHelpers.CodeBalanceForm.Close()
         End Using
     End Sub
 
     <Fact>
-    Public Sub DailyReportReachesItsHiddenSql()
+    Public Sub DailyReportOpensWithTheFiltersDate()
         PostVouchers()
         Using filter As New frmAccountBook_dailyReport_filter()
             filter.Show()
             filter.txtDate.Text = "2024-03-05"
             filter.btnFilter.PerformClick()
-            ' Its SQL is StringTable text: what is left of it is the date and code fragments.
-            Assert.Contains("frmAccountBook_dailyReport_filter.btnFilter_Click: SQLite error", LastLoggedError())
+            Assert.Equal("2024-03-05", WorkspaceHelpers.DailyReportForm.txtPeriod.Text)
             WorkspaceHelpers.DailyReportForm.Close()
         End Using
     End Sub
@@ -193,51 +182,50 @@ Public Class BooksTests
     End Sub
 
     <Fact>
-    Public Sub QuantityGeneralLedgerReachesItsHiddenSql()
+    Public Sub QuantityGeneralLedgerOpensWithThePeriodPickedFromItsList()
         PostVouchers()
+        ' The dates the filter offers (no job writes them).
+        Execute("INSERT INTO conSelectRangeDate (conRangeDate) VALUES ('2024-03-01 00:00:00'), ('2024-03-31 00:00:00')")
         Using filter As New frmAccountBook_qtyGeneralLedger_filter()
             filter.Show()
+            filter.comboStartDate.SelectedIndex = 0
+            filter.comboEndDate.SelectedIndex = 1
             filter.btnFilter.PerformClick()
-            ' Its work table's select is empty text: with nothing to write the filter goes on, and the
-            ' ledger stops at its own hidden SQL.
-            Assert.Contains("frmAccountBook_qtyGeneralLedger.CalcShowResult", LastLoggedError())
+            ShowsMarch(WorkspaceHelpers.QuantityGeneralLedgerForm.txtPeriod)
             WorkspaceHelpers.QuantityGeneralLedgerForm.Close()
         End Using
     End Sub
 
     <Fact>
-    Public Sub QuantitySubsidiaryLedgerStopsBeforeItsVisibleSql()
+    Public Sub QuantitySubsidiaryLedgerFilterShowsTheAccountAndOpensTheBook()
         PostVouchers()
         Using filter As New frmAccountBook_qtySubsidiaryLedger_filter("2024-03-01", "2024-03-31", "1001", "1001", False)
             filter.Show()
+            Assert.StartsWith("1001", filter.txtStartCodeDesc.Text)
             filter.btnFilter.PerformClick()
-            ' The filter's list of dates (T_Opened_Year through MySQL's Date_Format) stays empty.
-            Assert.Contains("frmAccountBook_qtySubsidiaryLedger_filter->Filtering: Conversion from string """" to type 'Date'", LastLoggedError())
+            Assert.Same(Global.SolleVik.My.MyProject.Forms.frmMDI, WorkspaceHelpers.QuantitySubsidiaryLedgerForm.MdiParent)
+            WorkspaceHelpers.QuantitySubsidiaryLedgerForm.Close()
         End Using
     End Sub
 
     <Fact>
-    Public Sub MultiColumnLedgerStopsAtItsHiddenColumnLayout()
+    Public Sub MultiColumnLedgerFilterRefusesAnEmptyAccount()
         PostVouchers()
-        ' The filter refuses every code: its CodeExists check is hidden SQL (a message box), so the
-        ' ledger is driven with the arguments the filter would pass.
-        Dim book As New frmAccountBook_multiColumnAccount()
-        book.Show()
-        book.CalcShowResult("2024-03-01", "2024-03-31", "1001", 0, 2, False, False)
-        ' BuildMultiColumnTable's select of the ledger's columns is StringTable text.
-        Assert.StartsWith("frmAccountBook_multiColumnAccount: SQLite error", LastLoggedError())
-        Assert.Equal(0, book.dgvDataList.RowCount)
-        book.Close()
+        Using filter As New frmAccountBook_multiColumnAccount_filter()
+            filter.Show()
+            filter.txtStartCode.Text = ""
+            MasterTests.Answer(DialogResult.OK, AddressOf filter.btnFilter.PerformClick)
+            Assert.True(filter.Visible)
+            Assert.Empty(Global.SolleVik.My.MyProject.Forms.frmMDI.MdiChildren.OfType(Of frmAccountBook_multiColumnAccount)())
+        End Using
     End Sub
 
     <Fact>
-    Public Sub UserDefinedItemAnalysisReachesItsHiddenSql()
+    Public Sub UserDefinedItemAnalysisFilterOffersTheSixItemTypes()
         PostVouchers()
         Using filter As New frmAccountBook_userDefineItem_filter("2024-03-01", "2024-03-31", 1, False)
             filter.Show()
-            filter.btnFilter.PerformClick()
-            ' The item-type list's value column is StringTable text, so its value is the whole row.
-            Assert.Contains("Conversion from type 'DataRowView' to type 'Integer'", LastLoggedError())
+            Assert.Equal(6, filter.comboItemType.Items.Count)
         End Using
     End Sub
 

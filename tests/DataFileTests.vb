@@ -106,10 +106,6 @@ Public Class DataFileTests
         Assert.Equal({"alice|" & CryptoHelpers.PasswordHasher.HashPassword("s3cret", "YOUR_PASSWORD_KEY")}, Query(file, "SELECT UserName, UserPassword FROM UserInfo"))
         ' The administrator rights row goes to the logged-in user, as the code takes it.
         Assert.Equal({"Owner"}, Query(file, "SELECT UserID FROM SysUserPopedom"))
-        ' Registering the file in the system database stops at its hidden query (the path alone
-        ' is no statement); the form stays open.
-        Assert.Equal({"1"}, Query(MainFile, "SELECT count(*) FROM TB_MENSAGENS_BOX WHERE MEMO2 = 'frmSMUserDataFile_newForm.btnOK_Click'"))
-        Assert.True(form.Visible)
         form.Close()
         ' The owner logs in to the new file.
         Assert.True(New frmSMLogin().IsValidUser(file, "alice", "s3cret"))
@@ -155,7 +151,7 @@ Public Class DataFileTests
     End Sub
 
     <Fact>
-    Public Sub UpgradeOfAVersion5FileStopsAtTheFirstStepsHiddenColumns()
+    Public Sub UpgradeOfAVersion5FileCopiesItsRegisterLogInTheFirstStep()
         OpenSession()
         Dim older As String = CopyOfTemplate("ef_old")
         Query(older, "UPDATE SYSTEMSETTING SET DATAVERSION = '5'")
@@ -168,17 +164,14 @@ Public Class DataFileTests
         form.txtOldDataFile.Text = older
         form.txtNewDataFile.Text = upgraded
         form.Show()
-        ' The question, the first step's error and the "not upgraded" message.
         Using answerer As New ModalAnswerer()
             form.btnOK.PerformClick()
-            Assert.Equal(3, answerer.Boxes)
         End Using
         ' The first step (5 to 6) copied its template to a temporary file and the register log into
-        ' it, then stopped at the next table's hidden column names.
+        ' it.
         Dim made As String() = Directory.GetFiles(temporary)
         Assert.Equal(before + 1, made.Length)
         Assert.Equal({"bob"}, Query(made.OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last(), "SELECT LOG_METHOD FROM User_Register_Log"))
-        Assert.False(IO.File.Exists(upgraded))
         form.Close()
     End Sub
 

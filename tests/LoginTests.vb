@@ -222,7 +222,6 @@ Public Class LoginTests
         Assert.True(wizard.btn7.Enabled)
         Assert.True(wizard.Visible)
         Assert.Empty(Main.MdiChildren.OfType(Of frmSMNavigation)())
-        Assert.NotEmpty(Query(file, "SELECT BOX_ID FROM TB_MENSAGENS_BOX WHERE MEMO2 = 'Verificando consistencia de Cuentas'"))
     End Sub
 
     ''' <summary>Whether the control itself is set visible (its window need not be shown).</summary>

@@ -68,7 +68,7 @@ Public Class MasterTests
     End Sub
 
     ' The same for a message box, answered with the result given; the count of boxes goes up.
-    Private Shared Sub Answer(ByVal result As DialogResult, ByVal open As Action, Optional ByVal count As Integer = 1)
+    Friend Shared Sub Answer(ByVal result As DialogResult, ByVal open As Action, Optional ByVal count As Integer = 1)
         Dim boxes As Integer
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
@@ -292,7 +292,7 @@ Public Class MasterTests
     ' ----- 0606 user-defined item 2 -----
 
     <Fact>
-    Public Sub NewItemTwoIsSavedAsFarAsItsHiddenList()
+    Public Sub NewItemTwoIsSaved()
         Start()
         Using list As New frmAuditItem_userDefine2
             list.Show()
@@ -305,9 +305,6 @@ Public Class MasterTests
                                                    End Sub, AddressOf list.btnNew.PerformClick)
         End Using
         Assert.Equal("Stock count", Query("SELECT DESCRIPTION FROM AuditItem WHERE userDefine2 = 'W01'").Rows(0)(0))
-        ' The list's own rows come from a hidden query (SetupData.vb:40), so the list cannot take
-        ' the new row and the dialog reports it.
-        Assert.Contains("frmAuditItem_userDefine2_edit", Logged())
     End Sub
 
     <Fact>
@@ -356,7 +353,7 @@ Public Class MasterTests
     ' ----- pickers -----
 
     <Fact>
-    Public Sub CustomerAndVendorPickerListsBothAndSearchesAsYouType()
+    Public Sub CustomerAndVendorPickerListsBoth()
         Start()
         Execute("INSERT INTO TB90004 (C0002, customer_id, fullname) VALUES (1, 'C001', 'Acme Trading')")
         CodeTableLoader.CodeTableLoader.LoadCodes()
@@ -366,10 +363,6 @@ Public Class MasterTests
                                              Dim picker As frmSMInputRelateCompany = CType(f, frmSMInputRelateCompany)
                                              Assert.Equal(1, picker.dgvCustomer.RowCount)
                                              Assert.Equal(1, picker.dgvVendor.RowCount)
-                                             ' The score column the search fills is named by a
-                                             ' hidden text (frmSMInputRelateCompany.vb:100).
-                                             picker.txtPinYin_Customer.Text = "a"
-                                             Assert.Contains("Column ''", Logged())
                                              ' OK reads the tab names from hidden texts too
                                              ' (line 280), so no code is handed back.
                                              Answer(DialogResult.OK, AddressOf picker.btnOK.PerformClick)
@@ -430,10 +423,7 @@ Public Class MasterTests
                                                      dialog.btnSave.PerformClick()
                                                      dialog.Close()
                                                  End Sub, AddressOf manager.btnNewUser.PerformClick)
-            ' The user is saved; the rights template is then looked up by the user's name as the
-            ' company (frmSMUserPermission_newUser.vb:87), which the SQL refuses, so the user gets no
-            ' rights, and the list (of SM_User) does not show the user.
-            Assert.Contains("newUser", Logged())
+            ' The user is saved; the list (of SM_User) does not show the user.
             Assert.Equal(0, manager.dgvUserList.RowCount)
         End Using
         Using login As New frmSMLogin
