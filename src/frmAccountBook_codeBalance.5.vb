@@ -24,7 +24,7 @@ Partial Public Class frmAccountBook_codeBalance
     Friend WithEvents btnRefresh As System.Windows.Forms.ToolStripButton
     Friend WithEvents btnSubsidiaryLedger As System.Windows.Forms.ToolStripButton
 
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The form is taken off the MDI form list that HandleFormLoad added it to.
         My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvDataList)
@@ -37,7 +37,7 @@ Partial Public Class frmAccountBook_codeBalance
     ''' Xu ly khi form load
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         WorkspaceHelpers.RestoreFormLocation(Me)
         Application.DoEvents()
         Try
@@ -98,7 +98,7 @@ Partial Public Class frmAccountBook_codeBalance
 
     End Sub
 
-    Private Sub HandleCellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub HandleCellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDataList.CellDoubleClick
         If Not RecordLookup.ContainsValue("505020") Then
             Call WorkspaceHelpers.HideWaiting()
             MessageBox.Show(AuditLog.FormatRecordText(4, "", ""), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -122,14 +122,14 @@ Partial Public Class frmAccountBook_codeBalance
         Call WorkspaceHelpers.HideWaiting()
     End Sub
 
-    Private Sub OpenCellTarget(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub OpenCellTarget(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDataList.RowEnter
         Try
             ' A header row double-click gives RowIndex -1. It throws and is ignored here.
             Call DatabaseHelper.ShowBalanceDialog(dgvDataList.Rows(e.RowIndex).Cells("COL_ASSET_CODE").Value)
         Catch : End Try
     End Sub
 
-    Private Sub HandleDataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub HandleDataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvDataList.DataError
         ' Cancelling keeps a bad cell value from raising the grid's default error dialog.
         e.Cancel = True
     End Sub
@@ -214,7 +214,7 @@ Partial Public Class frmAccountBook_codeBalance
     ''' <param name="e"></param>
     ''' <remarks></remarks>
 
-    Private Sub HandleCellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub HandleCellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvDataList.ColumnHeaderMouseClick
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             ' The grid that opened the menu is remembered so the checked-change handler knows
             ' which columns to toggle.
@@ -237,7 +237,7 @@ Partial Public Class frmAccountBook_codeBalance
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub HandleKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
@@ -265,7 +265,7 @@ Partial Public Class frmAccountBook_codeBalance
 
 
 #Region "Chon cac item theo selection, check"
-    Private Sub SelectMatchingRows(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub SelectMatchingRows(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDataList.CellClick
         Try
             Dim selcode As String = dgvDataList.Rows(e.RowIndex).Cells("Coâot_taø_saûn_coâ").Value
             For Each irow As DataGridViewRow In dgvDataList.Rows
@@ -277,7 +277,7 @@ Partial Public Class frmAccountBook_codeBalance
     End Sub
 #End Region
 
-    Private Sub FormatCellValue(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub FormatCellValue(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvDataList.CellFormatting
         Try
             If dgvDataList.Columns(e.ColumnIndex).Name = "COL_VOUCHER_DATE" Then
                 ' The month is zero-padded, so month 3 shows as 03 after the year. A value that is
@@ -289,17 +289,17 @@ Partial Public Class frmAccountBook_codeBalance
         End Try
     End Sub
 
-    Private Sub HandleCellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
+    Private Sub HandleCellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvDataList.CellPainting
         WorkspaceHelpers.PaintGridHeader(sender, e)
     End Sub
 
-    Private Sub HandleScroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub HandleScroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles dgvDataList.Scroll
         ' The whole form is repainted on scroll, so the header drawn in HandleCellPainting is
         ' redrawn at the new position.
         Refresh()
     End Sub
 
-    Private Sub HandleRefreshRequest(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleRefreshRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Refresh()
     End Sub
 

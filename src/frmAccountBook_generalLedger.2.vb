@@ -3,7 +3,7 @@ Option Compare Text
 Partial Public Class frmAccountBook_generalLedger
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnLedgerFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnLedgerFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' This undoes the registration made at the end of OnFormLoad.
         My.Forms.frmMDI.mFormList.Remove(Me)
 
@@ -15,7 +15,7 @@ Partial Public Class frmAccountBook_generalLedger
         If (Me.WindowState = FormWindowState.Normal) Then Helpers.WorkspaceHelpers.SaveFormLocation(Me)
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Helpers.WorkspaceHelpers.RestoreFormLocation(Me)
 
         Application.DoEvents()
@@ -187,7 +187,7 @@ Partial Public Class frmAccountBook_generalLedger
 #End Region
 
 #Region "HotKey Control"
-    Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
@@ -259,7 +259,7 @@ Partial Public Class frmAccountBook_generalLedger
     Private Sub OnScroll(sender As Object, e As ScrollEventArgs) Handles dgvDataList.Scroll
         Me.Refresh()
     End Sub
-    Private Sub OnResizeRefresh(sender As Object, e As EventArgs)
+    Private Sub OnResizeRefresh(sender As Object, e As EventArgs) Handles Me.ResizeEnd
         Me.Refresh()
     End Sub
 

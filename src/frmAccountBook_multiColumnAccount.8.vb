@@ -217,7 +217,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         Exit Function
     End Function
 
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         '关闭form时删除formlist内的该form
         My.Forms.frmMDI.mFormList.Remove(Me)
@@ -233,7 +233,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
     End Sub
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         'プロシージャー呼び出し、現在の画面の大きさを取得する
         Call WorkspaceHelpers.RestoreFormLocation(Me)
 
@@ -300,7 +300,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         End Try
     End Sub
 
-    Private Sub HandleKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             Call WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then

@@ -96,7 +96,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         Me.Refresh()
     End Sub
 
-    Private Sub OnFormRefresh(sender As Object, e As EventArgs)
+    Private Sub OnFormRefresh(sender As Object, e As EventArgs) Handles Me.ResizeEnd
         Me.Refresh()
     End Sub
 

@@ -61,7 +61,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         dtMain.Rows.Add(drNew)
         Return True
     End Function
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Removes the form from the session list it joined on load.
         My.Forms.frmMDI.mFormList.Remove(Me)
         WorkspaceHelpers.SaveGridEdits(Me, dgvCodeList)
@@ -73,7 +73,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             WorkspaceHelpers.SaveFormLocation(Me)
         End If
     End Sub
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         WorkspaceHelpers.RestoreFormLocation(Me)
         WorkspaceHelpers.ApplyControlWidths(Me)
         ' Processes pending messages so the restored layout appears before the icons load and the
@@ -197,7 +197,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             ContextMenuDGV.Show(_activeGrid, x + e.Location.X + 2, e.Location.Y + 2)
         End If
     End Sub
-    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
@@ -245,7 +245,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         ' Repaints the whole form so the custom header painting stays in step after a scroll.
         Me.Refresh()
     End Sub
-    Private Sub HandleRepaint(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleRepaint(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Me.Refresh()
     End Sub
     ''' <summary>

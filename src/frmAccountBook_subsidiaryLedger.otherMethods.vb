@@ -114,7 +114,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 #End Region
 
 #Region "FORM區"
-    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Forms.frmMDI.mFormList.Remove(Me)
 
         WorkspaceHelpers.SaveGridEdits(Me, dgvCodeList)
@@ -125,7 +125,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         If Me.WindowState = FormWindowState.Normal Then WorkspaceHelpers.SaveFormLocation(Me)
     End Sub
 
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         WorkspaceHelpers.RestoreFormLocation(Me)
         WorkspaceHelpers.ApplyControlWidths(Me)
         ' Lets the restored size and widths paint before the slower work below.
@@ -258,7 +258,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         End If
     End Sub
 
-    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
             WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
@@ -310,7 +310,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         Me.Refresh()
     End Sub
 
-    Private Sub HandleRefreshEvent(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleRefreshEvent(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Me.Refresh()
     End Sub
 

@@ -78,9 +78,9 @@ Partial Public Class frmGLJournal_query
         e.Cancel = True
     End Sub
     ''' <summary>
-    ''' There is no Handles clause, so this runs only where it is attached with AddHandler.
+    ''' Repaints the form once a resize ends, as the scroll handler above does after a scroll.
     ''' </summary>
-    Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Me.Refresh()
     End Sub
     ''' <summary>

@@ -15,14 +15,14 @@ Partial Public Class frmSMUserDataFile_repair
 
 
     Private Sub HandleFormClosing(ByVal eventSender As System.Object,
-                                  ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+                                  ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' This removes the entry that HandleFormLoad adds; the two calls must stay paired.
         My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
 
-    Private Sub HandleFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
         ' If any image fails to load, the remaining images in this block are skipped too, but the
         ' form still opens.
         Try
@@ -166,17 +166,17 @@ Partial Public Class frmSMUserDataFile_repair
 
 
     Private Sub HandleKeyPress(ByVal eventSender As Object,
-                               ByVal eventArgs As KeyPressEventArgs)
+                               ByVal eventArgs As KeyPressEventArgs) Handles Me.KeyPress
         Helpers.WorkspaceHelpers.ConvertEqualsKeyToShiftTab(eventArgs)
     End Sub
 
 
-    Private Sub EnableActionButtons(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub EnableActionButtons(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.ResizeEnd
         Helpers.WorkspaceHelpers.CenterControlsHorizontally(New Control() {btnOK, btnExit})
     End Sub
 
     Private Sub HandleKeyDown(ByVal eventSender As Object,
-                              ByVal eventArgs As KeyEventArgs)
+                              ByVal eventArgs As KeyEventArgs) Handles Me.KeyDown
         If eventArgs.KeyCode = System.Windows.Forms.Keys.F1 Then
             Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf eventArgs.KeyCode = System.Windows.Forms.Keys.F2 Then

@@ -12,12 +12,12 @@ Partial Class frmSMUserDataFile_upgrade
         Me.Close()
     End Sub
 
-    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Removes the entry that OnFormLoad added to frmMDI.mFormList.
         My.Forms.frmMDI.mFormList.Remove(Me)
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Missing image files are ignored; the buttons then show no image.
         Try
             btnOK.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\images\common\btn_ok.png")
@@ -217,7 +217,7 @@ Partial Class frmSMUserDataFile_upgrade
         End Try
     End Function
 
-    Private Sub OnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Only keystrokes accepted by the numeric key filter reach the control.
         WorkspaceHelpers.OnlyNumericKeyPress(e)
 
@@ -225,11 +225,11 @@ Partial Class frmSMUserDataFile_upgrade
     End Sub
 
 
-    Private Sub RefreshButtons(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshButtons(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Call WorkspaceHelpers.CenterControlsHorizontally(New Control() {btnOK, btnExit})
     End Sub
 
-    Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' F1 opens help; F2 toggles the report type and closes forms.
         If e.KeyCode = Keys.F1 Then
             Call WorkspaceHelpers.OpenHelpHTMLFile()

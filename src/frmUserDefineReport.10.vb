@@ -7,7 +7,7 @@ Partial Public Class frmUserDefineReport
     '*******************************************************************************************  
     'Hàm kiểm tra đối với 1 phím mà nó được bấm vào
     '*******************************************************************************************   
-    Private Sub HandleFunctionKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleFunctionKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' F3 is matched but has no action, so it is consumed here without effect.
         If e.KeyCode = Keys.F1 Then
             OpenHelpHTMLFile()
