@@ -241,4 +241,26 @@ Public Class BooksTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CodeBalanceDoubleClickDrillsToTheSubsidiaryLedger()
+        PostVouchers()
+        Using filter As New frmAccountBook_codeBalance_filter()
+            filter.Show()
+            filter.txtStartDate.Text = "2024-03-01"
+            filter.txtEndDate.Text = "2024-03-31"
+            filter.btnFilter.PerformClick()
+            Dim balance As frmAccountBook_codeBalance = WorkspaceHelpers.CodeBalanceForm
+            ' Its calculation stops at SQL Server's convert, so no job fills the grid here: it gets one
+            ' account row of the table the calculation binds (acc_codebalance).
+            Dim table As New DataTable
+            table.Columns.Add("CODEBALANCE")
+            table.Rows.Add("1001")
+            balance.dgvDataList.DataSource = table
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(balance.dgvDataList, {New DataGridViewCellEventArgs(0, 0)})
+            Assert.Same(Global.SolleVik.My.MyProject.Forms.frmMDI, WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent)
+            WorkspaceHelpers.SubsidiaryLedgerForm.Close()
+            balance.Close()
+        End Using
+    End Sub
+
 End Class
