@@ -63,7 +63,7 @@ Partial Class frmSMUserDataFile_upgrade
 
             If (dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
                 Dim sFile As String = dlg.FileName
-                If (Text2.TextHelper.Right(sFile, 4) = "ef_.mdb") Then
+                If (Text2.TextHelper.Right(sFile, 4) = ".mdb") Then
                     txtNewDataFile.Text = sFile
                 Else
                     txtNewDataFile.Text = sFile & ".mdb"
@@ -188,7 +188,7 @@ Partial Class frmSMUserDataFile_upgrade
                 MsgBox("Fișierul nu este al software-ului SolleVik", MsgBoxStyle.Information, DatabaseModule.Title)
                 Return False
 
-            ElseIf (stmp <> "2") AndAlso (stmp <> "3") AndAlso (stmp <> "4") AndAlso (stmp <> "5") Then
+            ElseIf (stmp <> "5") AndAlso (stmp <> "6") AndAlso (stmp <> "7") AndAlso (stmp <> "8") Then
                 MsgBox(AuditLog.FormatRecordText(536, "", ""), MsgBoxStyle.Information, DatabaseModule.Title)
                 btnSelectOldFile.Focus()
                 Return False

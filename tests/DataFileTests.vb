@@ -155,6 +155,48 @@ Public Class DataFileTests
     End Sub
 
     <Fact>
+    Public Sub RepairFromItsButtonFindsTheSetupFileAndCopies()
+        OpenSession()
+        ' The build ships the setup file beside the program; the tests run from the SDK's test host.
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(frmSMUserDataFile_repair).Assembly.Location), "setup"), Path.Combine(TestSession.ProgramFolder, "setup"), True)
+        ' The extension a source must have is a hidden text (""), which a name without one matches.
+        Dim damaged As String = Path.Combine(TestFolder, "damaged")
+        IO.File.Copy(Path.Combine(TestSession.ProgramFolder, "Data/ef_data.mdb"), damaged)
+        Dim repaired As String = NewPath("ef_repaired")
+        Dim form As New frmSMUserDataFile_repair
+        form.txtOldDataFile.Text = damaged
+        form.txtNewDataFile.Text = repaired
+        form.Show()
+        ' The question and the done message.
+        Using answerer As New ModalAnswerer()
+            form.btnOK.PerformClick()
+            Assert.Equal(2, answerer.Boxes)
+        End Using
+        Assert.True(IO.File.Exists(repaired))
+        Assert.Equal("", form.txtOldDataFile.Text)
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UpgradeTakesAVersion8FileAndStopsAtTheMigrationsHiddenTemplate()
+        OpenSession()
+        Dim older As String = CopyOfTemplate("ef_v8")
+        Query(older, "UPDATE SYSTEMSETTING SET DATAVERSION = '8'")
+        Dim upgraded As String = NewPath("ef_upgraded")
+        Dim form As New frmSMUserDataFile_upgrade
+        form.txtOldDataFile.Text = older
+        form.txtNewDataFile.Text = upgraded
+        form.Show()
+        ' The question, the migration's error (its template's name is hidden) and "not upgraded".
+        Using answerer As New ModalAnswerer()
+            form.btnOK.PerformClick()
+            Assert.Equal(3, answerer.Boxes)
+        End Using
+        Assert.False(IO.File.Exists(upgraded))
+        form.Close()
+    End Sub
+
+    <Fact>
     Public Sub UpgradeOfAVersion5FileStopsAtTheFirstStepsHiddenColumns()
         OpenSession()
         Dim older As String = CopyOfTemplate("ef_old")
