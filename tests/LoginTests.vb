@@ -179,8 +179,9 @@ Public Class LoginTests
 
     ''' <summary>
     ''' The setup wizard as the user runs it, each dialog answered once: the company (step 1), the
-    ''' account set from the first business type with the default currency (step 2) and the period
-    ''' from the default year and month (step 3), each box with Yes. The finish (step 7) then refuses:
+    ''' account set from the first business type with the default currency (step 2), the period
+    ''' from the default year and month (step 3), the currency list closed (step 5) and the
+    ''' registration dialog closed (step 6), each box with Yes. The finish (step 7) then refuses:
     ''' the account set holds no counter row (tabconsecutivos), which the step-2 statements held in
     ''' hidden texts would write, so step 7 stays open and the panel does not open.
     ''' </summary>
@@ -203,6 +204,8 @@ Public Class LoginTests
                                            open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmGLInitiateCompanyAccount).btnSave.PerformClick))
                                        ElseIf TypeOf open Is frmGLPeriod Then
                                            open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmGLPeriod).btnOK.PerformClick))
+                                       ElseIf TypeOf open Is frmSMCurrency OrElse TypeOf open Is frmSMRegisterPay Then
+                                           open.BeginInvoke(New MethodInvoker(AddressOf open.Close))
                                        End If
                                    Next
                                End Sub
@@ -211,6 +214,9 @@ Public Class LoginTests
         wizard.TabControl1.SelectedTab = wizard.pageStep2
         wizard.btn2.PerformClick()
         wizard.btn3.PerformClick()
+        wizard.TabControl1.SelectedTab = wizard.pageStep3
+        wizard.btn5.PerformClick()
+        wizard.btn6.PerformClick()
         wizard.TabControl1.SelectedTab = wizard.pageStep4
         wizard.btn7.PerformClick()
         timer.Dispose()
@@ -218,7 +224,7 @@ Public Class LoginTests
         Assert.Equal({"VND|1"}, Query(file, "SELECT CurrencyCode || '|' || CurrencyStatus FROM SysCurrencyTB"))
         Assert.Equal({"1|4|2|2|2"}, Query(file, "SELECT BusinessTypeCode || '|' || FirstGradeLength || '|' || SecondGradeLength || '|' || ThirdGradeLength || '|' || ForthGradeLength FROM ParameterSetupTB"))
         Assert.Equal({Year(Today) & "-01-01"}, Query(file, "SELECT date(YearStartDate) FROM DateDefault"))
-        Assert.Equal({"1", "2", "3"}, Query(file, "SELECT stepnumber FROM GLSetup WHERE stepdoneon IS NOT NULL"))
+        Assert.Equal({"1", "2", "3", "5", "6"}, Query(file, "SELECT stepnumber FROM GLSetup WHERE stepdoneon IS NOT NULL"))
         Assert.True(wizard.btn7.Enabled)
         Assert.True(wizard.Visible)
         Assert.Empty(Main.MdiChildren.OfType(Of frmSMNavigation)())

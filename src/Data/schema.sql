@@ -311,7 +311,7 @@ CREATE TABLE [GLSetup] (
 );
 INSERT INTO [GLSetup] ([stepnumber], [stepdoneon]) VALUES (1, NULL), (2, NULL), (3, NULL), (4, NULL), (5, NULL), (6, NULL), (7, NULL);
 
--- frmGLSetup's last step writes stepdoneon into the first Info row.
+-- frmGLSetup's step 5 wants exactly one row in Info<codw>; codw is empty, so in Info.
 CREATE TABLE [Info] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [stepdoneon] DATETIME
