@@ -11,8 +11,8 @@ Partial Public Class frmAsset_edit
 
     ''' <summary>
     ''' Fills the dialog from the current row of the asset list, according to the operation that
-    ''' list has set. Only delete and read-only copy the row's values; modify just hides the reduce
-    ''' panel.
+    ''' list has set. Modify, delete and read-only copy the row's values; modify also hides the
+    ''' reduce panel.
     ''' </summary>
     Private Sub LoadAssetFromGrid(ByVal sender As Object, ByVal e As System.EventArgs)
         '设置图标
@@ -27,17 +27,14 @@ Partial Public Class frmAsset_edit
         End Try
 
         ' Clearing comes before the Select, so any field a case does not set keeps the cleared
-        ' state. This covers every field in modify, and the reduce fields when the row is not
-        ' marked reduced.
+        ' state: the reduce fields when the row is not marked reduced.
         Me.ClearForm()
         '取得记录
         Dim dgv As DataGridViewRow = Helpers.WorkspaceHelpers.AssetForm.dgvDataList.CurrentRow
         Select Case Helpers.WorkspaceHelpers.AssetForm.mOperation
-            Case OPERATIONTYPEMODIFY
-                ' In modify mode the disposal details are not shown at all, and nothing is read
-                ' from the row.
-                panelReduce.Visible = False
-            Case OPERATIONTYPEDELETE
+            Case OPERATIONTYPEMODIFY, OPERATIONTYPEDELETE
+                ' In modify mode the disposal details are not shown at all; the code stays fixed.
+                panelReduce.Visible = (Helpers.WorkspaceHelpers.AssetForm.mOperation <> OPERATIONTYPEMODIFY)
                 '显示记录
                 btnSave_new.Enabled = False
                 strAssetID.Enabled = False

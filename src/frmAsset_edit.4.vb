@@ -203,7 +203,7 @@ Partial Public Class frmAsset_edit
                 If SaveEditResult() = True Then
                     Me.Close()
                 End If
-            ' The edit path does not trim the code or check it for emptiness before validating.
+            ' The edit path keeps the card's code fixed, so it is neither trimmed nor checked here.
             Case "btnEdit_Click"
                 '检查各项输入是否符合格式要求
                 If Not ValidateInput() Then Exit Sub
@@ -215,8 +215,7 @@ Partial Public Class frmAsset_edit
 
     ' Adds the card as a new tblAssetList row under the code in strAssetID (AssetCardTable, which
     ' the duplicate check reads, is that table's codes). The columns carry the names the asset list
-    ' shows (LoadAssetFromGrid reads them back). Blank dates and numbers are stored as DBNull. A
-    ' failure is logged and gives False.
+    ' shows (LoadAssetFromGrid reads them back). A failure is logged and gives False.
     Private Function SaveEditResult() As Boolean
         Try
             Dim adapter As New OleDbDataAdapter("SELECT * FROM tblAssetList WHERE 资产编号 = ?", AppConfig.DatabaseModule.OpenUseConn())
@@ -225,30 +224,7 @@ Partial Public Class frmAsset_edit
             Dim table As New DataTable
             adapter.Fill(table)
             Dim row As DataRow = table.NewRow()
-            row("资产编号") = strAssetID.Text
-            row("资产名称") = strAssetName.Text
-            row("资产类型") = strAssetType.Text
-            row("八位型号") = strModelNumber.Text
-            row("八位厂家") = strGBCode.Text
-            row("厂商") = strManufacturer.Text
-            row("建造日期") = IIf(IsDate(dtmBuildDate.Text), dtmBuildDate.Text, DBNull.Value)
-            row("数量") = DataConversion.ImeHelper.EmptyStringToDbNull(dblQuantity.Text)
-            row("计量单位") = strMeasureUnit.Text
-            row("单价") = DataConversion.ImeHelper.EmptyStringToDbNull(dblPrice.Text)
-            row("入账日期") = IIf(IsDate(dtmAccountDate.Text), dtmAccountDate.Text, DBNull.Value)
-            row("使用年限") = DataConversion.ImeHelper.EmptyStringToDbNull(intLifeTime.Text)
-            row("折旧方式") = DataConversion.ImeHelper.ToStringOrEmpty(strDepreciationMethod.SelectedValue)
-            row("资产原值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblOriginValue.Text)
-            row("净残值率") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageRate.Text)
-            row("净残值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageValue.Text)
-            row("增加方式") = strAddType.Text
-            row("目前状况") = strCurrentStatus.Text
-            row("存放地点") = strLayPlace.Text
-            row("使用部门") = strUseDepartment.Text
-            row("保存责任人") = strDepositaryPerson.Text
-            row("String1") = String1.Text
-            row("String2") = String2.Text
-            row("备注") = strRemark.Text
+            FillCardRow(row)
             row("permission reduced") = False
             table.Rows.Add(row)
             adapter.Update(table)
@@ -259,7 +235,7 @@ Partial Public Class frmAsset_edit
         End Try
     End Function
 
-    ' Writes the dialog back over the card selected in the asset list, which may take a new code.
+    ' Writes the dialog back over the card selected in the asset list, under its fixed code.
     ' Gives False when that card is no longer there or the save fails.
     Private Function EditResult() As Boolean
         Try
@@ -269,31 +245,7 @@ Partial Public Class frmAsset_edit
             Dim table As New DataTable
             adapter.Fill(table)
             If table.Rows.Count <> 1 Then Return False
-            Dim row As DataRow = table.Rows(0)
-            row("资产编号") = strAssetID.Text
-            row("资产名称") = strAssetName.Text
-            row("资产类型") = strAssetType.Text
-            row("八位型号") = strModelNumber.Text
-            row("八位厂家") = strGBCode.Text
-            row("厂商") = strManufacturer.Text
-            row("建造日期") = IIf(IsDate(dtmBuildDate.Text), dtmBuildDate.Text, DBNull.Value)
-            row("数量") = DataConversion.ImeHelper.EmptyStringToDbNull(dblQuantity.Text)
-            row("计量单位") = strMeasureUnit.Text
-            row("单价") = DataConversion.ImeHelper.EmptyStringToDbNull(dblPrice.Text)
-            row("入账日期") = IIf(IsDate(dtmAccountDate.Text), dtmAccountDate.Text, DBNull.Value)
-            row("使用年限") = DataConversion.ImeHelper.EmptyStringToDbNull(intLifeTime.Text)
-            row("折旧方式") = DataConversion.ImeHelper.ToStringOrEmpty(strDepreciationMethod.SelectedValue)
-            row("资产原值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblOriginValue.Text)
-            row("净残值率") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageRate.Text)
-            row("净残值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageValue.Text)
-            row("增加方式") = strAddType.Text
-            row("目前状况") = strCurrentStatus.Text
-            row("存放地点") = strLayPlace.Text
-            row("使用部门") = strUseDepartment.Text
-            row("保存责任人") = strDepositaryPerson.Text
-            row("String1") = String1.Text
-            row("String2") = String2.Text
-            row("备注") = strRemark.Text
+            FillCardRow(table.Rows(0))
             adapter.Update(table)
             Return True
         Catch ex As Exception
@@ -302,12 +254,41 @@ Partial Public Class frmAsset_edit
         End Try
     End Function
 
+    ' Puts the dialog's fields into a tblAssetList row, for a new card and an edited one alike.
+    ' Blank dates and numbers are stored as DBNull.
+    Private Sub FillCardRow(ByVal row As DataRow)
+        row("资产编号") = strAssetID.Text
+        row("资产名称") = strAssetName.Text
+        row("资产类型") = strAssetType.Text
+        row("八位型号") = strModelNumber.Text
+        row("八位厂家") = strGBCode.Text
+        row("厂商") = strManufacturer.Text
+        row("建造日期") = IIf(IsDate(dtmBuildDate.Text), dtmBuildDate.Text, DBNull.Value)
+        row("数量") = DataConversion.ImeHelper.EmptyStringToDbNull(dblQuantity.Text)
+        row("计量单位") = strMeasureUnit.Text
+        row("单价") = DataConversion.ImeHelper.EmptyStringToDbNull(dblPrice.Text)
+        row("入账日期") = IIf(IsDate(dtmAccountDate.Text), dtmAccountDate.Text, DBNull.Value)
+        row("使用年限") = DataConversion.ImeHelper.EmptyStringToDbNull(intLifeTime.Text)
+        row("折旧方式") = DataConversion.ImeHelper.ToStringOrEmpty(strDepreciationMethod.SelectedValue)
+        row("资产原值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblOriginValue.Text)
+        row("净残值率") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageRate.Text)
+        row("净残值") = DataConversion.ImeHelper.EmptyStringToDbNull(dblSalvageValue.Text)
+        row("增加方式") = strAddType.Text
+        row("目前状况") = strCurrentStatus.Text
+        row("存放地点") = strLayPlace.Text
+        row("使用部门") = strUseDepartment.Text
+        row("保存责任人") = strDepositaryPerson.Text
+        row("String1") = String1.Text
+        row("String2") = String2.Text
+        row("备注") = strRemark.Text
+    End Sub
+
     '检查各项输入是否符合格式要求
     Private Function ValidateInput() As Boolean
-        ' Any code already present in AssetCardTable is refused. The query text is appended to the
-        ' warning.
+        ' A code already present in AssetCardTable is refused, except the edited card's own fixed
+        ' code. The query text is appended to the warning.
         Dim strSelectTemp As String = "SELECT AssetCardID from AssetCardTable"
-        If Text2.TextHelper.StringExists(strAssetID.Text, strSelectTemp) Then
+        If Helpers.WorkspaceHelpers.AssetForm.mOperation <> OPERATIONTYPEMODIFY AndAlso Text2.TextHelper.StringExists(strAssetID.Text, strSelectTemp) Then
             MessageBox.Show(Logging.AuditLog.FormatRecordText(628L, StringTable.StringTable.GetString(249488), StringTable.StringTable.GetString(249498)) & vbCrLf _
             & strSelectTemp, AppConfig.DatabaseModule.Title, _
               MessageBoxButtons.OK, MessageBoxIcon.Warning)

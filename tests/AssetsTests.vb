@@ -157,20 +157,24 @@ Public Class AssetsTests
     Public Sub EditCard()
         Start()
         InsertCard("A001")
+        InsertCard("A002")
         Dim register As SolleVik.frmAsset = OpenRegister()
+        register.dgvDataList.CurrentCell = register.dgvDataList.Rows(1).Cells(0)
+        Dim opened As String = ""
         WhenShown(Of SolleVik.frmAsset_edit)(Sub(card)
-                                                 card.strAssetID.Text = "A002"
+                                                 ' The selected card, its code fixed.
+                                                 opened = card.strAssetID.Text & "|" & card.strAssetName.Text & "|" & card.dblOriginValue.Text & "|" & card.strAssetID.Enabled
                                                  card.strAssetName.Text = "打印机"
-                                                 card.strAssetType.Text = "办公设备"
                                                  card.dblOriginValue.Text = "2400"
                                                  card.btnSave_exit.PerformClick()
                                              End Sub)
         register.btnEdit.PerformClick()
-        Dim saved As DataTable = Query("SELECT * FROM tblAssetList")
-        Assert.Equal(1, saved.Rows.Count)
-        Assert.Equal("A002", saved.Rows(0)("资产编号"))
-        Assert.Equal("打印机", saved.Rows(0)("资产名称"))
-        Assert.Equal(2400.0, saved.Rows(0)("资产原值"))
+        Assert.Equal("A002|电脑|1200|False", opened)
+        Dim saved As DataTable = Query("SELECT * FROM tblAssetList ORDER BY 资产编号")
+        Assert.Equal(2, saved.Rows.Count)
+        Assert.Equal("电脑", saved.Rows(0)("资产名称"))
+        Assert.Equal("打印机", saved.Rows(1)("资产名称"))
+        Assert.Equal(2400.0, saved.Rows(1)("资产原值"))
         register.Close()
     End Sub
 
