@@ -188,7 +188,7 @@ Public Class frmUserDefineReport_new
         If ReportNumberTable.Rows.Count = 0 Then
             newReportNumber = 1
         Else
-            newReportNumber = ReportNumberTable.Rows(0).Item("ReportNumber") + 1
+            newReportNumber = ReportNumberTable.Compute("Max(ReportNumber)", "") + 1
         End If
         Dim reportNumberRow As DataRow
         reportNumberRow = ReportNumberTable.NewRow()
@@ -248,7 +248,7 @@ Public Class frmUserDefineReport_new
         If ReportNumberTable.Rows.Count = 0 Then
             newReportNumber = 1
         Else
-            newReportNumber = ReportNumberTable.Rows(0).Item("ReportNumber") + 1
+            newReportNumber = ReportNumberTable.Compute("Max(ReportNumber)", "") + 1
         End If
 
         ' ChkInput has already made sure SelectedValue is not Nothing. If the source row was

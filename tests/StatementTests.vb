@@ -150,6 +150,23 @@ Public Class StatementTests
     End Sub
 
     <Fact>
+    Public Sub EachNewReportTakesTheNextNumber()
+        Start()
+        For Each name As String In {"First new", "Second new"}
+            Dim dialog As New frmUserDefineReport_new()
+            dialog.Show()
+            dialog.txtReportName.Text = name
+            dialog.labelEmptyReport.Checked = True
+            AnswerMessageBox(DialogResult.OK)
+            dialog.btnOK.PerformClick()
+        Next
+        ' The sample's report is number 1.
+        Dim made As DataTable = Rows("SELECT ReportNumber FROM ReportNumber WHERE ReportName IN ('First new', 'Second new') ORDER BY ID")
+        Assert.Equal({2, 3}, made.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
+        Assert.Equal(99, Rows("SELECT * FROM ReportColType WHERE ReportNumber = 3").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub ReportListRefusesToImportAMissingFile()
         Start()
         Dim dialog As New frmUserDefineReport_new()
