@@ -175,7 +175,7 @@ Public Class frmSMCheckAccountData
             ' Заполним таблицу
             objAdapter.Fill(objTable)
 
-            If objTable.Rows.Count = 0 Then
+            If objTable.Rows.Count > 0 Then
                 txtResult.Text = txtResult.Text & " - ошибка." & vbCrLf
                 Return False
             End If
@@ -198,7 +198,7 @@ Public Class frmSMCheckAccountData
             End If
 
             ' The correlated IN returns each document once, however many entries it has.
-            sSQL = "SELECT Document.document_id, Document.document_date, Document.document_account_id FROM Document 
+            sSQL = "SELECT Document.document_id, Document.document_date, Document.document_account_id, Document.document_active FROM Document 
                     WHERE  Document.document_id IN(Select Entry.entry_document_id " & _
                                                    "From Entry WHERE Document.document_id=Entry.entry_document_id)"
 

@@ -243,6 +243,24 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub CheckDataReportsAnEntryWithoutItsDocument()
+        Start("0705")
+        Dim clean As String = "", orphan As String = ""
+        WhenShown(Of frmSMCheckAccountData)(Sub(f)
+                                                UserClick(f.btnStart)
+                                                clean = f.txtResult.Text
+                                                ' No job writes entries: one whose document is missing.
+                                                Run("INSERT INTO Entry (entry_account_id, entry_document_id) VALUES (1, 99)")
+                                                UserClick(f.btnStart)
+                                                orphan = f.txtResult.Text
+                                                f.Close()
+                                            End Sub)
+        PanelClick(Function(n) n.FunctionText0705)
+        Assert.DoesNotContain("Принадлежность в учетных периодах - ошибка.", clean)
+        Assert.Contains("Принадлежность в учетных периодах - ошибка.", orphan)
+    End Sub
+
+    <Fact>
     Public Sub PanelClosesAllWindows()
         Start()
         UserClick(Mdi.ToolButton_Calculator)
