@@ -162,7 +162,7 @@ Public Class frmGLJournal_filter
             If Not checkErrorData() Then Exit Sub
             Dim strCriteria As String = ""
             If strJournalID.TextLength > 0 Then
-                strCriteria &= " upper(journalid) = N'" & Replace(strJournalID.Text, "'", "''") & "'"
+                strCriteria &= " and upper(journalid) = N'" & Replace(strJournalID.Text, "'", "''") & "'"
             End If
             'Date data
             If dtmStartDate.Text.Length > 0 And dtmEndDate.Text.Length > 0 Then
