@@ -27,6 +27,10 @@ Namespace Global.System.Data.OleDb
             Dim text As String = Mask(sql, literals)
 
             text = Regex.Replace(text, "#([^#\r\n]*)#", Function(m) Keep(literals, DateLiteral(m.Groups(1).Value)))
+            ' Jet compares a quoted date with a date column as a date: 'M/d/yyyy h:mm:ss AM' compared with a
+            ' column (=, <>, <, >, <=, >=, BETWEEN .. AND ..) becomes the stored form. Other quoted text stays.
+            text = Regex.Replace(text, "(?<=[\w" & NameEnd & "]\s*(<>|<=|>=|[=<>]|\bBETWEEN|\bBETWEEN\s*" & StringStart & "\d+" & StringEnd & "\s*AND)\s*)" & StringStart & "(\d+)" & StringEnd,
+                                 Function(m) QuotedDate(literals, Integer.Parse(m.Groups(2).Value), m.Value), RegexOptions.IgnoreCase)
             text = Regex.Replace(text, "\bDELETE\s+\*\s*FROM\b", "DELETE FROM", RegexOptions.IgnoreCase)
             text = MoveTopToLimit(text)
             ' Jet stores True as -1, SQLite as 1: a test "= True" takes any non-zero value. An UPDATE's
@@ -105,6 +109,16 @@ Namespace Global.System.Data.OleDb
             Dim value As Date = ToDate(text.Trim())
             If value = Date.MinValue Then Return "'" & text.Trim().Replace("'", "''") & "'"
             Return "'" & value.ToString(StoredDateFormat, CultureInfo.InvariantCulture) & "'"
+        End Function
+
+        ' A kept quoted literal that reads as a date (with a date separator) is rewritten in place.
+        Private Shared Function QuotedDate(ByVal literals As Collections.Generic.List(Of String), ByVal index As Integer, ByVal token As String) As String
+            Dim text As String = literals(index).Substring(1, literals(index).Length - 2)
+            Dim value As Date
+            If text.IndexOfAny({"-"c, "/"c}) > 0 AndAlso Date.TryParseExact(text.Trim(), DateFormats, CultureInfo.InvariantCulture, DateTimeStyles.None, value) Then
+                literals(index) = "'" & StoredDate(value) & "'"
+            End If
+            Return token
         End Function
 
         ' SELECT [DISTINCT] TOP n ... becomes SELECT [DISTINCT] ... LIMIT n, the LIMIT going at the end
