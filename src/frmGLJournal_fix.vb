@@ -5,12 +5,13 @@ Option Compare Text
 ''' gaps that batch audit, batch post and period close warn of. Within each month's prefix (GJE,
 ''' year, month, as VoucherDb.GenerateVoucherNumber gives) the vouchers keep their order and are
 ''' numbered 0001, 0002, ... The new number goes to every column that holds the voucher's number:
-''' the voucher list (GLJournal) and the voucher headers and lines (tblVouchers, tblVouchersSub).
+''' the voucher list (GLJournal), the filter's lines (FXJOURD) and the voucher headers and lines
+''' (tblVouchers, tblVouchersSub).
 ''' </summary>
 Public Class frmGLJournal_fix
 
     ''' <summary>Table and column pairs that hold a voucher number.</summary>
-    Private Shared ReadOnly NumberColumns As String(,) = {{"GLJournal", "凭证编号"}, {"GLJournal", "VoucherNo"}, {"tblVouchers", "Journal"}, {"tblVouchersSub", "Journal"}}
+    Private Shared ReadOnly NumberColumns As String(,) = {{"GLJournal", "凭证编号"}, {"GLJournal", "VoucherNo"}, {"GLJournal", "strJournalID"}, {"GLJournal", "journalid"}, {"GLJournal", "CodeID"}, {"FXJOURD", "journalid"}, {"tblVouchers", "Journal"}, {"tblVouchersSub", "Journal"}}
 
     Private mDT_voucher As DataTable
 
