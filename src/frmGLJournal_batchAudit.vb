@@ -273,9 +273,8 @@ Public Class frmGLJournal_batchAudit
     Private Sub dgvDataList1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDataList1.CellDoubleClick
         Try
             ' Double-clicking a header passes RowIndex -1. The lookup then throws and the empty
-            ' Catch ignores it. Column names are matched without regard to case, so "summary"
-            ' finds the Summary column.
-            VoucherDb.OpenVoucher(Me.dgvDataList1.Rows(e.RowIndex).Cells("summary").Value)
+            ' Catch ignores it. The row's ID is the voucher ID that LoadSpecialVoucher looks up.
+            VoucherDb.OpenVoucher(Me.dgvDataList1.Rows(e.RowIndex).Cells("ID").Value)
         Catch
         End Try
     End Sub
@@ -545,14 +544,14 @@ Public Class frmGLJournal_batchAudit
 
     Private Sub dgvDataList2_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDataList2.CellDoubleClick
         Try
-            VoucherDb.OpenVoucher(Me.dgvDataList2.Rows(e.RowIndex).Cells("summary").Value)
+            VoucherDb.OpenVoucher(Me.dgvDataList2.Rows(e.RowIndex).Cells("ID").Value)
         Catch
         End Try
     End Sub
 
     Private Sub dgvDataList3_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDataList3.CellDoubleClick
         Try
-            VoucherDb.OpenVoucher(Me.dgvDataList3.Rows(e.RowIndex).Cells("summary").Value)
+            VoucherDb.OpenVoucher(Me.dgvDataList3.Rows(e.RowIndex).Cells("ID").Value)
         Catch
         End Try
     End Sub
