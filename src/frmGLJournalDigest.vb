@@ -186,9 +186,10 @@ Public Class frmGLJournalDigest
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
         Try
-            ' Commits the cell being edited into the DataTable, so GetChanges below sees it.
+            ' Commits the cell being edited, then its row through the form's binding, into the
+            ' DataTable, so GetChanges below sees it.
             Me.dgvDataList.EndEdit()
-            Me.Validate()
+            Me.BindingContext(DS_Batch_TempSum).EndCurrentEdit()
         Catch ex As Exception
             MessageBox.Show(AuditLog.FormatRecordText(490, "不允許空數據!!!", ""), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
