@@ -430,7 +430,7 @@ Partial Public Class frmSMNavigation
     ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles btnHelpFile.Click, labelHelpFile.Click
 
-        Call AppConfig.DatabaseModule.CloseAllBars()
+        Call AppConfig.DatabaseModule.CloseAllBars(Me)
 
     End Sub
 

@@ -372,11 +372,12 @@ Module DatabaseModule
     ''' <summary>
     ''' Closes the job windows still open (those in frmMDI.mFormList), so that the account set now
     ''' opened starts without the windows of the one used before. The list is copied first because
-    ''' each window takes itself out of it as it closes.
+    ''' each window takes itself out of it as it closes. The window given as keep (the function
+    ''' panel's own close-all item) stays open.
     ''' </summary>
-    Public Sub CloseAllBars()
+    Public Sub CloseAllBars(Optional ByVal keep As Form = Nothing)
         For Each openForm As Form In My.Forms.frmMDI.mFormList.ToArray()
-            openForm.Close()
+            If openForm IsNot keep Then openForm.Close()
         Next
     End Sub
 End Module
