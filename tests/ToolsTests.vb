@@ -213,7 +213,9 @@ Public Class ToolsTests
         Start(SolleVik.My.Resources.Resource.ModuloGL0202)
         Configuration.DateRangeStore.StartDate = #1/1/2024#
         Configuration.DateRangeStore.EndDate = #1/31/2024#
-        Run("INSERT INTO GLJournal (凭证编号, VoucherNo, 凭证日期) VALUES ('GJE24010001', 'GJE24010001', '2024-01-03 00:00:00'), ('GJE24010003', 'GJE24010003', '2024-01-10 00:00:00'), ('GJE24010007', 'GJE24010007', '2024-01-20 00:00:00')")
+        Run("INSERT INTO GLJournal (凭证编号, 凭证日期) VALUES ('GJE24010001', '2024-01-03 00:00:00'), ('GJE24010003', '2024-01-10 00:00:00'), ('GJE24010007', '2024-01-20 00:00:00')")
+        Run("UPDATE GLJournal SET VoucherNo = 凭证编号, strJournalID = 凭证编号, journalid = 凭证编号, CodeID = 凭证编号")
+        Run("INSERT INTO FXJOURD (journalid, accountid) VALUES ('GJE24010003', '1001'), ('GJE24010007', '1002')")
         Run("INSERT INTO tblVouchers (strVoucherID, Journal) VALUES ('V7', 'GJE24010007')")
         Run("INSERT INTO tblVouchersSub (Journal, strAccountCode) VALUES ('GJE24010003', '1001'), ('GJE24010007', '1002')")
         WhenShown(Of frmGLJournal_fix)(Sub(f)
@@ -222,7 +224,10 @@ Public Class ToolsTests
                                        End Sub)
         PanelClick(Function(n) n.FunctionText0106)
         Assert.Equal({"GJE24010001", "GJE24010002", "GJE24010003"}, Values("select 凭证编号 from GLJournal order by 凭证日期"))
-        Assert.Equal({"GJE24010001", "GJE24010002", "GJE24010003"}, Values("select VoucherNo from GLJournal order by 凭证日期"))
+        For Each column As String In {"VoucherNo", "strJournalID", "journalid", "CodeID"}
+            Assert.Equal({"GJE24010001", "GJE24010002", "GJE24010003"}, Values("select " & column & " from GLJournal order by 凭证日期"))
+        Next
+        Assert.Equal({"GJE24010002", "GJE24010003"}, Values("select journalid from FXJOURD order by accountid"))
         Assert.Equal("GJE24010003", Rows("select Journal from tblVouchers where strVoucherID = 'V7'").Rows(0)(0))
         Assert.Equal({"GJE24010002", "GJE24010003"}, Values("select Journal from tblVouchersSub order by strAccountCode"))
     End Sub
@@ -242,14 +247,18 @@ Public Class ToolsTests
         Assert.False(keypad.Visible)
     End Sub
 
+    ' The panel, open as after login, closes the job windows and stays open.
     <Fact>
     Public Sub PanelClosesAllWindows()
         Start()
-        UserClick(Mdi.ToolButton_Calculator)
-        PanelClick(Function(n) n.FunctionText0703)
-        Assert.Equal(2, Mdi.MdiChildren.Length)
-        PanelClick(Function(n) n.labelHelpFile)
-        Assert.Empty(Mdi.MdiChildren)
-        Assert.Empty(Mdi.mFormList)
+        Using nav As New frmSMNavigation With {.MdiParent = Mdi}
+            nav.Show()
+            UserClick(Mdi.ToolButton_Calculator)
+            UserClick(nav.FunctionText0703)
+            Assert.Contains(Mdi.MdiChildren, Function(f) TypeOf f Is frmSMCalc)
+            UserClick(nav.labelHelpFile)
+            Assert.Equal({nav}, Mdi.MdiChildren)
+            Assert.Equal({nav}, Mdi.mFormList.ToArray())
+        End Using
     End Sub
 End Class

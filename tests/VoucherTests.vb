@@ -100,6 +100,44 @@ Public Class VoucherTests
     End Sub
 
     <Fact>
+    Public Sub FilterByVoucherNumberListsThatVoucher()
+        Start()
+        AddVoucher(1, "GJE24010001", "2024-01-05 00:00:00")
+        AddVoucher(2, "GJE24010002", "2024-01-06 00:00:00")
+        AddVoucher(3, "GJE24010003", "2024-01-07 00:00:00")
+        Execute("INSERT INTO FXJOURD (journalid) VALUES ('GJE24010001'), ('GJE24010002'), ('GJE24010003')")
+        Using list As frmGLJournal = OpenList()
+            WhenShown(Of frmGLJournal_filter)(Sub(filter)
+                                                   filter.labelUserParameter.Checked = True
+                                                   filter.strJournalID.Text = "GJE24010002"
+                                                   filter.btnOK.PerformClick()
+                                               End Sub)
+            list.btnFilter.PerformClick()
+            Assert.Equal(1, list.dgvVoucherList.RowCount)
+            Assert.Equal("GJE24010002", list.dgvVoucherList.Rows(0).Cells("凭证编号").Value)
+        End Using
+    End Sub
+
+    ' The filter writes its dates as 'M/d/yyyy h:mm:ss AM' text, which is compared with the stored dates as dates.
+    <Fact>
+    Public Sub FilterFromADateListsTheVouchersFromIt()
+        Start()
+        AddVoucher(1, "GJE24010001", "2024-01-05 00:00:00")
+        AddVoucher(2, "GJE24010002", "2024-01-20 00:00:00")
+        Execute("INSERT INTO FXJOURD (journalid, accountingdate) VALUES ('GJE24010001', '2024-01-05 00:00:00'), ('GJE24010002', '2024-01-20 00:00:00')")
+        Using list As frmGLJournal = OpenList()
+            WhenShown(Of frmGLJournal_filter)(Sub(filter)
+                                                   filter.labelUserParameter.Checked = True
+                                                   filter.dtmStartDate.Text = "2024-01-10"
+                                                   filter.btnOK.PerformClick()
+                                               End Sub)
+            list.btnFilter.PerformClick()
+            Assert.Equal(1, list.dgvVoucherList.RowCount)
+            Assert.Equal("GJE24010002", list.dgvVoucherList.Rows(0).Cells("凭证编号").Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewVoucherStartsWithTheMonthsFirstNumber()
         Start()
         Using list As frmGLJournal = OpenList()
@@ -242,6 +280,22 @@ Public Class VoucherTests
     End Sub
 
     <Fact>
+    Public Sub BatchAuditDoubleClickOpensThatVoucher()
+        Start()
+        AddVoucher(1, "GJE24010001", "2024-01-05 00:00:00")
+        AddVoucher(2, "GJE24010002", "2024-01-06 00:00:00")
+        Using audit As New frmGLJournal_batchAudit
+            audit.Show()
+            Dim grid As DataGridView = audit.dgvDataList1
+            grid.GetType().GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(0, 1)})
+        End Using
+        Using list As frmGLJournal = Helpers.WorkspaceHelpers.GlJournalForm
+            Assert.Equal(1, list.dgvVoucherList.RowCount)
+            Assert.Equal("GJE24010002", list.dgvVoucherList.Rows(0).Cells("凭证编号").Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BatchPostListsThePendingAdjustments()
         Start()
         Execute("INSERT INTO GL_Adjustment_Hdr_Dtl_VW (Adjustment_Hdr_Dtl_Id, Comp_Cde, Trans_Date, Trans_Amount, Posted_Ind) VALUES (11, 'C1', '2024-02-01 00:00:00', 250, 0)")
@@ -287,15 +341,25 @@ Public Class VoucherTests
         Assert.Equal(8, AppData.VoucherDb.ReadMaxAttempts())
     End Sub
 
+    ' Two summaries typed in the grid: entering its new row, Mono's grid adds an empty row above the
+    ' one typed in; the second summary goes there and is still being typed when Save is pressed.
     <Fact>
-    Public Sub StandardSummaryIsSaved()
+    Public Sub TypedSummariesAreSaved()
         Start()
         Using digest As New frmGLJournalDigest
             digest.Show()
-            Dim table As DataTable = DirectCast(digest.dgvDataList.DataSource, DataTable)
-            table.Rows.Add("Office rent")
+            Dim grid As DataGridView = digest.dgvDataList
+            grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells("cDigest")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "Office rent"
+            grid.CurrentCell = grid.Rows(0).Cells("cDigest")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "Travel"
             digest.btnSave.PerformClick()
         End Using
-        Assert.Equal("Office rent", Query("SELECT cDigest FROM digest").Rows(0)(0))
+        Using digest As New frmGLJournalDigest
+            digest.Show()
+            Assert.Equal({"Office rent", "Travel"}, DirectCast(digest.dgvDataList.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("cDigest").ToString()).OrderBy(Function(t) t).ToArray())
+        End Using
     End Sub
 End Class
