@@ -84,16 +84,24 @@ Public Class frmSMLogin
     End Sub
 
     ''' <summary>
-    ''' The password of USERLOGIN's user (the owner that frmMDI's first run adds, stored as typed), of
+    ''' The password of tblUserCreation's user (hashed as frmSMChangePassword keeps it), of
+    ''' USERLOGIN's user (the owner that frmMDI's first run adds, stored as typed), of
     ''' the owner frmSMUserDataFile_new gives a new data file (hashed in UserInfo) or of a user added
     ''' in frmSMUserPermission_newUser (hashed in tbSMUserPermission), read from the chosen file before
-    ''' anything is switched to it. Passwords match case-sensitively.
+    ''' anything is switched to it. Passwords match case-sensitively. The password prompt
+    ''' (PermissionGuard.CacheRefresher.fPasswordValidate) checks here too.
     ''' </summary>
-    Friend Function IsValidUser(ByVal dataFile As String, ByVal userName As String, ByVal password As String) As Boolean
+    Friend Shared Function IsValidUser(ByVal dataFile As String, ByVal userName As String, ByVal password As String) As Boolean
         Dim fileConnstr As String = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataFile
         Try
             Dim table As New DataTable
-            Dim adapter As New OleDbDataAdapter("SELECT PASSWORD FROM USERLOGIN WHERE USERNAME = ?", fileConnstr)
+            Dim adapter As New OleDbDataAdapter("SELECT UserPassword FROM tblUserCreation WHERE UserName = ?", fileConnstr)
+            adapter.SelectCommand.Parameters.AddWithValue("@UserName", userName)
+            adapter.Fill(table)
+            If table.Rows.Count > 0 Then Return String.Equals(ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0)), CryptoHelpers.PasswordHasher.HashPassword(password, "YOUR_ENCRYPTION_KEY"))
+
+            table = New DataTable
+            adapter = New OleDbDataAdapter("SELECT PASSWORD FROM USERLOGIN WHERE USERNAME = ?", fileConnstr)
             adapter.SelectCommand.Parameters.AddWithValue("@USERNAME", userName)
             adapter.Fill(table)
             If table.Rows.Count > 0 Then Return String.Equals(ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0)), password)

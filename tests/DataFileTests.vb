@@ -111,9 +111,19 @@ Public Class DataFileTests
         Assert.Equal({"1"}, Query(MainFile, "SELECT count(*) FROM TB_MENSAGENS_BOX WHERE MEMO2 = 'frmSMUserDataFile_newForm.btnOK_Click'"))
         Assert.True(form.Visible)
         form.Close()
-        ' The owner logs in to the new file.
-        Assert.True(New frmSMLogin().IsValidUser(file, "alice", "s3cret"))
-        Assert.False(New frmSMLogin().IsValidUser(file, "alice", "wrong"))
+        ' The owner logs in to the new file: a wrong password is refused, the right one opens it.
+        Using login As New frmSMLogin, answer As New ModalAnswerer
+            login.Show()
+            login.txtDataFile.Text = file
+            login.txtUserName.Text = "alice"
+            login.txtPassword.Text = "wrong"
+            login.btnOK.PerformClick()
+            Assert.Equal(1, answer.Boxes)
+            login.txtPassword.Text = "s3cret"
+            login.btnOK.PerformClick()
+        End Using
+        Assert.Equal(file, AppConfig.DatabaseModule.DBName)
+        Helpers.WorkspaceHelpers.GlSetupForm.Close()
     End Sub
 
     <Fact>

@@ -25,8 +25,7 @@ Public NotInheritable Class CacheRefresher
 
     ''' <summary>
     ''' Asks the logged-in user (Security.RecordLookup.FilterValue) for the password again and
-    ''' checks it: against USERLOGIN.PASSWORD, stored as typed (frmMDI writes the owner so), or,
-    ''' for a user added in frmSMUserPermission_newUser, against the hash in tbSMUserPermission.
+    ''' checks it as the login does (frmSMLogin.IsValidUser), on the data file in use.
     ''' Cancel or a wrong password gives False; a wrong one also shows message 16.
     ''' </summary>
     Public Shared Function fPasswordValidate() As Boolean
@@ -34,20 +33,7 @@ Public NotInheritable Class CacheRefresher
         Dim typed As String = AskPassword(userName)
         If typed Is Nothing Then Return False
 
-        Dim table As New DataTable
-        Dim adapter As New OleDbDataAdapter("SELECT PASSWORD FROM USERLOGIN WHERE USERNAME = ?", AppConfig.DatabaseModule.OpenUseConn())
-        adapter.SelectCommand.Parameters.AddWithValue("@USERNAME", userName)
-        adapter.Fill(table)
-        Dim valid As Boolean
-        If table.Rows.Count > 0 Then
-            valid = (DataConversion.ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0)) = typed)
-        Else
-            table = New DataTable
-            adapter = New OleDbDataAdapter("SELECT mUserPassword FROM tbSMUserPermission WHERE mUserName = ?", AppConfig.DatabaseModule.OpenUseConn())
-            adapter.SelectCommand.Parameters.AddWithValue("@mUserName", userName)
-            adapter.Fill(table)
-            valid = table.Rows.Count > 0 AndAlso DataConversion.ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0)) = CryptoHelpers.PasswordHasher.HashPassword(typed, "P_")
-        End If
+        Dim valid As Boolean = frmSMLogin.IsValidUser(AppConfig.DatabaseModule.DBName, userName, typed)
         If Not valid Then
             MessageBox.Show(Logging.AuditLog.FormatRecordText(16, "", ""), AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
