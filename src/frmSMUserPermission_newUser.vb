@@ -84,8 +84,9 @@ Public Class frmSMUserPermission_newUser
             ' Rows for the current company whose mUserName is '****' act as the template. Each one
             ' becomes a permission row for the new user, unlocked. If there are none, the user
             ' gets no permission rows.
-            strSql = "SELECT * FROM tbSMUserCompany WHERE mCompanyId = " & Security.RecordLookup.FilterValue & " AND mUserName ='****'"
+            strSql = "SELECT * FROM tbSMUserCompany WHERE mCompanyId = ? AND mUserName ='****'"
             OleDbDataAdapter = New OleDb.OleDbDataAdapter(strSql, AppConfig.DatabaseModule.OpenUseConn())
+            OleDbDataAdapter.SelectCommand.Parameters.AddWithValue("@mCompanyId", Security.RecordLookup.FilterValue)
             cb = New OleDb.OleDbCommandBuilder(OleDbDataAdapter)
             DataTable = New DataTable
             OleDbDataAdapter.Fill(DataTable)

@@ -399,7 +399,7 @@ Public Class MasterTests
     ' ----- 0801 change one's own password -----
 
     <Fact>
-    Public Sub ChangeOwnPasswordRefusesAWrongOldOne()
+    Public Sub ChangeOwnPasswordRefusesAWrongOldOneAndTheNewOneLogsIn()
         Start()
         Modal("frmSMChangePassword", Sub(f)
                                          Dim dialog As frmSMChangePassword = CType(f, frmSMChangePassword)
@@ -412,56 +412,79 @@ Public Class MasterTests
                                          dialog.txtOldPassword.Text = "1"
                                          Answer(DialogResult.OK, AddressOf dialog.btnSave.PerformClick)
                                      End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0801))
-        Assert.Equal(CryptoHelpers.PasswordHasher.HashPassword("2", "YOUR_ENCRYPTION_KEY"), Query("SELECT UserPassword FROM tblUserCreation WHERE UserName = 'Owner'").Rows(0)(0))
+        ' The login takes the new password and refuses the old one.
+        Using login As New frmSMLogin
+            login.Show()
+            login.txtPassword.Text = "1"
+            Answer(DialogResult.OK, AddressOf login.btnOK.PerformClick)
+            Assert.True(login.Visible)
+            login.txtPassword.Text = "2"
+            login.btnOK.PerformClick()
+            Assert.False(login.Visible)
+        End Using
+        Helpers.WorkspaceHelpers.NavigationForm.Close()
     End Sub
 
     ' ----- 0802 users and permissions -----
 
+    ' Adds a user through the panel's New user dialog.
+    Private Shared Sub NewUser(ByVal manager As frmSMUserPermission, ByVal name As String, ByVal password As String)
+        Modal("frmSMUserPermission_newUser", Sub(f)
+                                                 Dim dialog As frmSMUserPermission_newUser = CType(f, frmSMUserPermission_newUser)
+                                                 dialog.strUserName.Text = name
+                                                 dialog.strPassword.Text = password
+                                                 dialog.strConfirmPassword.Text = password
+                                                 dialog.btnSave.PerformClick()
+                                             End Sub, AddressOf manager.btnNewUser.PerformClick)
+    End Sub
+
+    Private Shared Function Users(ByVal manager As frmSMUserPermission) As String()
+        Return manager.dgvUserList.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("UserCode").Value)).ToArray()
+    End Function
+
     <Fact>
-    Public Sub AddedUserLogsInAndIsRefusedWhatWasNotGranted()
+    Public Sub AddedUserIsListedLogsInAndIsRefusedWhatWasNotGranted()
         Start()
         Using manager As New frmSMUserPermission
             manager.Show()
-            Modal("frmSMUserPermission_newUser", Sub(f)
-                                                     Dim dialog As frmSMUserPermission_newUser = CType(f, frmSMUserPermission_newUser)
-                                                     dialog.strUserName.Text = "clerk"
-                                                     dialog.strPassword.Text = "pw"
-                                                     dialog.strConfirmPassword.Text = "pw"
-                                                     dialog.btnSave.PerformClick()
-                                                     dialog.Close()
-                                                 End Sub, AddressOf manager.btnNewUser.PerformClick)
-            ' The user is saved; the rights template is then looked up by the user's name as the
-            ' company (frmSMUserPermission_newUser.vb:87), which the SQL refuses, so the user gets no
-            ' rights, and the list (of SM_User) does not show the user.
-            Assert.Contains("newUser", Logged())
-            Assert.Equal(0, manager.dgvUserList.RowCount)
+            Assert.Equal({"Owner"}, Users(manager))
+            NewUser(manager, "clerk", "pw")
+            Assert.Equal({"clerk", "Owner"}, Users(manager))
         End Using
+        Assert.DoesNotContain("frmSMUserPermission", Logged())
         Using login As New frmSMLogin
-            Assert.True(login.IsValidUser(DatabaseModule.DBName, "clerk", "pw"))
-            Assert.False(login.IsValidUser(DatabaseModule.DBName, "clerk", "PW"))
+            login.Show()
+            login.txtUserName.Text = "clerk"
+            login.txtPassword.Text = "pw"
+            login.btnOK.PerformClick()
         End Using
-        Security.RecordLookup.FilterValue = "clerk"
-        Security.RecordLookup.LoadRows()
+        Helpers.WorkspaceHelpers.NavigationForm.Close()
+        Assert.Equal("clerk", Security.RecordLookup.FilterValue)
         Assert.False(Security.RecordLookup.ContainsValue("0802"))
     End Sub
 
     <Fact>
     Public Sub TickRightsSaveAndDeleteAUser()
         Start()
-        Execute("INSERT INTO SM_User (usercode) VALUES ('Owner'), ('clerk')")
-        Execute("INSERT INTO sm_permission (usercode, permission_code, permission_value) VALUES ('clerk', 'SMLocalOption', 0), ('clerk', 'SMSysError', 1), ('Owner', 'SMLocalOption', 1)")
         Using manager As New frmSMUserPermission
             manager.Show()
-            Assert.DoesNotContain("refreshUserList", Logged())
-            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("UserCode").Value) = "clerk").Cells("UserCode")
-            Assert.True(manager.SMSysError.Checked)
-            manager.SMLocalOption.Checked = True
+            NewUser(manager, "clerk", "pw")
+            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "clerk")).Cells("UserCode")
+            manager.btnCheckAll.PerformClick()
+            manager.SMSysError.Checked = False
             manager.btnSave.PerformClick()
-            Assert.Equal(2, Query("SELECT * FROM sm_permission WHERE usercode = 'clerk' AND permission_value = 1").Rows.Count)
-            Answer(DialogResult.Yes, AddressOf manager.btnDeleteUser.PerformClick)
-            Assert.Equal(1, manager.dgvUserList.RowCount)
         End Using
-        Assert.Equal("Owner", Query("SELECT usercode FROM SM_User").Rows.Cast(Of DataRow)().Single()(0))
+        Using manager As New frmSMUserPermission
+            manager.Show()
+            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "clerk")).Cells("UserCode")
+            Dim boxes As CheckBox() = manager.pagePermission.Controls.OfType(Of CheckBox)().ToArray()
+            Assert.Equal({"SMSysError"}, boxes.Where(Function(b) Not b.Checked).Select(Function(b) b.Name).ToArray())
+            manager.btnCheckNone.PerformClick()
+            Assert.DoesNotContain(boxes, Function(b) b.Checked)
+            Answer(DialogResult.Yes, AddressOf manager.btnDeleteUser.PerformClick)
+            Assert.Equal({"Owner"}, Users(manager))
+        End Using
+        Assert.DoesNotContain("frmSMUserPermission", Logged())
     End Sub
 
     ' ----- 0803 local display options -----

@@ -194,11 +194,13 @@ CREATE TABLE [TB10001] (
     [A0004] DATETIME
 );
 
--- Security.RecordLookup: the rights (A0002) each user (A0001) holds (A0003).
+-- Security.RecordLookup: the rights (A0002) each user (A0001) holds (A0003); frmSMUserPermission
+-- shows and saves them (a right it adds is named after its check box)  [builder ins+upd].
 CREATE TABLE [TB10004] (
     [A0001] TEXT COLLATE NOCASE,
     [A0002] TEXT COLLATE NOCASE,
-    [A0003] BIT
+    [A0003] BIT,
+    PRIMARY KEY ([A0001], [A0002])
 );
 -- The owner that frmMDI's first run adds holds every right the code checks: the function panel's
 -- keys (those held in hidden texts come out as ''), and the keys the jobs check.
@@ -1304,14 +1306,6 @@ CREATE TABLE [SM_Currency] (
     [CreateDateTime] DATETIME,
     [LastUpdateDateTime] DATETIME
 );
--- frmSMUserPermission  [builder upd]
--- frmSMUserPermission: one row per user and right (the right is named after its check box).
-CREATE TABLE [sm_permission] (
-    [permission_code] TEXT COLLATE NOCASE,
-    [permission_value] BIT,
-    [usercode] TEXT COLLATE NOCASE,
-    PRIMARY KEY ([usercode], [permission_code])
-);
 -- frmSMUnit  [builder ins+upd]
 CREATE TABLE [SM_UNIT] (
     [Active] BIT,
@@ -1320,11 +1314,9 @@ CREATE TABLE [SM_UNIT] (
     [UNIT_ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [UNIT_NO] TEXT COLLATE NOCASE
 );
--- frmSMUserPermission  [builder del]
--- frmSMUserPermission: the user list, whose grid column it names UserCode.
-CREATE TABLE [SM_User] (
-    [UserCode] TEXT COLLATE NOCASE PRIMARY KEY
-);
+-- frmSMUserPermission: the user list, whose grid column it names UserCode: the users of
+-- tblUserCreation (the owner) and those frmSMUserPermission_newUser adds.
+CREATE VIEW [SM_User] AS SELECT [UserName] AS [UserCode] FROM [tblUserCreation] UNION SELECT [mUserName] FROM [tbSMUserPermission];
 -- frmGLSetup
 -- The company that frmSMCompanySetup keeps in PrintCheckSetup.
 CREATE VIEW [SMCompany] AS SELECT * FROM [PrintCheckSetup];
@@ -1685,9 +1677,9 @@ CREATE TABLE [tbSMUserCompany] (
     [mPermissionID] INT,
     [mUserName] TEXT COLLATE NOCASE
 );
--- frmSMUserPermission_newUser  [builder ins]
+-- frmSMUserPermission_newUser  [builder ins], frmSMUserPermission  [builder del]
 CREATE TABLE [tbSMUserPermission] (
-    [mUserName] TEXT COLLATE NOCASE,
+    [mUserName] TEXT COLLATE NOCASE PRIMARY KEY,
     [mUserPassword] TEXT COLLATE NOCASE
 );
 -- frmAccountBook_userDefineItem  [builder ins]
