@@ -70,7 +70,7 @@ Public Class frmSMUserPermission
 
     Private Sub config_RefreshUserPermissionView(ByVal usercode As String)
         Try
-            Dim commandStr As String = "select * from TB10004 where A0001 = ?"
+            Dim commandStr As String = "select * from sm_permission where usercode = ?"
             Dim da As New OleDb.OleDbDataAdapter(commandStr, DatabaseModule.OpenUseConn())
             ' OleDb binds "?" markers by position, so the parameter name is not matched against
             ' the SQL.
@@ -86,8 +86,8 @@ Public Class frmSMUserPermission
                     ' The stored permission code picks the check box through
                     ' WorkspaceHelpers.FindControlByName; any row whose lookup or assignment fails
                     ' is skipped by the inner Catch and the remaining rows still apply.
-                    Dim oControl As CheckBox = CType(WorkspaceHelpers.FindControlByName(Me, CStr(permissionRow("A0002"))), CheckBox)
-                    oControl.Checked = CBool(permissionRow("A0003"))
+                    Dim oControl As CheckBox = CType(WorkspaceHelpers.FindControlByName(Me, CStr(permissionRow("permission_code"))), CheckBox)
+                    oControl.Checked = CBool(permissionRow("permission_value"))
                 Catch
                 End Try
             Next
@@ -214,28 +214,28 @@ Public Class frmSMUserPermission
 
             Dim usercode As String = CStr(dgvUserList.CurrentRow.Cells("UserCode").Value)
 
-            Dim commandstr As String = "select * from TB10004 where A0001 = ?"
+            Dim commandstr As String = "select * from sm_permission where usercode = ?"
             Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("usercode", If(usercode, ""))
             ' The builder supplies the INSERT and UPDATE used at da.Update; it too relies on a key in
-            ' TB10004.
+            ' sm_permission.
             Dim builder As New OleDb.OleDbCommandBuilder(da)
             Dim permissionTable As New DataTable
             da.Fill(permissionTable)
-            ' A box with no TB10004 row for the user gets one, which the loop below sets.
+            ' A box with no sm_permission row for the user gets one, which the loop below sets.
             For Each oControl As Control In pagePermission.Controls
-                If TypeOf oControl Is CheckBox AndAlso permissionTable.Select("A0002 = '" & oControl.Name & "'").Length = 0 Then
+                If TypeOf oControl Is CheckBox AndAlso permissionTable.Select("permission_code = '" & oControl.Name & "'").Length = 0 Then
                     Dim newRow As DataRow = permissionTable.NewRow()
-                    newRow("A0001") = usercode
-                    newRow("A0002") = oControl.Name
+                    newRow("usercode") = usercode
+                    newRow("permission_code") = oControl.Name
                     permissionTable.Rows.Add(newRow)
                 End If
             Next
             Dim chk As CheckBox
             For Each permissionRow As DataRow In permissionTable.Rows
                 Try
-                    chk = CType(WorkspaceHelpers.FindControlByName(Me, CStr(permissionRow("A0002"))), CheckBox)
-                    permissionRow("A0003") = chk.Checked
+                    chk = CType(WorkspaceHelpers.FindControlByName(Me, CStr(permissionRow("permission_code"))), CheckBox)
+                    permissionRow("permission_value") = chk.Checked
                 Catch
                 End Try
             Next

@@ -194,13 +194,11 @@ CREATE TABLE [TB10001] (
     [A0004] DATETIME
 );
 
--- Security.RecordLookup: the rights (A0002) each user (A0001) holds (A0003); frmSMUserPermission
--- shows and saves them (a right it adds is named after its check box)  [builder ins+upd].
+-- Security.RecordLookup: the rights (A0002) each user (A0001) holds (A0003).
 CREATE TABLE [TB10004] (
     [A0001] TEXT COLLATE NOCASE,
     [A0002] TEXT COLLATE NOCASE,
-    [A0003] BIT,
-    PRIMARY KEY ([A0001], [A0002])
+    [A0003] BIT
 );
 -- The owner that frmMDI's first run adds holds every right the code checks: the function panel's
 -- keys (those held in hidden texts come out as ''), and the keys the jobs check.
@@ -1305,6 +1303,14 @@ CREATE TABLE [SM_Currency] (
     [IsOutOfSysFlag] INT,
     [CreateDateTime] DATETIME,
     [LastUpdateDateTime] DATETIME
+);
+-- frmSMUserPermission  [builder ins+upd]
+-- frmSMUserPermission: one row per user and right (the right is named after its check box).
+CREATE TABLE [sm_permission] (
+    [permission_code] TEXT COLLATE NOCASE,
+    [permission_value] BIT,
+    [usercode] TEXT COLLATE NOCASE,
+    PRIMARY KEY ([usercode], [permission_code])
 );
 -- frmSMUnit  [builder ins+upd]
 CREATE TABLE [SM_UNIT] (
