@@ -160,13 +160,13 @@ Public Class frmSMUserPermission
             End If
 
             WorkspaceHelpers.ShowWaiting(usercode)
-            Dim commandstr As String = "select * from sm_user where usercode = ?"
+            Dim commandstr As String = "select * from tbSMUserPermission where mUserName = ?"
             Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("usercode", usercode)
             Dim temptable As New DataTable
 
-            ' The command builder derives the DELETE from this SELECT, which needs sm_user to have
-            ' a primary key or unique column.
+            ' The command builder derives the DELETE from this SELECT, which needs tbSMUserPermission
+            ' to have a primary key or unique column.
             Dim builder As New OleDb.OleDbCommandBuilder(da)
             da.Fill(temptable)
 
@@ -190,7 +190,7 @@ Public Class frmSMUserPermission
         Dim chk As CheckBox
 
         For Each oControl As Control In pagePermission.Controls
-            If oControl.Tag = "True" Then
+            If TypeOf oControl Is CheckBox Then
                 chk = CType(oControl, CheckBox)
                 chk.Checked = True
             End If
@@ -201,7 +201,7 @@ Public Class frmSMUserPermission
         Dim chk As CheckBox
 
         For Each oControl As Control In pagePermission.Controls
-            If oControl.Tag = "False" Then
+            If TypeOf oControl Is CheckBox Then
                 chk = CType(oControl, CheckBox)
                 chk.Checked = False
             End If
@@ -217,14 +217,20 @@ Public Class frmSMUserPermission
             Dim commandstr As String = "select * from sm_permission where usercode = ?"
             Dim da As New OleDb.OleDbDataAdapter(commandstr, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("usercode", If(usercode, ""))
-            ' The builder supplies the UPDATE used at da.Update; it too relies on a key in
+            ' The builder supplies the INSERT and UPDATE used at da.Update; it too relies on a key in
             ' sm_permission.
             Dim builder As New OleDb.OleDbCommandBuilder(da)
             Dim permissionTable As New DataTable
             da.Fill(permissionTable)
-            ' Save only rewrites rows that already exist for the user; no row is ever inserted, so
-            ' a box with no sm_permission row is never stored.
-            If permissionTable.Rows.Count = 0 Then Exit Sub
+            ' A box with no sm_permission row for the user gets one, which the loop below sets.
+            For Each oControl As Control In pagePermission.Controls
+                If TypeOf oControl Is CheckBox AndAlso permissionTable.Select("permission_code = '" & oControl.Name & "'").Length = 0 Then
+                    Dim newRow As DataRow = permissionTable.NewRow()
+                    newRow("usercode") = usercode
+                    newRow("permission_code") = oControl.Name
+                    permissionTable.Rows.Add(newRow)
+                End If
+            Next
             Dim chk As CheckBox
             For Each permissionRow As DataRow In permissionTable.Rows
                 Try

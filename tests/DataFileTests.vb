@@ -100,16 +100,26 @@ Public Class DataFileTests
         ' As the login leaves it: the job is reached by the logged-in owner.
         Security.RecordLookup.FilterValue = "Owner"
         Dim file As String = NewPath("ef_new")
-        Dim form As frmSMUserDataFile_new = NewDataFileForm(file, "alice", "s3cret")
+        Dim form As frmSMUserDataFile_new = NewDataFileForm(file, "Owner", "s3cret")
         form.btnOK.PerformClick()
 
-        Assert.Equal({"alice|" & CryptoHelpers.PasswordHasher.HashPassword("s3cret", "YOUR_PASSWORD_KEY")}, Query(file, "SELECT UserName, UserPassword FROM UserInfo"))
+        Assert.Equal({"Owner|" & CryptoHelpers.PasswordHasher.HashPassword("s3cret", "YOUR_PASSWORD_KEY")}, Query(file, "SELECT UserName, UserPassword FROM UserInfo"))
         ' The administrator rights row goes to the logged-in user, as the code takes it.
         Assert.Equal({"Owner"}, Query(file, "SELECT UserID FROM SysUserPopedom"))
         form.Close()
-        ' The owner logs in to the new file.
-        Assert.True(New frmSMLogin().IsValidUser(file, "alice", "s3cret"))
-        Assert.False(New frmSMLogin().IsValidUser(file, "alice", "wrong"))
+        ' The owner logs in to the new file: a wrong password is refused, the right one opens it.
+        Using login As New frmSMLogin, answer As New ModalAnswerer
+            login.Show()
+            login.txtDataFile.Text = file
+            login.txtUserName.Text = "Owner"
+            login.txtPassword.Text = "wrong"
+            login.btnOK.PerformClick()
+            Assert.Equal(1, answer.Boxes)
+            login.txtPassword.Text = "s3cret"
+            login.btnOK.PerformClick()
+        End Using
+        Assert.Equal(file, AppConfig.DatabaseModule.DBName)
+        Helpers.WorkspaceHelpers.GlSetupForm.Close()
     End Sub
 
     <Fact>

@@ -1304,7 +1304,7 @@ CREATE TABLE [SM_Currency] (
     [CreateDateTime] DATETIME,
     [LastUpdateDateTime] DATETIME
 );
--- frmSMUserPermission  [builder upd]
+-- frmSMUserPermission  [builder ins+upd]
 -- frmSMUserPermission: one row per user and right (the right is named after its check box).
 CREATE TABLE [sm_permission] (
     [permission_code] TEXT COLLATE NOCASE,
@@ -1320,11 +1320,9 @@ CREATE TABLE [SM_UNIT] (
     [UNIT_ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [UNIT_NO] TEXT COLLATE NOCASE
 );
--- frmSMUserPermission  [builder del]
--- frmSMUserPermission: the user list, whose grid column it names UserCode.
-CREATE TABLE [SM_User] (
-    [UserCode] TEXT COLLATE NOCASE PRIMARY KEY
-);
+-- frmSMUserPermission: the user list, whose grid column it names UserCode: the users of
+-- tblUserCreation (the owner) and those frmSMUserPermission_newUser adds.
+CREATE VIEW [SM_User] AS SELECT [UserName] AS [UserCode] FROM [tblUserCreation] UNION SELECT [mUserName] FROM [tbSMUserPermission];
 -- frmGLSetup
 -- The company that frmSMCompanySetup keeps in PrintCheckSetup.
 CREATE VIEW [SMCompany] AS SELECT * FROM [PrintCheckSetup];
@@ -1611,13 +1609,15 @@ CREATE TABLE [tblStaffInfoList] (
     [Name] TEXT COLLATE NOCASE
 );
 -- frmSMChangePassword  [builder upd]
--- frmSMChangePassword: the logged-in user's row; the owner's password '1' (as frmMDI's first run
--- gives it), kept as PasswordHasher.HashPassword('1', 'YOUR_ENCRYPTION_KEY').
+-- frmSMChangePassword: the logged-in user's row; in the sample file the owner's password '1' (as
+-- frmMDI's first run gives it), kept as PasswordHasher.HashPassword('1', 'YOUR_ENCRYPTION_KEY'). A new
+-- data file's owner is the one frmSMUserDataFile_new writes.
 CREATE TABLE [tblUserCreation] (
     [UserName] TEXT COLLATE NOCASE PRIMARY KEY,
     [UserPassword] TEXT COLLATE NOCASE
 );
-INSERT INTO [tblUserCreation] ([UserName], [UserPassword]) VALUES ('Owner', '927e88f61408053c3893c742febeb80c032526898df199b2da395acd08d96742');
+INSERT INTO [tblUserCreation] ([UserName], [UserPassword]) SELECT 'Owner', '927e88f61408053c3893c742febeb80c032526898df199b2da395acd08d96742'
+    WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
 -- frmFRVoucher_preview,frmGLJournal  [builder del+upd]
 CREATE TABLE [tblVouchers] (
     [blnIsDeleted] BIT,
@@ -1685,9 +1685,9 @@ CREATE TABLE [tbSMUserCompany] (
     [mPermissionID] INT,
     [mUserName] TEXT COLLATE NOCASE
 );
--- frmSMUserPermission_newUser  [builder ins]
+-- frmSMUserPermission_newUser  [builder ins], frmSMUserPermission  [builder del]
 CREATE TABLE [tbSMUserPermission] (
-    [mUserName] TEXT COLLATE NOCASE,
+    [mUserName] TEXT COLLATE NOCASE PRIMARY KEY,
     [mUserPassword] TEXT COLLATE NOCASE
 );
 -- frmAccountBook_userDefineItem  [builder ins]
