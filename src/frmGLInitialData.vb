@@ -221,7 +221,7 @@ Public Class frmGLInitialData
 
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
 
-            dgvDataList.AlternatingRowsDefaultCellStyle = Nothing
+            dgvDataList.AlternatingRowsDefaultCellStyle = New DataGridViewCellStyle
 
             ' Accounts come only from the table, and users cannot add rows.
             dgvDataList.AllowUserToAddRows = False

@@ -84,7 +84,7 @@ Partial Public Class frmGLJournal
     Public mDT_voucherSub As New DataTable
 
     ''' <summary>
-    ''' id_header of the voucher kept in memory slot 1 (voucher_header rows, frmGLJournal_edit
+    ''' ID of the voucher kept in memory slot 1 (temp_vouchersub rows, frmGLJournal_edit
     ''' memory1 Save/Load/Clear).
     ''' </summary>
     Public Const intMemory_voucherid As Integer = 1

@@ -15,9 +15,9 @@ Partial Public Class frmGLJournal_edit
         Dim strSQL As String
 
         Try
-            ' A template is stored as one voucher_header row per journal line. Each row repeats
-            ' the date, attachment count and remark.
-            strSQL = "SELECT * FROM voucher_header WHERE id_header = " & frmGLJournal.intMemory_voucherid
+            ' memory1Save stores a template as one temp_vouchersub row per journal line. Each row
+            ' repeats the date, attachment count and remark.
+            strSQL = "SELECT *, dtmDate AS date_voucher, intAttachVoucherNumber_header AS AttachVoucherNumber, strRemark AS remark FROM temp_vouchersub WHERE ID = " & frmGLJournal.intMemory_voucherid
 
             Dim adpReader As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             Dim dtblReader As New DataTable
@@ -96,7 +96,7 @@ Partial Public Class frmGLJournal_edit
         btnFindAccountID.Visible = False
         dgvAccountList.Visible = False
 
-        FinanceCommands.SqlExecutor.SqlAction("DELETE FROM voucher_header Where id_header =" & frmGLJournal.intMemory_voucherid, AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.SqlAction("DELETE FROM temp_vouchersub Where ID =" & frmGLJournal.intMemory_voucherid, AppConfig.DatabaseModule.OpenUseConn())
 
         Call LoadMemoryButtonImages()
 

@@ -19,7 +19,7 @@ Private Delegate Sub LoadCodesHandler()
         d.BeginInvoke(Nothing, Nothing)
     End Sub
     Public Sub LoadCodes()
-        Dim strSQl = "SELECT * FROM TB90004"
+        Dim strSQl = "SELECT * FROM customers"
         Dim dadChihu As OleDbDataAdapter = New OleDbDataAdapter(strSQl, DatabaseModule.OpenUseConn())
 
         Codes = New DataTable
@@ -68,7 +68,7 @@ Private Delegate Sub LoadCodesHandler()
     ''' </summary>
     Public Function CodeExists(ByVal A0001 As String) As Boolean
         Try
-            Dim strSQL As String = "select * from TB10009 where A0001 = ? and A0002 =1"
+            Dim strSQL As String = "select * from customers where customer_id = ?"
             Dim da As New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             da.SelectCommand.Parameters.AddWithValue("@A0001", A0001)
             Dim dt As New DataTable

@@ -217,12 +217,11 @@ INSERT INTO [TB10004] ([A0001], [A0002], [A0003]) VALUES
     ('Owner', '494810729', 1), ('Owner', '577738874', 1), ('Owner', '727638363', 1),
     ('Owner', '貨幣設定', 1), ('Owner', '單位設定', 1);
 
--- CodeTableLoader / CodeTableLoaderAlt: code formats and the code list (TB90004, the grid of the
--- customer and vendor lists, whose dialogs set the customer and vendor columns of its rows).
-CREATE TABLE [TB10009] (
-    [A0001] TEXT COLLATE NOCASE,
-    [A0002] INT
-);
+-- CodeTableLoaderAlt: code formats and the code list (TB90004, the grid of the vendor list, whose
+-- dialog sets the vendor columns of its rows). CodeTableLoader lists the customers table.
+-- TB10009: the code CodeTableLoader offers a new customer (frmCustomer_edit), one above the highest
+-- number among the codes the customers table holds.
+CREATE VIEW [TB10009] AS SELECT printf('%03d', COALESCE(MAX(CAST([customer_id] AS INTEGER)), 0) + 1) AS [A0001], 1 AS [A0002] FROM [customers];
 CREATE TABLE [TB20016] (
     [A0001] TEXT COLLATE NOCASE,
     [A0002] INT
@@ -642,12 +641,9 @@ CREATE TABLE [contabilidades] (
     [saldo] DOUBLE,
     [saldo_niif] DOUBLE
 );
--- frmAccountBook_trialBalance_filter
-CREATE TABLE [CURKIND] (
-    [DisplayName] TEXT COLLATE NOCASE,
-    [MaLoaiTien] TEXT COLLATE NOCASE,
-    [TenLoaiTien] TEXT COLLATE NOCASE
-);
+-- frmAccountBook_trialBalance_filter: the currencies of frmSMCurrency (SM_Currency), which the
+-- other book filters list too; DisplayName is filled in by the filter.
+CREATE VIEW [CURKIND] AS SELECT [CurrencyID] AS [MaLoaiTien], [CurrencyName] AS [TenLoaiTien], '' AS [DisplayName] FROM [SM_Currency];
 -- frmGLInitiateCompanyAccount  [builder upd]
 CREATE TABLE [Customer] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -1078,6 +1074,12 @@ CREATE TABLE [GLJournal] (
     [GLBatchEntryID_init] TEXT COLLATE NOCASE,
     [AuthEmp] TEXT COLLATE NOCASE
 );
+-- The field settings that the header menu of frmGLJournal's voucher list (GLJournal's columns)
+-- offers: each column under its own name, as the grid heads it, shown. LG and GD are the form's and
+-- the grid's Name, both hidden texts (frmGLJournal.Designer.vb:1112, :1153), so '' as the program
+-- has them.
+INSERT INTO [TblSetupOption] ([LG], [GD], [FieldID], [FieldName], [FieldText], [FieldTF])
+    SELECT '', '', [name], [name], [name], 1 FROM pragma_table_info('GLJournal');
 -- frmGLSetup step 3 and finish: the period that frmGLPeriod (the step's dialog) keeps in DateDefault,
 -- current and not closed.
 CREATE VIEW [GLPeriod] AS SELECT *, 1 AS [IsCurrentPeriod], 0 AS [IsClosed] FROM [DateDefault];
@@ -1206,12 +1208,9 @@ CREATE TABLE [parametros_niif] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [ULTIMA_VEZ_CALCULADOS_CONTABILIDAD] DATETIME
 );
--- frmGLPeriod_browse
-CREATE TABLE [Period] (
-    [Period] DOUBLE,
-    [StartDate] DATETIME,
-    [EndDate] DATETIME
-);
+-- frmGLPeriod_browse: the periods that frmGLPeriod (the setup wizard's step 3) keeps in DateDefault,
+-- numbered in the order they were kept.
+CREATE VIEW [Period] AS SELECT [rowid] AS [Period], [YearStartDate] AS [StartDate], [YearEndDate] AS [EndDate] FROM [DateDefault];
 -- frmSMCompanySetup  [builder ins+upd]
 CREATE TABLE [PrintCheckSetup] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -1314,7 +1313,7 @@ CREATE TABLE [sm_permission] (
 );
 -- frmSMUnit  [builder ins+upd]
 CREATE TABLE [SM_UNIT] (
-    [Active] BIT,
+    [Active] BIT NOT NULL DEFAULT 1,
     [Description] TEXT COLLATE NOCASE,
     [SORTING] TEXT COLLATE NOCASE,
     [UNIT_ID] INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -1439,10 +1438,8 @@ CREATE TABLE [sys_codeLevel] (
     [levelId] INT,
     [ParentID] INT
 );
--- frmGLInformation
-CREATE TABLE [sys_General] (
-    [startTime] DATETIME
-);
+-- frmGLInformation: the account set starts with the first period kept in DateDefault.
+CREATE VIEW [sys_General] AS SELECT [YearStartDate] AS [startTime] FROM [DateDefault];
 -- frmCustomer_edit
 CREATE TABLE [syscode] (
     [code_caption] TEXT COLLATE NOCASE,
@@ -2702,3 +2699,6 @@ INSERT INTO [會計科目設定] ([No], [科目], [type], [Class], [DebitOrCredi
           UNION ALL SELECT '5111', 'Sales', '4', 0
           UNION ALL SELECT '6421', 'Expenses', '5', 1)
     WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
+-- The sample's accounts in the opening-balance table (frmGLInitialData), with no openings yet.
+INSERT INTO [t_gl_initial_data] ([subj_code], [subj_name_c], [is_last_level], [d_c], [g_year1period1], [is_auditted], [is_changed])
+    SELECT [No], [科目], 1, CASE [DebitOrCredit] WHEN 1 THEN 'True' ELSE 'False' END, 0, 0, 0 FROM [會計科目設定];

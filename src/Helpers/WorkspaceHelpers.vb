@@ -417,19 +417,19 @@ Module WorkspaceHelpers
   Public DetailLineColor As Color                                     'Color for detail line
   Public HighlightColor As Color = Color.AliceBlue
   ''' <summary>
-  ''' Reads the first row with type 'RGB' and index 1. DimGray is assigned before the query, so a
-  ''' failed query still leaves both line colours set. Colours assigned before a failing column keep
-  ''' their new values.
+  ''' Reads the LocalOption row of the base system file once frmSMLocalOption has saved its colours.
+  ''' DimGray is assigned before the query, so a failed query still leaves both line colours set.
+  ''' Colours assigned before a failing column keep their new values.
   ''' </summary>
   Public Sub LoadThemeColors()
     Try
       DetailLineColor = Color.DimGray
       GridLineColor = Color.DimGray
       Dim theDataTable As New DataTable
-      Dim theOleDbDataAdapter As New OleDb.OleDbDataAdapter("select * from TblSetupOption where type='RGB' and index=1", DatabaseModule.OpenUseConn())
+      Dim theOleDbDataAdapter As New OleDb.OleDbDataAdapter("select DesktopBackgroundPicture AS [option], ControlBorderColor AS [primary], GridColor AS [secondary], GridHeaderBackColor AS [thirdly], GridSelectionBackColor AS [fourthly], GridTotalRowBackColor AS [fifthly] from LocalOption where ControlBorderColor is not null", DatabaseModule.OpenSysConn())
       theOleDbDataAdapter.Fill(theDataTable)
       If theDataTable.Rows.Count > 0 Then
-        'Setting user favor color which is loaded from SetupOption table
+        'Setting user favor color which is loaded from LocalOption table
         SetMdiBackground(ImeHelper.ToNumberOrDefault(theDataTable.Rows(0)("option"), ""))
         DetailLineColor = Color.FromArgb(ImeHelper.ToNumberOrDefault(theDataTable.Rows(0)("primary"), Color.DimGray.ToArgb.ToString))
         GridLineColor = Color.FromArgb(ImeHelper.ToNumberOrDefault(theDataTable.Rows(0)("secondary"), Color.DimGray.ToArgb.ToString))
