@@ -124,9 +124,10 @@ Public Class AccountsTests
         Assert.Equal(1, Query("SELECT * FROM tblGSCompany WHERE dtmDateLastMonthEnd IS NOT NULL").Rows.Count)
     End Sub
 
-    ' 0504: two currencies on file; the user adds EUR, changes the USD rate and saves.
+    ' 0504: two currencies on file; the user adds EUR, changes the USD rate and saves. 0302: the
+    ' trial balance offers the saved currencies and computes the book in the one chosen.
     <Fact>
-    Public Sub CurrenciesAndRatesAreSaved()
+    Public Sub CurrenciesAndRatesAreSavedAndOfferedToTheTrialBalance()
         Start()
         Execute("INSERT INTO SM_Currency (CurrencyID, CurrencyName, ExchangeRate, IsBaseCurrency) VALUES ('TWD', 'New Taiwan dollar', 1, 1), ('USD', 'US dollar', 30.5, 0)")
         Using currency As New frmSMCurrency
@@ -145,6 +146,15 @@ Public Class AccountsTests
         Assert.Equal(New String() {"EUR", "TWD", "USD"}, (From r As DataRow In saved.Rows Select CStr(r(0))).ToArray())
         Assert.Equal(33.2, CDbl(saved.Rows(0)(1)))
         Assert.Equal(31.25, CDbl(saved.Rows(2)(1)))
+        Using filter As New frmAccountBook_trialBalance_filter()
+            filter.Show()
+            Assert.Equal(4, filter.comboCurrency.Items.Count)
+            filter.comboCurrency.SelectedValue = "EUR"
+            filter.comboCodeGrade.Text = "1"
+            filter.btnFilter.PerformClick()
+        End Using
+        Assert.Equal("EUR", Helpers.WorkspaceHelpers.TrialBalanceForm.txtCurrency.Text)
+        Helpers.WorkspaceHelpers.TrialBalanceForm.Close()
     End Sub
 
     ' A rate of zero is refused with a message, and nothing is saved.
@@ -162,11 +172,17 @@ Public Class AccountsTests
         Assert.Equal(30.5, CDbl(Query("SELECT ExchangeRate FROM SM_Currency").Rows(0)(0)))
     End Sub
 
-    ' 0501: the periods on file, exported, and the general ledger of the chosen one.
+    ' 0501: the period the sample set up and one kept through the setup wizard's period dialog
+    ' (step 3) are listed, exported, and the general ledger of the chosen one opens.
     <Fact>
     Public Sub PeriodsBrowseExportAndOpenTheirLedger()
         Start()
-        Execute("INSERT INTO Period (Period, StartDate, EndDate) VALUES (1, '2024-01-01 00:00:00', '2024-01-31 00:00:00'), (2, '2024-02-01 00:00:00', '2024-02-29 00:00:00')")
+        Using period As New frmGLPeriod, boxes As New BoxAnswerer(DialogResult.Yes)
+            period.Show()
+            period.txtStartYear.Text = "2024"
+            period.txtStartMonth.SelectedItem = "02"
+            period.btnOK.PerformClick()
+        End Using
         Dim before As String() = CsvFiles()
         Using periods As New frmGLPeriod_browse
             periods.Show()
@@ -184,18 +200,18 @@ Public Class AccountsTests
         End Using
     End Sub
 
-    ' 0505: the account set's start, code structure, vouchers and accounts in use.
+    ' 0505: the account set's start (its first period, January of this year in the sample), code
+    ' structure, vouchers and accounts in use; no job writes the last three.
     <Fact>
     Public Sub AccountSetInformationIsShown()
         Start()
-        Execute("INSERT INTO sys_General (startTime) VALUES ('2023-01-01 00:00:00')")
         Execute("INSERT INTO sys_codeLevel (levelId, Length, ParentID) VALUES (1, 4, NULL), (2, 2, 1), (3, 2, 2)")
         Execute("INSERT INTO acc_Detail (id) VALUES (1001), (6602)")
         Execute("INSERT INTO acc_General (accountID, assignDate, documentID, UnPost, Creator) VALUES (1001, '2024-01-05 00:00:00', 1, 0, 'Owner'), (6602, '2024-01-09 00:00:00', 2, 1, 'Owner')")
         Using info As New frmGLInformation
             info.Show()
             Assert.True(info.Visible)
-            Assert.Equal("2023-01-01", info.txtGLStartTime.Text)
+            Assert.Equal(Today.Year & "-01-01", info.txtGLStartTime.Text)
             Assert.Equal(DatabaseModule.DBName, info.txtDataFilePath.Text)
             Assert.Equal("4", info.txtCode_1.Text)
             Assert.Equal("2", info.txtCode_3.Text)

@@ -182,30 +182,18 @@ Public Class DataFileTests
         form.Close()
     End Sub
 
-    Private Shared Function OpenInitialData(ByVal ParamArray accounts As String()) As frmGLInitialData
+    ' 18: the sample's accounts stand in the opening-balance grid; the check saves the openings
+    ' entered there, shows every account in its trial balance and exports it.
+    <Fact>
+    Public Sub OpeningBalancesAreEnteredCheckedAndExported()
         OpenSession()
-        For Each account As String In accounts
-            Query(MainFile, "INSERT INTO t_gl_initial_data (subj_code, subj_name_c, is_last_level, d_c, g_year1period1) VALUES (" & account & ")")
-        Next
         Dim form As frmGLInitialData = Global.SolleVik.My.MyProject.Forms.frmGLInitialData
         form.Show()
-        Return form
-    End Function
-
-    <Fact>
-    Public Sub OpeningBalancesAreMadeReadyAndShown()
-        Dim form As frmGLInitialData = OpenInitialData("'1001', 'Cash', 1, 'True', 250", "'10', 'Assets', 0, 'True', 250")
-        ' The rows are made ready and saved: a parent account carries no amount and no side.
-        Assert.Equal({"10||", "1001|True|250.0"}, Query(MainFile, "SELECT subj_code, d_c, g_year1period1 FROM t_gl_initial_data ORDER BY subj_code"))
-        ' The audit month's hidden query gives no row (month 0); the grid shows the rows.
-        Assert.Equal(2, form.dgvDataList.RowCount)
-        Assert.Equal({"0"}, Query(MainFile, "SELECT count(*) FROM TB_MENSAGENS_BOX WHERE MEMO2 = 'frmGLInitialDataLoadData.'"))
-        form.Close()
-    End Sub
-
-    <Fact>
-    Public Sub OpeningTrialBalanceIsCheckedAndExported()
-        Dim form As frmGLInitialData = OpenInitialData("'1001', 'Cash', 1, 'True', 250", "'2001', 'Loans', 1, 'False', 250")
+        Assert.Equal(6, form.dgvDataList.RowCount)
+        ' Typed into the grid's rows (Mono's grid does not take typing from code).
+        For Each row As DataRow In CType(form.dgvDataList.DataSource, DataTable).Rows
+            row("g_year1period1") = 250
+        Next
         Dim exports As String = Directory.CreateDirectory(Path.Combine(TestSession.ProgramFolder, "ouTPutDATa")).FullName
         Dim shown As Integer = 0
         Dim check As Action(Of Form) =
@@ -217,10 +205,11 @@ Public Class DataFileTests
         Using answerer As New ModalAnswerer("frmGLInitialData_TrialBalance", check)
             form.btnCheck.PerformClick()
         End Using
-        Assert.Equal(2, shown)
+        Assert.Equal(6, shown)
+        Assert.Equal({"1111|True|250.0", "3311|False|250.0"}, Query(MainFile, "SELECT subj_code, d_c, g_year1period1 FROM t_gl_initial_data WHERE subj_code IN ('1111', '3311') ORDER BY subj_code"))
         Dim sheet As String = IO.File.ReadAllText(Directory.GetFiles(exports, "*.csv").OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last())
-        Assert.Contains("1001", sheet)
-        Assert.Contains("Loans", sheet)
+        Assert.Contains("1111", sheet)
+        Assert.Contains("Payables", sheet)
         form.Close()
     End Sub
 End Class

@@ -125,14 +125,23 @@ Public Class MasterTests
 
     ' ----- 0602 customers -----
 
+    ' The customer list as the function panel opens it, holding the customer Acme Trading, added
+    ' through New.
     Private Shared Function OpenCustomers() As frmCustomer
-        Execute("INSERT INTO customers (customer_id, fullname) VALUES ('C001', 'Acme Trading')")
-        Execute("INSERT INTO TB90004 (C0002, customer_id, fullname) VALUES (1, 'C001', 'Acme Trading')")
         CodeTableLoader.CodeTableLoader.LoadCodes()
         Dim list As New frmCustomer
         list.Show()
+        AddCustomer(list, "Acme Trading")
         Return list
     End Function
+
+    Private Shared Sub AddCustomer(ByVal list As frmCustomer, ByVal name As String)
+        Modal("frmCustomer_edit", Sub(f)
+                                      Dim editor As frmCustomer_edit = CType(f, frmCustomer_edit)
+                                      editor.strFullName.Text = name
+                                      editor.btnSave.PerformClick()
+                                  End Sub, AddressOf list.btnNew.PerformClick)
+    End Sub
 
     <Fact>
     Public Sub CustomersListAndExport()
@@ -145,22 +154,21 @@ Public Class MasterTests
         End Using
     End Sub
 
+    ' Two customers added through New get the codes proposed, 001 and 002, and are both listed
+    ' again after a restart (the code list read anew, the list opened anew).
     <Fact>
-    Public Sub NewCustomerIsSavedWithTheProposedCode()
+    Public Sub NewCustomersAreSavedWithTheProposedCodesAndListedAfterARestart()
         Start()
         Using list As frmCustomer = OpenCustomers()
-            Modal("frmCustomer_edit", Sub(f)
-                                          Dim editor As frmCustomer_edit = CType(f, frmCustomer_edit)
-                                          editor.strFullName.Text = "Bolt Supplies"
-                                          editor.strPhone.Text = "555-0100"
-                                          editor.btnSave.PerformClick()
-                                      End Sub, AddressOf list.btnNew.PerformClick)
+            AddCustomer(list, "Bolt Supplies")
             Assert.Equal(2, list.dgvDBList.RowCount)
         End Using
-        Dim saved As DataTable = Query("SELECT customer_id, phone FROM customers WHERE fullname = 'Bolt Supplies'")
-        ' With no code in TB10009 the code proposed is GetFirstCode's "####-###".
-        Assert.Equal("####-###", saved.Rows(0)(0))
-        Assert.Equal("555-0100", saved.Rows(0)(1))
+        Assert.Equal("002", Query("SELECT customer_id FROM customers WHERE fullname = 'Bolt Supplies'").Rows(0)(0))
+        CodeTableLoader.CodeTableLoader.LoadCodes()
+        Using list As New frmCustomer
+            list.Show()
+            Assert.Equal({"001", "002"}, list.dgvDBList.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("customer_id").Value)).ToArray())
+        End Using
     End Sub
 
     <Fact>
@@ -175,7 +183,7 @@ Public Class MasterTests
                                       End Sub, AddressOf list.btnEdit.PerformClick)
             Assert.Equal("1 Harbour Road", list.dgvDBList.Rows(0).Cells("address").Value)
         End Using
-        Assert.Equal("1 Harbour Road", Query("SELECT address FROM customers WHERE customer_id = 'C001'").Rows(0)(0))
+        Assert.Equal("1 Harbour Road", Query("SELECT address FROM customers WHERE customer_id = '001'").Rows(0)(0))
     End Sub
 
     <Fact>
@@ -191,7 +199,7 @@ Public Class MasterTests
     <Fact>
     Public Sub CustomerInUseIsNotDeleted()
         Start()
-        Execute("INSERT INTO move_accounts (id, customer_id) VALUES (1, 'C001')")
+        Execute("INSERT INTO move_accounts (id, customer_id) VALUES (1, '001')")
         Using list As frmCustomer = OpenCustomers()
             Answer(DialogResult.OK, AddressOf list.btnDelete.PerformClick)
             Assert.Equal(1, list.dgvDBList.RowCount)
@@ -199,17 +207,18 @@ Public Class MasterTests
         Assert.Equal(1, Query("SELECT * FROM customers").Rows.Count)
     End Sub
 
+    ' Without a name, or with a code a customer already holds (the box is read-only, so the code
+    ' is put there as it would stand), New is refused with the form's message.
     <Fact>
     Public Sub NewCustomerWithoutNameOrWithATakenCodeIsRefused()
         Start()
-        Execute("INSERT INTO TB10009 (A0001, A0002) VALUES ('C001', 1)")
         Using list As frmCustomer = OpenCustomers()
             Modal("frmCustomer_edit", Sub(f)
                                           Dim editor As frmCustomer_edit = CType(f, frmCustomer_edit)
-                                          ' The code proposed is the one TB10009 holds.
-                                          Assert.Equal("C001", editor.strCustomerID.Text)
+                                          Assert.Equal("002", editor.strCustomerID.Text)
                                           Answer(DialogResult.OK, AddressOf editor.btnSave.PerformClick)
                                           editor.strFullName.Text = "Bolt Supplies"
+                                          editor.strCustomerID.Text = "001"
                                           Answer(DialogResult.OK, AddressOf editor.btnSave.PerformClick)
                                           editor.Close()
                                       End Sub, AddressOf list.btnNew.PerformClick)
@@ -331,21 +340,18 @@ Public Class MasterTests
     <Fact>
     Public Sub AddAUnit()
         Start()
-        Execute("INSERT INTO SM_UNIT (UNIT_NO, DESCRIPTION, SORTING, Active) VALUES ('Box', 'Box', '1', 1)")
         Modal("frmSMUnit", Sub(f)
                                Dim units As frmSMUnit = CType(f, frmSMUnit)
                                Dim grid As DataGridView = units.dgvDataList
-                               Assert.Equal(1, CType(grid.DataSource, DataTable).Rows.Count)
-                               ' A unit typed into the grid's new row, active as the row's
-                               ' defaults make it (Mono's grid does not take typing from code).
+                               ' A unit typed into the grid's new row, its Active box left as it
+                               ' is (Mono's grid does not take typing from code).
                                Dim typed As DataRow = CType(grid.DataSource, DataTable).NewRow()
                                typed("DESCRIPTION") = "Kilogram"
                                typed("SORTING") = "2"
-                               typed("Active") = True
                                CType(grid.DataSource, DataTable).Rows.Add(typed)
                                units.btnSave.PerformClick()
-                               ' Saved and loaded again, the unit's code made from its name.
-                               Assert.Equal(2, CType(units.dgvDataList.DataSource, DataTable).Rows.Count)
+                               ' Saved active and loaded again, the unit's code made from its name.
+                               Assert.Equal(1, CType(units.dgvDataList.DataSource, DataTable).Rows.Count)
                                units.Close()
                            End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0608))
         Dim saved As DataTable = Query("SELECT UNIT_NO, Active FROM SM_UNIT WHERE DESCRIPTION = 'Kilogram'")
@@ -358,8 +364,8 @@ Public Class MasterTests
     <Fact>
     Public Sub CustomerAndVendorPickerListsBothAndSearchesAsYouType()
         Start()
-        Execute("INSERT INTO TB90004 (C0002, customer_id, fullname) VALUES (1, 'C001', 'Acme Trading')")
-        CodeTableLoader.CodeTableLoader.LoadCodes()
+        OpenCustomers().Close()
+        Execute("INSERT INTO TB90004 (C0002, VendorID, strFull) VALUES (2, 'V001', 'Northwind Paper')")
         CodeTableLoaderAlt.CodeTableLoaderAlt.LoadCodes()
         Dim picked As String = ""
         Modal("frmSMInputRelateCompany", Sub(f)

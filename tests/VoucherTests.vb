@@ -147,13 +147,24 @@ Public Class VoucherTests
         End Using
     End Sub
 
+    ' Template slot 1: a voucher saved as the template, then loaded into a new voucher and cleared.
+    ' The lines' columns are hidden texts, so the test gives the lines table the columns Save reads.
     <Fact>
-    Public Sub VoucherTemplateLoadsAndClears()
+    Public Sub VoucherTemplateSavesLoadsAndClears()
         Start()
-        Execute("INSERT INTO voucher_header (id_header, date_voucher, AttachVoucherNumber, remark) VALUES ('1', '2024-06-30', 3, 'Monthly rent')")
         Using list As frmGLJournal = OpenList()
             Dim day As String = "", attached As String = "", remark As String = ""
             WhenShown(Of frmGLJournal_edit)(Sub(editor)
+                                                 For Each name As String In {"strAccountCode", "strDescription", "strDRCR", "curDRCR_original", "curExchangeAmount", "curDRAfterExchange", "curDRCR_FX_original", "curExchangeAmount_FX", "strBatchCode", "strExtra1", "strExtra2", "strExtra3", "strExtra4"}
+                                                     editor.mDT_vouchersub.Columns.Add(name)
+                                                 Next
+                                                 editor.mDT_vouchersub.Rows.Add("6421", "Rent")
+                                                 editor.dtmDate.Text = "2024-06-30"
+                                                 editor.intAttachVoucherNumber_header.Text = "3"
+                                                 editor.strRemark.Text = "Monthly rent"
+                                                 Raise(editor, "SaveVoucherEntries", EventArgs.Empty)
+                                                 editor.strRemark.Text = ""
+                                                 editor.intAttachVoucherNumber_header.Text = "0"
                                                  Raise(editor, "memory1Load_Click", EventArgs.Empty)
                                                  day = editor.dtmDate.Text
                                                  attached = editor.intAttachVoucherNumber_header.Text
@@ -165,7 +176,7 @@ Public Class VoucherTests
             Assert.Equal("2024-06-30", day)
             Assert.Equal("3", attached)
             Assert.Equal("Monthly rent", remark)
-            Assert.Equal(0, Query("SELECT * FROM voucher_header").Rows.Count)
+            Assert.Equal(0, Query("SELECT * FROM temp_vouchersub").Rows.Count)
         End Using
     End Sub
 
@@ -212,16 +223,15 @@ Public Class VoucherTests
         Start()
         AddVoucher(1, "GJE24010001", "2024-01-05 00:00:00")
         Using list As frmGLJournal = OpenList()
-            Execute("INSERT INTO TblSetupOption (LG, GD, FieldID, FieldName, FieldText, FieldTF) VALUES ('" & list.Name & "', '" & list.dgvVoucherList.Name & "', '7', 'VoucherNo', 'No.', 1)")
-            Helpers.WorkspaceHelpers.LoadItemTable()
-            list.LoadParameterVoucher("1 = 1")
             Dim column As DataGridViewColumn = list.dgvVoucherList.Columns("VoucherNo")
             Raise(list, "OnGridCellMouseDown", New DataGridViewCellMouseEventArgs(column.Index, -1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
+            ' The shipped field settings offer every column of the list, shown.
+            Assert.Equal(list.dgvVoucherList.ColumnCount, list.ContextMenuDGV.Items.Count)
             Dim item As ToolStripMenuItem = DirectCast(list.ContextMenuDGV.Items("VoucherNo"), ToolStripMenuItem)
             Assert.True(item.Checked)
             item.PerformClick()
             Assert.False(column.Visible)
-            Assert.False(CBool(Query("SELECT FieldTF FROM TblSetupOption WHERE FieldID = '7'").Rows(0)(0)))
+            Assert.False(CBool(Query("SELECT FieldTF FROM TblSetupOption WHERE FieldName = 'VoucherNo'").Rows(0)(0)))
             list.ContextMenuDGV.Close()
         End Using
     End Sub
