@@ -122,9 +122,10 @@ Public Class PrintTests
         Start()
         Dim before As String() = CsvFiles()
         Dim refused As Boolean = False
-        Using form As New SolleVik.frmGLPeriod_browse()
+        CodeTableLoader.CodeTableLoader.LoadCodes()
+        Using form As New SolleVik.frmCustomer()
             form.Show()
-            Assert.Equal(0, form.dgvPeriodList.RowCount)
+            Assert.Equal(0, form.dgvDBList.RowCount)
             WhenShown(Function(f) f.GetType().Name = "MessageBoxForm", Sub(f)
                                                                            refused = True
                                                                            f.Close()
