@@ -46,15 +46,15 @@ Private Delegate Sub LoadCodesHandler()
     End Function
     ''' <summary>
     ''' C0002 goes unquoted into the filter expression, so it must read as a literal there.
-    ''' Otherwise Select throws, the error is logged, and "####-###" is returned. C0004 is
-    ''' preferred, and C0003 is used when C0004 is empty.
+    ''' Otherwise Select throws, the error is logged, and "####-###" is returned. The full name is
+    ''' preferred, and the abbreviation is used when it is empty.
     ''' </summary>
     Public Function GetNameByCode(ByVal C0002 As String) As String
         Try
-            Dim dr() As DataRow = Codes.Select("C0002= " & C0002)
+            Dim dr() As DataRow = Codes.Select("customer_id= " & C0002)
             If dr.Length > 0 Then
-                GetNameByCode = ImeHelper.ToStringOrEmpty(dr(0).Item("C0004"))
-                If GetNameByCode.Length = 0 Then GetNameByCode = ImeHelper.ToStringOrEmpty(dr(0).Item("C0003"))
+                GetNameByCode = ImeHelper.ToStringOrEmpty(dr(0).Item("fullname"))
+                If GetNameByCode.Length = 0 Then GetNameByCode = ImeHelper.ToStringOrEmpty(dr(0).Item("abbreviation"))
             Else
                 GetNameByCode = ""
             End If
