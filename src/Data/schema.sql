@@ -1320,8 +1320,9 @@ CREATE TABLE [SM_UNIT] (
     [UNIT_NO] TEXT COLLATE NOCASE
 );
 -- frmSMUserPermission: the user list, whose grid column it names UserCode: the users of
--- tblUserCreation (the owner) and those frmSMUserPermission_newUser adds.
-CREATE VIEW [SM_User] AS SELECT [UserName] AS [UserCode] FROM [tblUserCreation] UNION SELECT [mUserName] FROM [tbSMUserPermission];
+-- tblUserCreation (the sample's owner), UserInfo (a new data file's owner) and those
+-- frmSMUserPermission_newUser adds.
+CREATE VIEW [SM_User] AS SELECT [UserName] AS [UserCode] FROM [tblUserCreation] UNION SELECT [UserName] FROM [UserInfo] WHERE [UserName] <> '' UNION SELECT [mUserName] FROM [tbSMUserPermission];
 -- frmGLSetup
 -- The company that frmSMCompanySetup keeps in PrintCheckSetup.
 CREATE VIEW [SMCompany] AS SELECT * FROM [PrintCheckSetup];
