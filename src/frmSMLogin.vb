@@ -94,32 +94,28 @@ Public Class frmSMLogin
     Friend Shared Function IsValidUser(ByVal dataFile As String, ByVal userName As String, ByVal password As String) As Boolean
         Dim fileConnstr As String = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataFile
         Try
-            Dim table As New DataTable
-            Dim adapter As New OleDbDataAdapter("SELECT UserPassword FROM tblUserCreation WHERE UserName = ?", fileConnstr)
-            adapter.SelectCommand.Parameters.AddWithValue("@UserName", userName)
-            adapter.Fill(table)
-            If table.Rows.Count > 0 Then Return String.Equals(ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0)), CryptoHelpers.PasswordHasher.HashPassword(password, "YOUR_ENCRYPTION_KEY"))
-
-            table = New DataTable
-            adapter = New OleDbDataAdapter("SELECT PASSWORD FROM USERLOGIN WHERE USERNAME = ?", fileConnstr)
-            adapter.SelectCommand.Parameters.AddWithValue("@USERNAME", userName)
-            adapter.Fill(table)
-            If table.Rows.Count > 0 Then Return String.Equals(ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0)), password)
-
-            table = New DataTable
-            adapter = New OleDbDataAdapter("SELECT UserPassword FROM UserInfo WHERE UserName = ?", fileConnstr)
-            adapter.SelectCommand.Parameters.AddWithValue("@UserName", userName)
-            adapter.Fill(table)
-            If table.Rows.Count > 0 Then Return String.Equals(ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0)), CryptoHelpers.PasswordHasher.HashPassword(password, "YOUR_PASSWORD_KEY"))
-
-            table = New DataTable
-            adapter = New OleDbDataAdapter("SELECT mUserPassword FROM tbSMUserPermission WHERE mUserName = ?", fileConnstr)
-            adapter.SelectCommand.Parameters.AddWithValue("@mUserName", userName)
-            adapter.Fill(table)
-            Return table.Rows.Count > 0 AndAlso String.Equals(ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0)), CryptoHelpers.PasswordHasher.HashPassword(password, "P_"))
+            Dim stored As String
+            stored = StoredPassword("SELECT UserPassword FROM tblUserCreation WHERE UserName = ?", fileConnstr, userName)
+            If stored IsNot Nothing Then Return String.Equals(stored, CryptoHelpers.PasswordHasher.HashPassword(password, "YOUR_ENCRYPTION_KEY"))
+            stored = StoredPassword("SELECT PASSWORD FROM USERLOGIN WHERE USERNAME = ?", fileConnstr, userName)
+            If stored IsNot Nothing Then Return String.Equals(stored, password)
+            stored = StoredPassword("SELECT UserPassword FROM UserInfo WHERE UserName = ?", fileConnstr, userName)
+            If stored IsNot Nothing Then Return String.Equals(stored, CryptoHelpers.PasswordHasher.HashPassword(password, "YOUR_PASSWORD_KEY"))
+            stored = StoredPassword("SELECT mUserPassword FROM tbSMUserPermission WHERE mUserName = ?", fileConnstr, userName)
+            Return stored IsNot Nothing AndAlso String.Equals(stored, CryptoHelpers.PasswordHasher.HashPassword(password, "P_"))
         Catch
             Return False
         End Try
+    End Function
+
+    ''' <summary>The user's stored password in the first row, or Nothing when the table has no such user.</summary>
+    Private Shared Function StoredPassword(ByVal sql As String, ByVal fileConnstr As String, ByVal userName As String) As String
+        Dim table As New DataTable
+        Dim adapter As New OleDbDataAdapter(sql, fileConnstr)
+        adapter.SelectCommand.Parameters.AddWithValue("@UserName", userName)
+        adapter.Fill(table)
+        If table.Rows.Count = 0 Then Return Nothing
+        Return ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0))
     End Function
 
     ''' <summary>
