@@ -130,9 +130,7 @@ Public Class frmSMRegisterPay
                 oTable.Rows.Add(oRow)
                 oAdapter.Update(oTable)
             Else
-                ' To update an existing row, OleDbCommandBuilder needs the query to return a
-                ' primary key or unique column. Without one the UPDATE cannot be generated, and
-                ' the Catch only logs the error.
+                ' OleDbCommandBuilder builds the UPDATE on the table's key column (ID).
                 oRow = oTable.Rows(0)
                 oRow("c_register_id") = Me.txtRegisterID.Text
                 oRow("c_pay_start_date") = Me.txtPayStartDate.Text

@@ -201,11 +201,11 @@ Public Class AccountsTests
     End Sub
 
     ' 0505: the account set's start (its first period, January of this year in the sample), code
-    ' structure, vouchers and accounts in use; no job writes the last three.
+    ' structure (the wizard's step 2 lengths, 4-2-2-2 in the sample), vouchers and accounts in
+    ' use; no job writes the last two.
     <Fact>
     Public Sub AccountSetInformationIsShown()
         Start()
-        Execute("INSERT INTO sys_codeLevel (levelId, Length, ParentID) VALUES (1, 4, NULL), (2, 2, 1), (3, 2, 2)")
         Execute("INSERT INTO acc_Detail (id) VALUES (1001), (6602)")
         Execute("INSERT INTO acc_General (accountID, assignDate, documentID, UnPost, Creator) VALUES (1001, '2024-01-05 00:00:00', 1, 0, 'Owner'), (6602, '2024-01-09 00:00:00', 2, 1, 'Owner')")
         Using info As New frmGLInformation
@@ -213,10 +213,7 @@ Public Class AccountsTests
             Assert.True(info.Visible)
             Assert.Equal(Today.Year & "-01-01", info.txtGLStartTime.Text)
             Assert.Equal(DatabaseModule.DBName, info.txtDataFilePath.Text)
-            Assert.Equal("4", info.txtCode_1.Text)
-            Assert.Equal("2", info.txtCode_3.Text)
-            Assert.Equal("8", info.txtCode_all.Text)
-            Assert.Equal("4", info.txtCode_end.Text)
+            Assert.Equal({"4", "2", "2", "2", "10", "4"}, {info.txtCode_1.Text, info.txtCode_2.Text, info.txtCode_3.Text, info.txtCode_4.Text, info.txtCode_all.Text, info.txtCode_end.Text})
             Assert.Equal("2", info.txtCode_used.Text)
         End Using
     End Sub

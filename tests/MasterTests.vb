@@ -549,8 +549,16 @@ Public Class MasterTests
             Answer(DialogResult.Yes, AddressOf dialog.btnRegisterPay.PerformClick)
             ' The stand-in registration server finds no such order.
             Assert.StartsWith("软件找不到订单", dialog.labelRegisterStatusDesc.Text)
+            Assert.Equal("ORDER-1", Query("SELECT c_register_id FROM t_register_pay_info").Rows(0)(0))
+            ' A second order is stored in the place of the first (the dialog keeps one row) and
+            ' refused too.
+            dialog.txtRegisterID.Text = "ORDER-2"
+            dialog.txtPayCode.Text = "PAY2"
+            Answer(DialogResult.Yes, AddressOf dialog.btnRegisterPay.PerformClick)
+            Assert.StartsWith("软件找不到订单", dialog.labelRegisterStatusDesc.Text)
         End Using
-        Assert.Equal("ORDER-1", Query("SELECT c_register_id FROM t_register_pay_info").Rows(0)(0))
+        Dim orders As DataTable = Query("SELECT c_register_id || '|' || feixiangma FROM t_register_pay_info")
+        Assert.Equal({"ORDER-2|PAY2"}, orders.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
         Assert.False(Registration.LicenseState.IsRegistered())
     End Sub
 

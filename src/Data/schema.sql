@@ -1431,12 +1431,12 @@ CREATE TABLE [subject] (
     [measure] TEXT COLLATE NOCASE,
     [name] TEXT COLLATE NOCASE
 );
--- frmGLInformation
-CREATE TABLE [sys_codeLevel] (
-    [Length] DOUBLE,
-    [levelId] INT,
-    [ParentID] INT
-);
+-- frmGLInformation: the code lengths that the setup wizard's step 2 keeps, one row a level.
+CREATE VIEW [sys_codeLevel] AS
+    SELECT 1 AS [levelId], [FirstGradeLength] AS [Length], NULL AS [ParentID] FROM [ParameterSetupTB]
+    UNION ALL SELECT 2, [SecondGradeLength], 1 FROM [ParameterSetupTB]
+    UNION ALL SELECT 3, [ThirdGradeLength], 2 FROM [ParameterSetupTB]
+    UNION ALL SELECT 4, [ForthGradeLength], 3 FROM [ParameterSetupTB];
 -- frmGLInformation: the account set starts with the first period kept in DateDefault.
 CREATE VIEW [sys_General] AS SELECT [YearStartDate] AS [startTime] FROM [DateDefault];
 -- frmCustomer_edit
@@ -1495,8 +1495,9 @@ CREATE TABLE [t_gl_initial_data] (
 CREATE TABLE [T_Opened_Year] (
     [OpenedDate] DATETIME
 );
--- frmSMRegisterPay  [builder ins]
+-- frmSMRegisterPay  [builder ins+upd]
 CREATE TABLE [t_register_pay_info] (
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [c_pay_end_date] TEXT COLLATE NOCASE,
     [c_pay_start_date] TEXT COLLATE NOCASE,
     [c_register_id] TEXT COLLATE NOCASE,
