@@ -201,7 +201,7 @@ Public Class AccountsTests
     End Sub
 
     ' 0505: the account set's start (its first period, January of this year in the sample), code
-    ' structure (the wizard's step 2 lengths, 4-2-2-2 in the sample, the last level's 2 as the end
+    ' structure (the wizard's step 2 lengths, 4-2-2-2 in the sample, the first level's 4 as the root
     ' level), vouchers and accounts in use; no job writes the last two.
     <Fact>
     Public Sub AccountSetInformationIsShown()
@@ -213,7 +213,7 @@ Public Class AccountsTests
             Assert.True(info.Visible)
             Assert.Equal(Today.Year & "-01-01", info.txtGLStartTime.Text)
             Assert.Equal(DatabaseModule.DBName, info.txtDataFilePath.Text)
-            Assert.Equal({"4", "2", "2", "2", "10", "2"}, {info.txtCode_1.Text, info.txtCode_2.Text, info.txtCode_3.Text, info.txtCode_4.Text, info.txtCode_all.Text, info.txtCode_end.Text})
+            Assert.Equal({"4", "2", "2", "2", "10", "4"}, {info.txtCode_1.Text, info.txtCode_2.Text, info.txtCode_3.Text, info.txtCode_4.Text, info.txtCode_all.Text, info.txtCode_end.Text})
             Assert.Equal("2", info.txtCode_used.Text)
         End Using
     End Sub

@@ -1431,13 +1431,13 @@ CREATE TABLE [subject] (
     [measure] TEXT COLLATE NOCASE,
     [name] TEXT COLLATE NOCASE
 );
--- frmGLInformation: the code lengths that the setup wizard's step 2 keeps, one row a level; the
--- form shows the level with no ParentID as the last (end) level, so only level 4 has none.
+-- frmGLInformation: the code lengths that the setup wizard's step 2 keeps, one row a level, each
+-- level's parent the level above it.
 CREATE VIEW [sys_codeLevel] AS
-    SELECT 1 AS [levelId], [FirstGradeLength] AS [Length], 2 AS [ParentID] FROM [ParameterSetupTB]
-    UNION ALL SELECT 2, [SecondGradeLength], 3 FROM [ParameterSetupTB]
-    UNION ALL SELECT 3, [ThirdGradeLength], 4 FROM [ParameterSetupTB]
-    UNION ALL SELECT 4, [ForthGradeLength], NULL FROM [ParameterSetupTB];
+    SELECT 1 AS [levelId], [FirstGradeLength] AS [Length], NULL AS [ParentID] FROM [ParameterSetupTB]
+    UNION ALL SELECT 2, [SecondGradeLength], 1 FROM [ParameterSetupTB]
+    UNION ALL SELECT 3, [ThirdGradeLength], 2 FROM [ParameterSetupTB]
+    UNION ALL SELECT 4, [ForthGradeLength], 3 FROM [ParameterSetupTB];
 -- frmGLInformation: the account set starts with the first period kept in DateDefault.
 CREATE VIEW [sys_General] AS SELECT [YearStartDate] AS [startTime] FROM [DateDefault];
 -- frmCustomer_edit
