@@ -9,8 +9,6 @@ Imports Logging
 Partial Public Class frmAccountBook_qtySubsidiaryLedger
     Inherits System.Windows.Forms.Form
 
-    Private _fromCode As String
-
     ''' <summary>
     ''' Adds an opening-summary row for an account only when it has no entries dated before
     ''' beginLastYear and has at least one entry from that date on. It always returns True,
@@ -94,13 +92,13 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub ShowFilterDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFilter.Click
-        Dim f As frmAccountBook_qtySubsidiaryLedger_filter = New frmAccountBook_qtySubsidiaryLedger_filter(_startAccount, _endAccount, _startDate, _fromCode, _flagState)
+        Dim f As frmAccountBook_qtySubsidiaryLedger_filter = New frmAccountBook_qtySubsidiaryLedger_filter(_startAccount, _endAccount, _startDate, _endDate, _flagState)
         f.ShowDialog()
     End Sub
     Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         WorkspaceHelpers.ShowWaiting("ChuaMoKhoa")
         ' Reruns the calculation with the last stored criteria.
-        CalcShowResult(_startAccount, _endAccount, _startDate, _fromCode, _flagState)
+        CalcShowResult(_startAccount, _endAccount, _startDate, _endDate, _flagState)
         WorkspaceHelpers.HideWaiting()
     End Sub
     ''' <summary>

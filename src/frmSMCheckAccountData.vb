@@ -189,7 +189,7 @@ Public Class frmSMCheckAccountData
             ' Заполним таблицу
             objAdapter.Fill(objTable)
 
-            If objTable.Rows.Count = 0 Then
+            If objTable.Rows.Count > 0 Then
                 txtResult.Text = txtResult.Text & " - ы в документе."
             End If
 
@@ -205,15 +205,15 @@ Public Class frmSMCheckAccountData
             objAdapter = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
             objTable = New DataTable()
 
-            Dim LastDate As Date
+            Dim LastId As Long
             Dim PreviousDate As Date
 
             ' Заполним таблицу
             objAdapter.Fill(objTable)
 
-            ' 1/1/1900 marks "no previous row", so the first row skips the sequence comparison.
-            ' Day and month are both 1, so the string parses the same under any date order.
-            LastDate = CDate("1/1/1900")
+            ' 0 marks "no previous row" (document ids start at 1), so the first row skips the
+            ' sequence comparison.
+            LastId = 0
 
             For Each objRow As DataRow In objTable.Rows
                 If (objRow("document_date") >= DateRangeStore.StartDate) And (objRow("document_active") = True) Then
@@ -226,16 +226,16 @@ Public Class frmSMCheckAccountData
                                      " относящийся к архивному учетному периоду, но с признаком неактивности." & vbCrLf
                 End If
 
-                If LastDate <> CDate("1/1/1900") Then
-                    If DateAdd(DateInterval.Day, 1, LastDate) <> objRow("document_id") Then
+                If LastId <> 0 Then
+                    If LastId + 1 <> objRow("document_id") Then
                         txtResult.Text = txtResult.Text & " - ошибка. Ошибка последовательности документов, следующий за документом введенным " & _
                                          CStr(PreviousDate) & " за документом" & objRow("document_id") & "введен " & vbCrLf
                     End If
                 End If
 
-                ' LastDate and PreviousDate carry the current row's values into the next pass of
+                ' LastId and PreviousDate carry the current row's values into the next pass of
                 ' the loop.
-                LastDate = CDate(objRow("document_id"))
+                LastId = objRow("document_id")
                 PreviousDate = CDate(objRow("document_date"))
             Next
 

@@ -197,18 +197,6 @@ Public Class BooksTests
     End Sub
 
     <Fact>
-    Public Sub QuantitySubsidiaryLedgerFilterShowsTheAccountAndOpensTheBook()
-        PostVouchers()
-        Using filter As New frmAccountBook_qtySubsidiaryLedger_filter("2024-03-01", "2024-03-31", "1001", "1001", False)
-            filter.Show()
-            Assert.StartsWith("1001", filter.txtStartCodeDesc.Text)
-            filter.btnFilter.PerformClick()
-            Assert.Same(Global.SolleVik.My.MyProject.Forms.frmMDI, WorkspaceHelpers.QuantitySubsidiaryLedgerForm.MdiParent)
-            WorkspaceHelpers.QuantitySubsidiaryLedgerForm.Close()
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub MultiColumnLedgerFilterRefusesAnEmptyAccount()
         PostVouchers()
         Using filter As New frmAccountBook_multiColumnAccount_filter()
@@ -249,6 +237,32 @@ Public Class BooksTests
             WorkspaceHelpers.SubsidiaryLedgerForm.Close()
             balance.Close()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub QuantitySubsidiaryLedgerOpensAndItsFilterReopensWithTheChosenCodes()
+        PostVouchers()
+        Using filter As New frmAccountBook_qtySubsidiaryLedger_filter("2024-03-01", "2024-03-31", "1001", "", False)
+            filter.Show()
+            Assert.StartsWith("1001", filter.txtStartCodeDesc.Text)
+            filter.txtEndCode.Text = "4001"
+            filter.btnFilter.PerformClick()
+        End Using
+        Dim book As frmAccountBook_qtySubsidiaryLedger = WorkspaceHelpers.QuantitySubsidiaryLedgerForm
+        Assert.Same(Global.SolleVik.My.MyProject.Forms.frmMDI, book.MdiParent)
+        Dim codes As String = ""
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each reopened As frmAccountBook_qtySubsidiaryLedger_filter In Application.OpenForms.OfType(Of frmAccountBook_qtySubsidiaryLedger_filter)().Where(Function(f) f.Visible).ToList()
+                                       codes = reopened.txtStartCode.Text & "-" & reopened.txtEndCode.Text
+                                       reopened.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        book.btnFilter.PerformClick()
+        timer.Dispose()
+        Assert.Equal("1001-4001", codes)
+        book.Close()
     End Sub
 
 End Class

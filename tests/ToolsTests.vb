@@ -249,21 +249,30 @@ Public Class ToolsTests
 
     ' The panel, open as after login, closes the job windows and stays open.
     <Fact>
-    Public Sub CheckDataReportsAnEntryWithoutItsDocument()
+    Public Sub CheckDataPassesACorrectDocumentAndReportsEachFault()
         Start("0705")
-        Dim clean As String = "", orphan As String = ""
+        ' No job writes documents or entries. Documents 1 and 2 (an earlier year, active, account 1)
+        ' each with an entry are correct; each later run adds one fault: a document whose account is
+        ' missing, one after a gap in the numbers, an entry whose document is missing.
+        Dim faults As String() = {"", "INSERT INTO Document VALUES (3, '2000-06-30 00:00:00', 1, 7)", "INSERT INTO Document VALUES (5, '2000-06-30 00:00:00', 1, 1)", "INSERT INTO Entry (entry_document_id) VALUES (99)"}
+        Dim results As New List(Of String)
+        Run("INSERT INTO Account (account_id) VALUES (1)")
+        Run("INSERT INTO Document VALUES (1, '2000-06-30 00:00:00', 1, 1), (2, '2000-06-30 00:00:00', 1, 1)")
         WhenShown(Of frmSMCheckAccountData)(Sub(f)
-                                                UserClick(f.btnStart)
-                                                clean = f.txtResult.Text
-                                                ' No job writes entries: one whose document is missing.
-                                                Run("INSERT INTO Entry (entry_account_id, entry_document_id) VALUES (1, 99)")
-                                                UserClick(f.btnStart)
-                                                orphan = f.txtResult.Text
+                                                For Each fault As String In faults
+                                                    If fault <> "" Then Run(fault)
+                                                    Run("INSERT INTO Entry (entry_document_id) SELECT document_id FROM Document")
+                                                    UserClick(f.btnStart)
+                                                    results.Add(f.txtResult.Text)
+                                                Next
                                                 f.Close()
                                             End Sub)
         PanelClick(Function(n) n.FunctionText0705)
-        Assert.DoesNotContain("Принадлежность в учетных периодах - ошибка.", clean)
-        Assert.Contains("Принадлежность в учетных периодах - ошибка.", orphan)
+        Assert.Contains("Принадлежность в учетных периодахПроверка объекта учета и счета", results(0))
+        Assert.Contains("Принадлежность в учетных периодах - ы в документе.Проверка", results(1))
+        Assert.Contains("Ошибка последовательности документов", results(2))
+        Assert.Contains("за документом5", results(2))
+        Assert.Contains("Принадлежность в учетных периодах - ошибка.", results(3))
     End Sub
 
     <Fact>
