@@ -74,30 +74,22 @@ Public Class frmSMChangePassword
                 Exit Sub
             End If
 
-            Dim sSQL As String
-            Dim daOle As OleDbDataAdapter
-            Dim dtTable As DataTable
-
-            sSQL = "SELECT * FROM [tblUserCreation] where [UserName] = ?"
-            daOle = New OleDbDataAdapter(sSQL, DatabaseModule.OpenUseConn())
-            daOle.SelectCommand.Parameters.AddWithValue("@UserName", txtUserName.Text)
-            Dim cbCommandOle As OleDbCommandBuilder
-            cbCommandOle = New OleDbCommandBuilder(daOle)
-            dtTable = New DataTable
-            daOle.Fill(dtTable)
-            If dtTable.Rows.Count = 0 Then
+            Dim sUser As String() = Nothing
+            Dim daOle As OleDbDataAdapter = Nothing
+            Dim drUser As DataRow = frmSMLogin.StoredPassword(DatabaseModule.DBName, txtUserName.Text, sUser, daOle)
+            If drUser Is Nothing Then
                 Windows.Forms.MessageBox.Show("User Name does not exist.", DatabaseModule.Title, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
                 Exit Sub
             Else
-                If PasswordHasher.HashPassword(txtOldPassword.Text, "YOUR_ENCRYPTION_KEY") <> dtTable.Rows(0)("UserPassword") Then
+                If frmSMLogin.Hashed(txtOldPassword.Text, sUser(2)) <> drUser(sUser(1)) Then
                     MsgBox(AuditLog.FormatRecordText(16, "Old Password does not match.Can not complete.", ""), MsgBoxStyle.Exclamation, DatabaseModule.Title)
                     txtOldPassword.Focus()
                     Exit Sub
                 End If
             End If
 
-            dtTable.Rows(0)("UserPassword") = PasswordHasher.HashPassword(txtNewPassword.Text, "YOUR_ENCRYPTION_KEY")
-            daOle.Update(dtTable)
+            drUser(sUser(1)) = frmSMLogin.Hashed(txtNewPassword.Text, sUser(2))
+            daOle.Update(drUser.Table)
 
             MsgBox(AuditLog.FormatRecordText(18, "Change Password Successfully.", ""), MsgBoxStyle.Information, DatabaseModule.Title)
             UsageTelemetry.LogUsage(AuditLog.FormatRecordText(329, "Change Password", ""))

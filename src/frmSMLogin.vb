@@ -92,30 +92,44 @@ Public Class frmSMLogin
     ''' (PermissionGuard.CacheRefresher.fPasswordValidate) checks here too.
     ''' </summary>
     Friend Shared Function IsValidUser(ByVal dataFile As String, ByVal userName As String, ByVal password As String) As Boolean
-        Dim fileConnstr As String = "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataFile
         Try
-            Dim stored As String
-            stored = StoredPassword("SELECT UserPassword FROM tblUserCreation WHERE UserName = ?", fileConnstr, userName)
-            If stored IsNot Nothing Then Return String.Equals(stored, CryptoHelpers.PasswordHasher.HashPassword(password, "YOUR_ENCRYPTION_KEY"))
-            stored = StoredPassword("SELECT PASSWORD FROM USERLOGIN WHERE USERNAME = ?", fileConnstr, userName)
-            If stored IsNot Nothing Then Return String.Equals(stored, password)
-            stored = StoredPassword("SELECT UserPassword FROM UserInfo WHERE UserName = ?", fileConnstr, userName)
-            If stored IsNot Nothing Then Return String.Equals(stored, CryptoHelpers.PasswordHasher.HashPassword(password, "YOUR_PASSWORD_KEY"))
-            stored = StoredPassword("SELECT mUserPassword FROM tbSMUserPermission WHERE mUserName = ?", fileConnstr, userName)
-            Return stored IsNot Nothing AndAlso String.Equals(stored, CryptoHelpers.PasswordHasher.HashPassword(password, "P_"))
+            Dim user As String() = Nothing
+            Dim row As DataRow = StoredPassword(dataFile, userName, user)
+            Return row IsNot Nothing AndAlso String.Equals(ImeHelper.ToStringOrEmpty(row(user(1))), Hashed(password, user(2)))
         Catch
             Return False
         End Try
     End Function
 
-    ''' <summary>The user's stored password in the first row, or Nothing when the table has no such user.</summary>
-    Private Shared Function StoredPassword(ByVal sql As String, ByVal fileConnstr As String, ByVal userName As String) As String
-        Dim table As New DataTable
-        Dim adapter As New OleDbDataAdapter(sql, fileConnstr)
-        adapter.SelectCommand.Parameters.AddWithValue("@UserName", userName)
-        adapter.Fill(table)
-        If table.Rows.Count = 0 Then Return Nothing
-        Return ImeHelper.ToStringOrEmpty(table.Rows(0).Item(0))
+    ' The four user tables in the order the login reads them: the user's row, its password column
+    ' and the key the password is hashed with (Nothing: kept as typed).
+    Private Shared ReadOnly UserTables As String()() = {
+        New String() {"SELECT * FROM [tblUserCreation] where [UserName] = ?", "UserPassword", "YOUR_ENCRYPTION_KEY"},
+        New String() {"SELECT * FROM USERLOGIN WHERE USERNAME = ?", "PASSWORD", Nothing},
+        New String() {"SELECT * FROM UserInfo WHERE UserName = ?", "UserPassword", "YOUR_PASSWORD_KEY"},
+        New String() {"SELECT * FROM tbSMUserPermission WHERE mUserName = ?", "mUserPassword", "P_"}}
+
+    ''' <summary>
+    ''' The user's row in the first of the four user tables that holds the user, or Nothing when none
+    ''' does; user is that table's entry, and adapter (with its command builder) writes a changed
+    ''' password back, as frmSMChangePassword does.
+    ''' </summary>
+    Friend Shared Function StoredPassword(ByVal dataFile As String, ByVal userName As String, ByRef user As String(), Optional ByRef adapter As OleDbDataAdapter = Nothing) As DataRow
+        For Each user In UserTables
+            Dim table As New DataTable
+            adapter = New OleDbDataAdapter(user(0), "PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataFile)
+            adapter.SelectCommand.Parameters.AddWithValue("@UserName", userName)
+            Dim builder As New OleDbCommandBuilder(adapter)
+            adapter.Fill(table)
+            If table.Rows.Count > 0 Then Return table.Rows(0)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The password as the user table whose key is given keeps it.</summary>
+    Friend Shared Function Hashed(ByVal password As String, ByVal key As String) As String
+        If key Is Nothing Then Return password
+        Return CryptoHelpers.PasswordHasher.HashPassword(password, key)
     End Function
 
     ''' <summary>

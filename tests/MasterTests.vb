@@ -608,4 +608,35 @@ Public Class MasterTests
         End Using
     End Sub
 
+    ' 0801 for a user added in 0802: the password is changed where the login reads it, so the
+    ' login refuses the old one and takes the new one.
+    <Fact>
+    Public Sub AddedUserChangesItsPassword()
+        Start()
+        Using manager As New frmSMUserPermission
+            manager.Show()
+            NewUser(manager, "clerk", "pw")
+        End Using
+        Security.RecordLookup.FilterValue = "clerk"
+        Modal("frmSMChangePassword", Sub(f)
+                                         Dim dialog As frmSMChangePassword = CType(f, frmSMChangePassword)
+                                         dialog.txtOldPassword.Text = "pw"
+                                         dialog.txtNewPassword.Text = "new"
+                                         dialog.txtConfirmPassword.Text = "new"
+                                         Answer(DialogResult.OK, AddressOf dialog.btnSave.PerformClick)
+                                         Assert.Equal(CryptoHelpers.PasswordHasher.HashPassword("new", "P_"), Query("SELECT mUserPassword FROM tbSMUserPermission WHERE mUserName = 'clerk'").Rows(0)(0))
+                                     End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0801))
+        Using login As New frmSMLogin
+            login.Show()
+            login.txtPassword.Text = "pw"
+            Answer(DialogResult.OK, AddressOf login.btnOK.PerformClick)
+            Assert.True(login.Visible)
+            login.txtPassword.Text = "new"
+            login.btnOK.PerformClick()
+            Assert.False(login.Visible)
+        End Using
+        Helpers.WorkspaceHelpers.NavigationForm.Close()
+        Assert.Equal("clerk", Security.RecordLookup.FilterValue)
+    End Sub
+
 End Class
