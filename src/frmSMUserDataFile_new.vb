@@ -249,6 +249,11 @@ Public Class frmSMUserDataFile_new
             xDataTable.Rows(0).Item(3) = xDataTable.Rows(0).Item(3)
 
             xOleDbDataAdapter.Update(xDataTable)
+            ' The template's owner's rights (TB10004) become the new owner's.
+            Dim xRights As New OleDbCommand("UPDATE TB10004 SET A0001 = ? WHERE A0001 = ?", xOleDbConnection)
+            xRights.Parameters.AddWithValue("@A0001", txtUserName.Text)
+            xRights.Parameters.AddWithValue("@Owner", "Owner")
+            xRights.ExecuteNonQuery()
             ' Errors while adding the administrator rights row are caught here, so the function
             ' still returns True if only this step fails.
             Try

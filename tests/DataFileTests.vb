@@ -256,4 +256,33 @@ Public Class DataFileTests
         Assert.Contains("Payables", sheet)
         form.Close()
     End Sub
+
+    ' A new file's owner other than Owner holds the template owner's rights: logged in to the new
+    ' file, the currency list (the setup wizard's step 5) saves a currency.
+    <Fact>
+    Public Sub NewDataFilesOwnerSavesTheWizardsCurrencies()
+        OpenSession()
+        Dim file As String = NewPath("ef_boss")
+        Dim form As frmSMUserDataFile_new = NewDataFileForm(file, "boss", "pw")
+        form.btnOK.PerformClick()
+        form.Close()
+        Using login As New frmSMLogin
+            login.Show()
+            login.txtDataFile.Text = file
+            login.txtUserName.Text = "boss"
+            login.txtPassword.Text = "pw"
+            login.btnOK.PerformClick()
+        End Using
+        Using currency As New frmSMCurrency, answer As New ModalAnswerer
+            currency.Show()
+            Dim list As DataTable = CType(currency.dgvDataList.DataSource, DataTable)
+            list.Rows.Add(list.NewRow())
+            list.Rows(0)("CurrencyID") = "EUR"
+            list.Rows(0)("CurrencyName") = "Euro"
+            list.Rows(0)("ExchangeRate") = 33.2
+            currency.btnSave.PerformClick()
+        End Using
+        Assert.Equal({"EUR|33.2"}, Query(file, "SELECT CurrencyID || '|' || ExchangeRate FROM SM_Currency"))
+        Helpers.WorkspaceHelpers.GlSetupForm.Close()
+    End Sub
 End Class
