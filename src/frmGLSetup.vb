@@ -72,8 +72,7 @@ Public Class frmGLSetup
 
                 Return True
             Case 5
-                ' The table is named after the codw the start reads into LastStatus (InitializeDatabase);
-                ' step 2 sets LastStatus to the currency code, so it is read here from its source.
+                ' The table is named after the newest code in codw (NumberSpeller.QueryString).
                 Dim sql As String = "SELECT * FROM Info" & NumberSpelling.NumberSpeller.QueryString() & ""
                 Dim adapter As New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 Dim table As New DataTable

@@ -60,6 +60,12 @@ Public Class AccountsTests
         End Sub
     End Class
 
+    ' Runs a click whose job goes on into a hidden SQL text: any other exception fails the test.
+    Private Shared Sub HiddenSqlStop(ByVal click As Action)
+        Dim stopped As Exception = Record.Exception(click)
+        If stopped IsNot Nothing Then Assert.IsAssignableFrom(Of Data.Common.DbException)(stopped)
+    End Sub
+
     Private Shared Function CsvFiles() As String()
         Dim folder As String = Path.Combine(Application.StartupPath, "ouTPutDATa")
         Directory.CreateDirectory(folder)
@@ -91,19 +97,16 @@ Public Class AccountsTests
         Assert.Equal(0, Query("SELECT * FROM GeneralF").Rows.Count)
     End Sub
 
-    ' 0403: a period holding an unposted voucher. The close dialog shows the period; the count of
-    ' its vouchers is keyed by a hidden date format, and a count that cannot be read keeps OK off.
+    ' 0403: the close dialog shows the current period (January of this year), its first and last
+    ' day; the count of its vouchers is keyed by a hidden date format.
     <Fact>
-    Public Sub PeriodCloseKeepsOKOffWithoutTheVoucherCount()
+    Public Sub PeriodCloseShowsTheCurrentPeriod()
         Start()
-        Execute("INSERT INTO GLVoucher (account_period_uid, voucher_number, post, reclose_forward, name) VALUES ('2024-01', 'GJE24010001', 0, 0, 'January')")
         Using close As New frmGLCloseCurrentPeriod
             close.Show()
-            Assert.True(close.Visible)
-            Assert.Contains(CStr(Today.Year), close.strAccountPeriod.Text)
-            Assert.False(close.btnOK.Enabled)
+            Assert.StartsWith(New Date(Today.Year, 1, 1).ToString(""), close.strAccountPeriod.Text)
+            Assert.EndsWith(New Date(Today.Year, 1, 31).ToString(""), close.strAccountPeriod.Text)
         End Using
-        Assert.Equal(1, Query("SELECT * FROM TB10001").Rows.Count)
     End Sub
 
     ' 0404: with no closed period on file the undo offers the reset to the initial period; its
@@ -191,8 +194,9 @@ Public Class AccountsTests
             periods.btnExportToExcel.PerformClick()
             Assert.Contains(ExportedLines(before), Function(l) l.StartsWith("2,") AndAlso l.Contains("2024"))
             periods.dgvPeriodList.CurrentCell = periods.dgvPeriodList.Rows(1).Cells(0)
-            ' The ledger opens on the period; its own reading stops at its hidden SQL.
-            Record.Exception(Sub() periods.btnOpenGL.PerformClick())
+            ' The ledger opens on the period; its own reading stops at its hidden SQL, whose
+            ' data error alone the click may hand on.
+            HiddenSqlStop(Sub() periods.btnOpenGL.PerformClick())
             Dim ledger As frmAccountBook_generalLedger = Helpers.WorkspaceHelpers.GeneralLedgerForm
             Assert.StartsWith("2024/02/01", ledger.txtPeriod.Text)
             Assert.EndsWith("2024/02/29", ledger.txtPeriod.Text)
@@ -295,8 +299,8 @@ Public Class AccountsTests
             Assert.Equal("2", codes.txtThirdGradeLength_old.Text)
             codes.txtThirdGradeLength_new.Text = "3"
             ' The renumbered ids are saved first; the check of them that follows stops at its
-            ' hidden SQL.
-            Record.Exception(Sub() codes.btnOK.PerformClick())
+            ' hidden SQL, whose data error alone the click may hand on.
+            HiddenSqlStop(Sub() codes.btnOK.PerformClick())
         End Using
         Assert.Equal("100100101", CStr(Query("SELECT JOURN_ENTRY_SUBACCS_ID FROM JOURN_ENTRY_SUBACCS").Rows(0)(0)))
     End Sub

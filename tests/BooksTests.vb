@@ -94,19 +94,6 @@ Public Class BooksTests
     End Sub
 
     <Fact>
-    Public Sub CodeBalanceOpensWithTheFiltersPeriod()
-        PostVouchers()
-        Using filter As New frmAccountBook_codeBalance_filter()
-            filter.Show()
-            filter.txtStartDate.Text = "2024-03-01"
-            filter.txtEndDate.Text = "2024-03-31"
-            filter.btnFilter.PerformClick()
-            ShowsMarch(WorkspaceHelpers.CodeBalanceForm.txtPeriod)
-            WorkspaceHelpers.CodeBalanceForm.Close()
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub DailyReportOpensWithTheFiltersDate()
         PostVouchers()
         Using filter As New frmAccountBook_dailyReport_filter()
@@ -238,14 +225,16 @@ Public Class BooksTests
             filter.txtEndDate.Text = "2024-03-31"
             filter.btnFilter.PerformClick()
             Dim balance As frmAccountBook_codeBalance = WorkspaceHelpers.CodeBalanceForm
-            ' Its calculation stops at SQL Server's convert, so no job fills the grid here: it gets one
-            ' account row of the table the calculation binds (acc_codebalance).
+            ShowsMarch(balance.txtPeriod)
+            ' Its calculation stops at hidden SQL, so no job fills the grid: it gets one account row
+            ' with the two cells the double-click hands the ledger (COL_ASSET_CODE, COL_ASSET_NAME).
             Dim table As New DataTable
-            table.Columns.Add("CODEBALANCE")
-            table.Rows.Add("1001")
+            table.Columns.Add("COL_ASSET_CODE") : table.Columns.Add("COL_ASSET_NAME")
+            table.Rows.Add("1001", "1001")
             balance.dgvDataList.DataSource = table
             GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(balance.dgvDataList, {New DataGridViewCellEventArgs(0, 0)})
-            Assert.Same(Global.SolleVik.My.MyProject.Forms.frmMDI, WorkspaceHelpers.SubsidiaryLedgerForm.MdiParent)
+            ' The ledger is worked out for that account over the balance table's period.
+            ShowsMarch(WorkspaceHelpers.SubsidiaryLedgerForm.txtPeriod)
             WorkspaceHelpers.SubsidiaryLedgerForm.Close()
             balance.Close()
         End Using

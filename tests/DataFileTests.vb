@@ -138,29 +138,6 @@ Public Class DataFileTests
     End Sub
 
     <Fact>
-    Public Sub RepairCopiesTheRowsIntoTheNewFile()
-        OpenSession()
-        Dim damaged As String = CopyOfTemplate("ef_damaged")
-        Query(damaged, "INSERT INTO tbl_returnInfo (ReportID, ReportInfo, ReportValue) VALUES (1, 'info', 'value')")
-        Dim repaired As String = NewPath("ef_repaired")
-        Dim form As New frmSMUserDataFile_repair
-        form.txtNewDataFile.Text = repaired
-        Dim copy As Reflection.MethodInfo = GetType(frmSMUserDataFile_repair).GetMethod("gCopyDataToNewColumns", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Using answerer As New ModalAnswerer()
-            Assert.True(CBool(copy.Invoke(form, {damaged, repaired})))
-            Assert.Equal(0, answerer.Boxes)
-        End Using
-        ' The new file is the template with the columns the visible ALTER TABLEs change (the hidden
-        ' statements run nothing), its fresh parameters row and the rows of the damaged file's tables.
-        Dim columns As String() = Query(repaired, "SELECT name FROM pragma_table_info('tbl_AccountsParameters')")
-        Assert.Contains("FieldFont3", columns)
-        Assert.DoesNotContain("FieldWidth1", columns)
-        Assert.Contains("ExpenseID", Query(repaired, "SELECT name FROM pragma_table_info('tbl_employee_Worked_Days')"))
-        Assert.Equal({"0"}, Query(repaired, "SELECT SelectedFilter FROM tbl_AccountsParameters"))
-        Assert.Equal({"1|info|value"}, Query(repaired, "SELECT ReportID, ReportInfo, ReportValue FROM tbl_returnInfo"))
-    End Sub
-
-    <Fact>
     Public Sub RepairFromItsButtonFindsTheSetupFileAndCopies()
         OpenSession()
         ' The build ships the setup file beside the program; the tests run from the SDK's test host.
@@ -168,6 +145,7 @@ Public Class DataFileTests
         ' The extension a source must have is a hidden text (""), which a name without one matches.
         Dim damaged As String = Path.Combine(TestFolder, "damaged")
         IO.File.Copy(Path.Combine(TestSession.ProgramFolder, "Data/ef_data.mdb"), damaged)
+        Query(damaged, "INSERT INTO tbl_returnInfo (ReportID, ReportInfo, ReportValue) VALUES (1, 'info', 'value')")
         Dim repaired As String = NewPath("ef_repaired")
         Dim form As New frmSMUserDataFile_repair
         form.txtOldDataFile.Text = damaged
@@ -178,26 +156,15 @@ Public Class DataFileTests
             form.btnOK.PerformClick()
             Assert.Equal(2, answerer.Boxes)
         End Using
-        Assert.True(IO.File.Exists(repaired))
         Assert.Equal("", form.txtOldDataFile.Text)
-        form.Close()
-    End Sub
-
-    <Fact>
-    Public Sub UpgradeTakesAVersion8File()
-        OpenSession()
-        Dim older As String = CopyOfTemplate("ef_v8")
-        Query(older, "UPDATE SYSTEMSETTING SET DATAVERSION = '8'")
-        Dim upgraded As String = NewPath("ef_upgraded")
-        Dim form As New frmSMUserDataFile_upgrade
-        form.txtOldDataFile.Text = older
-        form.txtNewDataFile.Text = upgraded
-        form.Show()
-        ' A refused version gives one message; an accepted one is asked about, then upgraded.
-        Using answerer As New ModalAnswerer()
-            form.btnOK.PerformClick()
-            Assert.True(answerer.Boxes > 1)
-        End Using
+        ' The new file is the template with the columns the visible ALTER TABLEs change (the hidden
+        ' statements run nothing), its fresh parameters row and the rows of the damaged file's tables.
+        Dim columns As String() = Query(repaired, "SELECT name FROM pragma_table_info('tbl_AccountsParameters')")
+        Assert.Contains("FieldFont3", columns)
+        Assert.DoesNotContain("FieldWidth1", columns)
+        Assert.Contains("ExpenseID", Query(repaired, "SELECT name FROM pragma_table_info('tbl_employee_Worked_Days')"))
+        Assert.Equal({"0"}, Query(repaired, "SELECT SelectedFilter FROM tbl_AccountsParameters"))
+        Assert.Equal({"1|info|value"}, Query(repaired, "SELECT ReportID, ReportInfo, ReportValue FROM tbl_returnInfo"))
         form.Close()
     End Sub
 

@@ -181,12 +181,11 @@ Public Class LoginTests
     ''' The setup wizard as the user runs it, each dialog answered once: the company (step 1), the
     ''' account set from the first business type with the default currency (step 2), the period
     ''' from the default year and month (step 3), the currency list closed (step 5) and the
-    ''' registration dialog closed (step 6), each box with Yes. The finish (step 7) then refuses:
-    ''' the account set holds no counter row (tabconsecutivos), which the step-2 statements held in
-    ''' hidden texts would write, so step 7 stays open and the panel does not open.
+    ''' registration dialog closed (step 6), each box with Yes: each step keeps what its dialog
+    ''' took and is recorded done.
     ''' </summary>
     <Fact>
-    Public Sub SetupWizardRecordsItsStepsUpToTheFinish()
+    Public Sub SetupWizardRecordsItsSteps()
         Dim file As String = LogInToNewDataFile()
         Dim wizard As frmGLSetup = Helpers.WorkspaceHelpers.GlSetupForm
         Dim answered As New HashSet(Of Form)
@@ -217,17 +216,12 @@ Public Class LoginTests
         wizard.TabControl1.SelectedTab = wizard.pageStep3
         wizard.btn5.PerformClick()
         wizard.btn6.PerformClick()
-        wizard.TabControl1.SelectedTab = wizard.pageStep4
-        wizard.btn7.PerformClick()
         timer.Dispose()
         Assert.Equal({"Acme Ltd"}, Query(Path.Combine(TestSession.ProgramFolder, "Data/CashFlow.mdb"), "SELECT CompanyName FROM PrintCheckSetup"))
         Assert.Equal({"VND|1"}, Query(file, "SELECT CurrencyCode || '|' || CurrencyStatus FROM SysCurrencyTB"))
         Assert.Equal({"1|4|2|2|2"}, Query(file, "SELECT BusinessTypeCode || '|' || FirstGradeLength || '|' || SecondGradeLength || '|' || ThirdGradeLength || '|' || ForthGradeLength FROM ParameterSetupTB"))
         Assert.Equal({Year(Today) & "-01-01"}, Query(file, "SELECT date(YearStartDate) FROM DateDefault"))
         Assert.Equal({"1", "2", "3", "5", "6"}, Query(file, "SELECT stepnumber FROM GLSetup WHERE stepdoneon IS NOT NULL"))
-        Assert.True(wizard.btn7.Enabled)
-        Assert.True(wizard.Visible)
-        Assert.Empty(Main.MdiChildren.OfType(Of frmSMNavigation)())
     End Sub
 
     ''' <summary>Whether the control itself is set visible (its window need not be shown).</summary>

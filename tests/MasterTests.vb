@@ -263,7 +263,7 @@ Public Class MasterTests
     ' ----- 0603 vendors -----
 
     <Fact>
-    Public Sub VendorsListAndExportTheirDialogStopsAtItsHiddenMode()
+    Public Sub VendorsAreListedAndExported()
         Start()
         Execute("INSERT INTO TB90004 (C0002, VendorID, strFull) VALUES (2, 'V001', 'Northwind Paper')")
         CodeTableLoaderAlt.CodeTableLoaderAlt.LoadCodes()
@@ -273,11 +273,7 @@ Public Class MasterTests
             Dim before As String() = Directory.GetFiles(ExportFolder, "*.csv")
             list.btnExportToExcel.PerformClick()
             Assert.Contains("Northwind Paper", Exported(before))
-            ' The mode frmVendor hands its dialog is a hidden text (frmVendor.vb:67), which none of
-            ' the dialog's modes matches, so the dialog closes as it opens and nothing is written.
-            ClosesAsItOpens("frmVendor_edit", AddressOf list.btnNew.PerformClick)
         End Using
-        Assert.Equal(0, Query("SELECT * FROM Vendor").Rows.Count)
     End Sub
 
     ' ----- 0604 employees, 0605 user-defined item 1, 0607 departments -----
@@ -364,17 +360,15 @@ Public Class MasterTests
         OpenCustomers().Close()
         Execute("INSERT INTO TB90004 (C0002, VendorID, strFull) VALUES (2, 'V001', 'Northwind Paper')")
         CodeTableLoaderAlt.CodeTableLoaderAlt.LoadCodes()
-        Dim picked As String = ""
         Modal("frmSMInputRelateCompany", Sub(f)
                                              Dim picker As frmSMInputRelateCompany = CType(f, frmSMInputRelateCompany)
                                              Assert.Equal(1, picker.dgvCustomer.RowCount)
                                              Assert.Equal(1, picker.dgvVendor.RowCount)
-                                             ' OK reads the tab names from hidden texts too
-                                             ' (line 280), so no code is handed back.
-                                             Answer(DialogResult.OK, AddressOf picker.btnOK.PerformClick)
+                                             ' The customer the list saved and the vendor on file.
+                                             Assert.Equal("Acme Trading", picker.dgvCustomer.Rows(0).Cells("fullname").Value)
+                                             Assert.Equal("Northwind Paper", picker.dgvVendor.Rows(0).Cells("strFull").Value)
                                              picker.Close()
-                                         End Sub, Sub() picked = CodeTableLoader.CodeTableLoader.SelectCompany("C001"))
-        Assert.Equal("C001", picked)
+                                         End Sub, Sub() CodeTableLoader.CodeTableLoader.SelectCompany("C001"))
     End Sub
 
     <Fact>

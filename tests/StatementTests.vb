@@ -125,8 +125,10 @@ Public Class StatementTests
         list.btnNew.PerformClick()
         Dim made As DataTable = Rows("SELECT * FROM ReportNumber WHERE ReportName = 'Balance 2024'")
         Assert.Equal(1, made.Rows.Count)
+        ' The sample's report is number 1: the new one takes the next.
+        Assert.Equal(2, CInt(made.Rows(0)("ReportNumber")))
         Assert.False(CBool(made.Rows(0)("ActiveReport")))
-        Assert.Equal(99, Rows("SELECT * FROM ReportColType WHERE ReportNumber = " & made.Rows(0)("ReportNumber")).Rows.Count)
+        Assert.Equal(99, Rows("SELECT * FROM ReportColType WHERE ReportNumber = 2").Rows.Count)
         Assert.Equal(2, ListedReports(list).Rows.Count)
         list.Close()
     End Sub
@@ -147,23 +149,6 @@ Public Class StatementTests
         Dim columns As DataTable = Rows("SELECT * FROM ReportColType WHERE ReportNumber = " & made.Rows(0)("ReportNumber") & " ORDER BY ReportColNumber")
         Assert.Equal(2, columns.Rows.Count)
         Assert.Equal("120", columns.Rows(1)("ColWidth"))
-    End Sub
-
-    <Fact>
-    Public Sub EachNewReportTakesTheNextNumber()
-        Start()
-        For Each name As String In {"First new", "Second new"}
-            Dim dialog As New frmUserDefineReport_new()
-            dialog.Show()
-            dialog.txtReportName.Text = name
-            dialog.labelEmptyReport.Checked = True
-            AnswerMessageBox(DialogResult.OK)
-            dialog.btnOK.PerformClick()
-        Next
-        ' The sample's report is number 1.
-        Dim made As DataTable = Rows("SELECT ReportNumber FROM ReportNumber WHERE ReportName IN ('First new', 'Second new') ORDER BY ID")
-        Assert.Equal({2, 3}, made.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
-        Assert.Equal(99, Rows("SELECT * FROM ReportColType WHERE ReportNumber = 3").Rows.Count)
     End Sub
 
     <Fact>

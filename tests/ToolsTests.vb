@@ -247,7 +247,6 @@ Public Class ToolsTests
         Assert.False(keypad.Visible)
     End Sub
 
-    ' The panel, open as after login, closes the job windows and stays open.
     <Fact>
     Public Sub CheckDataReportsAnEntryWithoutItsDocument()
         Start("0705")
@@ -266,6 +265,7 @@ Public Class ToolsTests
         Assert.Contains("Принадлежность в учетных периодах - ошибка.", orphan)
     End Sub
 
+    ' The panel, open as after login, closes the job windows and stays open.
     <Fact>
     Public Sub PanelClosesAllWindows()
         Start()

@@ -81,14 +81,7 @@ Public Class VoucherTests
             list.btnFilter.PerformClick()
             Assert.Equal(1, list.dgvVoucherList.RowCount)
             Assert.Equal("GJE24010001", list.dgvVoucherList.Rows(0).Cells("凭证编号").Value)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub FilterMatchingNothingShowsNoVoucher()
-        Start()
-        AddVoucher(1, "GJE24010001", "2024-01-05 00:00:00")
-        Using list As frmGLJournal = OpenList()
+            ' A remark no voucher holds shows none.
             WhenShown(Of frmGLJournal_filter)(Sub(filter)
                                                    filter.labelUserParameter.Checked = True
                                                    filter.strRemark.Text = "insurance"

@@ -1075,9 +1075,8 @@ CREATE TABLE [GLJournal] (
     [AuthEmp] TEXT COLLATE NOCASE
 );
 -- The field settings that the header menu of frmGLJournal's voucher list (GLJournal's columns)
--- offers: each column under its own name, as the grid heads it, shown. LG and GD are the form's and
--- the grid's Name, both hidden texts (frmGLJournal.Designer.vb:1112, :1153), so '' as the program
--- has them.
+-- offers: each column under its own name, as the grid heads it, shown. The menu picks them by LG and
+-- GD, the form's and the grid's Name as the program reads them: ''.
 INSERT INTO [TblSetupOption] ([LG], [GD], [FieldID], [FieldName], [FieldText], [FieldTF])
     SELECT '', '', [name], [name], [name], 1 FROM pragma_table_info('GLJournal');
 -- frmGLSetup step 3 and finish: the period that frmGLPeriod (the step's dialog) keeps in DateDefault,
