@@ -372,7 +372,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub OtherPickersOpenOverTheirHiddenLists()
+    Public Sub OtherPickersHandBackTheCodeGivenWhenNothingIsPicked()
         Start()
         Dim picked As New List(Of String)
         Dim act As Action(Of Form) = Sub(f)
