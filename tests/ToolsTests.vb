@@ -247,7 +247,6 @@ Public Class ToolsTests
         Assert.False(keypad.Visible)
     End Sub
 
-    ' The panel, open as after login, closes the job windows and stays open.
     <Fact>
     Public Sub CheckDataPassesACorrectDocumentAndReportsEachFault()
         Start("0705")
@@ -275,6 +274,7 @@ Public Class ToolsTests
         Assert.Contains("Принадлежность в учетных периодах - ошибка.", results(3))
     End Sub
 
+    ' The panel, open as after login, closes the job windows and stays open.
     <Fact>
     Public Sub PanelClosesAllWindows()
         Start()
