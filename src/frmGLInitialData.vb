@@ -484,9 +484,9 @@ Public Class frmGLInitialData
 
             For Each drow In m_table.Rows
 
-                ' Any row without a positive opening amount stops the check and names that
-                ' subject. Empty text makes CDbl throw, which lands in the Catch and is logged.
-                If CDbl(DataConversion.ImeHelper.ToStringOrEmpty(drow("g_year1period1"))) <= 0 Then
+                ' Any row without a positive opening amount (an empty one too) stops the check
+                ' and names that subject.
+                If DataConversion.ImeHelper.ToDoubleOrZero(drow("g_year1period1")) <= 0 Then
 
                     Helpers.WorkspaceHelpers.HideWaiting()
 

@@ -16,29 +16,32 @@ Public Class frmGLInitialData_auditItem
     ''' <remarks></remarks>
     Dim mchangeFlag As Boolean = True
 
-    ' Columns of frmGLInitialData.dgvDataList (t_gl_initial_data). subj_code and d_c are the
-    ' names frmGLInitialData itself uses for the code and the balance side; the rest are named as
-    ' they are called.
+    ' Columns of frmGLInitialData.dgvDataList (t_gl_initial_data), as frmGLInitialData uses them:
+    ' g_year1period1 the opening, g_year1period2 the year-start balance, g_year1period3 and
+    ' g_year1period4 the year's debit and credit, d_c the balance side (the grid has no other
+    ' balance indicator, so OK's copy of it changes nothing). The account is looked up by its code;
+    ' the quantities, rates and currency are the dialog's own columns. The year-start quantity is
+    ' one column, written from its field and then recomputed.
     Private Const strAccountCodeNameColumn As String = "subj_code"
     Private Const strAccountDescriptionColumn As String = "subj_code"
     Private Const acBalanceSingleIndicator As String = "d_c"
-    Private Const acAccountID As String = "acAccountID"
-    Private Const acInitialCurrency As String = "acInitialCurrency"
-    Private Const acYearInitialQty As String = "acYearInitialQty"
-    Private Const acyearInitialRate As String = "acyearInitialRate"
-    Private Const acYearInitialRatePercent As String = "acYearInitialRatePercent"
-    Private Const acYearDimension As String = "acYearDimension"
-    Private Const acDebitQty As String = "acDebitQty"
-    Private Const acDebitRate As String = "acDebitRate"
-    Private Const acDebitSum As String = "acDebitSum"
-    Private Const acCreditQty As String = "acCreditQty"
-    Private Const acCreditRate As String = "acCreditRate"
-    Private Const acCreditSum As String = "acCreditSum"
-    Private Const acInitialQty As String = "acInitialQty"
-    Private Const acInitialRate As String = "acInitialRate"
-    Private Const acInitialSum As String = "acInitialSum"
-    Private Const acBalanceIndicatorNamelist As String = "acBalanceIndicatorNamelist"
-    Private Const acBalanceIndicatorNamelistTmp As String = "acBalanceIndicatorNamelistTmp"
+    Private Const acAccountID As String = "subj_code"
+    Private Const acInitialCurrency As String = "currency"
+    Private Const acYearInitialQty As String = "year_qty"
+    Private Const acyearInitialRate As String = "year_rate"
+    Private Const acYearInitialRatePercent As String = "g_year1period2"
+    Private Const acYearDimension As String = "year_qty"
+    Private Const acDebitQty As String = "debit_qty"
+    Private Const acDebitRate As String = "debit_rate"
+    Private Const acDebitSum As String = "g_year1period3"
+    Private Const acCreditQty As String = "credit_qty"
+    Private Const acCreditRate As String = "credit_rate"
+    Private Const acCreditSum As String = "g_year1period4"
+    Private Const acInitialQty As String = "initial_qty"
+    Private Const acInitialRate As String = "initial_rate"
+    Private Const acInitialSum As String = "g_year1period1"
+    Private Const acBalanceIndicatorNamelist As String = "d_c"
+    Private Const acBalanceIndicatorNamelistTmp As String = "d_c"
     ' The Cancel and OK images frmGLAdjustExchange uses.
     Private Const fmInsideImages As String = "/Resources/Images/Button/btnCancel.ico"
     Private Const fmNewImages As String = "/Resources/Images/Button/btnOK.ico"

@@ -226,34 +226,65 @@ Public Class DataFileTests
         form.Close()
     End Sub
 
-    ' 18: the sample's accounts stand in the opening-balance grid; the check saves the openings
-    ' entered there, shows every account in its trial balance and exports it.
+    ' 18: in the sample (a January file) an opening is entered through the dialog a double-click on
+    ' a last-level row's pink cell opens (quantity times rate); the check saves it and names the
+    ' first account still without an opening, then shows the openings on their sides in the trial
+    ' balance and exports it, and the reopened grid shows them.
     <Fact>
     Public Sub OpeningBalancesAreEnteredCheckedAndExported()
         OpenSession()
         Dim form As frmGLInitialData = Global.SolleVik.My.MyProject.Forms.frmGLInitialData
         form.Show()
         Assert.Equal(6, form.dgvDataList.RowCount)
-        ' Typed into the grid's rows (Mono's grid does not take typing from code).
-        For Each row As DataRow In CType(form.dgvDataList.DataSource, DataTable).Rows
-            row("g_year1period1") = 250
-        Next
+        Dim enter As Action(Of String, String) =
+            Sub(code, rate)
+                Dim row As DataGridViewRow = form.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("subj_code").Value) = code)
+                form.dgvDataList.CurrentCell = row.Cells("d_yy")
+                ' Painted, as on screen: the formatting marks the pink cell for the dialog.
+                Application.DoEvents()
+                Using answerer As New ModalAnswerer("frmGLInitialData_auditItem",
+                                                    Sub(dialog)
+                                                        Dim item As frmGLInitialData_auditItem = CType(dialog, frmGLInitialData_auditItem)
+                                                        item.sumInitialQty.Text = "2"
+                                                        item.sumInitialRate.Text = rate
+                                                        item.btnOK.PerformClick()
+                                                    End Sub)
+                    GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.dgvDataList, {New DataGridViewCellEventArgs(row.Cells("d_yy").ColumnIndex, row.Index)})
+                End Using
+            End Sub
+        enter("1111", "250")
+        enter("3311", "150")
         Dim exports As String = Directory.CreateDirectory(Path.Combine(TestSession.ProgramFolder, "ouTPutDATa")).FullName
-        Dim shown As Integer = 0
+        Dim shown As New List(Of String)
         Dim check As Action(Of Form) =
             Sub(dialog)
                 Dim trial As frmGLInitialData_TrialBalance = CType(dialog, frmGLInitialData_TrialBalance)
-                shown = trial.dgvDataList.RowCount
+                For Each row As DataRow In CType(trial.dgvDataList.DataSource, DataTable).Rows
+                    shown.Add(row("subj_code") & "|" & row("debit").ToString() & "|" & row("credit").ToString())
+                Next
                 trial.btnExportExcel.PerformClick()
             End Sub
+        ' The check saves first (the form's Save button is hidden); 1121 has no opening yet, so it
+        ' is named in a box and the check goes no further.
+        Using answerer As New ModalAnswerer("frmGLInitialData_TrialBalance", check)
+            form.btnCheck.PerformClick()
+            Assert.Equal(1, answerer.Boxes)
+        End Using
+        Assert.Empty(shown)
+        Assert.Equal({"1111|True|500.0|500|2|250|VND", "3311|False|300.0|300|2|150|VND"}, Query(MainFile, "SELECT subj_code, d_c, g_year1period1, g_year1period2, initial_qty, initial_rate, currency FROM t_gl_initial_data WHERE g_year1period1 > 0 ORDER BY subj_code"))
+        For Each code As String In {"1121", "4111", "5111", "6421"}
+            enter(code, "50")
+        Next
         Using answerer As New ModalAnswerer("frmGLInitialData_TrialBalance", check)
             form.btnCheck.PerformClick()
         End Using
-        Assert.Equal(6, shown)
-        Assert.Equal({"1111|True|250.0", "3311|False|250.0"}, Query(MainFile, "SELECT subj_code, d_c, g_year1period1 FROM t_gl_initial_data WHERE subj_code IN ('1111', '3311') ORDER BY subj_code"))
+        Assert.Equal({"1111|500|", "1121|100|", "3311||300", "4111||100", "5111||100", "6421|100|"}, shown)
         Dim sheet As String = IO.File.ReadAllText(Directory.GetFiles(exports, "*.csv").OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last())
-        Assert.Contains("1111", sheet)
         Assert.Contains("Payables", sheet)
+        form.Close()
+        form = Global.SolleVik.My.MyProject.Forms.frmGLInitialData
+        form.Show()
+        Assert.Equal({"500", "300"}, {"1111", "3311"}.Select(Function(code) CStr(form.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("subj_code").Value) = code).Cells("g_year1period1").Value)))
         form.Close()
     End Sub
 End Class

@@ -1467,7 +1467,7 @@ CREATE TABLE [SYSTEM_EXTENSIONS] (
     [EXT_TEXT] TEXT COLLATE NOCASE,
     [OLE_TYPE] TEXT COLLATE NOCASE
 );
--- frmGLInitialData  [builder upd]
+-- frmGLInitialData; frmGLInitialData_auditItem (currency to initial_rate)  [builder upd]
 CREATE TABLE [t_gl_initial_data] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [d_c] TEXT COLLATE NOCASE,
@@ -1489,7 +1489,16 @@ CREATE TABLE [t_gl_initial_data] (
     [is_last_level] BIT,
     [rec_id] INT,
     [subj_code] TEXT COLLATE NOCASE,
-    [subj_name_c] TEXT COLLATE NOCASE
+    [subj_name_c] TEXT COLLATE NOCASE,
+    [currency] TEXT COLLATE NOCASE,
+    [year_qty] TEXT COLLATE NOCASE,
+    [year_rate] TEXT COLLATE NOCASE,
+    [debit_qty] TEXT COLLATE NOCASE,
+    [debit_rate] TEXT COLLATE NOCASE,
+    [credit_qty] TEXT COLLATE NOCASE,
+    [credit_rate] TEXT COLLATE NOCASE,
+    [initial_qty] TEXT COLLATE NOCASE,
+    [initial_rate] TEXT COLLATE NOCASE
 );
 -- frmAccountBook_qtySubsidiaryLedger_filter
 CREATE TABLE [T_Opened_Year] (
@@ -2701,5 +2710,5 @@ INSERT INTO [會計科目設定] ([No], [科目], [type], [Class], [DebitOrCredi
           UNION ALL SELECT '6421', 'Expenses', '5', 1)
     WHERE (SELECT [file] FROM pragma_database_list WHERE [name] = 'main') LIKE '%Sample.efd';
 -- The sample's accounts in the opening-balance table (frmGLInitialData), with no openings yet.
-INSERT INTO [t_gl_initial_data] ([subj_code], [subj_name_c], [is_last_level], [d_c], [g_year1period1], [is_auditted], [is_changed])
-    SELECT [No], [科目], 1, CASE [DebitOrCredit] WHEN 1 THEN 'True' ELSE 'False' END, 0, 0, 0 FROM [會計科目設定];
+INSERT INTO [t_gl_initial_data] ([subj_code], [subj_name_c], [is_last_level], [d_c], [g_year1period1], [is_auditted], [is_changed], [currency])
+    SELECT [No], [科目], 1, CASE [DebitOrCredit] WHEN 1 THEN 'True' ELSE 'False' END, 0, 0, 0, [幣別] FROM [會計科目設定];
