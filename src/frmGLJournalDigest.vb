@@ -153,9 +153,10 @@ Public Class frmGLJournalDigest
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Try
             ' The new-row placeholder cannot be removed. When the grid has no current row, the
-            ' exception is swallowed.
+            ' exception is swallowed. The bound row is deleted (Mono's Rows.Remove leaves it), and
+            ' Save deletes it from the file.
             If dgvDataList.CurrentRow.Index <> dgvDataList.NewRowIndex Then
-                dgvDataList.Rows.Remove(Me.dgvDataList.CurrentRow)
+                CType(Me.dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
             End If
         Catch
         End Try
@@ -172,7 +173,7 @@ Public Class frmGLJournalDigest
             For i = 0 To mRowCount - 1
                 ' Indexes shift after each removal, so index 0 always holds the next remaining
                 ' data row.
-                Me.dgvDataList.Rows.RemoveAt(0)
+                CType(Me.dgvDataList.Rows(0).DataBoundItem, DataRowView).Delete()
             Next
 
         Catch

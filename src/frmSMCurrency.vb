@@ -199,9 +199,9 @@ Public Class frmSMCurrency
         Try
             '刪除選中行
             If dgvDataList.CurrentRow.Index <> dgvDataList.NewRowIndex Then
-                ' Removing a bound row only marks its DataRow as deleted. The database row is
+                ' Deleting the bound row only marks its DataRow as deleted. The database row is
                 ' removed when the user saves.
-                dgvDataList.Rows.Remove(dgvDataList.CurrentRow)
+                CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
             End If
         Catch
         End Try
@@ -224,10 +224,10 @@ Public Class frmSMCurrency
             Exit Sub
         End If
         Try
-            ' Commits the cell being edited so its value reaches the DataTable before GetChanges
-            ' and validation read it.
+            ' Commits the cell being edited, then its row through the form's binding, so its value
+            ' reaches the DataTable before GetChanges and validation read it.
             dgvDataList.EndEdit()
-            Me.Validate()
+            Me.BindingContext(dtSMCurrency).EndCurrentEdit()
         Catch
             MessageBox.Show(AuditLog.FormatRecordText(490, CommonAccountStringDefault.DataFormatError, WorkspaceHelpers.CommonString), _
                             DatabaseModule.Title, _

@@ -315,4 +315,24 @@ Public Class AccountsTests
         End Using
         Assert.Equal("1001", CStr(Query("SELECT JOURN_ENTRY_SUBACCS_ID FROM JOURN_ENTRY_SUBACCS").Rows(0)(0)))
     End Sub
+
+    ' 0504: a rate typed into the current row is saved as the only change, and a deleted
+    ' currency leaves the file.
+    <Fact>
+    Public Sub TypedRateAndDeletedCurrencyReachTheFile()
+        Start()
+        Execute("INSERT INTO SM_Currency (CurrencyID, CurrencyName, ExchangeRate, IsBaseCurrency) VALUES ('EUR', 'Euro', 33.2, 0), ('USD', 'US dollar', 30.5, 0)")
+        Using currency As New frmSMCurrency
+            currency.Show()
+            Dim grid As DataGridView = currency.dgvDataList
+            grid.CurrentCell = grid.Rows(1).Cells("ExchangeRate")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "31.25"
+            currency.btnSave.PerformClick()
+            grid.CurrentCell = grid.Rows(0).Cells("ExchangeRate")
+            currency.btnDelete.PerformClick()
+            currency.btnSave.PerformClick()
+        End Using
+        Assert.Equal("USD|31.25", CStr(Query("SELECT group_concat(CurrencyID || '|' || ExchangeRate) FROM SM_Currency").Rows(0)(0)))
+    End Sub
 End Class

@@ -372,4 +372,21 @@ Public Class VoucherTests
             Assert.Equal({"Office rent", "Travel"}, DirectCast(digest.dgvDataList.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("cDigest").ToString()).OrderBy(Function(t) t).ToArray())
         End Using
     End Sub
+
+    ' 0108: Delete takes the current summary out of the file on Save, Delete all the rest.
+    <Fact>
+    Public Sub DeletedSummariesLeaveTheFile()
+        Start()
+        Execute("INSERT INTO digest (cDigest) VALUES ('Office rent'), ('Travel'), ('Postage')")
+        Using digest As New frmGLJournalDigest
+            digest.Show()
+            digest.dgvDataList.CurrentCell = digest.dgvDataList.Rows(1).Cells("cDigest")
+            digest.btnDelete.PerformClick()
+            digest.btnSave.PerformClick()
+            Assert.Equal({"Office rent", "Postage"}, Query("SELECT cDigest FROM digest ORDER BY cDigest").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray())
+            digest.btnDeleteAll.PerformClick()
+            digest.btnSave.PerformClick()
+        End Using
+        Assert.Equal(0, Query("SELECT * FROM digest").Rows.Count)
+    End Sub
 End Class
