@@ -224,10 +224,10 @@ Public Class frmSMCurrency
             Exit Sub
         End If
         Try
-            ' Commits the cell being edited, then its row through the form's binding, so its value
-            ' reaches the DataTable before GetChanges and validation read it.
+            ' Commits the cell being edited so its value reaches the DataTable before GetChanges
+            ' and validation read it.
             dgvDataList.EndEdit()
-            Me.BindingContext(dtSMCurrency).EndCurrentEdit()
+            Me.Validate()
         Catch
             MessageBox.Show(AuditLog.FormatRecordText(490, CommonAccountStringDefault.DataFormatError, WorkspaceHelpers.CommonString), _
                             DatabaseModule.Title, _

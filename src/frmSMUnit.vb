@@ -127,9 +127,8 @@ Public Class frmSMUnit
             ' The grid's placeholder row for new entries cannot be removed. A missing current row
             ' throws here and is ignored by the Catch.
             If dgvDataList.CurrentRow.Index = dgvDataList.NewRowIndex Then Exit Sub
-            ' On a bound grid this marks the DataRow as Deleted. The database row goes only when
-            ' Save runs.
-            dgvDataList.Rows.Remove(dgvDataList.CurrentRow)
+            ' This marks the bound DataRow as Deleted. The database row goes only when Save runs.
+            CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
         Catch
             'Do nothing
         End Try

@@ -608,4 +608,18 @@ Public Class MasterTests
         End Using
     End Sub
 
+    ' 0608: the current unit deleted and saved leaves the file.
+    <Fact>
+    Public Sub DeleteAUnit()
+        Start()
+        Execute("INSERT INTO SM_UNIT (DESCRIPTION, UNIT_NO) VALUES ('Box', 'Box'), ('Kilogram', 'Kilogram')")
+        Modal("frmSMUnit", Sub(f)
+                               Dim units As frmSMUnit = CType(f, frmSMUnit)
+                               units.dgvDataList.CurrentCell = units.dgvDataList.Rows(0).Cells("DESCRIPTION")
+                               units.btnDelete.PerformClick()
+                               units.btnSave.PerformClick()
+                               units.Close()
+                           End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0608))
+        Assert.Equal("Kilogram", CStr(Query("SELECT group_concat(DESCRIPTION) FROM SM_UNIT").Rows(0)(0)))
+    End Sub
 End Class
