@@ -156,6 +156,8 @@ Public Class frmGLJournalDigest
             ' exception is swallowed. The bound row is deleted (Mono's Rows.Remove leaves it), and
             ' Save deletes it from the file.
             If dgvDataList.CurrentRow.Index <> dgvDataList.NewRowIndex Then
+                ' A cell being typed in is ended first, so it is not written into the next row.
+                dgvDataList.EndEdit()
                 CType(Me.dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
             End If
         Catch
@@ -170,6 +172,7 @@ Public Class frmGLJournalDigest
             ' Rows.Count includes the placeholder new row, so it is left out. For example, 4 data
             ' rows give Count 5, so 4 removals.
             mRowCount = Me.dgvDataList.Rows.Count - 1
+            Me.dgvDataList.EndEdit()
             For i = 0 To mRowCount - 1
                 ' Indexes shift after each removal, so index 0 always holds the next remaining
                 ' data row.

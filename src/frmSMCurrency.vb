@@ -200,7 +200,9 @@ Public Class frmSMCurrency
             '刪除選中行
             If dgvDataList.CurrentRow.Index <> dgvDataList.NewRowIndex Then
                 ' Deleting the bound row only marks its DataRow as deleted. The database row is
-                ' removed when the user saves.
+                ' removed when the user saves. A cell being typed in is ended first, so it is not
+                ' written into the next row.
+                dgvDataList.EndEdit()
                 CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
             End If
         Catch
@@ -224,10 +226,10 @@ Public Class frmSMCurrency
             Exit Sub
         End If
         Try
-            ' Commits the cell being edited so its value reaches the DataTable before GetChanges
-            ' and validation read it.
+            ' Commits the cell being edited, then its row through the form's binding, so its value
+            ' reaches the DataTable before GetChanges and validation read it.
             dgvDataList.EndEdit()
-            Me.Validate()
+            Me.BindingContext(dtSMCurrency).EndCurrentEdit()
         Catch
             MessageBox.Show(AuditLog.FormatRecordText(490, CommonAccountStringDefault.DataFormatError, WorkspaceHelpers.CommonString), _
                             DatabaseModule.Title, _

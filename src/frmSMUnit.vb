@@ -128,6 +128,8 @@ Public Class frmSMUnit
             ' throws here and is ignored by the Catch.
             If dgvDataList.CurrentRow.Index = dgvDataList.NewRowIndex Then Exit Sub
             ' This marks the bound DataRow as Deleted. The database row goes only when Save runs.
+            ' A cell being typed in is ended first, so it is not written into the next row.
+            dgvDataList.EndEdit()
             CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
         Catch
             'Do nothing

@@ -316,8 +316,8 @@ Public Class AccountsTests
         Assert.Equal("1001", CStr(Query("SELECT JOURN_ENTRY_SUBACCS_ID FROM JOURN_ENTRY_SUBACCS").Rows(0)(0)))
     End Sub
 
-    ' 0504: a rate typed into the current row is saved as the only change, and a deleted
-    ' currency leaves the file.
+    ' 0504: a deleted currency leaves the file, and a rate then typed into the current row is
+    ' saved as the only change.
     <Fact>
     Public Sub TypedRateAndDeletedCurrencyReachTheFile()
         Start()
@@ -325,12 +325,12 @@ Public Class AccountsTests
         Using currency As New frmSMCurrency
             currency.Show()
             Dim grid As DataGridView = currency.dgvDataList
-            grid.CurrentCell = grid.Rows(1).Cells("ExchangeRate")
-            grid.BeginEdit(True)
-            grid.EditingControl.Text = "31.25"
-            currency.btnSave.PerformClick()
             grid.CurrentCell = grid.Rows(0).Cells("ExchangeRate")
             currency.btnDelete.PerformClick()
+            currency.btnSave.PerformClick()
+            grid.CurrentCell = grid.Rows(0).Cells("ExchangeRate")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "31.25"
             currency.btnSave.PerformClick()
         End Using
         Assert.Equal("USD|31.25", CStr(Query("SELECT group_concat(CurrencyID || '|' || ExchangeRate) FROM SM_Currency").Rows(0)(0)))
