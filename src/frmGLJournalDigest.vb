@@ -153,9 +153,12 @@ Public Class frmGLJournalDigest
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Try
             ' The new-row placeholder cannot be removed. When the grid has no current row, the
-            ' exception is swallowed.
+            ' exception is swallowed. The bound row is deleted (Mono's Rows.Remove leaves it), and
+            ' Save deletes it from the file.
             If dgvDataList.CurrentRow.Index <> dgvDataList.NewRowIndex Then
-                dgvDataList.Rows.Remove(Me.dgvDataList.CurrentRow)
+                ' A cell being typed in is ended first, so it is not written into the next row.
+                dgvDataList.EndEdit()
+                CType(Me.dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
             End If
         Catch
         End Try
@@ -169,10 +172,11 @@ Public Class frmGLJournalDigest
             ' Rows.Count includes the placeholder new row, so it is left out. For example, 4 data
             ' rows give Count 5, so 4 removals.
             mRowCount = Me.dgvDataList.Rows.Count - 1
+            Me.dgvDataList.EndEdit()
             For i = 0 To mRowCount - 1
                 ' Indexes shift after each removal, so index 0 always holds the next remaining
                 ' data row.
-                Me.dgvDataList.Rows.RemoveAt(0)
+                CType(Me.dgvDataList.Rows(0).DataBoundItem, DataRowView).Delete()
             Next
 
         Catch

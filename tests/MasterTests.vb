@@ -330,26 +330,35 @@ Public Class MasterTests
 
     ' ----- 0608 units of measure -----
 
+    ' 0608: units typed into the grid are saved active, their codes made from their names; the
+    ' current one deleted and saved leaves the file.
     <Fact>
-    Public Sub AddAUnit()
+    Public Sub AddAndDeleteUnits()
         Start()
         Modal("frmSMUnit", Sub(f)
                                Dim units As frmSMUnit = CType(f, frmSMUnit)
                                Dim grid As DataGridView = units.dgvDataList
-                               ' A unit typed into the grid's new row, its Active box left as it
-                               ' is (Mono's grid does not take typing from code).
-                               Dim typed As DataRow = CType(grid.DataSource, DataTable).NewRow()
-                               typed("DESCRIPTION") = "Kilogram"
-                               typed("SORTING") = "2"
-                               CType(grid.DataSource, DataTable).Rows.Add(typed)
+                               ' Units typed into the grid's new row, their Active boxes left as
+                               ' they are (Mono's grid does not take typing from code).
+                               For Each unit As String In {"Box", "Kilogram"}
+                                   Dim typed As DataRow = CType(grid.DataSource, DataTable).NewRow()
+                                   typed("DESCRIPTION") = unit
+                                   typed("SORTING") = If(unit = "Box", "1", "2")
+                                   CType(grid.DataSource, DataTable).Rows.Add(typed)
+                               Next
                                units.btnSave.PerformClick()
-                               ' Saved active and loaded again, the unit's code made from its name.
-                               Assert.Equal(1, CType(units.dgvDataList.DataSource, DataTable).Rows.Count)
+                               ' Saved and loaded again.
+                               Assert.Equal(2, CType(units.dgvDataList.DataSource, DataTable).Rows.Count)
+                               Dim box As DataGridViewRow = units.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("DESCRIPTION").Value) = "Box")
+                               units.dgvDataList.CurrentCell = box.Cells("DESCRIPTION")
+                               units.btnDelete.PerformClick()
+                               units.btnSave.PerformClick()
                                units.Close()
                            End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0608))
-        Dim saved As DataTable = Query("SELECT UNIT_NO, Active FROM SM_UNIT WHERE DESCRIPTION = 'Kilogram'")
-        Assert.Equal("Kilogram", saved.Rows(0)(0))
-        Assert.Equal(True, saved.Rows(0)(1))
+        Dim saved As DataTable = Query("SELECT DESCRIPTION, UNIT_NO, Active FROM SM_UNIT")
+        Assert.Equal(1, saved.Rows.Count)
+        Assert.Equal({"Kilogram", "Kilogram"}, {saved.Rows(0)(0), saved.Rows(0)(1)})
+        Assert.Equal(True, saved.Rows(0)(2))
     End Sub
 
     ' ----- pickers -----

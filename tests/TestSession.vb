@@ -80,6 +80,10 @@ Friend Module TestSession
         timer.Start()
         SolleVik.My.MyProject.Forms.frmMDI.Show()
         timer.Dispose()
+        ' The panel's registration nag (its test: TheRegistrationNagAppearsAtStart) would otherwise
+        ' come up over whatever a slow test does three seconds later, with no one to close it.
+        Dim panel As SolleVik.frmSMNavigation = Helpers.WorkspaceHelpers.NavigationForm
+        If panel IsNot Nothing AndAlso Not panel.IsDisposed Then panel.timerSetRegisterPayStatus.Enabled = False
     End Sub
 
     ''' <summary>Runs SQL on the open data file through the program's own SqlExecutor.</summary>

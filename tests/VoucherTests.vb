@@ -346,6 +346,7 @@ Public Class VoucherTests
 
     ' Two summaries typed in the grid: entering its new row, Mono's grid adds an empty row above the
     ' one typed in; the second summary goes there and is still being typed when Save is pressed.
+    ' Reopened, Delete and Delete all take them out of the file on Save.
     <Fact>
     Public Sub TypedSummariesAreSaved()
         Start()
@@ -363,6 +364,16 @@ Public Class VoucherTests
         Using digest As New frmGLJournalDigest
             digest.Show()
             Assert.Equal({"Office rent", "Travel"}, DirectCast(digest.dgvDataList.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("cDigest").ToString()).OrderBy(Function(t) t).ToArray())
+            ' Delete takes the current summary out of the file on Save, Delete all the rest.
+            Dim travel As DataGridViewRow = digest.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("cDigest").Value) = "Travel")
+            digest.dgvDataList.CurrentCell = travel.Cells("cDigest")
+            digest.btnDelete.PerformClick()
+            digest.btnSave.PerformClick()
+            Assert.Equal({"Office rent"}, Query("SELECT cDigest FROM digest").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray())
+            digest.btnDeleteAll.PerformClick()
+            digest.btnSave.PerformClick()
         End Using
+        Assert.Equal(0, Query("SELECT * FROM digest").Rows.Count)
     End Sub
+
 End Class
