@@ -226,10 +226,10 @@ Public Class frmSMCurrency
             Exit Sub
         End If
         Try
-            ' Commits the cell being edited, then its row through the form's binding, so its value
-            ' reaches the DataTable before GetChanges and validation read it.
+            ' Commits the cell being edited, then the current row (not the grid's new row), so its
+            ' value reaches the DataTable before GetChanges and validation read it.
             dgvDataList.EndEdit()
-            Me.BindingContext(dtSMCurrency).EndCurrentEdit()
+            If dgvDataList.CurrentRow IsNot Nothing AndAlso Not dgvDataList.CurrentRow.IsNewRow Then CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView).EndEdit()
         Catch
             MessageBox.Show(AuditLog.FormatRecordText(490, CommonAccountStringDefault.DataFormatError, WorkspaceHelpers.CommonString), _
                             DatabaseModule.Title, _
