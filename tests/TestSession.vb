@@ -23,9 +23,21 @@ Friend Module TestSession
     Public ReadOnly UiErrors As New List(Of Exception)
     Private _guarded As Boolean
 
+    ' Every function panel made starts its licence timer, which opens the registration nag three
+    ' seconds later; in a test that runs longer the nag would wait for a user. A nag still open at
+    ' two ticks of this timer is closed, as the user closes it (the tests that look at the nag take
+    ' it at once).
+    Private ReadOnly NagCloser As New Timer With {.Interval = 500}
+    Private _nagSeen As Form
+
     Public Sub FreshData()
         If Not _guarded Then
             AddHandler Application.ThreadException, Sub(sender, e) UiErrors.Add(e.Exception)
+            AddHandler NagCloser.Tick, Sub()
+                                           Dim nag As Form = Application.OpenForms.OfType(Of SolleVik.frmSMRegisterPay)().FirstOrDefault(Function(f) f.Modal)
+                                           If nag IsNot Nothing AndAlso nag Is _nagSeen Then nag.Close() Else _nagSeen = nag
+                                       End Sub
+            NagCloser.Start()
             _guarded = True
         End If
         If DatabaseModule.conn IsNot Nothing Then DatabaseModule.conn.Close()
@@ -80,10 +92,6 @@ Friend Module TestSession
         timer.Start()
         SolleVik.My.MyProject.Forms.frmMDI.Show()
         timer.Dispose()
-        ' The panel's registration nag (its test: TheRegistrationNagAppearsAtStart) would otherwise
-        ' come up over whatever a slow test does three seconds later, with no one to close it.
-        Dim panel As SolleVik.frmSMNavigation = Helpers.WorkspaceHelpers.NavigationForm
-        If panel IsNot Nothing AndAlso Not panel.IsDisposed Then panel.timerSetRegisterPayStatus.Enabled = False
     End Sub
 
     ''' <summary>Runs SQL on the open data file through the program's own SqlExecutor.</summary>
