@@ -92,41 +92,28 @@ Public Class VoucherTests
         End Using
     End Sub
 
+    ' The filter by voucher number lists that voucher; from a date, the vouchers from it (the
+    ' filter writes its dates as 'M/d/yyyy h:mm:ss AM' text, compared with the stored dates as dates).
     <Fact>
-    Public Sub FilterByVoucherNumberListsThatVoucher()
+    Public Sub FilterByVoucherNumberOrFromADateListsThoseVouchers()
         Start()
         AddVoucher(1, "GJE24010001", "2024-01-05 00:00:00")
         AddVoucher(2, "GJE24010002", "2024-01-06 00:00:00")
-        AddVoucher(3, "GJE24010003", "2024-01-07 00:00:00")
-        Execute("INSERT INTO FXJOURD (journalid) VALUES ('GJE24010001'), ('GJE24010002'), ('GJE24010003')")
+        AddVoucher(3, "GJE24010003", "2024-01-20 00:00:00")
+        Execute("INSERT INTO FXJOURD (journalid, accountingdate) VALUES ('GJE24010001', '2024-01-05 00:00:00'), ('GJE24010002', '2024-01-06 00:00:00'), ('GJE24010003', '2024-01-20 00:00:00')")
         Using list As frmGLJournal = OpenList()
-            WhenShown(Of frmGLJournal_filter)(Sub(filter)
-                                                   filter.labelUserParameter.Checked = True
-                                                   filter.strJournalID.Text = "GJE24010002"
-                                                   filter.btnOK.PerformClick()
-                                               End Sub)
-            list.btnFilter.PerformClick()
-            Assert.Equal(1, list.dgvVoucherList.RowCount)
-            Assert.Equal("GJE24010002", list.dgvVoucherList.Rows(0).Cells("凭证编号").Value)
-        End Using
-    End Sub
-
-    ' The filter writes its dates as 'M/d/yyyy h:mm:ss AM' text, which is compared with the stored dates as dates.
-    <Fact>
-    Public Sub FilterFromADateListsTheVouchersFromIt()
-        Start()
-        AddVoucher(1, "GJE24010001", "2024-01-05 00:00:00")
-        AddVoucher(2, "GJE24010002", "2024-01-20 00:00:00")
-        Execute("INSERT INTO FXJOURD (journalid, accountingdate) VALUES ('GJE24010001', '2024-01-05 00:00:00'), ('GJE24010002', '2024-01-20 00:00:00')")
-        Using list As frmGLJournal = OpenList()
-            WhenShown(Of frmGLJournal_filter)(Sub(filter)
-                                                   filter.labelUserParameter.Checked = True
-                                                   filter.dtmStartDate.Text = "2024-01-10"
-                                                   filter.btnOK.PerformClick()
-                                               End Sub)
-            list.btnFilter.PerformClick()
-            Assert.Equal(1, list.dgvVoucherList.RowCount)
-            Assert.Equal("GJE24010002", list.dgvVoucherList.Rows(0).Cells("凭证编号").Value)
+            Dim filterBy = Sub(criterion As Action(Of frmGLJournal_filter), expected As String)
+                               WhenShown(Of frmGLJournal_filter)(Sub(filter)
+                                                                      filter.labelUserParameter.Checked = True
+                                                                      criterion(filter)
+                                                                      filter.btnOK.PerformClick()
+                                                                  End Sub)
+                               list.btnFilter.PerformClick()
+                               Assert.Equal(1, list.dgvVoucherList.RowCount)
+                               Assert.Equal(expected, list.dgvVoucherList.Rows(0).Cells("凭证编号").Value)
+                           End Sub
+            filterBy(Sub(filter) filter.strJournalID.Text = "GJE24010002", "GJE24010002")
+            filterBy(Sub(filter) filter.dtmStartDate.Text = "2024-01-10", "GJE24010003")
         End Using
     End Sub
 
@@ -229,6 +216,10 @@ Public Class VoucherTests
     Public Sub CodeBalanceOpensFromTheVoucherList()
         Start()
         Using list As frmGLJournal = OpenList()
+            ' A code balance window another test left in the main window is closed first.
+            For Each left As Form In SolleVik.My.MyProject.Forms.frmMDI.MdiChildren.OfType(Of frmGLShowCodeBalance)().ToList()
+                left.Close()
+            Next
             list.btnShowCodeBalance.PerformClick()
             Dim balance As frmGLShowCodeBalance = SolleVik.My.MyProject.Forms.frmMDI.MdiChildren.OfType(Of frmGLShowCodeBalance)().Single()
             Tracking.DatabaseHelper.ShowBalanceDialog("1001")
