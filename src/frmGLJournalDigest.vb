@@ -156,9 +156,13 @@ Public Class frmGLJournalDigest
             ' exception is swallowed. The bound row is deleted (Mono's Rows.Remove leaves it), and
             ' Save deletes it from the file.
             If dgvDataList.CurrentRow.Index <> dgvDataList.NewRowIndex Then
-                ' A cell being typed in is ended first, so it is not written into the next row.
+                ' A cell being typed in is ended first, so it is not written into the next row. The
+                ' current cell is cleared before the delete, else Mono's grid keeps it on the
+                ' deleted row and throws when it moves on.
                 dgvDataList.EndEdit()
-                CType(Me.dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
+                Dim row As DataRowView = CType(Me.dgvDataList.CurrentRow.DataBoundItem, DataRowView)
+                dgvDataList.CurrentCell = Nothing
+                row.Delete()
             End If
         Catch
         End Try
@@ -173,6 +177,8 @@ Public Class frmGLJournalDigest
             ' rows give Count 5, so 4 removals.
             mRowCount = Me.dgvDataList.Rows.Count - 1
             Me.dgvDataList.EndEdit()
+            ' Cleared first, as in Delete, so the current cell is not left on a deleted row.
+            Me.dgvDataList.CurrentCell = Nothing
             For i = 0 To mRowCount - 1
                 ' Indexes shift after each removal, so index 0 always holds the next remaining
                 ' data row.

@@ -201,9 +201,12 @@ Public Class frmSMCurrency
             If dgvDataList.CurrentRow.Index <> dgvDataList.NewRowIndex Then
                 ' Deleting the bound row only marks its DataRow as deleted. The database row is
                 ' removed when the user saves. A cell being typed in is ended first, so it is not
-                ' written into the next row.
+                ' written into the next row. The current cell is cleared before the delete, else
+                ' Mono's grid keeps it on the deleted row and throws when it moves on.
                 dgvDataList.EndEdit()
-                CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
+                Dim row As DataRowView = CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView)
+                dgvDataList.CurrentCell = Nothing
+                row.Delete()
             End If
         Catch
         End Try

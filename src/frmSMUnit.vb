@@ -128,9 +128,13 @@ Public Class frmSMUnit
             ' throws here and is ignored by the Catch.
             If dgvDataList.CurrentRow.Index = dgvDataList.NewRowIndex Then Exit Sub
             ' This marks the bound DataRow as Deleted. The database row goes only when Save runs.
-            ' A cell being typed in is ended first, so it is not written into the next row.
+            ' A cell being typed in is ended first, so it is not written into the next row. The
+            ' current cell is cleared before the delete, else Mono's grid keeps it on the deleted
+            ' row and throws when it moves on.
             dgvDataList.EndEdit()
-            CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView).Delete()
+            Dim row As DataRowView = CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView)
+            dgvDataList.CurrentCell = Nothing
+            row.Delete()
         Catch
             'Do nothing
         End Try
@@ -147,10 +151,10 @@ Public Class frmSMUnit
             Exit Sub
         End If
         Try
-            ' The edit in the current cell is committed first so it is in mDataTable before
-            ' GetChanges looks for changes.
+            ' The edit in the current cell, then the current row (not the grid's new row), is
+            ' committed first so it is in mDataTable before GetChanges looks for changes.
             dgvDataList.EndEdit()
-            Me.Validate()
+            If dgvDataList.CurrentRow IsNot Nothing AndAlso Not dgvDataList.CurrentRow.IsNewRow Then CType(dgvDataList.CurrentRow.DataBoundItem, DataRowView).EndEdit()
         Catch
             MessageBox.Show(AuditLog.FormatRecordText(490, "Error Entry", ""), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub

@@ -326,14 +326,16 @@ Public Class AccountsTests
         Using currency As New frmSMCurrency
             currency.Show()
             Dim grid As DataGridView = currency.dgvDataList
-            grid.CurrentCell = grid.Rows(0).Cells("ExchangeRate")
+            grid.CurrentCell = grid.Rows(1).Cells("ExchangeRate")
             currency.btnDelete.PerformClick()
+            ' The last currency deleted, the current cell moves to the remaining one, then Save.
+            grid.CurrentCell = grid.Rows(0).Cells("ExchangeRate")
             currency.btnSave.PerformClick()
             grid.CurrentCell = grid.Rows(0).Cells("ExchangeRate")
             grid.BeginEdit(True)
             grid.EditingControl.Text = "31.25"
             currency.btnSave.PerformClick()
         End Using
-        Assert.Equal("USD|31.25", CStr(Query("SELECT group_concat(CurrencyID || '|' || ExchangeRate) FROM SM_Currency").Rows(0)(0)))
+        Assert.Equal("EUR|31.25", CStr(Query("SELECT group_concat(CurrencyID || '|' || ExchangeRate) FROM SM_Currency").Rows(0)(0)))
     End Sub
 End Class

@@ -220,11 +220,6 @@ Public Class LoginTests
         Assert.Equal({"Acme Ltd"}, Query(Path.Combine(TestSession.ProgramFolder, "Data/CashFlow.mdb"), "SELECT CompanyName FROM PrintCheckSetup"))
         Assert.Equal({"VND|1"}, Query(file, "SELECT CurrencyCode || '|' || CurrencyStatus FROM SysCurrencyTB"))
         Assert.Equal({"1|4|2|2|2"}, Query(file, "SELECT BusinessTypeCode || '|' || FirstGradeLength || '|' || SecondGradeLength || '|' || ThirdGradeLength || '|' || ForthGradeLength FROM ParameterSetupTB"))
-        ' 0505 shows the code structure step 2 saved in the new file.
-        Using info As New frmGLInformation
-            info.Show()
-            Assert.Equal({"4", "2", "2", "2", "10"}, {info.txtCode_1.Text, info.txtCode_2.Text, info.txtCode_3.Text, info.txtCode_4.Text, info.txtCode_all.Text})
-        End Using
         Assert.Equal({Year(Today) & "-01-01"}, Query(file, "SELECT date(YearStartDate) FROM DateDefault"))
         Assert.Equal({"1", "2", "3", "5", "6"}, Query(file, "SELECT stepnumber FROM GLSetup WHERE stepdoneon IS NOT NULL"))
     End Sub

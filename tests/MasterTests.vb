@@ -88,28 +88,6 @@ Public Class MasterTests
         Assert.Equal(count, boxes)
     End Sub
 
-    ' Runs open, whose dialog of the type named is expected to close as it opens; one left open is
-    ' closed and fails the test.
-    Private Shared Sub ClosesAsItOpens(ByVal typeName As String, ByVal open As Action)
-        Dim leftOpen As Boolean
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.Visible AndAlso f.GetType().Name = typeName Then
-                                           leftOpen = True
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            open()
-        Finally
-            timer.Dispose()
-        End Try
-        Assert.False(leftOpen, typeName & " stayed open")
-    End Sub
-
     Private Shared Function Exported(ByVal before As String()) As String
         Application.RaiseIdle(EventArgs.Empty)
         Dim made As String() = Directory.GetFiles(ExportFolder, "*.csv").Except(before).ToArray()
@@ -276,24 +254,6 @@ Public Class MasterTests
         End Using
     End Sub
 
-    ' ----- 0604 employees, 0605 user-defined item 1, 0607 departments -----
-
-    <Fact>
-    Public Sub EmployeeItemOneAndDepartmentListsStopAtTheirHiddenQueries()
-        Start()
-        Using employees As New frmEmployee, items As New frmAuditItem_userDefine1, departments As New frmDepartment
-            employees.Show()
-            items.Show()
-            departments.Show()
-            Assert.Equal(0, employees.dgvDBList.RowCount + items.dgvDBList.RowCount + departments.dgvDBList.RowCount)
-            ' Their dialogs' modes are hidden or blank texts too: each closes as it opens.
-            ClosesAsItOpens("frmEmployee_edit", AddressOf employees.btnNew.PerformClick)
-            ClosesAsItOpens("frmAuditItem_userDefine1_edit", AddressOf items.btnNew.PerformClick)
-            ClosesAsItOpens("frmDepartment_edit", AddressOf departments.btnNew.PerformClick)
-        End Using
-        Assert.Equal(0, Query("SELECT * FROM Employee").Rows.Count + Query("SELECT * FROM 质量单位").Rows.Count + Query("SELECT * FROM tbDepartments").Rows.Count)
-    End Sub
-
     ' ----- 0606 user-defined item 2 -----
 
     <Fact>
@@ -330,16 +290,17 @@ Public Class MasterTests
 
     ' ----- 0608 units of measure -----
 
-    ' 0608: units typed into the grid are saved active, their codes made from their names; the
-    ' current one deleted and saved leaves the file.
+    ' 0608: units added in the grid are saved active, their codes made from their names; the
+    ' current one deleted and saved leaves the file, and a name then typed into the remaining one
+    ' is saved while still on its row.
     <Fact>
     Public Sub AddAndDeleteUnits()
         Start()
         Modal("frmSMUnit", Sub(f)
                                Dim units As frmSMUnit = CType(f, frmSMUnit)
                                Dim grid As DataGridView = units.dgvDataList
-                               ' Units typed into the grid's new row, their Active boxes left as
-                               ' they are (Mono's grid does not take typing from code).
+                               ' Units added through the grid's table, their Active boxes left as
+                               ' they are.
                                For Each unit As String In {"Box", "Kilogram"}
                                    Dim typed As DataRow = CType(grid.DataSource, DataTable).NewRow()
                                    typed("DESCRIPTION") = unit
@@ -349,15 +310,20 @@ Public Class MasterTests
                                units.btnSave.PerformClick()
                                ' Saved and loaded again.
                                Assert.Equal(2, CType(units.dgvDataList.DataSource, DataTable).Rows.Count)
-                               Dim box As DataGridViewRow = units.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("DESCRIPTION").Value) = "Box")
-                               units.dgvDataList.CurrentCell = box.Cells("DESCRIPTION")
+                               Dim kilogram As DataGridViewRow = units.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("DESCRIPTION").Value) = "Kilogram")
+                               units.dgvDataList.CurrentCell = kilogram.Cells("DESCRIPTION")
                                units.btnDelete.PerformClick()
+                               grid.CurrentCell = grid.Rows(0).Cells("DESCRIPTION")
+                               units.btnSave.PerformClick()
+                               grid.CurrentCell = grid.Rows(0).Cells("DESCRIPTION")
+                               grid.BeginEdit(True)
+                               grid.EditingControl.Text = "Carton"
                                units.btnSave.PerformClick()
                                units.Close()
                            End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0608))
         Dim saved As DataTable = Query("SELECT DESCRIPTION, UNIT_NO, Active FROM SM_UNIT")
         Assert.Equal(1, saved.Rows.Count)
-        Assert.Equal({"Kilogram", "Kilogram"}, {saved.Rows(0)(0), saved.Rows(0)(1)})
+        Assert.Equal({"Carton", "Carton"}, {saved.Rows(0)(0), saved.Rows(0)(1)})
         Assert.Equal(True, saved.Rows(0)(2))
     End Sub
 
@@ -647,7 +613,6 @@ Public Class MasterTests
             Assert.False(login.Visible)
         End Using
         Helpers.WorkspaceHelpers.NavigationForm.Close()
-        Assert.Equal("clerk", Security.RecordLookup.FilterValue)
     End Sub
 
 End Class

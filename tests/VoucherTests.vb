@@ -355,12 +355,14 @@ Public Class VoucherTests
         Using digest As New frmGLJournalDigest
             digest.Show()
             Assert.Equal({"Office rent", "Travel"}, DirectCast(digest.dgvDataList.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("cDigest").ToString()).OrderBy(Function(t) t).ToArray())
-            ' Delete takes the current summary out of the file on Save, Delete all the rest.
-            Dim travel As DataGridViewRow = digest.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("cDigest").Value) = "Travel")
-            digest.dgvDataList.CurrentCell = travel.Cells("cDigest")
+            ' Delete takes the current summary, the last, out of the file on Save (the current cell
+            ' moved to the other first), Delete all the rest.
+            Dim rent As DataGridViewRow = digest.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("cDigest").Value) = "Office rent")
+            digest.dgvDataList.CurrentCell = rent.Cells("cDigest")
             digest.btnDelete.PerformClick()
+            digest.dgvDataList.CurrentCell = digest.dgvDataList.Rows(0).Cells("cDigest")
             digest.btnSave.PerformClick()
-            Assert.Equal({"Office rent"}, Query("SELECT cDigest FROM digest").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray())
+            Assert.Equal({"Travel"}, Query("SELECT cDigest FROM digest").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray())
             digest.btnDeleteAll.PerformClick()
             digest.btnSave.PerformClick()
         End Using
