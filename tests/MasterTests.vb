@@ -380,13 +380,17 @@ Public Class MasterTests
                                          dialog.txtOldPassword.Text = "1"
                                          Answer(DialogResult.OK, AddressOf dialog.btnSave.PerformClick)
                                      End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0801))
-        ' The login takes the new password and refuses the old one.
+        LoginRefusesThenTakes("1", "2")
+    End Sub
+
+    ' The login refuses the old password and takes the new one.
+    Private Shared Sub LoginRefusesThenTakes(oldPassword As String, newPassword As String)
         Using login As New frmSMLogin
             login.Show()
-            login.txtPassword.Text = "1"
+            login.txtPassword.Text = oldPassword
             Answer(DialogResult.OK, AddressOf login.btnOK.PerformClick)
             Assert.True(login.Visible)
-            login.txtPassword.Text = "2"
+            login.txtPassword.Text = newPassword
             login.btnOK.PerformClick()
             Assert.False(login.Visible)
         End Using
@@ -603,16 +607,7 @@ Public Class MasterTests
                                          Answer(DialogResult.OK, AddressOf dialog.btnSave.PerformClick)
                                          Assert.Equal(CryptoHelpers.PasswordHasher.HashPassword("new", "P_"), Query("SELECT mUserPassword FROM tbSMUserPermission WHERE mUserName = 'clerk'").Rows(0)(0))
                                      End Sub, Sub() PanelClick(Function(nav) nav.FunctionIcon0801))
-        Using login As New frmSMLogin
-            login.Show()
-            login.txtPassword.Text = "pw"
-            Answer(DialogResult.OK, AddressOf login.btnOK.PerformClick)
-            Assert.True(login.Visible)
-            login.txtPassword.Text = "new"
-            login.btnOK.PerformClick()
-            Assert.False(login.Visible)
-        End Using
-        Helpers.WorkspaceHelpers.NavigationForm.Close()
+        LoginRefusesThenTakes("pw", "new")
     End Sub
 
 End Class
