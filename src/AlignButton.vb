@@ -232,6 +232,8 @@ Public Class AlignButton
         End If
         If rcWorkArea.Bottom < Screen.PrimaryScreen.Bounds.Height - iHeight Then
             PictureBox1.SetBounds(iX, rcWorkArea.Bottom, iWidth, iHeight)
+        Else
+            PictureBox1.SetBounds(iX, rcWorkArea.Top - iHeight, iWidth, iHeight)
         End If
 
         PictureBox1.Visible = True
@@ -254,7 +256,7 @@ Public Class AlignButton
         Next i
         Dim j As Integer
         For j = 0 To 2
-            If y >= 8 + j * 28 - 3 And y <= 8 + j * 27 + 13 + 3 Then Exit For
+            If y >= 8 + j * 27 - 3 And y <= 8 + j * 27 + 13 + 3 Then Exit For
         Next j
         If i >= 3 Or j >= 3 Then Return False
         iX = i : iY = j : Return True
