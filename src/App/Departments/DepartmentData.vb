@@ -18,7 +18,14 @@ Module DepartmentData
     ''' </summary>
     Public Sub LoadDepartmentTableAsync()
         Dim m As New DepartmentFillAction(AddressOf FillDepartmentTable)
-        m.BeginInvoke(Nothing, Nothing)
+        m.BeginInvoke(AddressOf EndDepartmentFill, m)
+    End Sub
+    Private Sub EndDepartmentFill(ByVal ar As IAsyncResult)
+        Try
+            CType(ar.AsyncState, DepartmentFillAction).EndInvoke(ar)
+        Catch ex As System.Exception
+            System.Diagnostics.Trace.TraceError(ex.ToString())
+        End Try
     End Sub
     Public Sub FillDepartmentTable()
         Dim sql As String = StringTable.StringTable.GetTable(761768)
@@ -49,8 +56,9 @@ Module DepartmentData
             ' returned, or "" if the dialog throws.
             Dim args(0) As String
             args(0) = code
-            Dim frmSMInputDepartmentClass As New frmSMInputDepartment(args)
-            frmSMInputDepartmentClass.ShowDialog()
+            Using frmSMInputDepartmentClass As New frmSMInputDepartment(args)
+                frmSMInputDepartmentClass.ShowDialog()
+            End Using
             Return args(0)
         Catch
             Return ""
