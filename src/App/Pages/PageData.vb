@@ -17,7 +17,7 @@ Module PageData
     Private Delegate Sub PageLoadAction()
     ''' <summary>
     ''' Runs FillPageTable on a thread-pool thread and returns at once. PageTable is Nothing until
-    ''' that fill starts, and no caller waits for it to finish.
+    ''' that fill finishes, and no caller waits for it to finish.
     ''' </summary>
     Public Sub LoadPagesAsync()
         Dim m As New PageLoadAction(AddressOf FillPageTable)
@@ -26,10 +26,10 @@ Module PageData
     Public Sub FillPageTable()
         Dim sql As String = StringTable.StringTable.GetTable(759466)
         Dim adapter As New OleDbDataAdapter(sql, DatabaseModule.OpenUseConn())
-        ' The new table is published before Fill runs, so a reader during loading sees it empty or
-        ' only partly filled.
-        PageTable = New DataTable
-        adapter.Fill(PageTable)
+        ' The new table is filled first and published only once Fill has completed.
+        Dim table As New DataTable
+        adapter.Fill(table)
+        PageTable = table
     End Sub
     Public Function GetFirstPageValue() As String
         Try
