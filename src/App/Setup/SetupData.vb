@@ -86,7 +86,7 @@ Module SetupData
                 Return AuditLog.FormatRecordText(276, StringTable.StringTable.GetTable(761386), StringTable.StringTable.GetTable(761396))
             End If
             If ImeHelper.ToStringOrEmpty(table.Rows(0).Item(StringTable.StringTable.GetTable(761406))).Length = 0 Then
-                Call AuditLog.FormatRecordText(276, StringTable.StringTable.GetTable(761446), StringTable.StringTable.GetTable(761456))
+                Return AuditLog.FormatRecordText(276, StringTable.StringTable.GetTable(761446), StringTable.StringTable.GetTable(761456))
             End If
             ' The column value is converted to String implicitly. A DBNull value throws here, and
             ' the catch returns the fallback text.
@@ -107,7 +107,7 @@ Module SetupData
                 Return AuditLog.FormatRecordText(277, StringTable.StringTable.GetTable(761572), StringTable.StringTable.GetTable(761582))
             End If
             If ImeHelper.ToStringOrEmpty(table.Rows(0).Item(StringTable.StringTable.GetTable(761592))).Length = 0 Then
-                Call AuditLog.FormatRecordText(277, StringTable.StringTable.GetTable(761632), StringTable.StringTable.GetTable(761642))
+                Return AuditLog.FormatRecordText(277, StringTable.StringTable.GetTable(761632), StringTable.StringTable.GetTable(761642))
             End If
             ' A DBNull value fails the implicit String conversion, and the catch then returns the
             ' fallback text.
