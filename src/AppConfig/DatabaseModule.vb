@@ -193,6 +193,8 @@ Module DatabaseModule
         Catch
             MsgBox(Logging.AuditLog.FormatRecordText(6, "", "！"), MsgBoxStyle.Critical, Title)
             Return False
+        Finally
+            conn.Dispose()
         End Try
 
         ' Rows(0) below would throw on an empty table.
@@ -245,6 +247,8 @@ Module DatabaseModule
         Catch
             MsgBox(Logging.AuditLog.FormatRecordText(6, "", "！"), MsgBoxStyle.Critical, Title)
             Return ""
+        Finally
+            conn.Dispose()
         End Try
 
         If tmpDatatable.Rows.Count = 0 Then
