@@ -437,7 +437,7 @@ Module DatabaseService
 
                     If TablaOriginal.Rows(0)("tipo_de_cambio") = False Then
 
-                        DrDeta("Saldo") = DataConversion.ImeHelper.ToDoubleOrZero(DR("Debito")) - DataConversion.ImeHelper.ToDoubleOrZero(DR("Credito"))
+                        DrDeta("Saldo") = DataConversion.ImeHelper.ToDoubleOrZero(DR("Credito")) - DataConversion.ImeHelper.ToDoubleOrZero(DR("Debito"))
                         DrDeta("saldo_niif") = DrDeta("Saldo")
                     End If
 
@@ -707,7 +707,7 @@ Module DatabaseService
                         DRsaldos("debito_niif") = DBNull.Value
                     Else
                         DRsaldos("debito") = DBNull.Value
-                        DRsaldos("debito_niif") = DR("AUXDEBITO")
+                        DRsaldos("debito_niif") = DR("AUSDEBITO_NIIF")
                     End If
                 End If
 
