@@ -135,7 +135,7 @@ Public Class BorderButton
         NativeMethods.BitBlt(hdcCR, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hdcMem, e.ClipRectangle.Left, e.ClipRectangle.Top, 13369376)
 
         ' The previous bitmap must be selected back before the DC is deleted.
-        NativeMethods.SelectObject(hdcMem, hBmpOld)
+        NativeMethods.DeleteObject(NativeMethods.SelectObject(hdcMem, hBmpOld))
         NativeMethods.DeleteDC(hdcMem)
 
         e.Graphics.ReleaseHdc(hdcCR)
@@ -290,7 +290,7 @@ Public Class BorderButton
 
         NativeMethods.BitBlt(hdcCR, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hdcMem, e.ClipRectangle.Left, e.ClipRectangle.Top, 13369376)
 
-        NativeMethods.SelectObject(hdcMem, hBmpOld)
+        NativeMethods.DeleteObject(NativeMethods.SelectObject(hdcMem, hBmpOld))
         NativeMethods.DeleteDC(hdcMem)
 
         e.Graphics.ReleaseHdc(hdcCR)
@@ -329,6 +329,8 @@ Public Class BorderButton
 
         If r.Bottom < (Screen.PrimaryScreen.Bounds.Height - nHeight) Then
             PictureBox1.SetBounds(nPosX, r.Bottom, nWidth, nHeight)
+        Else
+            PictureBox1.SetBounds(nPosX, r.Top - nHeight, nWidth, nHeight)
         End If
         PictureBox1.Visible = True
         NativeMethods.SetCapture(PictureBox1.Handle.ToInt32)
