@@ -16,7 +16,14 @@ Private Delegate Sub LoadCodesHandler()
     ''' </summary>
     Public Sub BeginLoadCodes()
         Dim d As New LoadCodesHandler(AddressOf LoadCodes)
-        d.BeginInvoke(Nothing, Nothing)
+        d.BeginInvoke(AddressOf EndLoadCodes, d)
+    End Sub
+    Private Sub EndLoadCodes(ByVal ar As IAsyncResult)
+        Try
+            DirectCast(ar.AsyncState, LoadCodesHandler).EndInvoke(ar)
+        Catch
+            AuditLog.WriteAuditEntry(Err.Number, AuditLog.FormatRecordText(151, "Lỗi truy xuất dữ liệu", "") & ":" & vbCrLf & Err.Description, "TB90004", MessageBoxIcon.Exclamation, False)
+        End Try
     End Sub
     Public Sub LoadCodes()
         Dim strSQl = "SELECT * FROM customers"
@@ -95,6 +102,7 @@ Private Delegate Sub LoadCodesHandler()
             companyDialog.ShowDialog()
             Return arrItem(0)
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, AuditLog.FormatRecordText(151, "Lỗi truy xuất dữ liệu", "") & ":" & vbCrLf & Err.Description, "TB10009", MessageBoxIcon.Exclamation, False)
             Return ""
         End Try
     End Function
