@@ -12,18 +12,26 @@ Private Delegate Sub LoadCodesAltHandler()
 
 
     ''' <summary>
-    ''' LoadCodes runs on a thread-pool thread, so Codes may be read while it is still empty or
-    ''' filling.
+    ''' LoadCodes runs on a thread-pool thread, so Codes may be read before it has been
+    ''' loaded.
     ''' </summary>
     Public Sub BeginLoadCodes()
         Dim d As New LoadCodesAltHandler(AddressOf LoadCodes)
-        d.BeginInvoke(Nothing, Nothing)
+        d.BeginInvoke(AddressOf LoadCodesCompleted, d)
+    End Sub
+    Private Sub LoadCodesCompleted(ByVal ar As IAsyncResult)
+        Try
+            CType(ar.AsyncState, LoadCodesAltHandler).EndInvoke(ar)
+        Catch
+            AuditLog.WriteAuditEntry(Err.Number, AuditLog.FormatRecordText(151, "Lỗi truy xuất dữ liệu", "") & ":" & vbCrLf & Err.Description, "TB90004", MessageBoxIcon.Exclamation, False)
+        End Try
     End Sub
     Public Sub LoadCodes()
         Dim strSQl = "SELECT * FROM TB90004"
         Dim dadChihu As OleDbDataAdapter = New OleDbDataAdapter(strSQl, DatabaseModule.OpenUseConn())
-        Codes = New DataTable
-        dadChihu.Fill(Codes)
+        Dim tbl As New DataTable
+        dadChihu.Fill(tbl)
+        Codes = tbl
     End Sub
     ''' <summary>
     ''' Returns "####-###" when no TB20016 row has A0002 = 1, and "" after a logged error.
@@ -90,8 +98,9 @@ Private Delegate Sub LoadCodesAltHandler()
         Try
             Dim arrItem(0) As String
             arrItem(0) = A0001
-            Dim companyDialog As New SolleVik.frmSMInputRelateCompany(arrItem)
-            companyDialog.ShowDialog()
+            Using companyDialog As New SolleVik.frmSMInputRelateCompany(arrItem)
+                companyDialog.ShowDialog()
+            End Using
             Return arrItem(0)
         Catch
             Return ""
