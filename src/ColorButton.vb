@@ -170,7 +170,7 @@ Public Class ColorButton
         NativeMethods.BitBlt(CTRL_hDC, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, CTRL_hDCBack, e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020) 'SRCCOPY
 
         'cleanup
-        NativeMethods.SelectObject(CTRL_hDCBack, CTRL_hTemp)
+        NativeMethods.DeleteObject(NativeMethods.SelectObject(CTRL_hDCBack, CTRL_hTemp))
         NativeMethods.DeleteDC(CTRL_hDCBack)
         e.Graphics.ReleaseHdc(CTRL_hDC)
     End Sub
@@ -381,7 +381,7 @@ Public Class ColorButton
         NativeMethods.BitBlt(DC_Window, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, DC_New, e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020) 'SRCCOPY
 
         'cleanup
-        NativeMethods.SelectObject(DC_New, DC_Bitmap)
+        NativeMethods.DeleteObject(NativeMethods.SelectObject(DC_New, DC_Bitmap))
         NativeMethods.DeleteDC(DC_New)
         e.Graphics.ReleaseHdc(DC_Window)
     End Sub
@@ -413,6 +413,8 @@ Public Class ColorButton
         End If
         If RCState.Bottom < Screen.PrimaryScreen.Bounds.Height - newHeight Then
             PictureBox1.SetBounds(newX, RCState.Bottom, newWidth, newHeight)
+        Else
+            PictureBox1.SetBounds(newX, RCState.Top - newHeight, newWidth, newHeight)
         End If
         'show
         PictureBox1.Visible = True
