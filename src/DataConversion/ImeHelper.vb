@@ -16,6 +16,7 @@ Module ImeHelper
     Declare Function ImmSetOpenStatus Lib "imm32.dll" Alias "ImmSetOpenStatus" (ByVal hImc As IntPtr, ByVal isOpen As Boolean) As Boolean
     Declare Function ImmGetConversionStatus Lib "imm32.dll" Alias "ImmGetConversionStatus" (ByVal hImc As IntPtr, ByRef conversion As Integer, ByRef sentence As Integer) As Boolean
     Declare Function ImmSimulateHotKey Lib "imm32.dll" Alias "ImmSimulateHotKey" (ByVal hWnd As IntPtr, ByVal hotKeyId As Integer) As Integer
+    Declare Function ImmReleaseContext Lib "imm32.dll" Alias "ImmReleaseContext" (ByVal hWnd As IntPtr, ByVal hImc As IntPtr) As Boolean
 
     Public Sub ResetImeConversionMode(ByVal target As Control)
         Dim imeContext As IntPtr = ImmGetContext(target.Handle)
@@ -24,15 +25,16 @@ Module ImeHelper
             Dim conversion As Integer = 0
             Dim sentence As Integer = 0
             succeeded = ImmGetConversionStatus(imeContext, conversion, sentence)
-            ' Any set conversion bit counts, so the toggle is sent whenever the open IME reports a
-            ' nonzero conversion mode.
-            If succeeded AndAlso (conversion And -1) <> 0 Then
+            ' Only the full-shape bit counts, so the toggle is sent only when the open IME reports
+            ' full width.
+            If succeeded AndAlso (conversion And ImeFullShapeMode) <> 0 Then
                 ' Simulating the shape-toggle hotkey flips between half and full width, so each
                 ' call changes the current width rather than setting a fixed one.
                 ImmSimulateHotKey(target.Handle, ImeShapeToggleHotKey)
             End If
         End If
 
+        ImmReleaseContext(target.Handle, imeContext)
     End Sub
     Public Function ColumnNumberToLetters(ByVal columnNumber As Long) As String
         If columnNumber > 256 Then Return ("Más de 256 no es valido como columna")
