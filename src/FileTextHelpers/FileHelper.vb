@@ -73,7 +73,7 @@ Module FileHelper
         Dim FileStreami As System.IO.FileStream
         Try
             FileStreami = New System.IO.FileStream(nameF, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim OFile(FileStreami.Length) As Byte
+            Dim OFile(FileStreami.Length - 1) As Byte
             FileStreami.Read(OFile, 0, FileStreami.Length)
             FileStreami.Close()
             Return (OFile)
@@ -88,7 +88,7 @@ Module FileHelper
         'grava bytes em um arquivo
         Dim FileStreami As System.IO.FileStream
         Try
-            FileStreami = IO.File.Create(e, m.Length)
+            FileStreami = IO.File.Create(e, Math.Max(m.Length, 1))
             FileStreami.Write(m, 0, m.Length)
             FileStreami.Close()
             Return (True)
