@@ -178,7 +178,8 @@ Partial Public Class FlatComboBox
         Dim S As String = ""
         ' The font is 8 points converted to pixels using the device's vertical DPI (LOGPIXELSY).
         ' The negative height selects character height.
-        NativeMethods.SelectObject(memDC, NativeMethods.CreateFont(-GraphicsUtils.ComputeScaledValue(8, NativeMethods.GetDeviceCaps(memDC, 90), 72), 0, 0, 0, 400, 0, 0, 0, 1, 0, 0, 0, 48, S))
+        Dim hFont As IntPtr = NativeMethods.CreateFont(-GraphicsUtils.ComputeScaledValue(8, NativeMethods.GetDeviceCaps(memDC, 90), 72), 0, 0, 0, 400, 0, 0, 0, 1, 0, 0, 0, 48, S)
+        NativeMethods.SelectObject(memDC, hFont)
         NativeMethods.SetRect(R, 2, 1, w - 1, h - 1)
         Try
             ' When textValue is Nothing, Clone throws and no text is drawn.
@@ -195,6 +196,7 @@ Partial Public Class FlatComboBox
         ' BM is selected back into the DC before the DC is deleted.
         NativeMethods.SelectObject(memDC, BM)
         NativeMethods.DeleteDC(memDC)
+        NativeMethods.DeleteObject(hFont)
         e.Graphics.ReleaseHdc(hdc)
     End Sub
 
