@@ -57,12 +57,8 @@ Namespace Global.GraphicsHelpers
             ' Each object is selected out of the DC before it is deleted, because GDI does not
             ' free an object that is still selected.
             DeleteObject(brush)
-            DeleteObject(oldBrush)
             SelectObject(hdc, oldPen)
             DeleteObject(pen)
-
-            ' Delete objects
-            DeleteObject(oldPen)
 
         End Sub
 
@@ -89,7 +85,6 @@ Namespace Global.GraphicsHelpers
             SelectObject(hdc, oldPen)
 
             DeleteObject(pen)
-            DeleteObject(oldPen)
 
         End Sub
 
