@@ -279,24 +279,25 @@ Module WorkspaceHelpers
       If e.RowIndex = -1 Then
         ' Drawing goes through a Graphics for the whole grid window, not e.Graphics, so a group
         ' caption can cover the width of several columns instead of only this cell's bounds.
-        Dim objGraphic As Graphics = Graphics.FromHwnd(ObjdgView.Handle)
+        Using objGraphic As Graphics = Graphics.FromHwnd(ObjdgView.Handle), headerBackBrush As New SolidBrush(ObjdgView.ColumnHeadersDefaultCellStyle.BackColor), headerForeBrush As New SolidBrush(ObjdgView.ColumnHeadersDefaultCellStyle.ForeColor), gridPen As New Pen(ObjdgView.GridColor)
         '
-        objGraphic.FillRectangle(New SolidBrush(ObjdgView.ColumnHeadersDefaultCellStyle.BackColor), e.CellBounds)
+        objGraphic.FillRectangle(headerBackBrush, e.CellBounds)
         Dim objRectangle As Rectangle = New Rectangle
         objRectangle.X = e.CellBounds.X - 1
         objRectangle.Y = e.CellBounds.Y
         objRectangle.Width = e.CellBounds.Width
         objRectangle.Height = e.CellBounds.Height - 1
-        objGraphic.DrawRectangle(New Pen(ObjdgView.GridColor), objRectangle)
+        objGraphic.DrawRectangle(gridPen, objRectangle)
         '
         Dim objStringFormat As StringFormat = New StringFormat()
         objStringFormat.Alignment = StringAlignment.Center
         objStringFormat.LineAlignment = StringAlignment.Center
         '======= Setting cell text at lower header when rowIndex =-1
         If e.ColumnIndex >= 0 AndAlso ObjdgView.Columns(e.ColumnIndex).Tag = "" Then
-          Dim aFontDefault As Font = New Font("Microsoft Sans Serif", 14, FontStyle.Regular, GraphicsUnit.Pixel, 0)
+          Using aFontDefault As Font = New Font("Microsoft Sans Serif", 14, FontStyle.Regular, GraphicsUnit.Pixel, 0)
           objRectangle.Y = objRectangle.Y + 2
-          objGraphic.DrawString(e.Value, aFontDefault, New SolidBrush(ObjdgView.ColumnHeadersDefaultCellStyle.ForeColor), objRectangle, objStringFormat)
+          objGraphic.DrawString(e.Value, aFontDefault, headerForeBrush, objRectangle, objStringFormat)
+          End Using
           '
         ElseIf e.ColumnIndex >= 0 AndAlso ObjdgView.Columns(e.ColumnIndex).Tag <> "" Then
           '======= Setting text at upper header ======================
@@ -330,13 +331,13 @@ Module WorkspaceHelpers
             ' = 239.
             objRectangle.Width = ObjdgView.GetCellDisplayRectangle(lastColumnIndex, -1, True).Left + ObjdgView.Columns(lastColumnIndex).Width - objRectangle.X - 1
             objRectangle.Height = CInt(e.CellBounds.Height / 2)
-            objGraphic.FillRectangle(New SolidBrush(ObjdgView.ColumnHeadersDefaultCellStyle.BackColor), objRectangle)
+            objGraphic.FillRectangle(headerBackBrush, objRectangle)
             ' The divider is drawn at y = rectangle height and the caption at y = 2. Both are
             ' absolute, so this assumes header cells start at the top of the grid. With a 38 pixel
             ' header the line sits at y 19.
-            objGraphic.DrawLine(New Pen(ObjdgView.GridColor), objRectangle.X, objRectangle.Height, objRectangle.X + objRectangle.Width, objRectangle.Height)
+            objGraphic.DrawLine(gridPen, objRectangle.X, objRectangle.Height, objRectangle.X + objRectangle.Width, objRectangle.Height)
             objRectangle.Y = 2
-            objGraphic.DrawString(ObjdgView.Columns(e.ColumnIndex).Tag, ObjdgView.ColumnHeadersDefaultCellStyle.Font, New SolidBrush(ObjdgView.ColumnHeadersDefaultCellStyle.ForeColor), objRectangle, objStringFormat)
+            objGraphic.DrawString(ObjdgView.Columns(e.ColumnIndex).Tag, ObjdgView.ColumnHeadersDefaultCellStyle.Font, headerForeBrush, objRectangle, objStringFormat)
           End If
           '
           '============== Setting cell text at lower header 
@@ -347,10 +348,11 @@ Module WorkspaceHelpers
           objRectangle.Y = CInt(e.CellBounds.Height / 2 + 2)
           objRectangle.Width = e.CellBounds.Width
           objRectangle.Height = CInt(e.CellBounds.Height / 2 - 2)
-          objGraphic.DrawString(e.Value, ObjdgView.ColumnHeadersDefaultCellStyle.Font, New SolidBrush(ObjdgView.ColumnHeadersDefaultCellStyle.ForeColor), objRectangle, objStringFormat)
+          objGraphic.DrawString(e.Value, ObjdgView.ColumnHeadersDefaultCellStyle.Font, headerForeBrush, objRectangle, objStringFormat)
           '
         ElseIf e.ColumnIndex = -1 Then
         End If
+        End Using
         ' Handled stops the default header painting from overwriting the custom drawing. The
         ' top-left cell (ColumnIndex -1) also ends here, filled and bordered but without text.
         e.Handled = True
@@ -1135,8 +1137,8 @@ Ctls() As Control) As Object
 
 #Region " Switch language"
   ''' <summary>
-  ''' Switches between "zh" and "zt". Any other value becomes "zht", which the Case Else branches
-  ''' treat as English. Each form in mFormList is called late-bound, so the first form without
+  ''' Switches between "zh" and "zt". Any other value becomes "en", the English setting.
+  ''' Each form in mFormList is called late-bound, so the first form without
   ''' ChangeInterfaceLanguage ends the loop.
   ''' </summary>
   Public Sub ToggleReportTypeAndCloseForms()
@@ -1147,7 +1149,7 @@ Ctls() As Control) As Object
     ElseIf ReportType = "zh" Then
       ReportType = "en"
     Else
-      ReportType = "zht"
+      ReportType = "en"
     End If
     DatabaseModule.Title = _
     AuditLog.FormatRecordText(0L, String.Empty, "SolleVik") & " Contoso Ledger Corp."
@@ -1226,7 +1228,7 @@ Ctls() As Control) As Object
 #Region "Runs the file explorer, and navigates to the launchpath"
   Public Sub OpenToolkitFolder()
     Dim FOLDERTOOPEN As String = Application.StartupPath & "\ComputerACSkit\"
-    If FileHelper.FileExists(FOLDERTOOPEN) = True Then
+    If FileHelper.DirectoryExists(FOLDERTOOPEN) = True Then
       Try
         Process.Start(FOLDERTOOPEN)
       Catch
