@@ -14,13 +14,14 @@ Namespace Global.Logging
 Module AuditLog
     Public LoadedTable As DataTable
     Public Sub LoadTable()
-        ' Failures are swallowed. If Fill fails, LoadedTable is left as a new empty table, so
+        ' Failures are written to the error log. If Fill fails, LoadedTable is left as a new empty table, so
         ' lookups return the "does not exist" text.
         Try
             Dim _SQL As New OleDb.OleDbDataAdapter(My.Resources.cls, DatabaseModule.OpenUseConn())
             LoadedTable = New DataTable
             _SQL.Fill(LoadedTable)
         Catch
+            WriteAuditEntry(Err.Number, Err.Description, "LoadTable", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
