@@ -165,7 +165,7 @@ Namespace Global.NumberSpelling
                 words = SpellGroup(part) + " mil " + words
                 ' These replacements run on the joined text, so a leading "um mil" becomes "mil".
                 words = words.Replace("um cem", "cem")
-                words = words.Replace("um mil", "mil")
+                If words.StartsWith("um mil ") Then words = words.Substring(3)
             ElseIf size <= 12 Then
                 part = digits.Substring(size - 4, 4)
                 words = SpellGroup(part)
@@ -174,8 +174,8 @@ Namespace Global.NumberSpelling
                 part = digits.Substring(0, size - 8)
                 words = SpellGroup(part) + " milhões " + words
                 words = words.Replace("um cem", "cem")
-                words = words.Replace("um mil", "mil")
-                words = words.Replace("um milhões", "um milhão")
+                words = words.Replace("um mil ", "mil ")
+                If words.StartsWith("um milhões") Then words = "um milhão" + words.Substring(10)
                 words = words.Replace("dois milhões", "dois milhões")
             End If
             Dim ending As String
@@ -402,10 +402,10 @@ Namespace Global.NumberSpelling
         ''' </summary>
         Private Function SpellTensAndUnits(ByVal number As Object) As Object
             If Mid(CStr(number), 2, 1) = "1" Then
-                Return UnitsDigitWord(number)
-            ElseIf Mid(CStr(number), 2, 1) = "2" Then
                 Return TeensWord(number)
-            ElseIf Mid(CStr(number), 3, 1) = "2" Then
+            ElseIf Mid(CStr(number), 2, 1) = "0" Then
+                Return UnitsDigitWord(number)
+            ElseIf Mid(CStr(number), 3, 1) = "0" Then
                 Return TensDigitWord(number)
             Else
                 Return TensDigitWord(number) + "x." + UnitsDigitWord(number)
@@ -415,9 +415,9 @@ Namespace Global.NumberSpelling
         Private Function SpellHundreds(ByVal number As Object) As Object
             Dim words As Object
 
-            If Mid(CStr(number), 1, 1) = "1" Then
+            If Mid(CStr(number), 1, 1) = "0" Then
                 words = SpellTensAndUnits(number)
-            ElseIf Mid(CStr(number), 2, 2) = "10" Then
+            ElseIf Mid(CStr(number), 2, 2) = "00" Then
                 words = HundredsDigitWord(number) + "x." + "x."
             Else
                 words = HundredsDigitWord(number) + "x." + "x." + "x." + "x." + "x." + SpellTensAndUnits(number)
