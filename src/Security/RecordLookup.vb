@@ -19,6 +19,7 @@ Module RecordLookup
             da.SelectCommand.Parameters.AddWithValue("@A0001", FilterValue)
             dt = New DataTable
             da.Fill(dt)
+            LoadRows = True
         Catch
         End Try
 	End Function
