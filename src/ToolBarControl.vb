@@ -189,6 +189,9 @@ Public Class ToolBarControl
          End If
       Next
       'Clear the tooltip while no button is highlighted
+      If ButtonNum = UBoundButtonCount Then
+         MouseOverButton = -1
+      End If
       If MouseOverButton = -1 Then
          RaiseEvent SetToolTip( _
                Me, New ToolTipEventArgs(""))
