@@ -146,14 +146,16 @@ Public Class frmAccountBook_voucherSummary_filter
     Private Sub btnFindStartDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindStartDate.Click
         ' The picker is given the text box itself and is modal, so this handler waits until it
         ' closes.
-        Dim frm As New frmSMInputDate(txtStartDate)
-        frm.ShowDialog()
+        Using frm As New frmSMInputDate(txtStartDate)
+            frm.ShowDialog()
+        End Using
     End Sub
 
     'انتخاب تاریخ پایانی
     Private Sub btnFindEndDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindEndDate.Click
-        Dim frm As New frmSMInputDate(txtEndDate)
-        frm.ShowDialog()
+        Using frm As New frmSMInputDate(txtEndDate)
+            frm.ShowDialog()
+        End Using
     End Sub
 
     'کلید انصراف
