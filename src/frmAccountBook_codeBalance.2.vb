@@ -32,6 +32,7 @@ Partial Public Class frmAccountBook_codeBalance
 
         End Try
         WorkspaceHelpers.ShowWaiting(StringTable.GetString(23928))
+        Try
 
         '0==循环所有科目,计算科目在某个月的余额----------------------
         SqlExecutor.SqlAction(StringTable.GetString(23960), DatabaseModule.OpenUseConn())
@@ -330,7 +331,11 @@ Partial Public Class frmAccountBook_codeBalance
             Call AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & StringTable.GetString(35726), System.Windows.Forms.MessageBoxIcon.Exclamation, False)
         End Try
 
-        Call WorkspaceHelpers.HideWaiting()
+        Catch ex As Exception
+            Call AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & StringTable.GetString(35726), System.Windows.Forms.MessageBoxIcon.Exclamation, False)
+        Finally
+            Call WorkspaceHelpers.HideWaiting()
+        End Try
 
     End Sub
 
