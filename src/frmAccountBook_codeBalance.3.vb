@@ -35,16 +35,16 @@ Partial Public Class frmAccountBook_codeBalance
                                & " Group by SegMask,TranDate,Beg Order by TranDate"
                 ' OleDb binds ? markers by position and ignores the parameter names, so these Add
                 ' calls must stay in the same order as the markers in the query.
-                cmdDeferTran.Parameters.AddWithValue("@p1", Me.StartDate)
-                cmdDeferTran.Parameters.AddWithValue("@p2", Me.EndDate)
+                cmdDeferTran.Parameters.AddWithValue("@p1", BalanceType)
+                cmdDeferTran.Parameters.AddWithValue("@p2", BalanceType)
             Else
                 GetDeferTran = "select SegMask,TranDate,sum(Amount),Beg =(select ( Select AggrMonthOpenBalance from Account where SegMask = ?" _
                                & " )+ Sum(Amount) from AccountSegAnalysis where SegMask Like ?" & "  And TranDate < Convert(smalldatetime, ?" _
                                & ") )  From AccountSegAnalysis Group by SegMask,TranDate,Beg Order by TranDate"
                 ' Three markers in this query, so three values, in marker order.
                 cmdDeferTran.Parameters.AddWithValue("@p1", BalanceType)
-                cmdDeferTran.Parameters.AddWithValue("@p2", Me.StartDate)
-                cmdDeferTran.Parameters.AddWithValue("@p3", Me.EndDate & " ")
+                cmdDeferTran.Parameters.AddWithValue("@p2", BalanceType)
+                cmdDeferTran.Parameters.AddWithValue("@p3", Me.StartDate & " ")
             End If
 
             cmdDeferTran.CommandText = GetDeferTran
@@ -63,9 +63,9 @@ Partial Public Class frmAccountBook_codeBalance
                 expression = "select * from DailyBalance where SegMask like ? and TranDate like ?"
 
                 Dim cmdApplyBase As New OleDb.OleDbCommand(expression, DatabaseModule.OpenUseConn())
-                cmdApplyBase.Parameters.AddWithValue("@p1", CDate(row("TranDate")).ToString("yyyyMMdd"))
+                cmdApplyBase.Parameters.AddWithValue("@p1", row(0).ToString())
                 ' Bound by position to the two ? markers above, in this order.
-                cmdApplyBase.Parameters.AddWithValue("@p2", row(0).ToString())
+                cmdApplyBase.Parameters.AddWithValue("@p2", CDate(row("TranDate")).ToString("yyyyMMdd"))
 
                 Dim adpapplybase As New OleDb.OleDbDataAdapter(cmdApplyBase)
                 ' The builder derives the insert and update commands from the select, which needs
@@ -78,14 +78,14 @@ Partial Public Class frmAccountBook_codeBalance
                 If dt.Rows.Count = 0 Then
                     Dim drapplybase As DataRow
                     drapplybase = dt.NewRow
-                    drapplybase("SegMask") = row("TranDate")
-                    drapplybase("TranDate") = row(0)
+                    drapplybase("SegMask") = row(0)
+                    drapplybase("TranDate") = row("TranDate")
                     drapplybase("TotalDBalanceOpen") = 0
                     drapplybase("TotalDBalanceClose") = ImeHelper.ToDoubleOrZero(row(3))
                     drapplybase("TotalMBalanceOpen") = ImeHelper.ToDoubleOrZero(row(3))
                     drapplybase("TotalMBalanceClose") = ImeHelper.ToDoubleOrZero(row(3))
                     drapplybase("TotalDMovement") = ImeHelper.ToDoubleOrZero(row(3))
-                    drapplybase("TotalMMovement") = drapplybase("TotalMMovement") + ImeHelper.ToDoubleOrZero(drapplybase("TotalMBalanceClose")) - ImeHelper.ToDoubleOrZero(drapplybase("TotalMBalanceOpen"))
+                    drapplybase("TotalMMovement") = ImeHelper.ToDoubleOrZero(drapplybase("TotalMMovement")) + ImeHelper.ToDoubleOrZero(drapplybase("TotalMBalanceClose")) - ImeHelper.ToDoubleOrZero(drapplybase("TotalMBalanceOpen"))
                     drapplybase("Beg") = row(3)
                     dt.Rows.Add(drapplybase)
                 Else
