@@ -63,6 +63,7 @@ Partial Public Class frmAccountBook_codeBalance
     Private Sub OpenFilterDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim mfrm As New frmAccountBook_codeBalance_filter(StartDate, EndDate, BalanceType, _codeGrade, _includeSubordinate, _groupByTotal)
         mfrm.ShowDialog()
+        mfrm.Dispose()
     End Sub
 
     Private Sub HandleCalcClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
