@@ -146,6 +146,10 @@ Partial Public Class frmAccountBook_codeBalance
                 xls.ActiveSheet.Cells(StartRow, 1).Select()
                 StartRow = StartRow + 1
             Next
+            ' Runs still open after the last row end at that row.
+            If Not (TypeCode1 = 0) Then xls.ActiveSheet.Range(TypeCode1 & ":" & CStr(StartRow - 1)).Rows.Group()
+            If Not (TypeCode2 = 0) Then xls.ActiveSheet.Range(TypeCode2 & ":" & CStr(StartRow - 1)).Rows.Group()
+            If Not (TypeCode3 = 0) Then xls.ActiveSheet.Range(TypeCode3 & ":" & CStr(StartRow - 1)).Rows.Group()
             WorkspaceHelpers.ShowWaiting("Định dạng")
             ' Grid widths are in pixels while ColumnWidth counts characters, hence the division.
             xls.ActiveSheet.Columns("A:A").ColumnWidth = dgvDataList.Columns("VoucherDate").Width / WorkspaceHelpers.ScaleFactor
