@@ -40,6 +40,7 @@ Partial Public Class frmAccountBook_generalLedger
     Private Sub OnFilterClick(sender As Object, e As EventArgs) Handles btnFilter.Click
         Dim newform As New frmAccountBook_generalLedger_filter(_accountFrom, _accountTo, _cachedText, _fiscalYear, _dateTo, _accountCode, _includeUnposted)
         newform.ShowDialog()
+        newform.Dispose()
     End Sub
 
     Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles btnRefresh.Click
@@ -163,7 +164,16 @@ Partial Public Class frmAccountBook_generalLedger
             drResult(0)(StringTable.StringTable.GetString(108830)) = mnuitem.Checked
             ' The change is saved before the column is shown or hidden. A failed save leaves the
             ' grid as it was.
-            Helpers.WorkspaceHelpers.ItemAdapter.Update(Helpers.WorkspaceHelpers.LoadedItemTable)
+            Try
+                Helpers.WorkspaceHelpers.ItemAdapter.Update(Helpers.WorkspaceHelpers.LoadedItemTable)
+            Catch ex As Exception
+                drResult(0).RejectChanges()
+                RemoveHandler mnuitem.CheckedChanged, AddressOf OnColumnMenuItemChecked
+                mnuitem.Checked = Not mnuitem.Checked
+                AddHandler mnuitem.CheckedChanged, AddressOf OnColumnMenuItemChecked
+                MessageBox.Show(ex.Message, AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End Try
             drResult(0).AcceptChanges()
             'Thực hiện ẩn/hiện Cột trên Datagridview
             _activeGrid.Columns(mnuitem.Name).Visible = mnuitem.Checked
@@ -230,7 +240,7 @@ Partial Public Class frmAccountBook_generalLedger
             ' are selected and all others are cleared.
             For Each item As DataGridViewRow In dgvDataList.Rows
                 'focus chọn dòng thuộc đối tượng trong grid
-                If (sHachToanID = item.Cells("col_HachToanID").Value) Then
+                If (sHachToanID = Convert.ToString(item.Cells("col_HachToanID").Value)) Then
                     item.Selected = True
                 Else
                     item.Selected = False
