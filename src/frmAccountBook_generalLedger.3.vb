@@ -45,7 +45,7 @@ Partial Public Class frmAccountBook_generalLedger
                 .ActiveSheet.Cells(3, 6) = Me.labelCurrency.Text & " " & txtCurrency.Text
                 .ActiveSheet.Range(StringTable.GetString(109194)).Merge()
                 .ActiveSheet.Range(StringTable.GetString(109236)).Merge()
-                .ActiveSheet.Range("A2:D30").Font.Size = 20
+                .ActiveSheet.Range("A2:D3").Font.Size = 20
                 ' -4108 is xlCenter.
                 .ActiveSheet.Range("A2:D3").HorizontalAlignment = -4108
 
@@ -126,7 +126,7 @@ Partial Public Class frmAccountBook_generalLedger
                         .ActiveSheet.Rows(RowRange).EntireRow.Group()
                         SoDongNot = Rc + 1
                     End If
-                    ChuyenPhatTiep = KhoiTao("Date")
+                    ChuyenPhatTiep = KhoiTao("IsBold")
                     .ActiveSheet.Cells(Rc, 1).Select()
                     Rc = Rc + 1
                 Next
