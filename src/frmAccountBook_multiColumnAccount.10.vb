@@ -181,9 +181,10 @@ Partial Public Class frmAccountBook_multiColumnAccount
             xl.ActiveSheet.Range(Range_Excel).Columns.Group()
 
             ' The split is counted from the top visible row. Moving the selection back from the
-            ' last data row brings the view to the top, so the freeze lands below row 6 and after
-            ' column C.
-            xl.ActiveSheet.Cells(2, 1).Activate()
+            ' last data row and scrolling to row 1 brings the view to the top, so the freeze lands
+            ' below row 6 and after column C.
+            xl.ActiveSheet.Cells(1, 1).Activate()
+            xl.ActiveWindow.ScrollRow = 1
             xl.ActiveWindow.SplitRow = 6
             xl.ActiveWindow.SplitColumn = 3
             xl.ActiveWindow.FreezePanes = True
