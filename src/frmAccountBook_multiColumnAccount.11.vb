@@ -44,12 +44,12 @@ Partial Public Class frmAccountBook_multiColumnAccount
                 .ActiveSheet.Cells(4, 1) = labelCode.Text & " " & txtCode.Text
 
                 Dim rgStr As String
-                rgStr = "A5:" & ImeHelper.ColumnNumberToLetters(_columnCount * 2 + 7) & "5"
+                rgStr = "A1:" & ImeHelper.ColumnNumberToLetters(_columnCount * 2 + 7) & "1"
 
                 .ActiveSheet.Range(rgStr).merge()
                 .ActiveSheet.Range(rgStr).HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
 
-                rgStr = "A6:" & ImeHelper.ColumnNumberToLetters(_columnCount * 2 + 7) & "6"
+                rgStr = "A2:" & ImeHelper.ColumnNumberToLetters(_columnCount * 2 + 7) & "2"
 
                 .ActiveSheet.Range(rgStr).merge()
                 CallByName(CallByName(.ActiveSheet.Range(rgStr), StringTable.StringTable.GetString(142256), CallType.Get), StringTable.StringTable.GetString(142268), CallType.Let, 20)
@@ -102,10 +102,10 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
                 For Each dtrd As DataRow In _dataTable.Rows
 
-                    ' The date is written as a fixed dd/MM/yyyy string, so the text does not
-                    ' depend on the current culture. A DBNull date makes CDate throw, and that
-                    ' lands in the Catch below.
-                    .ActiveSheet.Cells(rw, 1) = CDate(dtrd.Item(StringTable.StringTable.GetString(143044))).ToString("dd/MM/yyyy")
+                    ' The date is written as a Date value, so Excel does not re-parse any text
+                    ' and the value does not depend on the current culture. A DBNull date makes
+                    ' CDate throw, and that lands in the Catch below.
+                    .ActiveSheet.Cells(rw, 1) = CDate(dtrd.Item(StringTable.StringTable.GetString(143044)))
                     .ActiveSheet.Cells(rw, 2) = dtrd.Item(StringTable.StringTable.GetString(143082))
                     .ActiveSheet.Cells(rw, 3) = dtrd.Item(StringTable.StringTable.GetString(143124))
 
