@@ -82,7 +82,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             Exit Sub
         End If
         '1.先计算起止期间内有余额的末级科目代码,跟期间起止日
-        strSqlCommand = "Select AccountCode, AccountName, Direction, JOIN(StartTime, EndTime) AS time From  (Select AccountCode, AccountName, Direction, StartTime, EndTime From PeriodInfo WHERE (PeriodInfo.EndTime >= ?) AND (PeriodInfo.StartTime<= ?)))"
+        strSqlCommand = "Select AccountCode, AccountName, Direction, StartTime, EndTime, JOIN(StartTime, EndTime) AS time From  (Select AccountCode, AccountName, Direction, StartTime, EndTime From PeriodInfo WHERE (PeriodInfo.EndTime >= ?) AND (PeriodInfo.StartTime<= ?)))"
         MyDa = New System.Data.OleDb.OleDbDataAdapter(strSqlCommand, AppConfig.DatabaseModule.OpenUseConn())
         ' OleDb binds "?" by position, not by name. The first value filters EndTime and the
         ' second StartTime, so every period overlapping the range is returned.
@@ -127,13 +127,13 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
         'Then insert the period's every item to dataset
         strSqlCommand = "SELECT JOIN2(Status,PostDate,Text,Code1,Code2,Code3,Code4,Code5,Code6,Debit1,Credit1,Debit2,Credit2,Debit3,Credit3,Debit4,Credit4,Debit5,Credit5,Debit6,Credit6) AS strDetailData FROM Detail WHERE  (PostDate >= ?) AND (PostDate <= ?) AND (Status LIKE '1'"
-        ' Status '3' details are included only when _includeZeroBalances is False.
-        If _includeZeroBalances = False Then
+        ' Status '3' details are included only when _includeZeroBalances is True.
+        If _includeZeroBalances Then
             strSqlCommand = strSqlCommand + " OR Status LIKE '3'"
         End If
         strSqlCommand = strSqlCommand + ") AND (  Code1 LIKE ? OR "
-        ' Removes the trailing four characters " OR ".
-        strSqlCommand = Text2.TextHelper.Left(strSqlCommand, Len(strSqlCommand) - 4)
+        ' Removes the trailing four characters " OR " and closes the code condition.
+        strSqlCommand = Text2.TextHelper.Left(strSqlCommand, Len(strSqlCommand) - 4) & ")"
         strSqlCommand = "SELECT strDetailData FROM (" & strSqlCommand & ") ORDER BY rId"
         MyDa1 = New System.Data.OleDb.OleDbDataAdapter(strSqlCommand, AppConfig.DatabaseModule.OpenUseConn())
         MyDa1.SelectCommand.Parameters.Add("@StartDate", System.Data.OleDb.OleDbType.Date).Value = CDate(_filterAccountName)
@@ -197,12 +197,12 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
         dblTemp = 0.0#
         dblSum1 = 0.0#
-        ' Opening rows ("1") and "3" rows never change the running balance. Every other row
-        ' adds debit minus credit to it, so "5" rows are caught here as well. Example: debit
+        ' Opening rows ("1"), "3" rows and "5" rows never change the running balance. Every other row
+        ' adds debit minus credit to it. Example: debit
         ' 100 then credit 150 gives 100, then -50, shown as 50 with the Name3 label.
         For Each MyDr In MyDt1.Rows
             'Calculate balance direction and balance
-            If (MyDr.Item(COL_VOUCHER_NO) <> "1") AndAlso (MyDr.Item(COL_VOUCHER_NO) <> "3") Then
+            If (MyDr.Item(COL_VOUCHER_NO) <> "1") AndAlso (MyDr.Item(COL_VOUCHER_NO) <> "3") AndAlso (MyDr.Item(COL_VOUCHER_NO) <> "5") Then
                 dblSum1 = dblSum1 + ImeHelper.ToDoubleOrZero(MyDr.Item(COL_DEBIT)) - ImeHelper.ToDoubleOrZero(MyDr.Item(COL_CREDIT))
                 dblTemp = dblSum1
                 ' Anything within ±0.0001 counts as zero. The balance cell is then left empty
@@ -384,9 +384,9 @@ Partial Public Class frmAccountBook_multiColumnAccount
         ' Binding or language errors are written to the audit log and not rethrown.
         Try
             _bindingSource.DataSource = _dataTable
-            ' The sort applies to the view only. The DataTable keeps the insertion order that
+            ' No sort is applied, so the view keeps the insertion order that
             ' the subtotal passes depended on.
-            _bindingSource.Sort = cCommonRemark + cSqlSortASC
+            _bindingSource.Sort = Nothing
             dgvDataList.DataSource = _bindingSource
             ChangeInterfaceLanguage()
         Catch excpError As Exception
