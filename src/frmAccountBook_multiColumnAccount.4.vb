@@ -149,6 +149,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
         '然后加进表里
         dt.Rows.Add(newrow)
+        Return True
     End Function
 
 
