@@ -185,6 +185,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         Next
 
         mytable.Rows.Add(rsName)
+        Return True
     End Function
 
 End Class
