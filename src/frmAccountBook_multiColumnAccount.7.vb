@@ -60,7 +60,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
       End If
 
       m_strSqlText = "SELECT REC_DATE, REC_CONTENT, REC_REFERENCE, REC_CODE1, REC_CODE2, REC_CODE3, REC_CODE4, REC_CODE5, REC_VALUE_1, REC_VALUE_2, REC_VALUE_3, REC_VALUE_4, REC_VALUE_5 FROM " & _
-          " Where (REC_CODE1 = '#' OR REC_CODE2 = '#' OR REC_CODE3 = '#' OR REC_CODE4 = '#' OR REC_CODE5 = '#' ) And REC_DATE >=#" & _filterAccountName & "# And REC_DATE <=#" & _codeText & "# Order By REC_DATE"
+          " Where (REC_CODE1 = '" & _accountFilter & "' OR REC_CODE2 = '" & _accountFilter & "' OR REC_CODE3 = '" & _accountFilter & "' OR REC_CODE4 = '" & _accountFilter & "' OR REC_CODE5 = '" & _accountFilter & "' ) And REC_DATE >=#" & _filterAccountName & "# And REC_DATE <=#" & _codeText & "# Order By REC_DATE"
       m_da = New OleDbDataAdapter(m_strSqlText, DatabaseModule.OpenUseConn())
       Dim m_RsTemp As New DataTable
       m_da.Fill(m_RsTemp)
@@ -87,7 +87,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
       For i As Long = 1 To _columnCount
          m_BalanceValue = DatabaseHelper.GetOpeningBalance(_columnNames(i), CDate(_filterAccountName), True)
          If m_BalanceValue > 0 Then
-            dr("REC_CODE" & _columnNames(i)) = m_BalanceValue
+            dr("REC_VALUE_" & _columnNames(i)) = m_BalanceValue
             dr("REC_VALUE_3") = ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3")) + m_BalanceValue
          Else
             dr("REC_VALUE_4" & _columnNames(i)) = m_BalanceValue * -1
@@ -98,11 +98,11 @@ Partial Public Class frmAccountBook_multiColumnAccount
       dtTemp.AcceptChanges()
 
       m_StrTemp = "SELECT * FROM " & _
-                  " WHERE REC_DATE < #" & _filterAccountName & "# AND REC_DATE >= #" & _codeText & "# "
+                  " WHERE REC_DATE >= #" & _filterAccountName & "# AND REC_DATE <= #" & _codeText & "# "
       If _includeZeroBalances = False Then
          m_StrTemp = m_StrTemp & " AND REC_POST_FLAG ='" & M_lang(2782) & "'"
       End If
-      m_StrTemp = m_StrTemp & _accountFilter
+      m_StrTemp = m_StrTemp & " AND (REC_CODE1 = '" & _accountFilter & "' OR REC_CODE2 = '" & _accountFilter & "' OR REC_CODE3 = '" & _accountFilter & "' OR REC_CODE4 = '" & _accountFilter & "' OR REC_CODE5 = '" & _accountFilter & "') AND "
       m_StrTemp = TextHelper.Left(m_StrTemp, Len(m_StrTemp) - 4)
       m_strSqlText = m_StrTemp & " ORDER BY REC_DATE, REC_UID, REC_CODE1, REC_CODE2, REC_CODE3, REC_CODE4, REC_CODE5"
 
@@ -151,7 +151,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
          dr("REC_CODE5") = strSubtotalFormName1
          dtTemp.Rows.Add(dr)
          If _includeSubAccounts = True Then
-            Call InsertPeriodRowIfMissing(dtTemp, DateS(cnt), DateE(i))
+            Call InsertPeriodRowIfMissing(dtTemp, DateS(i), DateE(i))
          End If
       Next i
       dtTemp.AcceptChanges()
@@ -161,7 +161,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
 
       '計算每筆交易後的餘額
       For Each dr In dtTemp.Rows
-         If dr("REC_DATE") <> strSubtotalFormName1 AndAlso dr("REC_DATE") <> strFormText Then
+         If dr("REC_CONTENT") <> strSubtotalFormName1 AndAlso dr("REC_CONTENT") <> strFormText Then
             SubtotalValue = SubtotalValue + ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3")) - ImeHelper.ToDoubleOrZero(dr("REC_VALUE_4"))
             m_BalanceValue = SubtotalValue
             If m_BalanceValue > 0.0001 Then
@@ -175,7 +175,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
                dr("REC_VALUE_3") = -Math.Round(m_BalanceValue, 2)
             End If
 
-         ElseIf dr("REC_DATE") = strSubtotalFormName1 Then
+         ElseIf dr("REC_CONTENT") = strSubtotalFormName1 Then
             If m_BalanceValue > 0.0001 Then
                dr("REC_CODE3") = strYearToMonthBalanceFormName
                dr("REC_VALUE_3") = Math.Round(m_BalanceValue, 2)
@@ -186,7 +186,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
                dr("REC_CODE3") = strYearBalanceFormName
                dr("REC_VALUE_3") = -Math.Round(m_BalanceValue, 2)
             End If
-         ElseIf dr("REC_DATE") = strFormText Then
+         ElseIf dr("REC_CONTENT") = strFormText Then
             If m_BalanceValue > 0.0001 Then
                dr("REC_CODE3") = strYearToMonthBalanceFormName
                dr("REC_VALUE_3") = Math.Round(m_BalanceValue, 2)
