@@ -177,8 +177,8 @@ Partial Public Class frmAccountBook_multiColumnAccount
         ' This part is reached only when the date and period have no rows. The "other" columns are
         ' not set and stay empty.
         wkDataRow = wkTable.NewRow
-        wkDataRow("日付") = "1970/01/01"
-        wkDataRow("伝票№") = wkEndDate
+        wkDataRow("日付") = wkEndDate
+        wkDataRow("伝票№") = DBNull.Value
         wkDataRow("相手勘定科目") = DBNull.Value
         wkDataRow("通貨") = AuditLog.FormatRecordText(183, "YENT", "YENT")
         For i = 1 To _columnCount
@@ -264,6 +264,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         ' The dialog receives the criteria now in use, so it opens with the last filter.
         frm = New frmAccountBook_multiColumnAccount_filter(_filterAccountName, _codeText, _accountFilter, _currentIndex, _bookId, _includeZeroBalances, _includeSubAccounts)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub RefreshData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
@@ -274,7 +275,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
     End Sub
 
     Private Sub HandleDataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvDataList.DataError
-        AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "/dgvDataList_DataError", MessageBoxIcon.Warning, True)
+        AuditLog.WriteAuditEntry(System.Runtime.InteropServices.Marshal.GetHRForException(e.Exception), e.Exception.Message, Me.Name & "/dgvDataList_DataError", MessageBoxIcon.Warning, True)
         ' Cancel stops the grid's default error dialog, and the error is only logged as a warning.
         e.Cancel = True
     End Sub
