@@ -4,7 +4,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
     '返回给外部调用的过滤条件变量
     Dim strStartCode As String = ""
     Dim strStartDate As String = Configuration.DateRangeStore.StartDate.ToString(My.Resources.str1141)
-    Dim strEndDate As String = Configuration.DateRangeStore.EndDate.ToString(My.Resources.str1147)
+    Dim strEndDate As String = Configuration.DateRangeStore.EndDate.ToString(My.Resources.str1141)
     Dim intExpend As Integer = 0     '收支类型，0表示全部（默认），1表示借，2表示贷。
     Dim intCodeGrade As Integer = 2  '科目级别
     Dim fIncludeUnpostData As Boolean = False  '是否包含未过账数据
@@ -82,6 +82,7 @@ Public Class frmAccountBook_multiColumnAccount_filter
             comboEndDate.DisplayMember = My.Resources.str1151
             comboEndDate.ValueMember = My.Resources.str1153
         Catch
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".frmStockStatusFilter_Load", MessageBoxIcon.Exclamation, False)
         End Try
 
         '设置缺省值
