@@ -208,8 +208,8 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
                 tmp("") = System.DBNull.Value
             End If
 
-            ' No_Co is set again here, so the label chosen from Dau_Co always replaces the one
-            ' chosen from Dau_No.
+            ' No_Co is set again here, so a non-zero Dau_Co replaces the label chosen from
+            ' Dau_No.
             If ImeHelper.ToDoubleOrZero(tmp("Dau_Co")) > 0.0001 Then
                 tmp("Dau_Co") = Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_Co")))
                 tmp("No_Co") = strIncrease
@@ -218,7 +218,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
                 tmp("No_Co") = strDecrease
             Else
                 tmp("Dau_Co") = System.DBNull.Value
-                tmp("No_Co") = strNone
+                If IsDBNull(tmp("Dau_No")) Then tmp("No_Co") = strNone
             End If
             If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Co"))) < 0.0001 Then
                 tmp("Co") = System.DBNull.Value
@@ -233,7 +233,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
             ' rows continue.
             Try
                 If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_SL"))) > 0.0001 Then
-                    tmp("Dau_Don_Gia") = tmp("Dau_No") / tmp("Dau_SL")
+                    tmp("Dau_Don_Gia") = ImeHelper.ToDoubleOrZero(tmp("Dau_No")) / ImeHelper.ToDoubleOrZero(tmp("Dau_SL"))
                 End If
                 If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Nhap_SL"))) > 0.0001 Then
                     tmp("Nhap_Don_Gia") = tmp("Nhap_No") / tmp("Nhap_SL")
@@ -321,7 +321,9 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
     End Sub
 
     Private Sub dgvDataList_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvDataList.DataError
+        Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e.Exception)
         AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".dgvDataList_DataError: ", MessageBoxIcon.Exclamation, True)
+        Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
         e.Cancel = True
     End Sub
 
