@@ -79,6 +79,7 @@ Public Class frmAccountBook_qtyGeneralLedger_filter
             comboEndDate.ValueMember = "conRangeDate"
 
         Catch
+            Call AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".frmAccountBook_qtyGeneralLedger_filter_Load", MessageBoxIcon.Exclamation, False)
         End Try
 
         ' If no list item matches a stored date, neither list has a selection.
