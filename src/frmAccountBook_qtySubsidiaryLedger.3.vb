@@ -51,11 +51,11 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         ' calDate chooses the column set: True takes the amount columns, False takes the quantity
         ' columns.
         drNew("ProductName") = IIf(calDate, ImeHelper.ToDoubleOrZero(dtH.Rows(0)("DebitAmount")), ImeHelper.ToDoubleOrZero(dtH.Rows(0)("DebitQty")))
+        drNew("DebitAmount") = dtH.Rows(0)("DebitAmount")
         drNew("debitAmount") = IIf(calDate, ImeHelper.ToDoubleOrZero(dtH.Rows(0)("DebitAmount")), ImeHelper.ToDoubleOrZero(dtH.Rows(0)("DebitQty")))
         drNew("creditamount") = IIf(calDate, ImeHelper.ToDoubleOrZero(dtH.Rows(0)("CreditAmount")), ImeHelper.ToDoubleOrZero(dtH.Rows(0)("CreditQty")))
         drNew("OpenBalanceDebit") = dtH.Rows(0)("OpenBalanceDebit")
         drNew("OpenBalanceCredit") = dtH.Rows(0)("OpenBalanceCredit")
-        drNew("DebitAmount") = dtH.Rows(0)("DebitAmount")
         dtMain.Rows.Add(drNew)
         Return True
     End Function
@@ -106,7 +106,9 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
     ''' audit log instead.
     ''' </summary>
     Private Sub dgvDataList_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvDataList.DataError, dgvCodeList.DataError
+        Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e.Exception)
         AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".", MessageBoxIcon.Exclamation, True)
+        Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
         e.Cancel = True
     End Sub
 
@@ -172,7 +174,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         Try
             Dim tempItem As ToolStripMenuItem = sender
             Dim dr As DataRow()
-            dr = WorkspaceHelpers.LoadedItemTable.Select("DataGridViewColumnName = '" & tempItem.Tag)
+            dr = WorkspaceHelpers.LoadedItemTable.Select("DataGridViewColumnName = '" & tempItem.Tag & "'")
             dr(0)("ColumnVisible") = tempItem.Checked
             WorkspaceHelpers.ItemAdapter.Update(WorkspaceHelpers.LoadedItemTable)
             dr(0).AcceptChanges()
