@@ -124,8 +124,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
                     ' IntR1 is the first detail row of this group, and the range built after the
                     ' loop runs from here to the last detail row. Example: a group header on row 6
                     ' with three details fills rows 7 to 9 and leaves i at 10, so the range is 7
-                    ' to 9. With no detail rows the end row is IntR1 - 1, which is the group's own
-                    ' header row.
+                    ' to 9. With no detail rows the range is skipped.
                     IntR1 = i
                     ' 0 means no run is open. Data never starts above row 6, so 0 can never be a
                     ' real row.
@@ -166,10 +165,16 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
                         CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(171784), CallType.Get, i, 1), StringTable.StringTable.GetString(171798), CallType.Method)
                         i = i + 1
                     Next
-                    ' This range covers every detail row of the group. See IntR1 for what happens
-                    ' when the group has no details.
-                    CncCellSign = IntR1 & StringTable.StringTable.GetString(171814) & (i - 1)
-                    CallByName(CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(171820), CallType.Get, CncCellSign), StringTable.StringTable.GetString(171834), CallType.Get), StringTable.StringTable.GetString(171846), CallType.Method)
+                    If fiRst > 0 Then
+                        CncCellSign = fiRst & StringTable.StringTable.GetString(171650) & (i - 1)
+                        CallByName(CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(171656), CallType.Get, CncCellSign), StringTable.StringTable.GetString(171670), CallType.Get), StringTable.StringTable.GetString(171682), CallType.Method)
+                    End If
+                    ' This range covers every detail row of the group. It is skipped when the
+                    ' group has no details.
+                    If i > IntR1 Then
+                        CncCellSign = IntR1 & StringTable.StringTable.GetString(171814) & (i - 1)
+                        CallByName(CallByName(CallByName(.ActiveSheet, StringTable.StringTable.GetString(171820), CallType.Get, CncCellSign), StringTable.StringTable.GetString(171834), CallType.Get), StringTable.StringTable.GetString(171846), CallType.Method)
+                    End If
                     If ShowExcel Then
                         Dim oTarget As Object = CallByName(.ActiveSheet, StringTable.StringTable.GetString(171860), CallType.Get)
                         ' The call passes the cell at row i, column 1, which is the row right
