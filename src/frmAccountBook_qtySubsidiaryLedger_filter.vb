@@ -78,6 +78,7 @@ Public Class frmAccountBook_qtySubsidiaryLedger_filter
             comboEndDate.DisplayMember = "NewDate"
             comboEndDate.ValueMember = "NewDate"
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "->Init date combos", MessageBoxIcon.Exclamation, False)
         End Try
         ' The value must match, as exact text, a NewDate string the query produced. Otherwise
         ' nothing is selected, and SelectedValue is Nothing when Filter is clicked.
