@@ -46,6 +46,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         _valueTextF = AuditLog.FormatRecordText(186, StringId(178912), StringId(178922))
 
         WorkspaceHelpers.ShowWaiting(StringId(178932))
+        Try
 
         SqlExecutor.SqlAction(StringId(178964), DatabaseModule.OpenUseConn())
         SqlExecutor.SqlAction(StringId(179066), DatabaseModule.OpenUseConn())
@@ -322,6 +323,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
                 dgvCodeList.CurrentCell = dgvCodeList.Rows(0).Cells(StringId(184024))
                 dgvCodeList.CurrentRow.Selected = True
             Else
+                dgvDataList.DataSource = Nothing
                 dgvDataList.Rows.Clear()
             End If
             Application.DoEvents()
@@ -329,7 +331,11 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & StringId(184052), MessageBoxIcon.Exclamation, False)
         End Try
         '   ========================================================================================
-        WorkspaceHelpers.HideWaiting()
+        Catch ex As Exception
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & StringId(184052), MessageBoxIcon.Exclamation, False)
+        Finally
+            WorkspaceHelpers.HideWaiting()
+        End Try
     End Sub
 
 
