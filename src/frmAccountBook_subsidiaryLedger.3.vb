@@ -137,8 +137,8 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
                     ' A run of consecutive lines whose text starts with "*" is grouped as its own
                     ' nested level. i holds the run's first row and stays 0 while no run is open.
-                    ' The run closes on the first following line without "*", so the group covers
-                    ' rows i to l - 1.
+                    ' The run closes on the first following line without "*", or after the
+                    ' account's last line, so the group covers rows i to l - 1.
                     If Text2.TextHelper.Left(ImeHelper.ToStringOrEmpty(r("text")), 1) = "*" And i = 0 Then
                         i = l
                     ElseIf Not (Text2.TextHelper.Left(ImeHelper.ToStringOrEmpty(r("text")), 1) = "*") And i > 0 Then
@@ -152,10 +152,18 @@ Partial Public Class frmAccountBook_subsidiaryLedger
                     l += 1
                 Next
 
+                If i > 0 Then
+                    sRange = i & ":" & (l - 1)
+                    app.ActiveSheet.Range(sRange).Rows.Group()
+                    i = 0
+                End If
+
                 ' firstRow is the first voucher row, not the title row, so the account title stays
                 ' visible when its lines are collapsed.
-                sRange = firstRow & ":" & (l - 1)
-                app.ActiveSheet.Range(sRange).Rows.Group()
+                If l > firstRow Then
+                    sRange = firstRow & ":" & (l - 1)
+                    app.ActiveSheet.Range(sRange).Rows.Group()
+                End If
 
                 If e Then
                     ' Puts each account after the first on a new printed page, with the break
