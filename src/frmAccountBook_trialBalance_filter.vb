@@ -75,9 +75,10 @@ Public Class frmAccountBook_trialBalance_filter
             'Add Month to Start Day
             For Each records In TableAccount.Rows
                 ' Each date becomes "yyyy-MM" text, e.g. 2023-07-15 becomes "2023-07". The query
-                ' groups by the full date, so several dates in one month give repeated entries.
+                ' groups by the full date, so repeated months are removed after this loop.
                 records("DateCommon") = CStr(Year(CDate(records("DateCommon")))) & "-" & Format(Month(CDate(records("DateCommon"))), "00")
             Next
+            TableAccount = TableAccount.DefaultView.ToTable(True, "DateCommon")
             comboStartDate.DataSource = TableAccount
             comboStartDate.DisplayMember = "DateCommon"
             comboStartDate.ValueMember = "DateCommon"
@@ -92,7 +93,7 @@ Public Class frmAccountBook_trialBalance_filter
                 ' Any failure in this block, such as CURKIND lacking a DisplayName column, is
                 ' swallowed. The currency combo then stays unbound, while the date combo may
                 ' already be filled.
-                records("DisplayName") = records("MaLoaiTien") & " - (" & records("TenLoaiTien")
+                records("DisplayName") = records("MaLoaiTien") & " - (" & records("TenLoaiTien") & ")"
             Next
             'Add new record same headers of table
             records = TableAccount.NewRow
