@@ -50,7 +50,7 @@ Public Class frmAccountBook_userDefineItem_filter
         Catch
         End Try
 
-        ' If this fails, the combos stay empty and the preselection below fails silently.
+        ' If this fails, the error is reported and filtering is disabled, since the combos stay empty.
         Try
             Dim strQuery As String = StringTable.StringTable.GetString(218616)
             Dim da As New OleDb.OleDbDataAdapter(strQuery, AppConfig.DatabaseModule.OpenUseConn())
@@ -89,7 +89,9 @@ Public Class frmAccountBook_userDefineItem_filter
             comboItemType.DisplayMember = StringTable.StringTable.GetString(218998)
             comboItemType.ValueMember = StringTable.StringTable.GetString(219024)
 
-        Catch
+        Catch ex As Exception
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".frmAccountBook_userDefineItem_filter_Load", MessageBoxIcon.Exclamation, False)
+            btnFilter.Enabled = False
         End Try
 
         ' Must run after the DataSource bindings, since SelectedValue is looked up in the bound
