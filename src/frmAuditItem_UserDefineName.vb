@@ -60,9 +60,10 @@ Public Class frmAuditItem_UserDefineName
             End If
         Catch
             Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "_" & "保存", MessageBoxIcon.Exclamation, False)
+            Exit Sub
         End Try
-        ' The save error is swallowed above, so logging, the menu refresh and closing still run
-        ' after a failed save.
+        ' A failed save leaves the form open above, so logging, the menu refresh and closing run
+        ' only after a successful save.
         Status.UsageTelemetry.LogUsage(Logging.AuditLog.FormatRecordText(324, "DCOA", "DCOB"))
         Helpers.WorkspaceHelpers.HideWaiting()
         Helpers.WorkspaceHelpers.NavigationForm.SetUserDefineItemName()
