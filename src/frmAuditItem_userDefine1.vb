@@ -52,9 +52,9 @@ Public Class frmAuditItem_userDefine1
         ' Within this class, mOperation is non-empty only while the modal edit dialog is open. It
         ' is cleared once ShowDialog returns.
         mOperation = StringTable.StringTable.ConfigDescription(252196)
-        With New frmAuditItem_userDefine1_edit
-            .ShowDialog()
-        End With
+        Using dlg As New frmAuditItem_userDefine1_edit
+            dlg.ShowDialog()
+        End Using
         mOperation = ""
     End Sub
 
@@ -69,9 +69,9 @@ Public Class frmAuditItem_userDefine1
             Exit Sub
         End If
         mOperation = StringTable.StringTable.ConfigDescription(252288)
-        With New frmAuditItem_userDefine1_edit
-            .ShowDialog()
-        End With
+        Using dlg As New frmAuditItem_userDefine1_edit
+            dlg.ShowDialog()
+        End Using
         mOperation = ""
     End Sub
 
@@ -83,9 +83,9 @@ Public Class frmAuditItem_userDefine1
         ' With an empty grid, Edit does nothing and shows no message.
         If dgvDBList.RowCount = 0 Then Exit Sub
         mOperation = StringTable.StringTable.ConfigDescription(252378)
-        With New frmAuditItem_userDefine1_edit
-            .ShowDialog()
-        End With
+        Using dlg As New frmAuditItem_userDefine1_edit
+            dlg.ShowDialog()
+        End Using
         mOperation = ""
     End Sub
 
@@ -144,7 +144,7 @@ Public Class frmAuditItem_userDefine1
             ' The deleted row is also dropped from the bound SetupTable, so the grid updates
             ' without reloading. AcceptChanges removes it outright rather than leaving it marked
             ' deleted.
-            Dim drs() As DataRow = SetupData.SetupTable.Select(StringTable.StringTable.ConfigDescription(252834) & reValue & StringTable.StringTable.ConfigDescription(252870))
+            Dim drs() As DataRow = SetupData.SetupTable.Select(StringTable.StringTable.ConfigDescription(252834) & sqlValue & StringTable.StringTable.ConfigDescription(252870))
             drs(0).Delete()
             SetupData.SetupTable.AcceptChanges()
 
