@@ -45,6 +45,10 @@ Public Class frmDepartment
         My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
+        If dgvDBList.RowCount = 0 Then
+            Exit Sub
+        End If
+
         ' mOperation is set only while the modal editor is open and is cleared after it closes.
         mOperation = "Изменить отдел"
 
