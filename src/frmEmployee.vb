@@ -71,6 +71,7 @@ Public Class frmEmployee
         mOperation = ""
         Dim f As New frmEmployee_edit
         f.ShowDialog()
+        f.Dispose()
         mOperation = ""
     End Sub
 
@@ -89,6 +90,7 @@ Public Class frmEmployee
         mOperation = ""
         Dim f As New frmEmployee_edit
         f.ShowDialog()
+        f.Dispose()
         mOperation = ""
     End Sub
 
@@ -104,6 +106,7 @@ Public Class frmEmployee
         mOperation = ""
         Dim f As New frmEmployee_edit
         f.ShowDialog()
+        f.Dispose()
         mOperation = ""
     End Sub
 
@@ -169,7 +172,7 @@ Public Class frmEmployee
             Dim drDeleted() As DataRow
             ' The grid's PageTable row is removed locally, so there is no reload; AcceptChanges
             ' drops the row instead of leaving it as a pending delete.
-            drDeleted = PageData.PageTable.Select("coitem = '" & mObjectCode & "'")
+            drDeleted = PageData.PageTable.Select("coitem = '" & If(mObjectCode, "").Replace("'", "''") & "'")
             drDeleted(0).Delete()
             PageData.PageTable.AcceptChanges()
 
@@ -232,12 +235,13 @@ Public Class frmEmployee
             ' Tag holds the row's seq value, and Name holds the grid column name used below.
             Dr = WorkspaceHelpers.LoadedItemTable.Select("seq = " & ChkBox.Tag)
             Dr(0)("") = ChkBox.Checked
+            dgvDBList.Columns(ChkBox.Name).Visible = ChkBox.Checked
             ' The database is updated before AcceptChanges, while the row is still marked
             ' modified; reversing these would leave the adapter nothing to save.
             WorkspaceHelpers.ItemAdapter.Update(WorkspaceHelpers.LoadedItemTable)
             Dr(0).AcceptChanges()
-            dgvDBList.Columns(ChkBox.Name).Visible = ChkBox.Checked
         Catch ex As Exception
+            MessageBox.Show(ex.Message, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
