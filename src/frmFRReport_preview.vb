@@ -54,11 +54,13 @@ Partial Public Class frmFRReport_preview
         Dim dt As DataTable
 
         DesignerForm.ShowDialog()
+        DesignerForm.Dispose()
 
         sFileName = Application.StartupPath & "\FormatPrint\" & m_strReportName & ".frd"
 
         If Not (FileHelper.FileExists(sFileName)) Then
             MessageBox.Show("Вы не можете форматировать эту печатную форму, нет файла формата печати", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End If
 
         ' After the designer closes, whatever it left in the file on disk becomes the stored
@@ -132,6 +134,7 @@ Partial Public Class frmFRReport_preview
 
         If Not (FileHelper.FileExists(sFileName)) Then
             MessageBox.Show("Вы не можете экспортировать эту печатную форму в файл, нет файла формата печати", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End If
 
         dlgSaveFile = New SaveFileDialog()
@@ -284,6 +287,7 @@ Partial Public Class frmFRReport_preview
         If dt.Rows.Count = 0 Then
             MessageBox.Show("Нет формата печати для этого отчета", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Close()
+            Return
         End If
         '
         ShowReport()
