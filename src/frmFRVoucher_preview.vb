@@ -75,6 +75,7 @@ Public Class frmFRVoucher_preview
 
         If FileHelper.FileExists(strAppPath) = False Then
             MessageBox.Show("Не сте избрали РАЗПЕЧАТВАЙ, а ЗАТВОРИ на Дизайнера!" & vbCrLf & "Възможно е да сте провалили тази форма - препоръчва се рестарт на програмата.", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         ' Whatever the designer left on disk becomes the stored definition for this report name.
@@ -176,7 +177,9 @@ Public Class frmFRVoucher_preview
                 cmd.Update(tbl)
             End If
 
-        Catch
+        Catch er As Exception
+
+            MessageBox.Show(er.Message, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
 
@@ -208,7 +211,9 @@ Public Class frmFRVoucher_preview
                 cmd.Update(tbl)
             End If
 
-        Catch
+        Catch er As Exception
+
+            MessageBox.Show(er.Message, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
 
