@@ -148,7 +148,11 @@ Public Class frmGLCloseCurrentPeriod
         strMessage = VoucherDb.FindAvailableVoucherNumbers()
         If strMessage.Length > 0 Then
             labelOtherInfo.Visible = True
-            labelOtherInfo.Image = Image.FromFile(Application.StartupPath & "\Images\Warning.ico")
+            Try
+                labelOtherInfo.Image = Image.FromFile(Application.StartupPath & "\Images\Warning.ico")
+            Catch
+                'Do not display since form design is running it can find path in designer 
+            End Try
             labelOtherInfo.Text = "   " & AuditLog.FormatRecordText(421, strMessage, "")
         Else
             labelOtherInfo.Visible = False
@@ -173,7 +177,7 @@ Public Class frmGLCloseCurrentPeriod
         WorkspaceHelpers.ShowWaiting("")
         DateRangeStore.TryAddNextPeriod()
         'Lấy ngày khoá sổ cuối kỳ
-        strSQL = "SELECT free_forward_close FROM FMConfig" & DateRangeStore.StartDate.ToString("") & ""
+        strSQL = "SELECT free_forward_close FROM FMConfig"
         da = New OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
         dt = New DataTable
         da.Fill(dt)
