@@ -213,15 +213,15 @@ Public Class frmGLCloseForwardProfit
                         r("TCLAmount") = r("CLBal")
                     End If
 
-                    ' Totals are kept in TCLAmount, not CLBal. A zero TCLAmount still adds to the
+                    ' Totals are kept in CLBal, not TCLAmount. A zero CLBal still adds to the
                     ' count but to neither signed total.
-                    accumRevenue += r("TCLAmount")
+                    accumRevenue += r("CLBal")
 
-                    If r("TCLAmount") > 0 Then
-                        accumRevenuePositive += r("TCLAmount")
+                    If r("CLBal") > 0 Then
+                        accumRevenuePositive += r("CLBal")
 
-                    ElseIf r("TCLAmount") < 0 Then
-                        accumRevenueNegative += r("TCLAmount")
+                    ElseIf r("CLBal") < 0 Then
+                        accumRevenueNegative += r("CLBal")
                     End If
 
                     WithDetail += 1
@@ -470,10 +470,11 @@ Public Class frmGLCloseForwardProfit
                 Helpers.WorkspaceHelpers.HideWaiting()
                 MsgBox(Logging.AuditLog.FormatRecordText(144, Vnumber, "Completed creating entry."), vbInformation, AppConfig.DatabaseModule.Title)
 
-                ' Any exception in this block is swallowed, so the voucher stays committed and the
-                ' form stays open.
+                ' Any exception in this block is logged, and the voucher stays committed.
                 Me.Close()
             Catch
+                Helpers.WorkspaceHelpers.HideWaiting()
+                Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & " btnOKClick()", MessageBoxIcon.Exclamation, False)
             End Try
 
         Catch
