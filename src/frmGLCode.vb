@@ -115,9 +115,10 @@ Public Class frmGLCode
                 Next
                 tr.Expand()
             Next
-            Me.TreeAccountCode.SelectedNode = Me.TreeAccountCode.Nodes(0)
+            If Me.TreeAccountCode.Nodes.Count > 0 Then Me.TreeAccountCode.SelectedNode = Me.TreeAccountCode.Nodes(0)
             WorkspaceHelpers.HideWaiting()
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".LoadCodeTree", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
     Private Sub AddChildNodes(ByVal tr As System.Windows.Forms.TreeNode)
