@@ -77,7 +77,8 @@ Public Class frmGLCodeClass_edit
 
             ' Resizes the control and setting column width
             WorkspaceHelpers.FormatGridColumns(Me, Me.dgvDataList)
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 #End Region
@@ -156,7 +157,7 @@ Public Class frmGLCodeClass_edit
         End Try
 
         ' Kiem tra da co su thay doi du lieu trong dataset hay chua
-        If Me.DataTable.GetChanges Is Nothing Then
+        If Me.DataTable Is Nothing OrElse Me.DataTable.GetChanges Is Nothing Then
             Exit Sub
         End If
 
@@ -182,6 +183,7 @@ Public Class frmGLCodeClass_edit
         Catch
             WorkspaceHelpers.HideWaiting()
             MessageBox.Show(AuditLog.FormatRecordText(488, "ErrorUpdate", "Update failed"), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         End Try
 
         DataTable.AcceptChanges()
