@@ -65,12 +65,12 @@ Public Class frmGLCode_default
                 Me.intGLCloseRevenueExpenseCodeClass.SelectedValue = dtData.Rows(0).Item("intAccountClassPKey")
             Else
                 ' The default is the last entry of the sorted class list.
-                Me.intGLCloseRevenueExpenseCodeClass.SelectedItem = Me.intGLCloseRevenueExpenseCodeClass.Items(Me.intGLCloseRevenueExpenseCodeClass.Items.Count - 1)
+                If Me.intGLCloseRevenueExpenseCodeClass.Items.Count > 0 Then Me.intGLCloseRevenueExpenseCodeClass.SelectedItem = Me.intGLCloseRevenueExpenseCodeClass.Items(Me.intGLCloseRevenueExpenseCodeClass.Items.Count - 1)
             End If
             Me.strGLCloseRevenueExpense.Text = ImeHelper.ToStringOrEmpty(dtData.Rows(0).Item("strGLCloseRevenueExpense"))
             Me.strGLAdjustExchange.Text = ImeHelper.ToStringOrEmpty(dtData.Rows(0).Item("strGLAdjustExchange"))
         Else
-            Me.intGLCloseRevenueExpenseCodeClass.SelectedItem = Me.intGLCloseRevenueExpenseCodeClass.Items(Me.intGLCloseRevenueExpenseCodeClass.Items.Count - 1)
+            If Me.intGLCloseRevenueExpenseCodeClass.Items.Count > 0 Then Me.intGLCloseRevenueExpenseCodeClass.SelectedItem = Me.intGLCloseRevenueExpenseCodeClass.Items(Me.intGLCloseRevenueExpenseCodeClass.Items.Count - 1)
         End If
 
         Call ChangeInterfaceLanguage()
