@@ -130,7 +130,7 @@ Public Class frmGLCode_edit
 
         intCodeClassID.SelectedValue = MyTable.Rows(0).Item("type")
         strCode.Text = MyTable.Rows(0).Item("No")
-        If Helpers.WorkspaceHelpers.GlCodeForm.CurrentOperation = cEdo_OperationMode_Add_SyncCode OrElse Helpers.WorkspaceHelpers.GlCodeForm.CurrentOperation = cEdo_OperationMode_Edit Then
+        If Helpers.WorkspaceHelpers.GlCodeForm.CurrentOperation = cEdo_OperationMode_Add_SyncCode OrElse Helpers.WorkspaceHelpers.GlCodeForm.CurrentOperation = cEdo_OperationMode_Edit OrElse Helpers.WorkspaceHelpers.GlCodeForm.CurrentOperation = cEdo_OperationMode_View Then
             strCodeName.Text = MyTable.Rows(0).Item("科目")
         Else
             strCodeName.Text = ""
@@ -532,6 +532,7 @@ Public Class frmGLCode_edit
 
             mstrCode = strCode.Text & strSubCode.Text
             If Tracking.DatabaseHelper.CodeExists(mstrCode) = True Then
+                Helpers.WorkspaceHelpers.HideWaiting()
                 MessageBox.Show(Logging.AuditLog.FormatRecordText(49, mstrCode, cmErrMsg003), AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
             End If
@@ -552,7 +553,7 @@ Public Class frmGLCode_edit
             mRow("Locked") = True
 
             If checkForeignCurrency.Checked = True Then
-                mRow("幣別") = strMeasureCurrency.Text
+                mRow("幣別") = strMeasureCurrency.SelectedValue
                 mRow("AdjustExchange") = fAdjustExchange.Checked
                 mRow("OriginalCurrency") = mRow("OriginalCurrency")
                 mRow("ExchangeRate") = NumberSpelling.NumberSpeller.QueryNumber(mRow("幣別"))
@@ -638,7 +639,7 @@ Public Class frmGLCode_edit
             mRow.Item("DebitOrCredit") = IIf(checkDebit.Checked, True, False)
 
             If checkForeignCurrency.Checked = True Then
-                mRow.Item("幣別") = strMeasureCurrency.Text
+                mRow.Item("幣別") = strMeasureCurrency.SelectedValue
                 mRow.Item("AdjustExchange") = fAdjustExchange.Checked
                 mRow.Item("OriginalCurrency") = mRow.Item("OriginalCurrency")
             ElseIf checkOriginalCurrency.Checked = True Then
@@ -719,7 +720,7 @@ Public Class frmGLCode_edit
                 mRow("Locked") = True
 
                 If checkForeignCurrency.Checked = True Then
-                    mRow("幣別") = strMeasureCurrency.Text
+                    mRow("幣別") = strMeasureCurrency.SelectedValue
                     mRow("AdjustExchange") = fAdjustExchange.Checked
                     mRow("OriginalCurrency") = mRow("OriginalCurrency")
                     mRow("ExchangeRate") = NumberSpelling.NumberSpeller.QueryNumberAlternate(mRow("幣別"))
@@ -757,10 +758,13 @@ Public Class frmGLCode_edit
                 Return True
 
             Catch
+                Dim mErrNo As Integer = Err.Number
+                Dim mErrDesc As String = Err.Description
                 Try
                     MyTrans.Rollback()
                 Catch
                 End Try
+                Logging.AuditLog.WriteAuditEntry(mErrNo, mErrDesc, Me.Name & gcLeftBracket & cmErrMsg005 & gcRightBracket, MessageBoxIcon.Stop, False)
                 Return False
             End Try
 
@@ -902,10 +906,13 @@ Public Class frmGLCode_edit
                 Return True
 
             Catch
+                Dim mErrNo As Integer = Err.Number
+                Dim mErrDesc As String = Err.Description
                 Try
                     MyTrans.Rollback()
                 Catch
                 End Try
+                Logging.AuditLog.WriteAuditEntry(mErrNo, mErrDesc, Me.Name & gcLeftBracket & cmErrMsg005 & gcRightBracket, MessageBoxIcon.Warning, False)
                 Return False
             End Try
 
