@@ -60,7 +60,7 @@ Public Class frmGLInformation
             txtCurrentPeriod.Text = Configuration.DateRangeStore.StartDate.ToString("") & "å¹´ç¬¬" & Configuration.DateRangeStore.EndDate.ToString("")
 
 
-            strSQL = "SELECT DISTINCT g.assignDate,g.UnPost FROM acc_General g Where year(g.assignDate)<= '" & Configuration.DateRangeStore.StartDate.ToString("") & "'"
+            strSQL = "SELECT COUNT(*) AS VoucherCount, g.UnPost FROM acc_General g Where year(g.assignDate)<= '" & Configuration.DateRangeStore.StartDate.ToString("") & "' GROUP BY g.UnPost"
 
 
             da = New OleDb.OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
@@ -71,11 +71,11 @@ Public Class frmGLInformation
                 ' Only rows with UnPost False write here, and each overwrites the last, so the
                 ' final such row in result order decides the value.
                 If dr("UnPost") = False Then
-                    strUnpostVoucher.Text = CStr(DataConversion.ImeHelper.ToDoubleOrZero(dr("assignDate")))
+                    strUnpostVoucher.Text = CStr(DataConversion.ImeHelper.ToDoubleOrZero(dr("VoucherCount")))
                 End If
                 ' The box text is the running total, so it must already parse as an integer before
                 ' the first row is added.
-                strVoucherNumber.Text = CStr(CInt(strVoucherNumber.Text) + DataConversion.ImeHelper.ToDoubleOrZero(dr("assignDate")))
+                strVoucherNumber.Text = CStr(CInt(strVoucherNumber.Text) + DataConversion.ImeHelper.ToDoubleOrZero(dr("VoucherCount")))
             Next
 
 
