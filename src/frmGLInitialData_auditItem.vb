@@ -127,6 +127,8 @@ Public Class frmGLInitialData_auditItem
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click, labelOK.Click
         Dim lcurrentRow As DataGridViewRow
 
+        Call Pereschet()
+
         lcurrentRow = frmGLInitialData.dgvDataList.CurrentRow
 
         ' Cells receive the raw text of the fields. Numeric conversion happens only in the sum
@@ -223,7 +225,7 @@ Public Class frmGLInitialData_auditItem
 
     ''' <summary>
     ''' Leaving any editable field recalculates the read-only year-end fields. They are written only
-    ''' here.
+    ''' by Pereschet.
     ''' </summary>
     Private Sub sumCreditQty_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles sumInitialQty.LostFocus, sumInitialRate.LostFocus, sumDebitRateSum.LostFocus, sumDebitQty.LostFocus, sumCreditRateSum.LostFocus, sumCreditQty.LostFocus
         'Обновляем сумму ("Сальдо на конец года")
