@@ -116,7 +116,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             ' The command builder made above supplies the INSERT command that Update needs.
             oAdapter.Update(dtData)
         Catch excp As Exception
-            ' Each step logs its error and carries on, so a failed step does not stop the later
+            ' Most steps log their error and carry on, so a failed step does not stop the later
             ' ones or the final restart.
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "pProcessFile", MessageBoxIcon.Hand, False)
         End Try
@@ -128,7 +128,7 @@ Partial Public Class frmGLInitiateCompanyAccount
         '*****************************************************************
         'get the back up data file
         '*****************************************************************
-        sBackupfile = "Data Source=" & Me.txtExistDataFile.Text & ";"
+        sBackupfile = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Me.txtExistDataFile.Text & ";"
 
         Try
             WorkspaceHelpers.ShowWaiting("")
@@ -165,7 +165,7 @@ Partial Public Class frmGLInitiateCompanyAccount
                     drCompany.Item("") = dtData.Rows(0).Item("")
                 End If
                 ' CByte throws on DBNull or on a value above 255, and the Catch then skips the
-                ' Update below, so the company row is not saved but the steps after it still run.
+                ' Update below, so the company row is not saved and the process stops with False.
                 DatabaseHelper.FirstSegmentLength = CByte(drCompany.Item(""))
                 DatabaseHelper.SecondSegmentLength = CByte(drCompany.Item(""))
                 DatabaseHelper.ThirdSegmentLength = CByte(drCompany.Item(""))
@@ -179,6 +179,8 @@ Partial Public Class frmGLInitiateCompanyAccount
             End If
         Catch excp As Exception
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "", MessageBoxIcon.Hand, False)
+            WorkspaceHelpers.HideWaiting()
+            Return False
         End Try
 
         Try
@@ -440,6 +442,8 @@ Partial Public Class frmGLInitiateCompanyAccount
             oAdapter.Update(dtData)
         Catch excp As Exception
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "", MessageBoxIcon.Hand, False)
+            WorkspaceHelpers.HideWaiting()
+            Return False
         End Try
 
         '**************************************************************************
@@ -453,6 +457,7 @@ Partial Public Class frmGLInitiateCompanyAccount
 
         WorkspaceHelpers.HideWaiting()
         Me.Close()
+        Return True
 
     End Function
 
