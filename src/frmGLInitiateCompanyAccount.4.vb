@@ -288,7 +288,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             builder = New OleDb.OleDbCommandBuilder(adapter)
             dt = New DataTable
             adapter.Fill(dt)
-            sSQL = "select * from GL_ChildGroup_Level_3_TB"
+            sSQL = "select * from StdGL_ChildGroup_TB"
             targetAdapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
             builder = New OleDb.OleDbCommandBuilder(targetAdapter)
             dt2 = New DataTable
@@ -369,8 +369,9 @@ Partial Public Class frmGLInitiateCompanyAccount
             dt = New DataTable
             adapter.Fill(dt)
             For Each dtRoW As DataRow In dt.Rows
-                ' CStr throws on a null CostCode. Because Update runs only after the loop, that
-                ' discards every customer change in this step.
+                ' A customer with a null CostCode is skipped, since CStr throws on a null and,
+                ' because Update runs only after the loop, that would discard every customer change.
+                If IsDBNull(dtRoW("CostCode")) Then Continue For
                 dtRoW("chr_MainCode") = Tracking.DatabaseHelper.BuildMainCode(CStr(dtRoW("CostCode")))
                 dtRoW("chr_AccountCode") = Tracking.DatabaseHelper.BuildSegmentDescription(CStr(dtRoW("CostCode")))
                 iCnt = iCnt + 1
@@ -390,5 +391,6 @@ Partial Public Class frmGLInitiateCompanyAccount
         AppData2.DatabaseService.RunStartupChecks()
         Helpers.WorkspaceHelpers.HideWaiting()
         Me.Close()
+        Return True
     End Function
 End Class
