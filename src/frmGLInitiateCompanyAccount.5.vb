@@ -67,7 +67,7 @@ Partial Public Class frmGLInitiateCompanyAccount
             ' Empty text is returned as the original object, so the column value is written back
             ' as it was.
             If str1.Length = 0 Then Return str
-            If Microsoft.VisualBasic.Left(str1, 1) <> Chr(68) & Chr(124) Then Return str  'Không cần thay thế gì cả, là dạng định dạng mới
+            If Microsoft.VisualBasic.Left(str1, 2) <> Chr(68) & Chr(124) Then Return str  'Không cần thay thế gì cả, là dạng định dạng mới
 
             Dim strTemp As String  'Chuỗi trả về
             ' Leading and trailing spaces are dropped from any value that gets rewritten.
@@ -80,9 +80,10 @@ Partial Public Class frmGLInitiateCompanyAccount
                     ' A match is replaced only if it has one of three allowed characters before it
                     ' and the given character right after it. Other occurrences are copied
                     ' unchanged.
-                    If (Mid(str2, CInt(i - 1), 1) = " " And Mid(str2, CInt(i + Len(ma)), 1) = Chr(34)) _
-                        Or (Mid(str2, CInt(i - 1), 1) = Chr(43) And Mid(str2, CInt(i + Len(ma)), 1) = Chr(34)) _
-                        Or (Mid(str2, CInt(i - 1), 1) = Chr(61) And Mid(str2, CInt(i + Len(ma)), 1) = Chr(34)) Then
+                    Dim prevChar As String = If(i > 1, Mid(str2, CInt(i - 1), 1), Microsoft.VisualBasic.Right(strTemp, 1))
+                    If (prevChar = " " And Mid(str2, CInt(i + Len(ma)), 1) = Chr(34)) _
+                        Or (prevChar = Chr(43) And Mid(str2, CInt(i + Len(ma)), 1) = Chr(34)) _
+                        Or (prevChar = Chr(61) And Mid(str2, CInt(i + Len(ma)), 1) = Chr(34)) Then
                         strTemp = strTemp & Microsoft.VisualBasic.Left(str2, CInt(i - 1)) & mu
                         ' Scanning continues after the marker. With a length of 10, a match at 4
                         ' and a marker length of 2, the last 10-4-2+1 = 5 characters remain.
