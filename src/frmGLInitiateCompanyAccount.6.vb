@@ -50,6 +50,7 @@ Partial Public Class frmGLInitiateCompanyAccount
 
             End Select
         Catch ex As Exception
+            MessageBox.Show(ex.Message, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -68,6 +69,8 @@ Partial Public Class frmGLInitiateCompanyAccount
                 txtExistDataFile.Text = strFileName
             End If
         Catch ex As Exception
+        Finally
+            ofd.Dispose()
         End Try
     End Sub
 #End Region
