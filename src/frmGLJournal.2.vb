@@ -69,52 +69,52 @@ Partial Public Class frmGLJournal
 
         'Finally, load each of the images
         Try
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_Audit.bmp", System.IO.FileMode.Open)
-            JanuaryIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_Audit.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            JanuaryIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Edit.bmp", System.IO.FileMode.Open)
-            FebruaryIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Edit.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            FebruaryIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Delete.bmp", System.IO.FileMode.Open)
-            MarchIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Delete.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            MarchIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Duplicate.bmp", System.IO.FileMode.Open)
-            AprilIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Duplicate.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            AprilIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_Audit.bmp", System.IO.FileMode.Open)
-            MayIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_Audit.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            MayIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_UnAudit.bmp", System.IO.FileMode.Open)
-            JuneIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_UnAudit.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            JuneIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_Post.bmp", System.IO.FileMode.Open)
-            JulyIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_Post.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            JulyIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_UnPost.bmp", System.IO.FileMode.Open)
-            AugustIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_UnPost.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            AugustIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Filter.bmp", System.IO.FileMode.Open)
-            SeptemberIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Filter.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            SeptemberIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Print.bmp", System.IO.FileMode.Open)
-            OctoberIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Print.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            OctoberIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_ShowCodeBalance.bmp", System.IO.FileMode.Open)
-            NovemberIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\GLJournal_ShowCodeBalance.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            NovemberIcon = CopyImageFromStream(fs)
             fs.Close()
 
-            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Help_Tip.bmp", System.IO.FileMode.Open)
-            DecemberIcon = Image.FromStream(fs)
+            fs = New System.IO.FileStream(Application.StartupPath & "\images\formPicture\Help_Tip.bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            DecemberIcon = CopyImageFromStream(fs)
             fs.Close()
         Catch
         End Try
@@ -214,12 +214,16 @@ Partial Public Class frmGLJournal
         End If
     End Sub
 
-    Private Sub SaveRowHeaderWidth(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles dgvVoucherList.ColumnWidthChanged
+    Private Sub SaveRowHeaderWidth(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvVoucherList.RowHeadersWidthChanged
         'Remember row header width
-        If (e.Column.Index = -1) Then
-            _pageSize = Me.dgvVoucherList.RowHeadersWidth
-        End If
+        _pageSize = Me.dgvVoucherList.RowHeadersWidth
     End Sub
+
+    Private Function CopyImageFromStream(ByVal fs As System.IO.Stream) As Image
+        Using img As Image = Image.FromStream(fs)
+            Return New System.Drawing.Bitmap(img)
+        End Using
+    End Function
 
     Private Sub OnVoucherRowChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvVoucherList.RowEnter
         If _isInitialized Then Exit Sub
