@@ -62,10 +62,12 @@ Partial Public Class frmGLJournal
             dgvVoucherContent.Columns(MyConst.conFIELD_VOUCHERSUB_SUMMARY).DefaultCellStyle.WrapMode = DataGridViewTriState.True
             dgvVoucherContent.Columns(MyConst.conFIELD_VOUCHERSUB_FOREIGNCURRENCYNAME).DefaultCellStyle.WrapMode = DataGridViewTriState.True
 
-            Dim newFont As Font
+            Static newFont As Font
             ' The size is in pixels, so the amounts keep a fixed height whatever the display
             ' scaling.
-            newFont = New Font(MyConst.conFONT_NAME_DIGIT, 16, FontStyle.Bold, GraphicsUnit.Pixel, 0)
+            If newFont Is Nothing Then
+                newFont = New Font(MyConst.conFONT_NAME_DIGIT, 16, FontStyle.Bold, GraphicsUnit.Pixel, 0)
+            End If
             dgvVoucherContent.Columns(MyConst.conFIELD_VOUCHERSUB_DEBIT).DefaultCellStyle.Font = newFont
             dgvVoucherContent.Columns(MyConst.conFIELD_VOUCHERSUB_CREDIT).DefaultCellStyle.Font = newFont
 
@@ -272,6 +274,8 @@ Partial Public Class frmGLJournal
                 mFilter.Close()
             Catch
             End Try
+        Finally
+            mFilter.Dispose()
         End Try
     End Sub
 
@@ -325,8 +329,8 @@ Partial Public Class frmGLJournal
                     dblShowEnter.BackColor = panelExtraInfo.BackColor
                 End If
                 ' These two are filled whatever the currency, unlike the flag-driven fields.
-                dblExchangeRate.Text = DataConversion.ImeHelper.ToStringOrEmpty(mdgvRow.Cells(MyConst.conFIELD_VOUCHERSUB_CURRENCYID).Value)
-                dblShowEnter.Text = DataConversion.ImeHelper.ToStringOrEmpty(mdgvRow.Cells(MyConst.conFIELD_VOUCHERSUB_FEXRATE).Value)
+                dblExchangeRate.Text = DataConversion.ImeHelper.ToStringOrEmpty(mdgvRow.Cells(MyConst.conFIELD_VOUCHERSUB_FEXRATE).Value)
+                dblShowEnter.Text = DataConversion.ImeHelper.ToStringOrEmpty(mdgvRow.Cells(MyConst.conFIELD_VOUCHERSUB_CURRENCYID).Value)
 
                 ' For company and employee, the _desc box takes the highlight while the ID box
                 ' takes the text.
