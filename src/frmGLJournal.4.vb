@@ -203,6 +203,7 @@ Partial Public Class frmGLJournal
         ' dialog is open.
         mOperation = sUpdate
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     ''' <summary>
     ''' This handler runs for btnNewVoucher and opens the editor in insert mode.
@@ -215,6 +216,7 @@ Partial Public Class frmGLJournal
         Dim frm As New frmGLJournal_edit
         mOperation = sInsert
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     ''' <summary>
     ''' This handler runs for btnDuplicate and opens the editor in duplicate mode.
@@ -227,6 +229,7 @@ Partial Public Class frmGLJournal
         Dim frm As New frmGLJournal_edit
         mOperation = sDuplicate
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
 #End Region
