@@ -77,6 +77,8 @@ Public Class frmGLJournalDigest
             WorkspaceHelpers.FormatGridColumns(Me, Me.dgvDataList)
 
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & " " & "ReadBasicData", MessageBoxIcon.Warning, True)
+            DS_Batch_TempSum = TryCast(Me.dgvDataList.DataSource, DataTable)
         End Try
 
     End Sub
@@ -207,7 +209,7 @@ Public Class frmGLJournalDigest
 
         ' GetChanges returns Nothing when nothing was edited, added or deleted, so no save is
         ' attempted.
-        If DS_Batch_TempSum.GetChanges() Is Nothing Then
+        If DS_Batch_TempSum Is Nothing OrElse DS_Batch_TempSum.GetChanges() Is Nothing Then
             Exit Sub
         End If
 
@@ -232,9 +234,10 @@ Public Class frmGLJournalDigest
         Catch
             WorkspaceHelpers.HideWaiting() '關閉顯示
             MessageBox.Show(AuditLog.FormatRecordText(488, "沒有數據保存!!!", ""), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         End Try
 
-        ' Runs whether or not Update succeeded. Pending changes are discarded and the grid is
+        ' Runs only after Update succeeded. Pending changes are accepted and the grid is
         ' reloaded from the database.
         DS_Batch_TempSum.AcceptChanges()
         Call ReadBasicData()
