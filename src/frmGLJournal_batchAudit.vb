@@ -562,7 +562,9 @@ Public Class frmGLJournal_batchAudit
             Me.labelOtherInfo.Visible = True
             ' The image is read from disk on every call, and only when there is text to show. A
             ' missing file throws out to the caller's Catch.
+            Dim oldImage As Image = Me.labelOtherInfo.Image
             Me.labelOtherInfo.Image = Image.FromFile(Application.StartupPath & "\bmp\uselasttime.png")
+            If oldImage IsNot Nothing Then oldImage.Dispose()
 
             Me.labelOtherInfo.Text = AuditLog.FormatRecordText(421, strLastTime, "  ")
         Else
