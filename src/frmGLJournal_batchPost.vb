@@ -596,7 +596,11 @@ Public Class frmGLJournal_batchPost
         Dim sOtherInfo As String = VoucherDb.FindAvailableVoucherNumbers()
         If sOtherInfo.Length > 0 Then
             Me.labelOtherInfo.Visible = True
-            Me.labelOtherInfo.Image = Image.FromFile(Application.StartupPath & "\Images\07_Warning_BB_22x22.bmp")
+            Dim oldImage As Image = Me.labelOtherInfo.Image
+            Using img As Image = Image.FromFile(Application.StartupPath & "\Images\07_Warning_BB_22x22.bmp")
+                Me.labelOtherInfo.Image = New Bitmap(img)
+            End Using
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             Me.labelOtherInfo.Text = AuditLog.FormatRecordText(421, sOtherInfo, "")
         Else
             Me.labelOtherInfo.Visible = False
