@@ -46,7 +46,7 @@ Partial Public Class frmGLJournal_edit
                     AccountBindingSource.DataSource = AccountTable
 
                     dgvAccountList.DataSource = AccountBindingSource
-                    AccountBindingSource.Sort = "aa_accountcode ASC"
+                    AccountBindingSource.Sort = "realDistance DESC"
 
                     dgvAccountList.Left = dg.GetCellDisplayRectangle(dg.CurrentCell.ColumnIndex, dg.CurrentCell.RowIndex, True).Left + dg.Left
                     dgvAccountList.Width = 420
@@ -246,7 +246,7 @@ Partial Public Class frmGLJournal_edit
                 dgvVoucherContent.ImeMode = System.Windows.Forms.ImeMode.NoControl
 
                 btnFindAccountID.Top = dgvVoucherContent.GetCellDisplayRectangle(dgvVoucherContent.Columns("strDigest").Index, m.RowIndex, True).Top + dgvVoucherContent.Top
-                btnFindAccountID.Left = dgvVoucherContent.GetCellDisplayRectangle(dgvVoucherContent.Columns("dblForeignMoney").Index, m.RowIndex, True).Left + dgvVoucherContent.Left + dgvVoucherContent.Columns("strDigest").Width - btnFindAccountID.Width - 1
+                btnFindAccountID.Left = dgvVoucherContent.GetCellDisplayRectangle(dgvVoucherContent.Columns("strDigest").Index, m.RowIndex, True).Left + dgvVoucherContent.Left + dgvVoucherContent.Columns("strDigest").Width - btnFindAccountID.Width - 1
                 btnFindAccountID.Visible = True
                 dgvDigest.Visible = False
                 Try
@@ -410,6 +410,7 @@ Partial Public Class frmGLJournal_edit
             dgvVoucherContent.Item(dgvVoucherContent.Columns("dblDebitForeignMoney").Index, dgvVoucherContent.CurrentRow.Index).Value = 0
             dgvVoucherContent.Item(dgvVoucherContent.Columns("dblCreditForeignMoney").Index, dgvVoucherContent.CurrentRow.Index).Value = 0
             dblShowEnter.Text = CStr(0)
+            mfTriggerEvent = True
         End Try
         ' This commit and the total recount run after success and after failure, but not after the
         ' new-row early return.
