@@ -46,7 +46,7 @@ Partial Public Class frmGLJournal_edit
                     ' and the detail boxes are cleared.
                     Call RefreshAccountFieldStates(dgvVoucherContent.CurrentCell.Value)
                     dblExchangeRate.Text = NumberSpelling.NumberSpeller.QueryNumber(Tracking.DatabaseHelper.GetDisplayText(dgvVoucherContent.CurrentCell.Value))
-                    dgvVoucherContent.Item(dgvVoucherContent.Columns("c_rate").Index, dgvVoucherContent.CurrentRow.Index).Value = Tracking.DatabaseHelper.GetDisplayText(dgvVoucherContent.CurrentCell.Value)
+                    dgvVoucherContent.Item(dgvVoucherContent.Columns("c_rate").Index, dgvVoucherContent.CurrentRow.Index).Value = dblExchangeRate.Text
                     ' Shows the amount divided by the rate. With debit 1000, credit 0 and rate
                     ' 6.5, it shows Math.Round(153.846…, 2) = 153.85. An empty rate text fails the
                     ' conversion and is logged.
@@ -72,7 +72,7 @@ Partial Public Class frmGLJournal_edit
                     If strDebit.Length > 0 Then
                         ' Math.Round rounds half to even by default, so 0.125 becomes 0.12.
                         Dim dblDebit As Double = Math.Round(CDbl(strDebit), 2)
-                        dgvVoucherContent.Item(dgvVoucherContent.Columns("d_jffse").Index, dgvVoucherContent.CurrentRow.Index).Value = dblDebit
+                        dgvVoucherContent.Item(dgvVoucherContent.Columns("j_jfje").Index, dgvVoucherContent.CurrentRow.Index).Value = dblDebit
                         dblShowEnter.Text = Math.Round(dblDebit / dblExchangeRate.Text, 2)
                     Else
                         dblShowEnter.Text = 0
