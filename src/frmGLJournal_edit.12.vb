@@ -226,7 +226,7 @@ Partial Public Class frmGLJournal_edit
 
             Dim strDesc As String
             ' The current row's DESC value, or empty, is the starting text for PromptForGlCode.
-            strDesc = CStr(DataConversion.ImeHelper.ToNumberOrDefault(Me.dgvVoucherContent.CurrentRow.Cells("DESC").Value, ""))
+            strDesc = DataConversion.ImeHelper.ToStringOrEmpty(Me.dgvVoucherContent.CurrentRow.Cells("DESC").Value)
             strDesc = Tracking.DatabaseHelper.PromptForGlCode(strDesc, Me)
             ' An empty result leaves the row and the extra fields unchanged.
             If strDesc.Length > 0 Then
@@ -337,9 +337,9 @@ Partial Public Class frmGLJournal_edit
     End Sub
     Private Sub OnVoucherColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles dgvVoucherContent.ColumnWidthChanged
         Try
-            ' Top is taken from the ID column's cell in the current row. While that cell is
+            ' Top is taken from the accountID column's cell in the current row. While that cell is
             ' displayed, only the row decides the value.
-            Me.btnFindAccountID.Top = Me.dgvVoucherContent.GetCellDisplayRectangle(Me.dgvVoucherContent.Columns("ID").Index, Me.dgvVoucherContent.CurrentRow.Index, True).Top + Me.dgvVoucherContent.Top
+            Me.btnFindAccountID.Top = Me.dgvVoucherContent.GetCellDisplayRectangle(Me.dgvVoucherContent.Columns("accountID").Index, Me.dgvVoucherContent.CurrentRow.Index, True).Top + Me.dgvVoucherContent.Top
             Me.btnFindAccountID.Left = Me.dgvVoucherContent.GetCellDisplayRectangle(Me.dgvVoucherContent.Columns("BtnFind").Index, Me.dgvVoucherContent.CurrentRow.Index, True).Left + Me.dgvVoucherContent.Left + Me.dgvVoucherContent.Columns("BtnFind").Width - Me.btnFindAccountID.Width
             Me.btnFindAccountID.Refresh()
 
