@@ -91,8 +91,9 @@ Partial Public Class frmGLJournal_edit
         ' After this every row reports Unchanged, so nothing reading RowState can tell apart rows
         ' edited before this click.
         mDT_vouchersub.AcceptChanges()
-        Dim frm As New frmGLJournal_edit_getBalance(Me)
-        frm.ShowDialog(Me)
+        Using frm As New frmGLJournal_edit_getBalance(Me)
+            frm.ShowDialog(Me)
+        End Using
         ' The dialog receives this form, so the voucher is checked again once it closes.
         ValidateVoucher()
     End Sub
