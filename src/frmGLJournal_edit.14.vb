@@ -62,10 +62,11 @@ Partial Class frmGLJournal_edit
             Dim usedTicky02 As Integer
             usedTicky01 = Environment.TickCount
             'strJournalID
+            strJournalID.BackColor = Color.White
             If strJournalID.TextLength = 0 Then
                 getPosition(iError).Severity = "??????????"
                 getPosition(iError).Description = Logging.AuditLog.FormatRecordText(76, "??????? ????????", "????? Void")
-                dtmDate.BackColor = Color.Pink
+                strJournalID.BackColor = Color.Pink
                 iError += 1
             End If
             dtmDate.BackColor = Color.White
@@ -96,7 +97,7 @@ Partial Class frmGLJournal_edit
                     Case "Edit"
                         Dim strYearMonth As String = "VO" & Text2.TextHelper.Right(CStr(CDate(dtmDate.Text).Year), 2) & Format(CDate(dtmDate.Text).Month, "00")
                         ' Under Option Compare Text, this string comparison ignores case.
-                        If Not strYearMonth = Text2.TextHelper.Left(strJournalID.Text, 5) Then
+                        If Not strYearMonth = Text2.TextHelper.Left(strJournalID.Text, 6) Then
                             getPosition(iError).Severity = "??????????"
                             getPosition(iError).Description = "????????????????????????????????" & vbCrLf & vbCrLf _
                                 & "??????????????????????????????????????????????????????" & vbCrLf & vbCrLf _
@@ -167,7 +168,7 @@ Partial Class frmGLJournal_edit
                         If iError > 97 Then Exit For
                     End If
 
-                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherBalanceDebit").Value)) < 0.000001 OrElse _
+                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherBalanceDebit").Value)) > 9999999999 OrElse _
                         Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherBalanceCredit").Value)) > 9999999999 Then
                         getPosition(iError).Severity = "??????????"
                         getPosition(iError).Description = Logging.AuditLog.FormatRecordText(423, CStr(microsoftRow.Index + 1), "???? ?????????? ?????????????")
@@ -253,7 +254,7 @@ Partial Class frmGLJournal_edit
                 For iScan = 1 To iError - 1
                     If getPosition(iScan).Severity.ToString = "??????????" Then
                         iErrCount += 1
-                        DirectCast(panelError.Controls("labelImgError" & iErrCount), Label).Image = InfoIcon
+                        DirectCast(panelError.Controls("labelImgError" & iErrCount), Label).Image = ErrorIcon
                         panelError.Controls("labelTextError" & iErrCount).Text = "??????????: " & getPosition(iScan).Description.ToString
                         ToolTip1.SetToolTip(DirectCast(panelError.Controls("labelTextError" & iErrCount), Label), getPosition(iScan).Description.ToString)
                         panelError.Controls("labelTextError" & iErrCount).Visible = True
