@@ -42,22 +42,28 @@ Partial Public Class frmGLJournal_edit
         Dim rs As DataTable
         Dim strToolTip As String
         Dim strSQL As String = ""
+        Dim oldImage As Image
         strToolTip = ""
 
         'Load Memory1
         Try
             ' Image.FromFile throws if the file is missing. That lands in the Catch below, which
             ' logs it as a database read error and hides this slot's buttons.
+            oldImage = Me.memory1Save.Image
             Me.memory1Save.Image = Image.FromFile(Application.StartupPath & "\Resources\Memory_save.png")
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ToolTip1.SetToolTip(Me.memory1Save, "Save current record as Memory 1")
 
+            oldImage = Me.memory1Clear.Image
             Me.memory1Clear.Image = Image.FromFile(Application.StartupPath & "\Resources\Memory_clear.png")
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ToolTip1.SetToolTip(Me.memory1Clear, "Clear the data in Memory 1")
 
             strSQL = " SELECT * FROM temp_vouchersub WHERE strBatchCode='1' "
             ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             rs = New DataTable : ad.Fill(rs)
 
+            oldImage = Me.memory1Load.Image
             If rs.Rows.Count > 0 Then
                 Me.memory1Load.Image = Image.FromFile(Application.StartupPath & "\Resources\Memory_good.png")
                 strToolTip = "Total Records: " & CStr(rs.Rows.Count) & vbCrLf & _
@@ -67,6 +73,7 @@ Partial Public Class frmGLJournal_edit
                 Me.memory1Load.Image = Image.FromFile(Application.StartupPath & "\Resources\Memory_blank.png")
                 ToolTip1.SetToolTip(Me.memory1Load, "Load Memory 1 - No Record")
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         Catch
             FinanceCommands.SqlExecutor.ErrLog(ERR_READ_DB & "temp_vouchersub", AppConfig.DatabaseModule.OpenUseConn())
             Me.memory1Load.Visible = False : Me.memory1Save.Visible = False : Me.memory1Clear.Visible = False
@@ -74,16 +81,21 @@ Partial Public Class frmGLJournal_edit
 
         'Load Memory2
         Try
+            oldImage = Me.memory2Save.Image
             Me.memory2Save.Image = Image.FromFile(Application.StartupPath & "\Resources\Memory_save.png")
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ToolTip1.SetToolTip(Me.memory2Save, "Save current record as Memory 2")
 
+            oldImage = Me.memory2Clear.Image
             Me.memory2Clear.Image = Image.FromFile(Application.StartupPath & "\Resources\Memory_clear.png")
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ToolTip1.SetToolTip(Me.memory2Clear, "Clear the data in Memory 2")
 
             strSQL = " SELECT * FROM temp_vouchersub WHERE strBatchCode='2' "
             ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             rs = New DataTable : ad.Fill(rs)
 
+            oldImage = Me.memory2Load.Image
             If rs.Rows.Count > 0 Then
                 Me.memory2Load.Image = Image.FromFile(Application.StartupPath & "\Resources\Memory_good.png")
                 strToolTip = "Total Records: " & CStr(rs.Rows.Count) & vbCrLf & _
@@ -93,6 +105,7 @@ Partial Public Class frmGLJournal_edit
                 Me.memory2Load.Image = Image.FromFile(Application.StartupPath & "\Resources\Memory_blank.png")
                 ToolTip1.SetToolTip(Me.memory2Load, "Load Memory 2 - No Record")
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         Catch
             FinanceCommands.SqlExecutor.ErrLog(ERR_READ_DB & "temp_vouchersub", AppConfig.DatabaseModule.OpenUseConn())
             Me.memory2Load.Visible = False : Me.memory2Save.Visible = False : Me.memory2Clear.Visible = False
@@ -158,7 +171,7 @@ Partial Public Class frmGLJournal_edit
                     rw.Item("curExchangeAmount") = DataConversion.ImeHelper.ZeroToDbNull(Me.mDT_vouchersub.Rows(i).Item("curExchangeAmount"))
 
                     rw.Item("curDRAfterExchange") = Me.mDT_vouchersub.Rows(i).Item("curDRAfterExchange")
-                    rw.Item("curDRAfterExchange") = DataConversion.ImeHelper.ToDoubleOrZero(rw.Item("curDRAfterExchange")) + DataConversion.ImeHelper.ToDoubleOrZero(rw.Item("curDRAfterExchange"))
+                    rw.Item("curDRAfterExchange") = DataConversion.ImeHelper.ToDoubleOrZero(rw.Item("curDRAfterExchange"))
                     rw.Item("curDRCR_FX_original") = Me.mDT_vouchersub.Rows(i).Item("curDRCR_FX_original")
                     rw.Item("curExchangeAmount_FX") = Me.mDT_vouchersub.Rows(i).Item("curExchangeAmount_FX")
                     strDBName = Tracking.DatabaseHelper.GetTextValue(CStr(rw.Item("strAccountCode")))
