@@ -5,6 +5,7 @@ Partial Public Class frmGLJournal_edit
     Private Sub LoadMemoryVoucher(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles memory2Load.Click
         btnFindAccountID.Visible = False
         dgvAccountList.Visible = False
+        Dim addedRows As New System.Collections.Generic.List(Of DataRow)
         Try
             Dim sql As String
             Dim adapter As OleDb.OleDbDataAdapter
@@ -51,10 +52,15 @@ Partial Public Class frmGLJournal_edit
                 dr.Item(StringTable.StringTable.cIIrRZpXY(422220)) = Now
                 ' Rows are appended after any existing lines rather than replacing them.
                 mDT_vouchersub.Rows.Add(dr)
+                addedRows.Add(dr)
             Next
         Catch ex As Exception
-            ' Rows added before a failure stay in the grid and nothing is rolled back. A null
+            ' Rows added before a failure are removed again and the error is shown. A null
             ' header field also lands here, because CStr cannot convert DBNull.
+            For Each addedRow As DataRow In addedRows
+                mDT_vouchersub.Rows.Remove(addedRow)
+            Next
+            MessageBox.Show(ex.Message)
             Return
         Finally
             DeleteEmptyRowDatagridview()
