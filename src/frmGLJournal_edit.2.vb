@@ -77,13 +77,13 @@ Partial Public Class frmGLJournal_edit
                 Me.btnInputUserDefine2.Image = img
 
                 Dim fp As FileStream = New FileStream(Application.StartupPath & m_Images & "\confirm.gif", FileMode.Open)
-                ErrorIcon = System.Drawing.Image.FromStream(fp)
+                ErrorIcon = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(fp))
                 fp.Close()
                 fp = New FileStream(Application.StartupPath & m_Images & "\confirmategh.gif", FileMode.Open)
-                WarningIcon = System.Drawing.Image.FromStream(fp)
+                WarningIcon = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(fp))
                 fp.Close()
                 fp = New FileStream(Application.StartupPath & m_Images & "\ellipsis.gif", FileMode.Open)
-                InfoIcon = System.Drawing.Image.FromStream(fp)
+                InfoIcon = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(fp))
                 fp.Close()
             Catch ex As Exception
             End Try
