@@ -76,7 +76,7 @@ Partial Public Class frmGLJournal_edit
 			' Price is amount divided by quantity at four decimals, e.g. 100 / 3 = 33.3333.
 			' Setting dblPrice.Text raises dblPrice_TextChanged, which writes the price to the
 			' grid. A zero or negative quantity leaves the price as it was.
-			If CDbl(dblQuantity.Text) > 0 Then
+			If CDbl(dblQuantity.Text) > 0 AndAlso IsNumeric(dblShowEnter.Text) Then
 				dblPrice.Text = Math.Round(CDbl(dblShowEnter.Text) / CDbl(dblQuantity.Text), 4)
 			End If
 		End If
@@ -206,18 +206,19 @@ Partial Public Class frmGLJournal_edit
 	End Sub
 
 	Private Sub strCompanyID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles strCompanyID.TextChanged
-		' Clearing the ID exits before the grid write, so the row's cell keeps its previous value.
+		' Clearing the ID empties the row's cell and exits before the description lookup.
 		If strCompanyID.TextLength = 0 Then
 			strCompanyID_desc.Text = ""
+			If mfTriggerEvent Then dgvVoucherContent.Item(dgvVoucherContent.Columns(StringTable.StringTable.GetString(398624)).Index, dgvVoucherContent.CurrentRow.Index).Value = strCompanyID.Text
 			Exit Sub
 		End If
 
 		' The description lookup runs before the mfTriggerEvent check, so it refreshes even while
 		' the editors are being filled. The first three characters, upper-cased, choose which code
 		' table supplies the name, and any other prefix gives an empty description.
-		If strCompanyID.Text.Substring(0, 3).ToUpper = StringTable.StringTable.GetString(398604) Then
+		If strCompanyID.Text.Substring(0, Math.Min(3, strCompanyID.TextLength)).ToUpper = StringTable.StringTable.GetString(398604) Then
 			strCompanyID_desc.Text = CodeTableLoader.CodeTableLoader.GetNameByCode(strCompanyID.Text)
-		ElseIf strCompanyID.Text.Substring(0, 3).ToUpper = StringTable.StringTable.GetString(398614) Then
+		ElseIf strCompanyID.Text.Substring(0, Math.Min(3, strCompanyID.TextLength)).ToUpper = StringTable.StringTable.GetString(398614) Then
 			strCompanyID_desc.Text = CodeTableLoaderAlt.CodeTableLoaderAlt.GetNameByCode(strCompanyID.Text)
 		Else
 			strCompanyID_desc.Text = ""
@@ -233,14 +234,15 @@ Partial Public Class frmGLJournal_edit
 	End Sub
 
 	Private Sub strEmployeeID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles strEmployeeID.TextChanged
-		' Empty text clears only the description and leaves the grid cell unchanged. A description
+		' Empty text clears the description and the grid cell. A description
 		' is looked up for one prefix only.
 		If strEmployeeID.TextLength = 0 Then
 			strEmployeeID_desc.Text = ""
+			If mfTriggerEvent Then dgvVoucherContent.Item(dgvVoucherContent.Columns(StringTable.StringTable.GetString(398696)).Index, dgvVoucherContent.CurrentRow.Index).Value = strEmployeeID.Text
 			Exit Sub
 		End If
 
-		If strEmployeeID.Text.Substring(0, 3).ToUpper = StringTable.StringTable.GetString(398686) Then
+		If strEmployeeID.Text.Substring(0, Math.Min(3, strEmployeeID.TextLength)).ToUpper = StringTable.StringTable.GetString(398686) Then
 			strEmployeeID_desc.Text = App.Pages.PageData.GetPageText(strEmployeeID.Text)
 		Else
 			strEmployeeID_desc.Text = ""
