@@ -134,7 +134,7 @@ Partial Public Class frmGLJournal_edit
 
                tmpDr.Item(StringTable.StringTable.GetString(404068)) = CDate(dtmDate.Text)
                tmpDr.Item(StringTable.StringTable.GetString(404086)) = Calendar.DateFormatter.GetPeriod(CDate(dtmDate.Text))
-               tmpDr.Item(StringTable.StringTable.GetString(404116)) = strRemark.Text
+               tmpDr.Item(StringTable.StringTable.GetString(404116)) = Text2.TextHelper.Left(strRemark.Text, 75)
                tmpDr.Item(StringTable.StringTable.GetString(404138)) = DataConversion.ImeHelper.ToNumberOrDefault(intAttachVoucherNumber_header.Text, 0)
                tmpDr.Item(StringTable.StringTable.GetString(404186)) = DBNull.Value
                tmpDr.Item(StringTable.StringTable.GetString(404208)) = False
