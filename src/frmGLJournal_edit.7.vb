@@ -6,7 +6,7 @@ Partial Public Class frmGLJournal_edit
     Private Sub btnMoveup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMoveup.Click
         Try
             ' The first line has nothing above it, so the click only beeps and nothing changes.
-            If Me.dgvVoucherContent.CurrentRow.Index = 0 Then Beep() : Exit Sub
+            If Me.dgvVoucherContent.CurrentRow.Index = 0 OrElse Me.dgvVoucherContent.CurrentRow.IsNewRow Then Beep() : Exit Sub
             ' The pending cell edit is pushed into the binding source and validated before
             ' AcceptChanges runs. This lets the line being typed in join the committed baseline
             ' instead of being lost or left half-edited while its values are swapped.
