@@ -103,6 +103,11 @@ Public Class frmGLJournal_edit_getBalance
             Dim dt As New DataTable
 
             ad.Fill(dt)
+            dt.Columns.Add("strPercentage", GetType(Double))
+            dt.Columns.Add("intValue", GetType(Double))
+            dt.Columns.Add("intPrice", GetType(Double))
+            dt.Columns.Add("Choose", GetType(Boolean))
+            dt.Columns.Add("mUnumericValue", GetType(Double))
 
             If dt.Rows.Count = 0 Then
                 btnGetBalance.Enabled = False
@@ -117,7 +122,7 @@ Public Class frmGLJournal_edit_getBalance
                 dr("strPercentage") = Math.Round((nudPercentage.Value * ImeHelper.ToDoubleOrZero(dr("strMD"))) / 100, 2) * signal
                 dr("intValue") = Math.Round((nudPercentage.Value * ImeHelper.ToDoubleOrZero(dr("strMC"))) / 100, 2) * signal
 
-                If dr("strPercentage") <> 0 Then
+                If dr("intValue") <> 0 Then
                     dr("intPrice") = Math.Round(dr("strPercentage") / dr("intValue"), 6)
                 End If
 
@@ -249,6 +254,7 @@ Public Class frmGLJournal_edit_getBalance
 
         Catch
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & " FillVoucher", MessageBoxIcon.Exclamation, False)
+            frm_edit.mfTriggerEvent = True
             btnGetBalance.Enabled = False
             btnFillVoucher.Enabled = False
         End Try
