@@ -136,12 +136,12 @@ Partial Public Class frmGLJournal_query
 
     Private Sub btnShowVoucher_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnShowVoucher.Click
         Try
-            ' With no current row, CurrentRow is Nothing and the exception is swallowed, so
-            ' nothing opens.
+            ' With no current row, CurrentRow is Nothing, so nothing opens.
+            If dgvDataList_main.CurrentRow Is Nothing Then Exit Sub
             Dim st_tranCode As String = dgvDataList_main.Rows(dgvDataList_main.CurrentRow.Index).Cells("XSTATUSCODE").Value
             VoucherDb.OpenVoucher(st_tranCode)
-        Catch
-
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
