@@ -344,10 +344,10 @@ Partial Public Class frmGLJournal_query
                 lRow = lRow + 2
 
                 ' A voucher is closed once its last row (j + 1 a multiple of intGroupSize) has
-                ' been written. The j = 0 test means the very first row never closes a group, even
-                ' when intGroupSize is 1. Rows left over after the last full group get no total,
+                ' been written. When intGroupSize is 1, every row, the first included, closes its
+                ' own group. Rows left over after the last full group get no total,
                 ' footer, page break or spacing.
-                If (j + 1) / intGroupSize = (j + 1) \ intGroupSize And Not j = 0 Then
+                If (j + 1) / intGroupSize = (j + 1) \ intGroupSize Then
                     ' lRow is now the row just after the last detail pair, and it becomes the
                     ' total row. As an example, with intGroupSize 3 and a start at row 1: title 1,
                     ' caption 2, info 3, column headers 4–5 (lRowBeginTotal = 4), details 6–7, 8–9
