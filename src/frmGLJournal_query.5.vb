@@ -89,5 +89,6 @@ Partial Public Class frmGLJournal_query
     Private Sub btnSetExportFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetExportFormat.Click
         Dim frmGLJournal_query_exportFormat As New frmGLJournal_query_exportFormat
         frmGLJournal_query_exportFormat.ShowDialog()
+        frmGLJournal_query_exportFormat.Dispose()
     End Sub
 End Class
