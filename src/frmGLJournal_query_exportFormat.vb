@@ -1,5 +1,6 @@
 ''' <summary>
-''' There is no OK or Cancel. Each value is saved when the mouse is released on its control.
+''' There is no OK or Cancel. Each value is saved when the mouse is released on its control
+''' and whenever its value changes.
 ''' </summary>
 Public Class frmGLJournal_query_exportFormat
     Private Sub frmGLJournal_query_exportFormat_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -15,6 +16,9 @@ Public Class frmGLJournal_query_exportFormat
             nudPageBreakHeight.Value = CType(AppData.VoucherDb.ReadRateSetting(), Decimal)
             nudRecordsInOnePage.Value = CType(AppData.VoucherDb.ReadMaxAttempts(), Decimal)
         Catch : End Try
+        ' Attached only now, so the values set while the form is built and loaded are not saved.
+        AddHandler nudRecordsInOnePage.ValueChanged, AddressOf nud_ValueChanged
+        AddHandler nudPageBreakHeight.ValueChanged, AddressOf nud_ValueChanged
 
         Call Me.ChangeInterfaceLanguage()
         My.Forms.frmMDI.mFormList.Add(Me)
@@ -29,6 +33,13 @@ Public Class frmGLJournal_query_exportFormat
         Try
             AppData.VoucherDb.SaveRateSetting(Convert.ToDouble(nudPageBreakHeight.Value))
         Catch : End Try
+    End Sub
+    Private Sub nud_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If sender Is nudRecordsInOnePage Then
+            Call nudRecordsInOnePage_MouseUp(sender, Nothing)
+        Else
+            Call nudPageBreakHeight_MouseUp(sender, Nothing)
+        End If
     End Sub
 
     ''' <summary>
