@@ -38,40 +38,40 @@ Public Class frmGLPeriod_browse
             Dim pcs As FileStream
             ' A failure on any file skips the files after it, leaving those images Nothing.
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Lg.gif", FileMode.Open)
-            Png_OnhexLg = Image.FromStream(pcs)
+            Png_OnhexLg = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Lcd.gif", FileMode.Open)
-            Png_OnhexLcd = Image.FromStream(pcs)
+            Png_OnhexLcd = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Mc.gif", FileMode.Open)
-            Png_OnhexMc = Image.FromStream(pcs)
+            Png_OnhexMc = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Leg.gif", FileMode.Open)
-            Png_OnhexLeg = Image.FromStream(pcs)
+            Png_OnhexLeg = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Lv.gif", FileMode.Open)
-            Png_OnhexLv = Image.FromStream(pcs)
+            Png_OnhexLv = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Lm.gif", FileMode.Open)
-            Png_OnhexLm = Image.FromStream(pcs)
+            Png_OnhexLm = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Lw.gif", FileMode.Open)
-            Png_OnhexLw = Image.FromStream(pcs)
+            Png_OnhexLw = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Lk.gif", FileMode.Open)
-            Png_OnhexLk = Image.FromStream(pcs)
+            Png_OnhexLk = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Md.gif", FileMode.Open)
-            Png_OnhexMd = Image.FromStream(pcs)
+            Png_OnhexMd = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Mg.gif", FileMode.Open)
-            Png_OnhexMg = Image.FromStream(pcs)
+            Png_OnhexMg = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Mk.gif", FileMode.Open)
-            Png_OnhexMk = Image.FromStream(pcs)
+            Png_OnhexMk = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
             pcs = New FileStream(Application.StartupPath & "\pics\Onhex_Mv.gif", FileMode.Open)
-            Png_OnhexMv = Image.FromStream(pcs)
+            Png_OnhexMv = New Bitmap(Image.FromStream(pcs))
             pcs.Close()
         Catch
         End Try
@@ -105,7 +105,8 @@ Public Class frmGLPeriod_browse
             Helpers.WorkspaceHelpers.FormatGridColumns(Me, dgvPeriodList)
             ' A 50-pixel header leaves room for the month icon drawn at x = 3.
             dgvPeriodList.RowHeadersWidth = 50
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
