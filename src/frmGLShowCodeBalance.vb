@@ -27,13 +27,13 @@ Public Class frmGLShowCodeBalance
         Try
 
             PrepareVariant()
+            ClearBalanceBoxes()
             '
 
             ''
             ''科目及辅助项码不是必填
             If Len(strAccountID) = 0 Then
-                ' An empty code clears only the code and description. Balance boxes keep whatever
-                ' they showed before.
+                ' An empty code clears the code and description. Balance boxes were cleared above.
                 txtCode.Text = ""
                 txtCodeDescription.Text = ""
                 Exit Sub
@@ -59,8 +59,8 @@ Public Class frmGLShowCodeBalance
 
                 '原币
                 txtOriginalCurrency.Enabled = True
-                ' This box is refreshed only inside this branch. When the condition fails, it
-                ' keeps its earlier value, and the price below may use that value.
+                ' This box is filled only inside this branch. When the condition fails, it
+                ' stays empty.
                 txtOriginalCurrency.Text = Math.Round(Tracking.DatabaseHelper.GetNetBalanceAmount(txtCode.Text, labelIncludeUnpostedVoucher.Checked), 2)
                 ' The value is rounded to 2 places first. A negative value is shown as its
                 ' absolute value with the credit word, e.g. -12.346 becomes "12.35" with credit.
@@ -128,6 +128,16 @@ Public Class frmGLShowCodeBalance
         End Try
     End Sub
 
+
+    Private Sub ClearBalanceBoxes()
+        txtOriginalCurrency.Text = ""
+        txtOriginalDirection.Text = ""
+        txtAllCurrency.Text = ""
+        txtAllDirection.Text = ""
+        txtQuantity.Text = ""
+        txtQtyDirection.Text = ""
+        txtPrice.Text = ""
+    End Sub
 
     Private Sub frmGLShowCodeBalance_FormClosing(ByVal sender As Object, _
                     ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
