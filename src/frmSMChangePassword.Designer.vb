@@ -103,7 +103,7 @@ Partial Class frmSMChangePassword
         Me.txtOldPassword.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.txtOldPassword.Location = New System.Drawing.Point(98, 38)
         Me.txtOldPassword.MaxLength = 20
-        Me.txtOldPassword.Multiline = True
+        Me.txtOldPassword.Multiline = False
         Me.txtOldPassword.Name = "txtOldPassword"
         Me.txtOldPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtOldPassword.Size = New System.Drawing.Size(163, 20)
@@ -124,7 +124,7 @@ Partial Class frmSMChangePassword
         Me.txtConfirmPassword.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.txtConfirmPassword.Location = New System.Drawing.Point(98, 93)
         Me.txtConfirmPassword.MaxLength = 20
-        Me.txtConfirmPassword.Multiline = True
+        Me.txtConfirmPassword.Multiline = False
         Me.txtConfirmPassword.Name = "txtConfirmPassword"
         Me.txtConfirmPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtConfirmPassword.Size = New System.Drawing.Size(163, 20)
@@ -145,7 +145,7 @@ Partial Class frmSMChangePassword
         Me.txtNewPassword.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.txtNewPassword.Location = New System.Drawing.Point(98, 66)
         Me.txtNewPassword.MaxLength = 20
-        Me.txtNewPassword.Multiline = True
+        Me.txtNewPassword.Multiline = False
         Me.txtNewPassword.Name = "txtNewPassword"
         Me.txtNewPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtNewPassword.Size = New System.Drawing.Size(163, 20)
