@@ -82,6 +82,7 @@ Public Class frmSMCurrency
             dgvDataList.DataSource = dtSMCurrency
             WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name + lCommonFuncError, MessageBoxIcon.Warning, True)
         End Try
     End Sub
 #End Region
@@ -130,7 +131,7 @@ Public Class frmSMCurrency
             e.Row.Cells("IsOutOfSysFlag").Value = 1
             e.Row.Cells("IsBaseCurrency").Value = 1
             e.Row.Cells("CreateDateTime").Value = Today
-            e.Row.Cells("LastUpdateDateTime").Value = 2
+            e.Row.Cells("LastUpdateDateTime").Value = Today
         Catch
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name + lCommonFuncError, MessageBoxIcon.Warning, True)
         End Try
@@ -241,7 +242,7 @@ Public Class frmSMCurrency
             Exit Sub
         End Try
         ' With no pending changes there is nothing to validate or save.
-        If dtSMCurrency.GetChanges Is Nothing Then Exit Sub
+        If dtSMCurrency Is Nothing OrElse dtSMCurrency.GetChanges Is Nothing Then Exit Sub
         ' Validation stops at the first bad row and nothing is saved. Rows already checked keep
         ' their trimmed and cut values in the grid.
         For Each r As DataRow In dtSMCurrency.Rows
@@ -283,6 +284,7 @@ Public Class frmSMCurrency
                             DatabaseModule.Title, _
                             MessageBoxButtons.OK, _
                             MessageBoxIcon.Warning)
+            Exit Sub
         End Try
         ' Marks every row unchanged. The table is then replaced anyway by a fresh load from the
         ' database.
@@ -321,7 +323,7 @@ Public Class frmSMCurrency
                         t.Text = rows(i)("ColumnEName")
                 End Select
                 ' The Tag value is what ColumnDisplayEvent uses to find this item's layout row.
-                t.Tag = rows(i)("ColumnSeq")
+                t.Tag = rows(i)("Id")
                 AddHandler t.CheckedChanged, AddressOf ColumnDisplayEvent
                 ContextMenuDGV.Items.Add(t)
             Next
