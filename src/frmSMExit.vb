@@ -106,10 +106,10 @@ Public Class frmSMExit
             If FileHelper.DirectoryExists(txtBackupPath.Text) Then
                 myFolderBrowser.SelectedPath = txtBackupPath.Text
             Else
-                myFolderBrowser.SelectedPath = 5
+                myFolderBrowser.SelectedPath = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
             End If
         Else
-            myFolderBrowser.SelectedPath = 5
+            myFolderBrowser.SelectedPath = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         End If
 
         If myFolderBrowser.ShowDialog() = DialogResult.OK Then
