@@ -42,6 +42,14 @@ Public Class frmSMInputDepartment
 
     End Sub
 
+    Private Sub frmDepartment_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+
+        If btnOK.Image IsNot Nothing Then btnOK.Image.Dispose()
+        If btnCancel.Image IsNot Nothing Then btnCancel.Image.Dispose()
+        If btnEdit.Image IsNot Nothing Then btnEdit.Image.Dispose()
+
+    End Sub
+
     Private Sub frmDepartment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         RestoreFormLocation(Me)
@@ -175,8 +183,9 @@ Public Class frmSMInputDepartment
 
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
 
-        Dim frmInsert As New frmDepartment
-        frmInsert.ShowDialog()
+        Using frmInsert As New frmDepartment
+            frmInsert.ShowDialog()
+        End Using
         ' The list is reloaded after the editor closes so its changes show.
         FillTables()
 
