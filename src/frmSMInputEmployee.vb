@@ -272,6 +272,7 @@ Public Class frmSMInputEmployee
         ' Once the modal dialog closes, the list is rebuilt from a fresh copy, which drops any
         ' pinyin ordering.
         dlgTemp.ShowDialog()
+        dlgTemp.Dispose()
 
         '设置网格数据
         SetDataList()
