@@ -274,7 +274,7 @@ Public Class frmSMInputGLCode
         For IndexNode = 0 To DR1.Length - 1
             ' A row listed as its own parent is skipped; otherwise it would recurse on itself.
             If DR1(IndexNode)("TreeViewCode") <> mNode.Tag Then
-                If DR1(IndexNode)("ParentCodeTree") = (Tracking.DatabaseHelper.GetLookupLevel(mNode.Tag) + 1) Then
+                If Tracking.DatabaseHelper.GetLookupLevel(DR1(IndexNode)("TreeViewCode")) = (Tracking.DatabaseHelper.GetLookupLevel(mNode.Tag) + 1) Then
                     Dim mNode2 As New TreeNode
                     mNode2.Tag = DR1(IndexNode)("TreeViewCode")
                     mNode2.Text = DR1(IndexNode)("Caption") & ": " & DR1(IndexNode)("Code")
