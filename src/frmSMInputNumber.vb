@@ -110,6 +110,8 @@ Public Class frmSMInputNumber
 
     Private Sub frmSMInputNumber_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         WorkspaceHelpers.SaveFormLocation(Me)
+        If btnEnter.Image IsNot Nothing Then btnEnter.Image.Dispose()
+        If btnCancel.Image IsNot Nothing Then btnCancel.Image.Dispose()
     End Sub
 
     Private Sub btn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn2.Click
