@@ -33,6 +33,14 @@ Partial Public Class frmSMInputRelateCompany
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvCustomer)
         Helpers.WorkspaceHelpers.SaveGridEdits(Me, dgvVendor)
         Helpers.WorkspaceHelpers.SaveFormLocation(Me)
+        ' The button images loaded from files are released so the files and handles are freed.
+        Dim oldImages() As Image = {btnOK.Image, btnCancel.Image, btnEdit.Image}
+        btnOK.Image = Nothing
+        btnCancel.Image = Nothing
+        btnEdit.Image = Nothing
+        For Each img As Image In oldImages
+            If img IsNot Nothing Then img.Dispose()
+        Next
     End Sub
 
     Private Sub frmSMInputRelateCompany_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -151,6 +159,7 @@ Partial Public Class frmSMInputRelateCompany
             Dim dr_V As DataGridViewRow
             For Each dr_V In dgvVendor.Rows
                 If dr_V.Cells(StringTable.StringTable.GetString(772300)).Value = key Then
+                    TabControl1.SelectedTab = pageVendor
                     pageVendor.Focus()
                     dgvVendor.CurrentCell = dr_V.Cells(StringTable.StringTable.GetString(772326))
                     Exit For
@@ -317,9 +326,11 @@ Partial Public Class frmSMInputRelateCompany
         If TabControl1.SelectedTab.Name = StringTable.StringTable.GetString(772900) Then
             Dim adfrm As New frmCustomer
             adfrm.ShowDialog()
+            adfrm.Dispose()
         Else
             Dim adfrm As New frmVendor
             adfrm.ShowDialog()
+            adfrm.Dispose()
         End If
 
         ' Both tables are rebuilt so partners added or edited in the dialog appear. This also
