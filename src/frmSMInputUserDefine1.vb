@@ -97,6 +97,10 @@ Public Class frmSMInputUserDefine1
             If tmpFind.Length = 0 Then
                 ' No scores are computed for empty text. The code breaks ties between equal PinYin
                 ' values.
+                For Each Row In Me.m_tblData.Rows
+                    Row("PinYin") = DBNull.Value
+                    Row.AcceptChanges()
+                Next
                 Me.m_bind.Sort = "PinYin ASC, UserDefine1Code ASC "
             Else
                 For Each Row In Me.m_tblData.Rows
@@ -276,6 +280,7 @@ Public Class frmSMInputUserDefine1
     Private Sub btnEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         Dim frm As New frmAuditItem_userDefine1()
         frm.ShowDialog()
+        frm.Dispose()
 
         ''refresh lai datagridview
         LoadDgvDataSource()
