@@ -182,7 +182,8 @@ Public Class frmSMInputUserDefine2
             ' The item Name is the columnname value, so it must match the grid column's name.
             ww_dg.Columns(w_itm.Name).Visible = w_itm.Checked
 
-        Catch
+        Catch ex As Exception
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "_" & "subShowHideDataGridColumn", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
@@ -232,7 +233,7 @@ Public Class frmSMInputUserDefine2
             Exit Sub
         Else
             If dgvDataList.SelectedRows.Count > 0 Then
-                UserDefine2Rate = dgvDataList.SelectedRows(0).Cells("UserDefine2").Value
+                UserDefine2Rate = Convert.ToString(dgvDataList.SelectedRows(0).Cells("UserDefine2").Value)
                 ' A null or empty value leaves UserDefine2Rate empty and is treated like having no
                 ' selection.
                 If UserDefine2Rate.Length <= 0 Then
@@ -258,6 +259,7 @@ Public Class frmSMInputUserDefine2
 
         Dim frmSearch As New frmAuditItem_userDefine2
         frmSearch.ShowDialog()
+        frmSearch.Dispose()
 
         ' Rebinding picks up the editor's changes, but the current search text is not applied
         ' again until it changes.
