@@ -235,6 +235,7 @@ Public Class frmSMLocalOption
     End Sub
 
     Private Sub txtDesktopBackgroundPicture_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDesktopBackgroundPicture.TextChanged
+        Dim oldImage As System.Drawing.Image = Me.picturePreview.BackgroundImage
         If Me.txtDesktopBackgroundPicture.Text.Length > 0 Then
             If FileHelper.FileExists(Me.txtDesktopBackgroundPicture.Text) Then
                 ' Image.FromFile keeps the file open for as long as the image is in use.
@@ -245,6 +246,9 @@ Public Class frmSMLocalOption
             End If
         Else
             Me.picturePreview.BackgroundImage = Nothing
+        End If
+        If oldImage IsNot Nothing AndAlso oldImage IsNot Me.picturePreview.BackgroundImage Then
+            oldImage.Dispose()
         End If
     End Sub
 
