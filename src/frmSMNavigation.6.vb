@@ -454,7 +454,8 @@ Partial Public Class frmSMNavigation
                 ' whatever application is associated with .pdf. This can still fail when no viewer
                 ' is registered even though the file exists.
                 System.Diagnostics.Process.Start(strFilePath)
-            Catch
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
 
         Else
