@@ -72,6 +72,7 @@ Public Class frmSMSysError
 
         '刷新显示
         Call ShowDgvData()
+        ChangeInterfaceLanguage()
         Helpers.WorkspaceHelpers.HideWaiting()
     End Sub
 
@@ -132,8 +133,14 @@ Public Class frmSMSysError
 
             '改变列头的显示状态
             lastDgv.Columns.Item(MSI.Name).Visible = MSI.Checked
-        Catch
-
+        Catch ex As Exception
+            If drr IsNot Nothing AndAlso drr.Length > 0 AndAlso drr(0).RowState <> DataRowState.Unchanged Then
+                drr(0).RejectChanges()
+                RemoveHandler MSI.CheckedChanged, AddressOf MsiClick
+                MSI.Checked = Not MSI.Checked
+                AddHandler MSI.CheckedChanged, AddressOf MsiClick
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
+            End If
         End Try
 
     End Sub
