@@ -147,7 +147,7 @@ Partial Class frmSMUserDataFile_new
         Me.txtConfirmPassword.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.txtConfirmPassword.Location = New System.Drawing.Point(100, 240)
         Me.txtConfirmPassword.MaxLength = 15
-        Me.txtConfirmPassword.Multiline = True
+        Me.txtConfirmPassword.Multiline = False
         Me.txtConfirmPassword.Name = "txtConfirmPassword"
         Me.txtConfirmPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtConfirmPassword.Size = New System.Drawing.Size(81, 21)
@@ -169,7 +169,7 @@ Partial Class frmSMUserDataFile_new
         Me.txtPassword.ImeMode = System.Windows.Forms.ImeMode.Off
         Me.txtPassword.Location = New System.Drawing.Point(100, 213)
         Me.txtPassword.MaxLength = 15
-        Me.txtPassword.Multiline = True
+        Me.txtPassword.Multiline = False
         Me.txtPassword.Name = "txtPassword"
         Me.txtPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtPassword.Size = New System.Drawing.Size(81, 21)
