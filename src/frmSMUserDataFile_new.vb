@@ -65,6 +65,7 @@ Public Class frmSMUserDataFile_new
                     End If
                 Else
                     Me.Close()
+                    Exit Sub
                 End If
             Catch
             End Try
@@ -116,7 +117,7 @@ Public Class frmSMUserDataFile_new
         Try
             ' Single quotes are doubled so that a path containing an apostrophe stays inside the
             ' SQL string literal.
-            Dim xSqlString As String = g_SqlSmUserDataFileInfo & txtDataFile.Text.Replace("'", "''") & ";"
+            Dim xSqlString As String = g_SqlSmUserDataFileInfo & txtDataFile.Text.Replace("'", "''") & "';"
             Dim xOleDbDataAdapter As New OleDbDataAdapter(xSqlString, DatabaseModule.OpenSysConn())
             ' The builder supplies the insert and update commands that Update uses below.
             Dim xCmdBuilder As New OleDbCommandBuilder(xOleDbDataAdapter)
@@ -226,9 +227,11 @@ Public Class frmSMUserDataFile_new
             Return False
         End Try
 
+        Dim xOleDbConnection As OleDbConnection = Nothing
+        Dim xCreated As Boolean = False
         Try
             Dim xSqlString As String = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & xTargetFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-            Dim xOleDbConnection As New OleDbConnection(xSqlString)
+            xOleDbConnection = New OleDbConnection(xSqlString)
             xOleDbConnection.Open()
             Dim xStringSql As String = "SELECT * FROM UserInfo"
             Dim xOleDbDataAdapter As New OleDbDataAdapter(xStringSql, xOleDbConnection)
@@ -275,11 +278,20 @@ Public Class frmSMUserDataFile_new
             Catch ex As Exception
 
             End Try
+            xCreated = True
             Return True
         Catch ex As Exception
             AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "Form.CopyUserDataFile_UpdateSYS_UserInfo", MessageBoxIcon.Exclamation, False)
             MessageBox.Show("创建文件不成功，请检查系统数据文件设置参数。", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
+        Finally
+            If xOleDbConnection IsNot Nothing Then xOleDbConnection.Dispose()
+            If Not xCreated Then
+                Try
+                    My.Computer.FileSystem.DeleteFile(xTargetFile)
+                Catch
+                End Try
+            End If
         End Try
     End Function
 
