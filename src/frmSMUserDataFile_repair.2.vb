@@ -57,6 +57,7 @@ Partial Public Class frmSMUserDataFile_repair
             ' Either connection failing lands here. Nothing after this point runs, so no
             ' layout change or copy has been made yet.
             MessageBox.Show("Error while creating or connecting to the new DATA file!!!!", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If myConnection IsNot Nothing Then myConnection.Close()
             Return False
         End Try
 
@@ -140,6 +141,8 @@ Partial Public Class frmSMUserDataFile_repair
             ' Any failing layout statement lands here, and the rest of the statements after it
             ' are not run.
             MessageBox.Show("Error in updating old tables to new Format of Year 2001 !!!!", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            myConnection.Close()
+            myConnectionOLD.Close()
             Return False
         End Try
 
@@ -1130,7 +1133,7 @@ Partial Public Class frmSMUserDataFile_repair
 
             adapter.Update(recCheck)
 
-            ' Closing happens only here, after the last table has been written.
+            ' On success, closing happens here, after the last table has been written.
             myConnection.Close()
             myConnectionOLD.Close()
 
@@ -1140,6 +1143,8 @@ Partial Public Class frmSMUserDataFile_repair
             ' In a Catch block, Err holds the caught exception, so Err.Description shows its
             ' message. It is appended directly after the text with no separator.
             MessageBox.Show("Error in updating old tables to new Format of Year 2001 - Part Two !!!!" & Err.Description, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            myConnection.Close()
+            myConnectionOLD.Close()
             Return False
         End Try
 
