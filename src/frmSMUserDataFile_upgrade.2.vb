@@ -45,6 +45,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' A failure opening either file lands here with the same message. The caller cannot
             ' tell from the result which file could not be opened.
             MessageBox.Show(StringTable.GetString(557002), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If newConn IsNot Nothing Then newConn.Close()
             Return False
         End Try
         Try
@@ -88,6 +89,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' At this point the template copy exists at newFilePath and may hold some of the
             ' schema statements. False is returned without copying any data.
             MessageBox.Show(StringTable.GetString(558856), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            newConn.Close() : oldConn.Close()
             Return False
         End Try
         Try
@@ -809,6 +811,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' exception, so the user sees the provider's or DataRow's own message for whichever
             ' table or column failed.
             MessageBox.Show(StringTable.GetString(583936) & Err.Description, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            newConn.Close() : oldConn.Close()
             Return False
         End Try
     End Function
