@@ -51,6 +51,7 @@ Partial Public Class frmSMUserDataFile_upgrade
         Catch
 
             MessageBox.Show("Fail att comment", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If sConSrc IsNot Nothing Then sConSrc.Close()
 
             Return False
         End Try
@@ -131,6 +132,8 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' A failure in any single statement ends up here. By this point the template copy
             ' already exists at DestPath.
             MessageBox.Show("Remove Failed", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            sConSrc.Close()
+            sConDest.Close()
 
             Return False
         End Try
@@ -1011,7 +1014,9 @@ Partial Public Class frmSMUserDataFile_upgrade
         Catch oErr As Exception
             ' Inside the Catch, Err.Description holds the message of the exception that was
             ' caught, so the user sees the text of the error that stopped the transfer.
-            MessageBox.Show("Upgrade Process fail. Pl try again. /n" & Err.Description, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Upgrade Process fail. Pl try again. " & vbCrLf & Err.Description, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            sConSrc.Close()
+            sConDest.Close()
             ' Rows inserted by blocks that finished before the failure remain in the new file.
             ' Only the old file's rows are left as they were.
             UpgradeUserDataFile2 = False
