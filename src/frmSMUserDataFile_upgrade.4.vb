@@ -63,6 +63,7 @@ Partial Public Class frmSMUserDataFile_upgrade
         Catch
             ' This covers a failure to open either file, including a missing provider or a bad
             ' path.
+            If Cnn_New IsNot Nothing Then Cnn_New.Close()
             MessageBox.Show(msg15, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
@@ -81,7 +82,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' therefore must not contain any Backup_ table, or phase two fails with msg16. In Jet
             ' DDL, autoincrement is the counter type, logical is Yes/No, and text(n) allows at
             ' most 255 characters.
-            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Coins ([ID] autoincrement primary key, [History_Number] integer, [Coin_ID] integer, [Symbol] text(50), [Name] text(255), [Price] text(50), [Change_Sum] text(50), [Value] text(50), [Restriction] logical, [Currency] text(50), [Date_Stamp] datetime, [Coin] text(255), [Source_URL] text(255), [Delta] text(50));", Cnn_New)
+            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Coins ([ID] autoincrement primary key, [History_Number] integer, [Coin_ID] integer, [Symbol] text(50), [Name] text(255), [Price] text(50), [Change_Sum] text(50), [Value] text(50), [Restriction] logical, [Currency] text(50), [Date_Stamp] datetime, [Coin] text(255), [Source_URL] text(255), [Delta] text(50), [Change_Percent] text(50), [Market_Cap] text(50));", Cnn_New)
             cmd64.ExecuteNonQuery()
 
             cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_ColumnDescriptions ([ID] autoincrement primary key,[Column_Name] text(255)  ,[Column_Type] text(255),[Column_Description] text(255), [Column_Description_short] text(255));", Cnn_New)
@@ -93,7 +94,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Currencies ([Currency_ID] autoincrement primary key, [Symbol] text(255) ,[Currency_Name] text(255) ,[Currency_Name_Symbol] text(255), [Quote_Date] datetime);", Cnn_New)
             cmd64.ExecuteNonQuery()
 
-            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Derivatives_values ([ID] autoincrement primary key,[Name] text(255) ,[Name_text] memo, [Value_d] text(255) ,[Parent_ID] integer ,[Source_URL] text(255), [Delta] text(255));", Cnn_New)
+            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Derivatives_values ([ID] autoincrement primary key,[Name] text(255) ,[Name_text] memo, [Value_d] text(255) ,[Parent_ID] integer ,[Source_URL] text(255), [Delta] text(255), [Value_close_d] text(255), [Value_change_d] text(255), [Date_d] datetime, [Period_ID] integer, [Exchange] text(255), [Symbol] text(255), [ISIN] text(255), [Currency] text(255), [Title_ID] text(255), [Type_d] text(255), [Mode] text(255), [Period] integer, [IDd] integer, [Tag_ID] integer, [LastChangeDate] datetime, [CreateDate] datetime);", Cnn_New)
             cmd64.ExecuteNonQuery()
 
             cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Derivatives_values_Titles ([ID] autoincrement primary key,[Name] text(255),[Value_d] text(255),[Parent_ID] integer, [Exchange] text(255) ,[Symbol] text(255)); ", Cnn_New)
@@ -102,7 +103,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Exchanges ([Exchange_ID] autoincrement primary key,[Exchange_Code] text(255) ,[Exchange_Group] text(255) ,[Display_Name] text(255) ,[Place] text(255) ,[Link_Exchange] text(255));", Cnn_New)
             cmd64.ExecuteNonQuery()
 
-            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Income_statement ([ID] autoincrement primary key,[Name] text(255),[Name_text] memo, [Value_d] text(255), [Date_d] datetime, [Period_ID] integer, [Parent_ID] integer ,[Source_URL] text(255), [Delta] text(255)); ", Cnn_New)
+            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Income_statement ([ID] autoincrement primary key,[Name] text(255),[Name_text] memo, [Value_d] text(255), [Date_d] datetime, [Period_ID] integer, [Parent_ID] integer ,[Source_URL] text(255), [Delta] text(255), [LastChangeDate] datetime, [CreateDate] datetime); ", Cnn_New)
             cmd64.ExecuteNonQuery()
 
             ' In Jet DDL, date and datetime both create a Date/Time column, so the _Titles tables
@@ -135,7 +136,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Rates_values ([ID] autoincrement primary key, [Name] text(255), [Name_text] memo, [Value_d] text(255), [Value_close_d] text(255), [Value_change_d] text(255), [Date_d] date, [Source_URL] text(255), [Delta] text(255), [IDd] integer, [Parent_ID] integer);", Cnn_New)
             cmd64.ExecuteNonQuery()
 
-            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Balance_Sheet ([ID] autoincrement primary key, [Name] text(255), [Name_text] memo, [Value_d] text(255), [Date_d] datetime, [Period_ID] integer, [Parent_ID] integer, [Source_URL] text(255), [Delta] text(255));", Cnn_New)
+            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Balance_Sheet ([ID] autoincrement primary key, [Name] text(255), [Name_text] memo, [Value_d] text(255), [Date_d] datetime, [Period_ID] integer, [Parent_ID] integer, [Source_URL] text(255), [Delta] text(255), [Value_close_d] text(255), [Value_change_d] text(255), [IDd] integer, [LastChangeDate] datetime, [CreateDate] datetime);", Cnn_New)
             cmd64.ExecuteNonQuery()
 
             cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Balance_Sheet_Titles ([ID] autoincrement primary key, [Name] text(255), [Value_d] text(255), [Date_d] date, [Period_ID] integer, [Parent_ID] integer);", Cnn_New)
@@ -147,7 +148,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Holder_Titles ([ID] autoincrement primary key, [Tag_number] integer, [Tag_name] text(255), [Name] text(255), [Value_d] text(255), [Date_d] date, [Parent_ID] integer);", Cnn_New)
             cmd64.ExecuteNonQuery()
 
-            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Filter ([ID] autoincrement primary key, [Column_Key] text(100), [Value_d] text(100), [Title_ID] text(100), [Type_d] text(100), [Period] integer, [Mode] text(100));", Cnn_New)
+            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Filter ([ID] autoincrement primary key, [Column_Key] text(100), [Value_d] text(100), [Title_ID] text(100), [Type_d] text(100), [Period] integer, [Mode] text(100), [Name] text(255), [Symbol] text(255), [Exchange] text(255), [Currency] text(255), [Period_ID] integer, [Parent_ID] integer, [Tag_ID] integer, [Tag_name] text(255), [Sent] text(255), [Date_d] datetime, [Source_URL] text(255), [LastChangeDate] datetime, [CreateDate] datetime);", Cnn_New)
             cmd64.ExecuteNonQuery()
 
             ' Backup_Universe is the widest text table. Sum_Weight is declared here, but the
@@ -176,14 +177,16 @@ Partial Public Class frmSMUserDataFile_upgrade
             cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Compare_Rates ([ID] autoincrement primary key, [Name]  memo, [Price]  memo, [Price_delta]  memo, [Volume_day]  memo, [Volume_day_delta]  memo, [Market_cap]  memo, [Market_cap_delta]  memo, [Circulating_Supply]  memo, [Circulating_Supply_delta]  memo, [Coin_days_destroyed]  memo, [Coin_days_destroyed_delta]  memo, [Cold_Storage]  memo, [Cold_Storage_delta]  memo, [On_Exchanges]  memo, [On_Exchanges_delta]  memo, [50d]  memo, [50d_delta]  memo, [200d]  memo, [200d_delta]  memo, [Momentum]  memo, [Momentum_delta]  memo, [Momentum_Historical]  memo, [Momentum_Ring_0]  memo, [Momentum_Ring_m1]  memo, [Momentum_Ring_m2]  memo, [Momentum_Ring_m3]  memo, [Momentum_Ring_m4]  memo, [Momentum_Ring_m5]  memo, [Momentum_Ring_m6]  memo, [Momentum_Ring_m7]  memo, [Momentum_Ring_m8]  memo, [Momentum_Ring_m9]  memo, [Momentum_Ring_m10]  memo, [Momentum_Ring_m11]  memo, [Momentum_Ring_m12]  memo, [Momentum_Ring_m13]  memo, [Momentum_Ring_m14]  memo, [Momentum_Ring_m15]  memo, [Momentum_Ring_m16]  memo, [Momentum_Ring_m17]  memo, [Momentum_Ring_m18]  memo, [Momentum_Ring_m19]  memo, [Momentum_Ring_m20]  memo, [Momentum_Ring_m21]  memo, [Momentum_Ring_m22]  memo, [Momentum_Ring_m23]  memo, [Momentum_Ring_m24]  memo, [Momentum_Ring_m25]  memo, [Momentum_Ring_m26]  memo, [Momentum_Ring_m27]  memo, [Momentum_Ring_m28]  memo, [Momentum_Ring_m29]  memo, [Momentum_Ring_m30]  memo, [Momentum_Ring_m31]  memo, [Momentum_Ring_m32]  memo, [Momentum_Ring_m33]  memo, [Momentum_Ring_m34]  memo, [Momentum_Ring_m35]  memo, [Momentum_Ring_m36]  memo, [Momentum_Ring_m37]  memo, [Momentum_Ring_m38]  memo, [Momentum_Ring_m39]  memo, [Momentum_Ring_m40]  memo, [Momentum_Ring_m41]  memo, [Momentum_Ring_m42]  memo, [Momentum_Ring_m43]  memo, [Momentum_Ring_m44]  memo, [Momentum_Ring_m45]  memo, [Momentum_Ring_m46]  memo, [Momentum_Ring_m47]  memo, [Momentum_Ring_m48]  memo, [Momentum_Ring_m49]  memo, [Momentum_Ring_m50]  memo, [Momentum_Ring_m51]  memo, [Momentum_Ring_m52]  memo, [Momentum_Ring_m53]  memo, [Momentum_Ring_m54]  memo, [Momentum_Ring_m55]  memo, [Momentum_Ring_m56]  memo, [Momentum_Ring_m57]  memo, [Momentum_Ring_m58]  memo, [Momentum_Ring_m59]  memo, [Averages_based_Big_Mac]  memo, [Average_based_US_1]  memo, [Average_based_US_2]  memo, [Average_based_US_3]  memo, [Average_based_CN_1]  memo, [Average_based_CN_2]  memo, [Average_based_CN_3]  memo, [Average_based_UK]  memo, [Average_based_EU]  memo, [Average_based_JP]  memo, [Average_based_RU]  memo, [Average_based_Weighted]  memo, [Sum_Momentum_Ring_summ_y_1]  memo, [Sum_Momentum_Ring_summ_y_10]  memo, [Sum_Momentum_Ring_summ_y_11]  memo, [Sum_Momentum_Ring_summ_y_12]  memo, [Sum_Momentum_Ring_summ_y_2]  memo, [Sum_Momentum_Ring_summ_y_3]  memo, [Sum_Momentum_Ring_summ_y_4]  memo, [Sum_Momentum_Ring_summ_y_5]  memo, [Sum_Momentum_Ring_summ_y_6]  memo, [Sum_Momentum_Ring_summ_y_7]  memo, [Sum_Momentum_Ring_summ_y_8]  memo, [Sum_Momentum_Ring_summ_y_9]  memo, [PCA_Momentum_RingPCA_y_1]  memo, [PCA_Momentum_Ring_summ_y_10]  memo, [PCA_Momentum_Ring_summ_y_11]  memo, [PCA_Momentum_Ring_summ_y_12]  memo, [PCA_Momentum_Ring_summ_y_2]  memo, [PCA_Momentum_Ring_summ_y_3]  memo, [PCA_Momentum_Ring_summ_y_4]  memo, [PCA_Momentum_Ring_summ_y_5]  memo, [PCA_Momentum_Ring_summ_y_6]  memo, [PCA_Momentum_Ring_summ_y_7]  memo, [PCA_Momentum_Ring_summ_y_8]  memo, [PCA_Momentum_Ring_summ_y_9]  memo, [Average_Log_PCA_Momentum_Ring]  memo, [Average_Pure_PCA_Momentum_Ring]  memo, [Average_Peaks_Momentum_Ring]  memo, [Average_Slope_Momentum_Ring]  memo, [Average_Strait_Momentum_Ring]  memo, [Symbol]  memo, [Base]  memo, [Coins]  memo, [Tag_ID] integer, [EDIT] integer, [Parent_Tag_ID] integer, [LastChangeDate] datetime);", Cnn_New)
             cmd64.ExecuteNonQuery()
 
-            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Universe_Individual ([ID] autoincrement primary key, [Symbol] text(255), [Name] text(255), [Coin] text(255), [Universe_able] text(255), [Currency] text(255), [Exchange_Traded] text(255), [Rank] integer, [array_number] integer,  [Autolog_Tag] text(255), [Autolog_Name] text(255), [Autolog_Date] datetime, [LastChangeDate] datetime, [CreateDate] datetime);", Cnn_New)
+            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Universe_Individual ([ID] autoincrement primary key, [Symbol] text(255), [Name] text(255), [Coin] text(255), [Universe_able] text(255), [Currency] text(255), [Exchange_Traded] text(255), [Rank] integer, [array_number] integer,  [Autolog_Tag] text(255), [Autolog_Name] text(255), [Autolog_Date] datetime, [LastChangeDate] datetime, [CreateDate] datetime, [Price] text(255), [Change_Sum] text(255), [Value] text(255), [Delta] text(255), [Date_Stamp] datetime, [Change_Percent] text(255), [Source_URL] text(255), [Restriction] logical, [Coin_ID] integer, [Coin_Page_ID] integer, [Symbol_id] integer, [Market_Cap] text(255));", Cnn_New)
             cmd64.ExecuteNonQuery()
-            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Universe_Rates ([ID] autoincrement primary key, [Name] text(255), [Coin] text(255), [Universe_able] text(255), [Currency] text(255), [Exchange_Traded] text(255), [Rank] integer, [array_number] integer, [Autolog_Tag] text(255), [Autolog_Name] text(255), [Autolog_Date] datetime, [LastChangeDate] datetime, [CreateDate] datetime);", Cnn_New)
+            cmd64 = New OleDb.OleDbCommand("CREATE TABLE Backup_Universe_Rates ([ID] autoincrement primary key, [Name] text(255), [Coin] text(255), [Universe_able] text(255), [Currency] text(255), [Exchange_Traded] text(255), [Rank] integer, [array_number] integer, [Autolog_Tag] text(255), [Autolog_Name] text(255), [Autolog_Date] datetime, [LastChangeDate] datetime, [CreateDate] datetime, [Price] text(255), [Change_Sum] text(255), [Value] text(255), [Delta] text(255), [Symbol] text(255), [Date_Stamp] datetime, [Change_Percent] text(255), [Source_URL] text(255), [Restriction] logical, [Coin_ID] integer, [Coin_Page_ID] integer, [Symbol_id] integer, [Market_Cap] text(255), [Market_Cap_Delta] text(255), [Volume_24h] text(255));", Cnn_New)
             cmd64.ExecuteNonQuery()
 
         Catch
             ' Any failed CREATE TABLE ends phase two. Tables created before it stay in the new
             ' file.
+            Cnn_New.Close()
+            Cnn_Old.Close()
             MessageBox.Show(msg16, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
@@ -1095,8 +1098,9 @@ Partial Public Class frmSMUserDataFile_upgrade
             AccessTable = New DataTable
             DataAdapter.Fill(AccessTable)
 
-            ' Backup_Filter is created with only ID, Column_Key, Value_d, Title_ID, Type_d, Period
-            ' and Mode. Its text columns are limited to 100 characters.
+            ' Backup_Filter is created with ID, Column_Key, Value_d, Title_ID, Type_d, Period and
+            ' Mode, plus the further columns copied below. Column_Key, Value_d, Title_ID, Type_d
+            ' and Mode are limited to 100 characters.
             For Each IT In AccessTable_Old.Rows
                 IT_new = AccessTable.NewRow
                 ' "Column_key" still finds the Column_Key column through the case-insensitive
@@ -1136,6 +1140,8 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' Err.Description holds the message of the exception caught here. It is appended
             ' straight after the "Unknown_error2" text with no separator.
             MessageBox.Show("Unknown_error2" & Err.Description, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Cnn_New.Close()
+            Cnn_Old.Close()
             Return False
 
         End Try
