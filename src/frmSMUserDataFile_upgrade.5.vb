@@ -41,6 +41,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' Reached if either Open fails. The target is opened first, so a failure here can also
             ' come from a bad template copy, not only from the source path.
             MessageBox.Show("Error has occured while connecting to source or target databases, so aborting conversion.", AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If targetConnection IsNot Nothing Then targetConnection.Close()
             Return False
         End Try
 
@@ -113,6 +114,8 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' Any failure in the preparation commands returns before a single row is copied.
             ' Whatever those commands already committed stays in the target file.
             MessageBox.Show("", AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            targetConnection.Close()
+            sourceConnection.Close()
             Return False
         End Try
 
@@ -1000,7 +1003,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             Next
             targetAdapter.Update(targetTable)
 
-            ' The connections are closed only after the last table has been written.
+            ' On success, the connections are closed after the last table has been written.
             targetConnection.Close()
             sourceConnection.Close()
 
@@ -1012,6 +1015,8 @@ Partial Public Class frmSMUserDataFile_upgrade
             ' carries ex.Message. This is the only stage whose message includes the underlying
             ' error text.
             MessageBox.Show("Error has occured while copying data, full details : " & Err.Description, AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            targetConnection.Close()
+            sourceConnection.Close()
             Return False
         End Try
     End Function
