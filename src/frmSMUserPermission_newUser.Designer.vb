@@ -69,7 +69,7 @@ Partial Class frmSMUserPermission_newUser
         Me.strConfirmPassword.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.strConfirmPassword.Location = New System.Drawing.Point(128, 66)
         Me.strConfirmPassword.MaxLength = 15
-        Me.strConfirmPassword.Multiline = True
+        Me.strConfirmPassword.Multiline = False
         Me.strConfirmPassword.Name = "strConfirmPassword"
         Me.strConfirmPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.strConfirmPassword.Size = New System.Drawing.Size(122, 18)
@@ -91,7 +91,7 @@ Partial Class frmSMUserPermission_newUser
         Me.strPassword.Font = New System.Drawing.Font("Tahoma", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.strPassword.Location = New System.Drawing.Point(128, 42)
         Me.strPassword.MaxLength = 15
-        Me.strPassword.Multiline = True
+        Me.strPassword.Multiline = False
         Me.strPassword.Name = "strPassword"
         Me.strPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.strPassword.Size = New System.Drawing.Size(122, 18)
