@@ -56,6 +56,7 @@ Public Class frmSMUserPermission_newUser
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click, labelSave.Click
         Dim strSql As String
+        Dim userSaved As Boolean = False
         Try
             ' Validation runs before ShowWaiting, so a rejected entry never leaves the waiting
             ' indicator showing.
@@ -78,8 +79,9 @@ Public Class frmSMUserPermission_newUser
             DataRow("mUserPassword") = CryptoHelpers.PasswordHasher.HashPassword(strPassword.Text, "P_")
             DataTable.Rows.Add(DataRow)
             ' The user row is committed here, on its own. An exception in the permission steps
-            ' below leaves this row in place and goes to the Catch.
+            ' below goes to the Catch, which removes this row and its permission rows again.
             OleDbDataAdapter.Update(DataTable)
+            userSaved = True
 
             ' Rows for the current company whose mUserName is '****' act as the template. Each one
             ' becomes a permission row for the new user, unlocked. If there are none, the user
@@ -113,9 +115,23 @@ Public Class frmSMUserPermission_newUser
             Me.Close()
         Catch ex As Exception
             Call Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".btnSave_Click", MessageBoxIcon.Exclamation, False)
+            If userSaved Then
+                Try
+                    RemoveNewUser(strUserName.Text)
+                Catch
+                End Try
+            End If
             Helpers.WorkspaceHelpers.HideWaiting()
             Exit Sub
         End Try
+    End Sub
+
+    Private Sub RemoveNewUser(ByVal userName As String)
+        For Each strTable As String In New String() {"tbSMPermission", "tbSMUserPermission"}
+            Dim cmd As New OleDb.OleDbCommand("DELETE FROM " & strTable & " WHERE mUserName = ?", AppConfig.DatabaseModule.OpenUseConn())
+            cmd.Parameters.AddWithValue("@mUserName", userName)
+            cmd.ExecuteNonQuery()
+        Next
     End Sub
 
     Private Function isValidValue() As Boolean
