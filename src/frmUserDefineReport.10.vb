@@ -122,5 +122,6 @@ Partial Public Class frmUserDefineReport
         ' A new modal dialog is created on each click, and ShowDialog blocks until it closes.
         Dim frmMoreSetting As New frmUserDefineReport_moreSetting
         frmMoreSetting.ShowDialog()
+        frmMoreSetting.Dispose()
     End Sub
 End Class
