@@ -261,18 +261,21 @@ Partial Public Class frmUserDefineReport
             Dim arrayOfCellIndex As New List(Of String)
             Dim CellIndex As String
             Dim i As Short
-            ' Lists, in old row numbering, the cells below the active one in its column.
-            For i = Grid1.ActiveCell.Row + 1 To Grid1.Rows - 1
+            ' Lists, in old row numbering, the cells below the active one in its column that move
+            ' down one row.
+            For i = Grid1.ActiveCell.Row + 1 To Grid1.Rows - 2
                 CellIndex = ImeHelper.ColumnNumberToLetters(Grid1.ActiveCell.Col) + CStr(i)
                 arrayOfCellIndex.Add(CellIndex)
             Next
-            ' Runs top-down so each row is read before the next pass overwrites it. The bottom row
-            ' is blanked afterwards.
-            For i = Grid1.ActiveCell.Row + 1 To Grid1.Rows - 1
-                Grid1.Cell(i - 1, Grid1.ActiveCell.Col).Text = Grid1.Cell(i, Grid1.ActiveCell.Col).Text
+            ' Runs bottom-up so each row is copied before it is itself overwritten. The row below
+            ' the active one is blanked afterwards.
+            For i = Grid1.Rows - 1 To Grid1.ActiveCell.Row + 2 Step -1
+                Grid1.Cell(i, Grid1.ActiveCell.Col).Text = Grid1.Cell(i - 1, Grid1.ActiveCell.Col).Text
             Next
-            Grid1.Cell(Grid1.Rows - 1, Grid1.ActiveCell.Col).Text = ""
-            DecrementRowReferences(arrayOfCellIndex)
+            If Grid1.ActiveCell.Row + 1 < Grid1.Rows Then
+                Grid1.Cell(Grid1.ActiveCell.Row + 1, Grid1.ActiveCell.Col).Text = ""
+            End If
+            UpdateFormulaReferences(arrayOfCellIndex)
 
             CopyGridToTable()
             mfModified = True
