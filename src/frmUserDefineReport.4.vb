@@ -117,7 +117,7 @@ Partial Public Class frmUserDefineReport
                 If intPos > 0 Then
                     sChar = Mid(newFormula, intPos - 1, 1)
                     eChar = Mid(newFormula, intPos + strOldCell.Length, 1)
-                    If (InStr("()+-*/", sChar) > 0 And InStr("()+-*/", eChar) > 0) Then
+                    If (InStr("()+-*/:,<>= ", sChar) > 0 And InStr("()+-*/:,<>= ", eChar) > 0) Then
                         strResult += Microsoft.VisualBasic.Left(newFormula, intPos - 1) & strNewCell
                         newFormula = Microsoft.VisualBasic.Right(newFormula, newFormula.Length - intPos - strOldCell.Length + 1)
                     Else
