@@ -56,17 +56,17 @@ Partial Public Class frmUserDefineReport
             cdb = New OleDbCommandBuilder(da)
             tbl = New DataTable()
 
-            ' The whole table is loaded to get its schema for NewRow and the row used for the
+            ' The whole table is loaded to get its schema for NewRow and the rows used for the
             ' rank.
             da.Fill(tbl)
 
             If tbl.Rows.Count = 0 Then
                 lngRank = 1
             Else
-                ' The new ReportID is the Rank of the first row Fill returned plus one, and an
-                ' empty Report table starts at 1. For example, a first row with Rank 7 gives
+                ' The new ReportID is the highest Rank Fill returned plus one, and an
+                ' empty Report table starts at 1. For example, a highest Rank of 7 gives
                 ' ReportID 8. The same value keys every Column row written below.
-                lngRank = tbl.Rows(0).Item("Rank") + 1
+                lngRank = CLng(tbl.Compute("MAX([Rank])", String.Empty)) + 1
             End If
 
             'Add Row
