@@ -66,6 +66,7 @@ Partial Public Class frmUserDefineReport
     '这个是可打印
     Private Sub PrintableOnClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbtnPrintable.Click
         Grid1.Selection.Printable = True
+        Me.mfModified = True
     End Sub
 
     '这个是不可打印
