@@ -126,7 +126,7 @@ Partial Public Class frmUserDefineReport
 
         If mdt.Rows.Count <> 99 Then Exit Sub
 
-        ' Any error stops the fill without a message, so the grid can be left partly filled.
+        ' Any error stops the fill and is passed on to the caller, so the grid can be left partly filled.
         Try
 
             For Each mdr As DataRow In mdt.Rows
@@ -150,6 +150,7 @@ Partial Public Class frmUserDefineReport
             Next
 
         Catch
+            Throw
         End Try
 
     End Sub
