@@ -12,6 +12,7 @@ Partial Public Class frmUserDefineReport
     Private Sub SaveReport()
         Try
             WorkspaceHelpers.ShowWaiting("Processing...")
+            Grid1.EndCurrentEdit()
             ' The design file must be written before the database update, because its bytes are
             ' read back from _filePath below. If the write fails, nothing in the database is
             ' touched.
