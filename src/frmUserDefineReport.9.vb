@@ -141,10 +141,10 @@ Partial Public Class frmUserDefineReport
                 For Col = 65 To (65 + Grid1.Cols - 2)
                     ' Read from the unevaluated table, because ReferenceTable now holds results. A
                     ' value of length 1 or less is skipped.
-                    sVal = _formulaTable.Rows(Row)(StringTable.GetString(684944) & VB.Chr(Col))
+                    sVal = ImeHelper.ToStringOrEmpty(_formulaTable.Rows(Row)(StringTable.GetString(684944) & VB.Chr(Col)))
                     If sVal.Length > 1 Then
                         If sVal.Substring(0, 1) = StringTable.GetString(684958) Then                          'If value is a formula
-                            sFormula = LookupHelpers.ReferenceTable.Rows(Row)(StringTable.GetString(684964) & VB.Chr(Col))
+                            sFormula = ImeHelper.ToStringOrEmpty(LookupHelpers.ReferenceTable.Rows(Row)(StringTable.GetString(684964) & VB.Chr(Col)))
                             If IsNumeric(sFormula) Then
                                 ' CInt(RoundMode) is appended to the format string as the number
                                 ' of decimal places. Non-numeric results are left as they are.
