@@ -80,8 +80,8 @@ Partial Public Class frmUserDefineReport_formulaWizard
         ' DataSource is set before DisplayMember and ValueMember, and the member names must match
         ' the column names above.
         Me.txtYear.DataSource = rs
-        Me.txtYear.DisplayMember = "Step"
-        Me.txtYear.ValueMember = "StepCode"
+        Me.txtYear.DisplayMember = "StepCode"
+        Me.txtYear.ValueMember = "Step"
         Me.txtYear.SelectedValue = 0
 
         rs = New DataTable()
@@ -109,8 +109,8 @@ Partial Public Class frmUserDefineReport_formulaWizard
         rs.Rows.Add(AuditLog.FormatRecordText(227L, "227", "227"), "x")
 
         Me.txtPeriod.DataSource = rs
-        Me.txtPeriod.DisplayMember = "Step"
-        Me.txtPeriod.ValueMember = "StepCode"
+        Me.txtPeriod.DisplayMember = "StepCode"
+        Me.txtPeriod.ValueMember = "Step"
         Me.txtPeriod.SelectedValue = 0
 
         strSQL1 = "Select * from CashFlow"
