@@ -156,6 +156,7 @@ Public Class frmUserDefineReport_manage
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
         Dim mTemplateSelection As New frmUserDefineReport_new
         mTemplateSelection.ShowDialog()
+        mTemplateSelection.Dispose()
         ' Reloads whatever the dialog returned, so a newly created report appears.
         Call LoadReportList()
     End Sub
