@@ -99,6 +99,7 @@ Public Class frmUserDefineReport_moreSetting
         End If
 
         e.Graphics.DrawString(Item, cboCellBorderColor.Font, NewBrush, Rect.X, Rect.Y)
+        ItemBrush.Dispose()
 
     End Sub
 
@@ -136,6 +137,7 @@ Public Class frmUserDefineReport_moreSetting
         End If
 
         e.Graphics.DrawString(Item, cboGridColor.Font, NewBrush, Rect.X, Rect.Y)
+        ItemBrush.Dispose()
     End Sub
 
     Private Sub cboBackColor_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles cboBackColor.DrawItem
@@ -172,6 +174,7 @@ Public Class frmUserDefineReport_moreSetting
         End If
 
         e.Graphics.DrawString(Item, cboBackColor.Font, NewBrush, Rect.X, Rect.Y)
+        ItemBrush.Dispose()
     End Sub
 
     Private Sub cboCellBorderColor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboCellBorderColor.SelectedIndexChanged
