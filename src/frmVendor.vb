@@ -211,7 +211,16 @@ Public Class frmVendor
             ' The choice is written back to the database before the column is shown or hidden.
             aFindRow(0)(StringTable.StringTable.GetString(703338)) = mItem.Checked
 
-            Helpers.WorkspaceHelpers.ItemAdapter.Update(Helpers.WorkspaceHelpers.LoadedItemTable)
+            Try
+                Helpers.WorkspaceHelpers.ItemAdapter.Update(Helpers.WorkspaceHelpers.LoadedItemTable)
+            Catch
+                Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".HideUnhideColumns", MessageBoxIcon.Error, False)
+                aFindRow(0).RejectChanges()
+                RemoveHandler mItem.CheckedChanged, AddressOf HideUnhideColumns
+                mItem.Checked = Not mItem.Checked
+                AddHandler mItem.CheckedChanged, AddressOf HideUnhideColumns
+                Exit Sub
+            End Try
             aFindRow(0).AcceptChanges()
 
             dgvDBList.Columns(mItem.Name).Visible = mItem.Checked
