@@ -456,7 +456,7 @@ Public Class ExpressionEvaluator
         Try
             d1 = Decimal.Parse(S1)
         Catch
-            If Operation <> "IsList" And Operation <> "," Then
+            If Operation <> "IsList" Then
                 Try
                     d1 = Decimal.Parse(myVariables(S1))
                 Catch
