@@ -33,6 +33,10 @@ Namespace Global.System.Data.OleDb
             _file = Nothing
         End Sub
 
+        Public Sub Dispose()
+            Close()
+        End Sub
+
         Public Function BeginTransaction() As OleDbTransaction
             Return New OleDbTransaction(File)
         End Function
