@@ -103,6 +103,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Public Property SplitRow As Integer
         Public Property SplitColumn As Integer
         Public Property FreezePanes As Boolean
+        Public Property ScrollRow As Integer
     End Class
 
 End Namespace
