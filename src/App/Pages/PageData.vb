@@ -86,8 +86,9 @@ Module PageData
             ' writes nothing, the input code comes back; if it throws, "" comes back.
             Dim args(0) As String
             args(0) = code
-            Dim frmSMInputEmployeeClass As New frmSMInputEmployee(args)
-            frmSMInputEmployeeClass.ShowDialog()
+            Using frmSMInputEmployeeClass As New frmSMInputEmployee(args)
+                frmSMInputEmployeeClass.ShowDialog()
+            End Using
             Return args(0)
         Catch
             Return ""
