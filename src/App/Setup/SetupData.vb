@@ -122,8 +122,9 @@ Module SetupData
             ' caller receives the input code if nothing is written, or "" if the dialog throws.
             Dim args(0) As String
             args(0) = code
-            Dim frmSMInputUserDefine1Class As New frmSMInputUserDefine1(args)
-            frmSMInputUserDefine1Class.ShowDialog()
+            Using frmSMInputUserDefine1Class As New frmSMInputUserDefine1(args)
+                frmSMInputUserDefine1Class.ShowDialog()
+            End Using
             Return args(0)
         Catch
             Return ""
@@ -135,8 +136,9 @@ Module SetupData
             ' dialog.
             Dim args(0) As String
             args(0) = code
-            Dim frmSMInputUserDefine2Class As New frmSMInputUserDefine2(args)
-            frmSMInputUserDefine2Class.ShowDialog()
+            Using frmSMInputUserDefine2Class As New frmSMInputUserDefine2(args)
+                frmSMInputUserDefine2Class.ShowDialog()
+            End Using
             Return args(0)
         Catch
             Return ""
