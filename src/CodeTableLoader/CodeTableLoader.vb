@@ -98,8 +98,9 @@ Private Delegate Sub LoadCodesHandler()
         Try
             Dim arrItem(0) As String
             arrItem(0) = A0001
-            Dim companyDialog As New SolleVik.frmSMInputRelateCompany(arrItem)
-            companyDialog.ShowDialog()
+            Using companyDialog As New SolleVik.frmSMInputRelateCompany(arrItem)
+                companyDialog.ShowDialog()
+            End Using
             Return arrItem(0)
         Catch
             AuditLog.WriteAuditEntry(Err.Number, AuditLog.FormatRecordText(151, "Lỗi truy xuất dữ liệu", "") & ":" & vbCrLf & Err.Description, "TB10009", MessageBoxIcon.Exclamation, False)
