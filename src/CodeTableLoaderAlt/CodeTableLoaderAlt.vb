@@ -103,6 +103,7 @@ Private Delegate Sub LoadCodesAltHandler()
             End Using
             Return arrItem(0)
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, AuditLog.FormatRecordText(151, "Lỗi truy xuất dữ liệu", "") & ":" & vbCrLf & Err.Description, "TB90004", MessageBoxIcon.Exclamation, False)
             Return ""
         End Try
     End Function
