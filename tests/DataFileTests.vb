@@ -101,6 +101,8 @@ Public Class DataFileTests
         Security.RecordLookup.FilterValue = "Owner"
         Dim file As String = NewPath("ef_new")
         Dim form As frmSMUserDataFile_new = NewDataFileForm(file, "Owner", "s3cret")
+        ' Single-line, so the boxes show the mask and not the password.
+        Assert.False(form.txtPassword.Multiline OrElse form.txtConfirmPassword.Multiline)
         form.btnOK.PerformClick()
 
         Assert.Equal({"Owner|" & CryptoHelpers.PasswordHasher.HashPassword("s3cret", "YOUR_PASSWORD_KEY")}, Query(file, "SELECT UserName, UserPassword FROM UserInfo"))

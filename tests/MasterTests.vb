@@ -372,6 +372,8 @@ Public Class MasterTests
         Modal("frmSMChangePassword", Sub(f)
                                          Dim dialog As frmSMChangePassword = CType(f, frmSMChangePassword)
                                          Assert.Equal("Owner", dialog.txtUserName.Text)
+                                         ' Single-line, so the boxes show the mask and not the passwords.
+                                         Assert.All({dialog.txtOldPassword, dialog.txtNewPassword, dialog.txtConfirmPassword}, Sub(box) Assert.False(box.Multiline))
                                          dialog.txtOldPassword.Text = "9"
                                          dialog.txtNewPassword.Text = "2"
                                          dialog.txtConfirmPassword.Text = "2"
@@ -403,6 +405,7 @@ Public Class MasterTests
     Private Shared Sub NewUser(ByVal manager As frmSMUserPermission, ByVal name As String, ByVal password As String)
         Modal("frmSMUserPermission_newUser", Sub(f)
                                                  Dim dialog As frmSMUserPermission_newUser = CType(f, frmSMUserPermission_newUser)
+                                                 Assert.False(dialog.strPassword.Multiline OrElse dialog.strConfirmPassword.Multiline)
                                                  dialog.strUserName.Text = name
                                                  dialog.strPassword.Text = password
                                                  dialog.strConfirmPassword.Text = password
@@ -491,6 +494,9 @@ Public Class MasterTests
     Public Sub ErrorLogViewExportClear()
         Start()
         Execute("INSERT INTO 错误日志记录表 (事件编号, 事件类型, 事件发生时间, 功能细节描述, 事件等级, 操作员) VALUES ('E1', 'DB', '2024-03-01 10:00:00', 'Disk full', 'High', 'Owner')")
+        ' A header style of the log grid, as the setting rows hold them; it stays after clearing.
+        Execute("INSERT INTO TblSetupOption (type, [index], optionTable, optionElement, width, zh, readonly, [cellstyle.alignment]) VALUES ('style', '事件编号', 'frmSMSysError', 'dgvDBList', 90, 'No.', 0, 'left')")
+        Helpers.WorkspaceHelpers.LoadItemTable()
         Using log As New frmSMSysError
             log.Show()
             Assert.Equal(1, log.dgvDBList.RowCount)
@@ -499,6 +505,7 @@ Public Class MasterTests
             Assert.Contains("Disk full", Exported(before))
             Answer(DialogResult.Yes, AddressOf log.btnClear.PerformClick)
             Assert.Equal(0, log.dgvDBList.RowCount)
+            Assert.Equal("No.", log.dgvDBList.Columns("事件编号").HeaderText)
         End Using
         Assert.Equal(0, Query("SELECT * FROM 错误日志记录表").Rows.Count)
     End Sub
