@@ -40,6 +40,7 @@ Partial Public Class frmAccountBook_codeBalance
         End Try
 
         WorkspaceHelpers.ShowWaiting("Processing...")
+        Try
         ' The correlated subquery sets DEBIT on every row. A code with no usr_beginbalance row
         ' gets NULL, and more than one match for a code makes the statement fail.
         SqlExecutor.SqlAction("update acc_codebalance set acc_codebalance.DEBIT = " & _
@@ -466,8 +467,12 @@ Partial Public Class frmAccountBook_codeBalance
                                         Me.Name & ".Calc_GroupByTotal", MessageBoxIcon.Exclamation, False)
         End Try
 
-        ' An exception raised outside the two Try blocks reaches the caller before this line runs.
-        WorkspaceHelpers.HideWaiting()
+        Catch ex As Exception
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, _
+                                        Me.Name & ".Calc_GroupByTotal", MessageBoxIcon.Exclamation, False)
+        Finally
+            WorkspaceHelpers.HideWaiting()
+        End Try
 
     End Sub
 #End Region
