@@ -198,6 +198,7 @@ Public Class frmAccountBook_userDefineItem
 
         Dim objForm As New frmAccountBook_userDefineItem_filter(s_startDate, s_endDate, i_itemType, b_includeUnPostData)
         objForm.ShowDialog()
+        objForm.Dispose()
     End Sub
 
     Private Sub btnRefresh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnRefresh.Click
@@ -211,7 +212,9 @@ Public Class frmAccountBook_userDefineItem
     End Sub
 
     Private Sub dgv_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvCodeList.DataError, dgvItemList.DataError, dgvDataList.DataError
+        Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e.Exception)
         Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "", MessageBoxIcon.Exclamation, True)
+        Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
         e.Cancel = True
     End Sub
 
