@@ -150,6 +150,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
     Private Sub OpenFilterDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim aFormFilter As New frmAccountBook_subsidiaryLedger_filter(_filterSubjectFrom, _filterSubjectTo, _filterDateFrom, _filterDateTo, _filterVoucherNo, _flagA, _flagB, _flagC, _flagD, _flagE)
         aFormFilter.ShowDialog()
+        aFormFilter.Dispose()
     End Sub
 
     Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
@@ -161,7 +162,9 @@ Partial Public Class frmAccountBook_subsidiaryLedger
     End Sub
 
     Private Sub HandleDataGridError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvDataList.DataError, dgvCodeList.DataError
+        Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e.Exception)
         AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & "", MessageBoxIcon.Exclamation, True)
+        Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError()
         ' Cancelling suppresses the grid's default error dialog once the error is logged.
         e.Cancel = True
     End Sub
