@@ -138,6 +138,7 @@ Public Class frmAccountBook_BiCurrencyAccount
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim frm As New frmAccountBook_BiCurrencyAccount_filter(strStartDate, strEndDate, strCode, strCurrency)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
