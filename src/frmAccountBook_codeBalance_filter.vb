@@ -104,11 +104,13 @@ Public Class frmAccountBook_codeBalance_filter
     Private Sub btnFindStartDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindStartDate.Click
         Dim frm As New frmSMInputDate(txtStartDate)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnFindEndDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindEndDate.Click
         Dim frm As New frmSMInputDate(txtEndDate)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub frmAccountBook_codeBalance_filter_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
