@@ -112,6 +112,7 @@ Public Class frmAccountBook_dailyAccount
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim frm As New frmAccountBook_dailyAccount_filter(strStartDate, strEndDate, strCode)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
