@@ -573,6 +573,7 @@ Public Class frmAccountBook_dailyReport
         Dim frmFilter As New frmAccountBook_dailyReport_filter(strDate, strCurrency, OnlyShowEndCode, CodeGrade, StartCode, EndCode, IncludeUnpostedVoucher)
 
         frmFilter.ShowDialog()
+        frmFilter.Dispose()
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
