@@ -99,6 +99,7 @@ Public Class frmAccountBook_dailyReport_filter
     Private Sub btnFindDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindDate.Click
         Dim frm As New frmSMInputDate(txtDate)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnFindStartCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindStartCode.Click
