@@ -311,6 +311,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
         Dim dlg As New frmAccountBook_qtyGeneralLedger_filter(mStrStartDate, mStrEndDate)
 
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
