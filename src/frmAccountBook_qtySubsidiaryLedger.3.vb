@@ -94,6 +94,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
     Private Sub ShowFilterDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim f As frmAccountBook_qtySubsidiaryLedger_filter = New frmAccountBook_qtySubsidiaryLedger_filter(_startAccount, _endAccount, _startDate, _endDate, _flagState)
         f.ShowDialog()
+        f.Dispose()
     End Sub
     Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         WorkspaceHelpers.ShowWaiting("ChuaMoKhoa")
