@@ -116,11 +116,13 @@ Public Class frmAccountBook_subsidiaryLedger_filter
     Private Sub btnFindStartDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindStartDate.Click
         Dim frm As New frmSMInputDate(txtStartDate)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnFindEndDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindEndDate.Click
         Dim frm As New frmSMInputDate(txtEndDate)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnFindStartCode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindStartCode.Click
