@@ -139,6 +139,7 @@ Public Class frmAccountBook_trialBalance
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim frm As New frmAccountBook_trialBalance_filter(strStartDate, intCodeGrade, strCurrency)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
