@@ -128,6 +128,7 @@ Public Class frmAccountBook_voucherSummary
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Dim frmFilter As New frmAccountBook_voucherSummary_filter(mstrStartDate, mstrEndDate, mintScope)
         frmFilter.ShowDialog()
+        frmFilter.Dispose()
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
