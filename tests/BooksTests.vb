@@ -82,6 +82,26 @@ Public Class BooksTests
     End Sub
 
     <Fact>
+    Public Sub GeneralLedgerClickSelectsTheEntrysRowsPastARowWithoutAnId()
+        PostVouchers()
+        Using filter As New frmAccountBook_generalLedger_filter()
+            filter.Show()
+            filter.txtStartDate.Text = "2024-03-01"
+            filter.txtEndDate.Text = "2024-03-31"
+            filter.comboCodeGrade.Text = "2"
+            filter.btnFilter.PerformClick()
+        End Using
+        Dim book As frmAccountBook_generalLedger = WorkspaceHelpers.GeneralLedgerForm
+        Dim table As New DataTable
+        table.Columns.Add("col_HachToanID")
+        table.Rows.Add("J001") : table.Rows.Add(DBNull.Value) : table.Rows.Add("J001")
+        book.dgvDataList.DataSource = table
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(book.dgvDataList, {New DataGridViewCellEventArgs(0, 0)})
+        Assert.Equal(New Boolean() {True, False, True}, (From r As DataGridViewRow In book.dgvDataList.Rows Select r.Selected).ToArray())
+        book.Close()
+    End Sub
+
+    <Fact>
     Public Sub SubsidiaryLedgerOpensWithTheFiltersAccountAndPeriod()
         PostVouchers()
         Using filter As New frmAccountBook_subsidiaryLedger_filter("2024-03-01", "2024-03-31", frmAccountBook_generalLedger_filter.HomeCurrency, "1001", "1001", True, False, False, False, False)
@@ -127,6 +147,15 @@ Public Class BooksTests
         Assert.Equal(1, table.Count)
         Assert.Equal(0.0, table(0)("Debit")) : Assert.Equal(0.0, table(0)("ClosingCredit"))
         book.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TrialBalanceFilterListsEachCurrencyWithItsName()
+        PostVouchers()
+        Using filter As New frmAccountBook_trialBalance_filter()
+            filter.Show()
+            Assert.Contains("USD - (US dollar)", From item As Object In filter.comboCurrency.Items Select filter.comboCurrency.GetItemText(item))
+        End Using
     End Sub
 
     <Fact>
