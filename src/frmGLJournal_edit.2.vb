@@ -76,13 +76,13 @@ Partial Public Class frmGLJournal_edit
                 Me.btnInputUserDefine1.Image = img
                 Me.btnInputUserDefine2.Image = img
 
-                Dim fp As FileStream = New FileStream(Application.StartupPath & m_Images & "\confirm.gif", FileMode.Open)
+                Dim fp As FileStream = New FileStream(Application.StartupPath & m_Images & "\confirm.gif", FileMode.Open, FileAccess.Read)
                 ErrorIcon = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(fp))
                 fp.Close()
-                fp = New FileStream(Application.StartupPath & m_Images & "\confirmategh.gif", FileMode.Open)
+                fp = New FileStream(Application.StartupPath & m_Images & "\confirmategh.gif", FileMode.Open, FileAccess.Read)
                 WarningIcon = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(fp))
                 fp.Close()
-                fp = New FileStream(Application.StartupPath & m_Images & "\ellipsis.gif", FileMode.Open)
+                fp = New FileStream(Application.StartupPath & m_Images & "\ellipsis.gif", FileMode.Open, FileAccess.Read)
                 InfoIcon = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(fp))
                 fp.Close()
             Catch ex As Exception
