@@ -171,16 +171,17 @@ Public Class VoucherTests
     Public Sub VoucherTemplateSavesLoadsAndClears()
         Start()
         Using list As frmGLJournal = OpenList()
-            Dim day As String = "", attached As String = "", remark As String = ""
+            Dim day As String = "", attached As String = "", remark As String = "", amount As Object = Nothing
             WhenShown(Of frmGLJournal_edit)(Sub(editor)
                                                  For Each name As String In {"strAccountCode", "strDescription", "strDRCR", "curDRCR_original", "curExchangeAmount", "curDRAfterExchange", "curDRCR_FX_original", "curExchangeAmount_FX", "strBatchCode", "strExtra1", "strExtra2", "strExtra3", "strExtra4"}
                                                      editor.mDT_vouchersub.Columns.Add(name)
                                                  Next
-                                                 editor.mDT_vouchersub.Rows.Add("6421", "Rent")
+                                                 editor.mDT_vouchersub.Rows.Add("6421", "Rent", Nothing, Nothing, Nothing, "100")
                                                  editor.dtmDate.Text = "2024-06-30"
                                                  editor.intAttachVoucherNumber_header.Text = "3"
                                                  editor.strRemark.Text = "Monthly rent"
                                                  Raise(editor, "SaveVoucherEntries", EventArgs.Empty)
+                                                 amount = Query("SELECT curDRAfterExchange FROM temp_vouchersub").Rows(0)(0)
                                                  editor.strRemark.Text = ""
                                                  editor.intAttachVoucherNumber_header.Text = "0"
                                                  Raise(editor, "memory1Load_Click", EventArgs.Empty)
@@ -194,6 +195,7 @@ Public Class VoucherTests
             Assert.Equal("2024-06-30", day)
             Assert.Equal("3", attached)
             Assert.Equal("Monthly rent", remark)
+            Assert.Equal(100.0, CDbl(amount))
             Assert.Equal(0, Query("SELECT * FROM temp_vouchersub").Rows.Count)
         End Using
     End Sub
@@ -333,6 +335,12 @@ Public Class VoucherTests
             Raise(format, "nudRecordsInOnePage_MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         End Using
         Assert.Equal(8, AppData.VoucherDb.ReadMaxAttempts())
+        ' Changed with the arrow keys and closed, with no mouse release, the value is kept too.
+        Using format As New frmGLJournal_query_exportFormat
+            format.Show()
+            format.nudRecordsInOnePage.UpButton()
+        End Using
+        Assert.Equal(9, AppData.VoucherDb.ReadMaxAttempts())
     End Sub
 
     ' Two summaries typed in the grid: entering its new row, Mono's grid adds an empty row above the
