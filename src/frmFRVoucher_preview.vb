@@ -70,6 +70,7 @@ Public Class frmFRVoucher_preview
         ' only after the designer closes.
         Dim objFRVoucher_design As New frmFRVoucher_design(Me.strCurrentReportName)
         objFRVoucher_design.ShowDialog()
+        objFRVoucher_design.Dispose()
 
         Dim strAppPath As String = Application.StartupPath & "\Reports\Easy\" & Me.strCurrentReportName & ".frf"
 
@@ -228,6 +229,7 @@ Public Class frmFRVoucher_preview
 
         If FileHelper.FileExists(strAppPath) = False Then
             MessageBox.Show("Не сте избрали РАЗПЕЧАТВАЙ, а ЗАТВОРИ на Дизайнера!" & vbCrLf & "Възможно е да сте провалили тази форма - препоръчва се рестарт на програмата.", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         Dim strFileToSave As String = ""
