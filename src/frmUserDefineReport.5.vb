@@ -34,6 +34,7 @@ Partial Public Class frmUserDefineReport
             If strReportName.Length = 0 Then Exit Sub
 
             Helpers.WorkspaceHelpers.ShowWaiting("Saving designed report to file...")
+            Grid1.EndCurrentEdit()
 
             ' The file is written first because its bytes are read back into the FilePath field
             ' below. When this save fails, nothing reaches the database.
