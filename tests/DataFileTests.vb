@@ -257,6 +257,29 @@ Public Class DataFileTests
         form.Close()
     End Sub
 
+    ' The dialog's OK caption (a label, which takes no focus) works out the year-end values as
+    ' leaving a field does: 2 at 250 gives a year-end rate of 250.
+    <Fact>
+    Public Sub OpeningEnteredThroughTheOkCaptionGetsItsYearEnd()
+        OpenSession()
+        Dim form As frmGLInitialData = Global.SolleVik.My.MyProject.Forms.frmGLInitialData
+        form.Show()
+        Dim row As DataGridViewRow = form.dgvDataList.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("subj_code").Value) = "1111")
+        form.dgvDataList.CurrentCell = row.Cells("d_yy")
+        Application.DoEvents()
+        Using answerer As New ModalAnswerer("frmGLInitialData_auditItem",
+                                            Sub(dialog)
+                                                Dim item As frmGLInitialData_auditItem = CType(dialog, frmGLInitialData_auditItem)
+                                                item.sumInitialQty.Text = "2"
+                                                item.sumInitialRate.Text = "250"
+                                                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(item.labelOK, {EventArgs.Empty})
+                                            End Sub)
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.dgvDataList, {New DataGridViewCellEventArgs(row.Cells("d_yy").ColumnIndex, row.Index)})
+        End Using
+        Assert.Equal("250", CStr(row.Cells("year_rate").Value))
+        form.Close()
+    End Sub
+
     ' A new file's owner other than Owner holds the template owner's rights: logged in to the new
     ' file, the currency list (the setup wizard's step 5) saves a currency.
     <Fact>

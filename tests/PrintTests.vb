@@ -246,6 +246,72 @@ Public Class PrintTests
         End Using
     End Sub
 
+    ' The message box's one button (OK).
+    Private Shared Sub AnswerOK()
+        WhenShown(Function(f) f.GetType().Name = "MessageBoxForm",
+                  Sub(f) f.Controls.OfType(Of Button)().First().PerformClick())
+    End Sub
+
+    ' The layout file gone when the designer closes: a message, and the stored layout stays.
+    <Fact>
+    Public Sub ReportDesignWithoutItsLayoutFileIsRefused()
+        Start()
+        MakePrintFolders()
+        Using preview As New SolleVik.frmFRReport_preview()
+            preview.Show()
+            preview.ShowReport("rptGeneralLedger.frx", "Period")
+            File.Delete(Path.Combine(Application.StartupPath, "FormatPrint", "rptGeneralLedger.frx.frd"))
+            WhenShown(Function(f) TypeOf f Is SolleVik.frmFRReport_design,
+                      Sub(f)
+                          AnswerOK()
+                          f.Close()
+                      End Sub)
+            preview.btnDesignPrintFormat.PerformClick()
+        End Using
+        Assert.Equal(Layout, Field("SELECT ReportData FROM FormatPrintReports WHERE ReportName = 'rptGeneralLedger.frx'"))
+    End Sub
+
+    <Fact>
+    Public Sub VoucherDesignWithoutItsLayoutFileIsRefused()
+        Start()
+        MakePrintFolders()
+        Using preview As New SolleVik.frmFRVoucher_preview()
+            preview.Show()
+            preview.ShowVoucher("5", "12;")
+            File.Delete(Path.Combine(Application.StartupPath, "Reports", "Easy", "5.frf"))
+            WhenShown(Function(f) TypeOf f Is SolleVik.frmFRVoucher_design,
+                      Sub(f)
+                          AnswerOK()
+                          f.Close()
+                      End Sub)
+            preview.btnDesignPrintFormat.PerformClick()
+        End Using
+        Assert.Equal(Layout, Field("SELECT strDefinition FROM tblVouchers_Reports WHERE strVoucherName = '5'"))
+    End Sub
+
+    ' A report with no print format: the preview says so once and closes.
+    <Fact>
+    Public Sub ReportWithoutAFormatIsRefusedOnce()
+        Start()
+        Dim boxes As Integer = 0
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each shown As Form In New ArrayList(Application.OpenForms)
+                                       If shown.Visible AndAlso shown.GetType().Name = "MessageBoxForm" Then
+                                           boxes += 1
+                                           shown.DialogResult = DialogResult.OK
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Using preview As New SolleVik.frmFRReport_preview()
+            preview.Show()
+            preview.ShowReport("no such report")
+        End Using
+        timer.Dispose()
+        Assert.Equal(1, boxes)
+    End Sub
+
     ' The subsidiary ledger's grouped export reads the accounts and their lines from the data file
     ' and takes its headings from the ledger grid.
     <Fact>
