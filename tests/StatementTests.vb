@@ -95,6 +95,23 @@ Public Class StatementTests
         w.Close()
     End Sub
 
+    ' A year offset picked from the list goes into the account formula.
+    <Fact>
+    Public Sub FormulaWizardTakesAYearOffset()
+        Start()
+        Dim w As New frmUserDefineReport_formulaWizard()
+        w.Show()
+        w.strStartCode.Text = "1001"
+        w.strEndCode.Text = "1002"
+        For Each item As ListViewItem In w.listItemType.Items
+            item.Selected = (item.Text = "Column")
+        Next
+        w.txtYear.SelectedIndex = 0
+        w.btnEnterFormula1.PerformClick()
+        Assert.StartsWith("[1001]:[1002]AMT_AND_MOVE1", w.txtFormula.Text)
+        w.Close()
+    End Sub
+
     <Fact>
     Public Sub FormulaCellsAreWorkedOut()
         ' A formula cell as the sheet's calculation hands it on: mark, math functions, brackets.
