@@ -67,6 +67,7 @@ Public Class frmEmployee
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
+        If dgvDBList.RowCount = 0 Then Exit Sub
         ' mOperation is cleared before and after the modal dialog, so no value survives it.
         mOperation = ""
         Dim f As New frmEmployee_edit
