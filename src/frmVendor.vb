@@ -48,6 +48,7 @@ Public Class frmVendor
         My.Forms.frmMDI.mFormList.Add(Me)
     End Sub
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
+        If dgvDBList.RowCount = 0 Then Exit Sub
         mOperation = StringTable.StringTable.GetString(702392)
 
         Dim frm As New frmVendor_edit
