@@ -52,6 +52,7 @@ Public Class frmCustomer
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
+        If dgvDBList.RowCount = 0 Then Exit Sub
         mOperation = "u"
         Dim frm As New frmCustomer_edit : frm.ShowDialog()
         mOperation = ""
