@@ -49,6 +49,7 @@ Public Class frmAuditItem_userDefine1
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
+        If dgvDBList.RowCount = 0 Then Exit Sub
         ' Within this class, mOperation is non-empty only while the modal edit dialog is open. It
         ' is cleared once ShowDialog returns.
         mOperation = StringTable.StringTable.ConfigDescription(252196)
