@@ -61,6 +61,7 @@ Public Class frmAuditItem_userDefine2
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
+        If dgvDBList.RowCount = 0 Then Exit Sub
         '编辑
         mOperation = "edit"
         ' mOperation holds "add" or "edit" only while the modal dialog is open and is cleared when
