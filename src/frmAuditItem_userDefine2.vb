@@ -159,7 +159,7 @@ Public Class frmAuditItem_userDefine2
             UsageTelemetry.LogUsage(AuditLog.FormatRecordText(290, tb_item_id, "已被删除。"))
 
             Dim drArr As Data.DataRow()
-            drArr = SetupData.LookupTable.Select("item = '" & tb_item_id & "'")
+            drArr = SetupData.LookupTable.Select("item = '" & Replace(tb_item_id, "'", "''") & "'")
             drArr(0).Delete()
             ' AcceptChanges drops the deleted row outright, so the bound grid stops showing it.
             SetupData.LookupTable.AcceptChanges()
