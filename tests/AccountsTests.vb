@@ -219,6 +219,8 @@ Public Class AccountsTests
             Assert.Equal(DatabaseModule.DBName, info.txtDataFilePath.Text)
             Assert.Equal({"4", "2", "2", "2", "10", "4"}, {info.txtCode_1.Text, info.txtCode_2.Text, info.txtCode_3.Text, info.txtCode_4.Text, info.txtCode_all.Text, info.txtCode_end.Text})
             Assert.Equal("2", info.txtCode_used.Text)
+            ' Two vouchers, one of them with UnPost False.
+            Assert.Equal({"2", "1"}, {info.strVoucherNumber.Text, info.strUnpostVoucher.Text})
         End Using
     End Sub
 
@@ -259,6 +261,20 @@ Public Class AccountsTests
             defaults.Show()
             Assert.True(defaults.Visible)
             Assert.Equal(5L, CLng(defaults.intGLCloseRevenueExpenseCodeClass.SelectedValue))
+        End Using
+    End Sub
+
+    ' With no revenue-and-expense class on file the default accounts still open, offering none.
+    <Fact>
+    Public Sub DefaultAccountsOpenWithoutAnyClass()
+        Start()
+        Execute("DELETE FROM Account_Class")
+        Using defaults As New frmGLCode_default
+            defaults.Show()
+            Assert.True(defaults.Visible)
+            Assert.Equal(0, defaults.intGLCloseRevenueExpenseCodeClass.Items.Count)
+            ' Load ran to its end, which puts the form on the main window's list.
+            Assert.Contains(defaults, SolleVik.My.MyProject.Forms.frmMDI.mFormList.Cast(Of Form)())
         End Using
     End Sub
 

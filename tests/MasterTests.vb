@@ -346,6 +346,21 @@ Public Class MasterTests
                                          End Sub, Sub() CodeTableLoader.CodeTableLoader.SelectCompany("C001"))
     End Sub
 
+    ' OK on an item 2 without a value says so instead of failing.
+    <Fact>
+    Public Sub ItemTwoPickerRefusesAnItemWithoutAValue()
+        Start()
+        App.Setup.SetupData.LookupTable = New DataTable
+        App.Setup.SetupData.LookupTable.Columns.Add("UserDefine2")
+        App.Setup.SetupData.LookupTable.Rows.Add(DBNull.Value)
+        Modal("frmSMInputUserDefine2", Sub(f)
+                                           Dim picker As frmSMInputUserDefine2 = CType(f, frmSMInputUserDefine2)
+                                           picker.dgvDataList.Rows(0).Selected = True
+                                           Answer(DialogResult.OK, AddressOf picker.btnOK.PerformClick)
+                                           picker.Close()
+                                       End Sub, Sub() App.Setup.SetupData.EditUserDefine2(""))
+    End Sub
+
     <Fact>
     Public Sub OtherPickersHandBackTheCodeGivenWhenNothingIsPicked()
         Start()
