@@ -53,6 +53,7 @@ Public Class frmVendor
 
         Dim frm As New frmVendor_edit
         frm.ShowDialog()
+        frm.Dispose()
 
         ' mOperation is non-empty only while the modal edit dialog is open.
         mOperation = ""
@@ -69,6 +70,7 @@ Public Class frmVendor
 
         Dim ff As New frmVendor_edit
         ff.ShowDialog()
+        ff.Dispose()
 
         mOperation = ""
     End Sub
@@ -85,6 +87,7 @@ Public Class frmVendor
 
         Dim ff As New frmVendor_edit
         ff.ShowDialog()
+        ff.Dispose()
 
         mOperation = ""
     End Sub
