@@ -54,7 +54,7 @@ Public Class frmCustomer
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
         If dgvDBList.RowCount = 0 Then Exit Sub
         mOperation = "u"
-        Dim frm As New frmCustomer_edit : frm.ShowDialog()
+        Dim frm As New frmCustomer_edit : frm.ShowDialog() : frm.Dispose()
         mOperation = ""
     End Sub
 
@@ -69,7 +69,7 @@ Public Class frmCustomer
         End If
 
         mOperation = "c"
-        Dim frm As New frmCustomer_edit : frm.ShowDialog()
+        Dim frm As New frmCustomer_edit : frm.ShowDialog() : frm.Dispose()
         mOperation = ""
     End Sub
 
@@ -82,7 +82,7 @@ Public Class frmCustomer
         If dgvDBList.RowCount = 0 Then Exit Sub
 
         mOperation = "u"
-        Dim frm As New frmCustomer_edit : frm.ShowDialog()
+        Dim frm As New frmCustomer_edit : frm.ShowDialog() : frm.Dispose()
         mOperation = ""
     End Sub
 
