@@ -54,6 +54,7 @@ Public Class frmDepartment
 
         Dim c As New frmDepartment_edit
         c.ShowDialog()
+        c.Dispose()
         mOperation = ""
     End Sub
     Private Sub dgvDBList_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvDBList.CellPainting
@@ -63,6 +64,7 @@ Public Class frmDepartment
         mOperation = "Новый отдел"
         Dim c As New frmDepartment_edit
         c.ShowDialog()
+        c.Dispose()
         mOperation = ""
     End Sub
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
@@ -73,6 +75,7 @@ Public Class frmDepartment
         mOperation = "Изменить отдел"
         Dim c As New frmDepartment_edit
         c.ShowDialog()
+        c.Dispose()
         mOperation = ""
     End Sub
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
