@@ -68,6 +68,7 @@ Public Class frmAuditItem_userDefine2
         ' it returns.
         Dim vdlgDlg As New frmAuditItem_userDefine2_edit()
         vdlgDlg.ShowDialog()
+        vdlgDlg.Dispose()
         mOperation = ""
     End Sub
 
@@ -85,6 +86,7 @@ Public Class frmAuditItem_userDefine2
         mOperation = "add"
         Dim vdlgDlg As New frmAuditItem_userDefine2_edit()
         vdlgDlg.ShowDialog()
+        vdlgDlg.Dispose()
         mOperation = ""
     End Sub
 
@@ -99,6 +101,7 @@ Public Class frmAuditItem_userDefine2
         mOperation = "edit"
         Dim vdlgDlg As New frmAuditItem_userDefine2_edit()
         vdlgDlg.ShowDialog()
+        vdlgDlg.Dispose()
         mOperation = ""
     End Sub
 
