@@ -310,6 +310,7 @@ Public Class frmGLCode
         UsageTelemetry.LogUsage(AuditLog.FormatRecordText(307L, xstrCode, StringTable.StringTable.GetString(311698)))
 		Dim frmChild As New frmGLCode_edit
 		frmChild.ShowDialog(Me)
+		frmChild.Dispose()
         Me.CurrentOperation = ""
         Me.mstrCode = ""
 	End Sub
@@ -336,6 +337,7 @@ Public Class frmGLCode
         Me.mstrCode = xstrCode
         Dim frmChild As New frmGLCode_edit
         frmChild.ShowDialog(Me)
+        frmChild.Dispose()
         Me.CurrentOperation = ""
         Me.mstrCode = ""
     End Sub
@@ -366,6 +368,7 @@ Public Class frmGLCode
         Me.mstrCode = xstrCode
         Dim frmChild As New frmGLCode_edit
         frmChild.ShowDialog(Me)
+        frmChild.Dispose()
         Me.CurrentOperation = ""
         Me.mstrCode = ""
     End Sub
@@ -418,6 +421,7 @@ Public Class frmGLCode
         End Select
         Dim frmChild As New frmGLCode_edit
         frmChild.ShowDialog(Me)
+        frmChild.Dispose()
         Me.CurrentOperation = ""
         Me.mstrCode = ""
 	End Sub
@@ -566,10 +570,12 @@ Public Class frmGLCode
         End If
         Dim frmChild As New frmGLCode_default
         frmChild.ShowDialog(Me)
+        frmChild.Dispose()
     End Sub
     Private Sub btnCodeClass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditCodeClass.Click
         Dim frmChild As New frmGLCodeClass_edit
         frmChild.ShowDialog(Me)
+        frmChild.Dispose()
         DatabaseHelper.LoadCodeTable()
         LoadCodeClassButtons()
     End Sub
