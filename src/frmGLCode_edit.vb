@@ -999,6 +999,7 @@ Public Class frmGLCode_edit
 
         Dim obj As New frmSMCurrency
         obj.ShowDialog(Me)
+        obj.Dispose()
 
 
         Try
@@ -1020,6 +1021,7 @@ Public Class frmGLCode_edit
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetting.Click
         Dim obj As New frmAuditItem_UserDefineName
         obj.ShowDialog(Me)
+        obj.Dispose()
         Call LoadAuditItem_UserDefine()
 
     End Sub
@@ -1034,6 +1036,7 @@ Public Class frmGLCode_edit
 
         Dim obj As New frmSMUnit()
         obj.ShowDialog(Me)
+        obj.Dispose()
 
         '更新單位
         Try
