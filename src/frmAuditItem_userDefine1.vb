@@ -212,7 +212,7 @@ Public Class frmAuditItem_userDefine1
             ' The menu item's Name is the grid column name.
             dgvDBList.Columns(EasyToolStripMenuItem.Name).Visible = EasyToolStripMenuItem.Checked
         Catch
-
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".PropertyChanged", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
