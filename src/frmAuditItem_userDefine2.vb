@@ -259,6 +259,7 @@ Public Class frmAuditItem_userDefine2
             dr(0).AcceptChanges()
             dgvDBList.Columns.Item(toolItem.Name).Visible = toolItem.Checked
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ToolItemCheckChanged", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
