@@ -190,7 +190,9 @@ Public Class frmCustomer
             Helpers.WorkspaceHelpers.ItemAdapter.Update(Helpers.WorkspaceHelpers.LoadedItemTable) : rows(0).AcceptChanges()
             ' The menu item's Name is the FIELD_NAME, which must match the grid column name.
             Me.dgvDBList.Columns.Item(itemClicked.Name).Visible = itemClicked.Checked
-        Catch : End Try
+        Catch
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ContextMenuDGV_ItemClicked", MessageBoxIcon.Exclamation, False)
+        End Try
     End Sub
 
     Private Sub dgvDBList_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvDBList.ColumnHeaderMouseClick
