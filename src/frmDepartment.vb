@@ -187,7 +187,7 @@ Public Class frmDepartment
             ' change grid column visible property
             dgvDBList.Columns(mItem.Name).Visible = mItem.Checked
         Catch
-            ' do nothing
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".mStripItem_CheckedChanged", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
     Private Sub dgvDBList_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvDBList.ColumnHeaderMouseClick
