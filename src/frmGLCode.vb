@@ -233,6 +233,7 @@ Public Class frmGLCode
             Me.dgvAccountCode.Columns(obj.Name).Visible = obj.Checked
             Exit Sub
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ColumnMenuItem_CheckedChanged", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
     Private Sub dgvAccountCode_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvAccountCode.ColumnHeaderMouseClick
