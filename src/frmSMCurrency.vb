@@ -343,6 +343,7 @@ Public Class frmSMCurrency
             rows(0).AcceptChanges()
             dgvDataList.Columns(t.Name).Visible = t.Checked
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ColumnDisplayEvent", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
