@@ -199,6 +199,7 @@ Public Class frmSMInputEmployee
             ' The menu item Name is the FieldName, which must equal the grid column name.
             dgvTemp.Columns(tsmiTemp.Name).Visible = tsmiTemp.Checked
         Catch
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ColumnDisplay", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
