@@ -520,6 +520,7 @@ Public Class frmSMInputGLCode
             DR(0).AcceptChanges()
             dgvAccountCode.Columns(dmi.Name).Visible = dmi.Checked
         Catch
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".TSMI_CheckedChanged", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
