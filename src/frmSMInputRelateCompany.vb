@@ -228,7 +228,7 @@ Partial Public Class frmSMInputRelateCompany
 
             tempDataGridView.Columns.Item(itmselected.Name).Visible = itmselected.Checked
         Catch er As Exception
-
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ClickMenu_MnPrint1", MessageBoxIcon.Exclamation, False)
         End Try
 
     End Sub
