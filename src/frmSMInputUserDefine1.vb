@@ -190,8 +190,8 @@ Public Class frmSMInputUserDefine1
             Dim mnuItem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
             '' change Visible
             Dim rItem() As DataRow = Helpers.WorkspaceHelpers.LoadedItemTable.Select("ColumnID = " & mnuItem.Tag)
-            ' Assumes the ColumnID filter matches a row. An empty result throws, and the empty
-            ' Catch swallows it.
+            ' Assumes the ColumnID filter matches a row. An empty result throws, and the Catch
+            ' logs it.
             rItem(0).Item("Show") = mnuItem.Checked
 
             '' save to DB
@@ -205,6 +205,7 @@ Public Class frmSMInputUserDefine1
                 .Columns(mnuItem.Name).Visible = mnuItem.Checked
             End With
         Catch
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".curItem_CheckedChanged", MessageBoxIcon.Exclamation, False)
         End Try
 
     End Sub
