@@ -92,7 +92,7 @@ Public Class AlignButton
                            &HCC0020)
         ' The old bitmap must be selected back before DeleteDC. ReleaseHdc comes last, because the
         ' Graphics cannot be used between GetHdc and ReleaseHdc.
-        NativeMethods.SelectObject(jcDC, hOldBmp) : NativeMethods.DeleteDC(jcDC)
+        NativeMethods.DeleteObject(NativeMethods.SelectObject(jcDC, hOldBmp)) : NativeMethods.DeleteDC(jcDC)
         e.Graphics.ReleaseHdc(hTheDC)
 
     End Sub
@@ -210,7 +210,7 @@ Public Class AlignButton
         NativeMethods.DrawEdge(jcDC, rc, 5, 15)
         NativeMethods.BitBlt(hTheDC, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, jcDC, e.ClipRectangle.Left, e.ClipRectangle.Top, _
                            &HCC0020)
-        NativeMethods.SelectObject(jcDC, hOldBmp) : NativeMethods.DeleteDC(jcDC)
+        NativeMethods.DeleteObject(NativeMethods.SelectObject(jcDC, hOldBmp)) : NativeMethods.DeleteDC(jcDC)
         e.Graphics.ReleaseHdc(hTheDC)
     End Sub
 
