@@ -149,7 +149,7 @@ Public Class ToolBarControl
           e.ClipRectangle.Width, e.ClipRectangle.Height, S, _
           e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020)
       'Purge our off screen surface
-      NativeMethods.SelectObject(S, DC2)
+      NativeMethods.DeleteObject(NativeMethods.SelectObject(S, DC2))
       ' DC2 is selected back first, since GDI expects a memory DC's original object restored
       ' before deletion.
       NativeMethods.DeleteDC(S)
