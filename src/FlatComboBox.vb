@@ -194,7 +194,7 @@ Partial Public Class FlatComboBox
         NativeMethods.BitBlt(hdc, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, _
                 memDC, e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020)
         ' BM is selected back into the DC before the DC is deleted.
-        NativeMethods.SelectObject(memDC, BM)
+        NativeMethods.DeleteObject(NativeMethods.SelectObject(memDC, BM))
         NativeMethods.DeleteDC(memDC)
         NativeMethods.DeleteObject(hFont)
         e.Graphics.ReleaseHdc(hdc)
