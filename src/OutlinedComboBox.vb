@@ -16,7 +16,9 @@ Public Class OutlinedComboBox
 		
 		g = Graphics.FromHwnd(Me.Handle)
 		' Width and height minus one keep the right and bottom edges inside the client area.
-		g.DrawRectangle(New Pen(WorkspaceHelpers.DetailLineColor), Me.ClientRectangle.Left, Me.ClientRectangle.Top, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+		Using borderPen As New Pen(WorkspaceHelpers.DetailLineColor)
+			g.DrawRectangle(borderPen, Me.ClientRectangle.Left, Me.ClientRectangle.Top, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+		End Using
 		g.Dispose()
 	End Sub
 End Class
