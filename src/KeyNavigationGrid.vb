@@ -38,7 +38,9 @@ Public Class KeyNavigationGrid
             g = Graphics.FromHwnd(Me.Handle)
 
             ' uses g to draw the border
-            g.DrawRectangle(New Pen(WorkspaceHelpers.DetailLineColor), Me.ClientRectangle.Left, Me.ClientRectangle.Top, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+            Using borderPen As New Pen(WorkspaceHelpers.DetailLineColor)
+                g.DrawRectangle(borderPen, Me.ClientRectangle.Left, Me.ClientRectangle.Top, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+            End Using
 
             ' dispose g
             g.Dispose()
