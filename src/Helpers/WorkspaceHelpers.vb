@@ -1231,7 +1231,8 @@ Ctls() As Control) As Object
     If FileHelper.DirectoryExists(FOLDERTOOPEN) = True Then
       Try
         Process.Start(FOLDERTOOPEN)
-      Catch
+      Catch ex As Exception
+        MessageBox.Show(ex.Message, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       End Try
     Else
       MessageBox.Show("Directory not exists !", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -1245,7 +1246,8 @@ Ctls() As Control) As Object
     If FileHelper.FileExists(HELPFILE) = True Then
       Try
         Process.Start(HELPFILE)
-      Catch
+      Catch ex As Exception
+        MessageBox.Show(ex.Message, DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       End Try
     Else
       MessageBox.Show("Help file not exists !", DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
