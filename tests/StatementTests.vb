@@ -121,6 +121,16 @@ Public Class StatementTests
     <Fact>
     Public Sub AFormulaNotYetWorkedOutIsKeptForTheNextPass()
         Assert.Equal("=C5+1", OleDbLookups.LookupHelpers.EvaluateFormula("=C5+1"))
+        ' Also as the first value of a function's list.
+        Assert.Equal("=MAX(C5,1)", OleDbLookups.LookupHelpers.EvaluateFormula("=MAX(C5,1)"))
+    End Sub
+
+    <Fact>
+    Public Sub AReportsGridFileIsKeptAsWritten()
+        ' The report's grid file as its save reads it into FileContent and its open writes it out.
+        Dim file As String = IO.Path.Combine(TestSession.ProgramFolder, "report_grid.cel")
+        Assert.True(FileTextHelpers.FileHelper.WriteAllBytesToFile(file, New Byte() {1, 2, 3}))
+        Assert.Equal(New Byte() {1, 2, 3}, FileTextHelpers.FileHelper.ReadAllBytesFromFile(file))
     End Sub
 
     Private Shared Function ListedReports(ByVal list As frmUserDefineReport_manage) As DataTable
