@@ -16,6 +16,7 @@ Public Class AssetsTests
     ' name) holding the permissions the openers check, the panel's hidden key ('') among them.
     Private Shared Sub Start()
         TestSession.OpenData()
+        Security.RecordLookup.FilterValue = ""
         SolleVik.My.MyProject.Forms.frmMDI.mFormList = New ArrayList()
         Helpers.WorkspaceHelpers.LoadThemeColors()
         For Each key As String In {"0506", "", "GLJOURNAL_DISTRI_VOUCHER"}
