@@ -205,7 +205,9 @@ Partial Public Class frmAccountBook_codeBalance
             ' _activeGrid is the grid that was right-clicked, set in HandleCellMouseDown before
             ' the menu was shown.
             _activeGrid.Columns(AddMenu.Name).Visible = AddMenu.Checked
-        Catch : End Try
+        Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".HandleColumnMenuCheckedChanged", MessageBoxIcon.Exclamation, False)
+        End Try
     End Sub
 
     ''' <summary>
