@@ -445,6 +445,7 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
             ' Name is the column name.
             dgvMenuTemp.Columns(tmpMenuItem.Name).Visible = tmpMenuItem.Checked
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".mnuChangeVisibleColumn_Click", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
