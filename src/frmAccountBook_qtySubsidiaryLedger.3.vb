@@ -183,6 +183,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             ' before this menu can be opened.
             _activeGrid.Columns(tempItem.Name).Visible = tempItem.Checked
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".HandleColumnToggled", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
