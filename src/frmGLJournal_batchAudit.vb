@@ -698,6 +698,7 @@ Public Class frmGLJournal_batchAudit
             Me.mCurrentGrid.Columns(item.Name).Visible = item.Checked
 
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ItemCheck_Changed", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
