@@ -725,12 +725,13 @@ Public Class frmGLJournal_batchPost
             drTarget(0)("GL_Show_Hide") = mnuItem.Checked
 
             ' The show/hide flag is written to the database before the column changes. Any failure
-            ' leaves the column as it was, and the Catch swallows the error.
+            ' leaves the column as it was, and the Catch logs the error.
             WorkspaceHelpers.ItemAdapter.Update(WorkspaceHelpers.LoadedItemTable)
             drTarget(0).AcceptChanges()
             ' dgvSelected is the grid most recently right-clicked in ColumnHeaderMouseClick.
             Me.dgvSelected.Columns(mnuItem.Name).Visible = mnuItem.Checked
-        Catch Err As Exception
+        Catch Ex As Exception
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".mnumenuItemClick", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
