@@ -680,7 +680,7 @@ Public Class frmAccountBook_dailyReport
 
             dgvIsNothing.Columns(mnuItem.Name).Visible = mnuItem.Checked
         Catch
-
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ToolStripMenuItem_CheckedChanged", MessageBoxIcon.Exclamation, False)
         End Try
 
     End Sub
