@@ -243,7 +243,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             _activeGrid.Columns(aMI.Name).Visible = aMI.Checked
 
         Catch
-            '不處理
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".HandleColumnMenuItemChecked", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
