@@ -329,6 +329,7 @@ Public Class frmAccountBook_userDefineItem
 
             dgv_Active.Columns(ContextMenuItem.Name).Visible = ContextMenuItem.Checked
         Catch
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ContextMenuItem_CheckedChanged", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
