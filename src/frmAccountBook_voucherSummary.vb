@@ -202,6 +202,7 @@ Public Class frmAccountBook_voucherSummary
             dr(0).AcceptChanges()
             dgvDataList.Columns(ContextMenu.Name).Visible = ContextMenu.Checked
         Catch
+            AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".ContextMenuItem_CheckChanged", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
