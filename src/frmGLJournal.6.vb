@@ -215,7 +215,7 @@ Partial Public Class frmGLJournal
 
     ''' <summary>
     ''' Saves the new visibility for one column and then applies it to the grid. Errors are
-    ''' swallowed silently.
+    ''' logged.
     ''' </summary>
     Private Sub OnColumnVisibilityToggled(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
@@ -232,6 +232,7 @@ Partial Public Class frmGLJournal
             ' the menu.
             _currentGrid.Columns.Item(toggledItem.Name).Visible = toggledItem.Checked
         Catch ex As Exception
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".OnColumnVisibilityToggled", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
