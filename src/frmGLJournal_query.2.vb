@@ -40,7 +40,7 @@ Partial Public Class frmGLJournal_query
     End Sub
     ''' <summary>
     ''' Saves the new visibility to the item table and the database, then applies it to the grid. If
-    ''' no row matches, Dr(0) throws and the empty Catch leaves everything unchanged.
+    ''' no row matches, Dr(0) throws and the Catch logs it and leaves everything unchanged.
     ''' </summary>
     Private Sub OnColumnMenuItemToggled(ByVal e As Object, ByVal m As System.EventArgs)
         Try
@@ -61,6 +61,7 @@ Partial Public Class frmGLJournal_query
                 Me.dgvDataList_detail.Columns(mnuCheck.Name).Visible = mnuCheck.Checked
             End If
         Catch ex As Exception
+            Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ".OnColumnMenuItemToggled", MessageBoxIcon.Exclamation, False)
         End Try
     End Sub
 
