@@ -8,6 +8,7 @@ Partial Public Class frmGLJournal_edit
 		' account lookup list is hidden.
 		Dim dateDialog As New frmSMInputDate(dtmDate)
 		dateDialog.ShowDialog()
+		dateDialog.Dispose()
 		Try
 			intAttachVoucherNumber_header.Focus()
 			dgvAccountList.Visible = False
