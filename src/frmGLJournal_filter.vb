@@ -276,6 +276,7 @@ Public Class frmGLJournal_filter
     Private Sub SelectStartDate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectStartDate.Click
         Dim frm As New frmSMInputDate(dtmStartDate)
         frm.ShowDialog(Me)
+        frm.Dispose()
         ' After a date is picked, focus moves on to the next field in entry order.
         btnSelectEndDate.Focus()
     End Sub
@@ -283,6 +284,7 @@ Public Class frmGLJournal_filter
     Private Sub SelectEndDate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectEndDate.Click
         Dim frm As New frmSMInputDate(dtmEndDate)
         frm.ShowDialog(Me)
+        frm.Dispose()
         strRemark.Focus()
     End Sub
 
