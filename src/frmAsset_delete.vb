@@ -174,6 +174,7 @@ Public Class frmAsset_delete
     Private Sub btnInputReduceDate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInputReduceDate.Click
         Dim dd As New frmSMInputDate(Me.dtmReduceDate)
         dd.ShowDialog(Me)
+        dd.Dispose()
     End Sub
 
     Private Sub strReduceType_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles strReduceType.Enter
