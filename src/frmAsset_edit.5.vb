@@ -82,11 +82,13 @@ Partial Public Class frmAsset_edit
     Private Sub btnInputBuildDate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInputBuildDate.Click
         Dim dd As New frmSMInputDate(Me.dtmBuildDate)
         dd.ShowDialog(Me)
+        dd.Dispose()
     End Sub
 
     Private Sub btnInputAccountDate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInputAccountDate.Click
         Dim dd As New frmSMInputDate(Me.dtmAccountDate)
         dd.ShowDialog(Me)
+        dd.Dispose()
     End Sub
 
 End Class
