@@ -311,11 +311,11 @@ Partial Public Class frmAccountBook_codeBalance
         btnExport.ShowDropDown()
     End Sub
 
-    Private Sub PrintGridReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportDirect.Click
+    Private Sub btnExportDirect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportDirect.Click
         WorkspaceHelpers.ExportGridToExcel(dgvDataList, Me.Text, 1)
     End Sub
 
-    Private Sub HandleReloadClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportGroup.Click
+    Private Sub btnExportGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportGroup.Click
         ExportBalanceToExcel(False)
     End Sub
 End Class

@@ -279,15 +279,15 @@ Partial Public Class frmAccountBook_generalLedger
         btnExport.ShowDropDown()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles btnExportDirect.Click
+    Private Sub btnExportDirect_Click(sender As Object, e As EventArgs) Handles btnExportDirect.Click
         Helpers.WorkspaceHelpers.ExportGridToExcel(dgvDataList, Me.Text, 1)
     End Sub
-    Private Sub OnPrintNoPageBreakClick(sender As Object, e As EventArgs) Handles btnExportGroup.Click
+    Private Sub btnExportGroup_Click(sender As Object, e As EventArgs) Handles btnExportGroup.Click
         ' btnExportGroup passes False, and btnExportGroupPageBreak passes True.
         Call ExportGeneralLedger(False)
     End Sub
 
-    Private Sub OnPrintPageBreakClick(sender As Object, e As EventArgs) Handles btnExportGroupPageBreak.Click
+    Private Sub btnExportGroupPageBreak_Click(sender As Object, e As EventArgs) Handles btnExportGroupPageBreak.Click
         Call ExportGeneralLedger(True)
     End Sub
 

@@ -107,11 +107,11 @@ Partial Public Class frmAccountBook_multiColumnAccount
         btnExport.ShowDropDown()
     End Sub
 
-    Private Sub OnPrintRequested(sender As Object, e As EventArgs) Handles btnExportDirect.Click
+    Private Sub btnExportDirect_Click(sender As Object, e As EventArgs) Handles btnExportDirect.Click
         Call WorkspaceHelpers.ExportGridToExcel(dgvDataList, Me.Text, 1)
     End Sub
 
-    Private Sub OnLoadStageTick(sender As Object, e As EventArgs) Handles btnExportGroup.Click
+    Private Sub btnExportGroup_Click(sender As Object, e As EventArgs) Handles btnExportGroup.Click
         ' _currentIndex picks the export layout. Index 0 uses the second layout, 1 the third and 2
         ' the base one, and any other value exports nothing.
         If _currentIndex = 0 Then

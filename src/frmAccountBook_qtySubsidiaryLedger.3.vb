@@ -257,7 +257,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         Me.btnExport.ShowDropDown()
     End Sub
 
-    Private Sub HandlePrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportDirect.Click
+    Private Sub btnExportDirect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportDirect.Click
         WorkspaceHelpers.ExportGridToExcel(dgvDataList, Me.Text, 1)
     End Sub
     Private Sub btnExportGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportGroup.Click
@@ -265,7 +265,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
     End Sub
 
 
-    Private Sub HandlePageBreakPrint(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportGroupPageBreak.Click
+    Private Sub btnExportGroupPageBreak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportGroupPageBreak.Click
         ExportLedgerToExcel(True)
     End Sub
 End Class

@@ -323,19 +323,19 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         btnExport.ShowDropDown()
     End Sub
 
-    Private Sub HandlePrintRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExportDirect.Click
+    Private Sub btnExportDirect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExportDirect.Click
         Dim aDGV As DataGridView = dgvDataList
         ' Exports the entry grid as currently displayed, with its visible columns and any account
         ' filter.
         WorkspaceHelpers.ExportGridToExcel(aDGV, Me.Text, 1)
     End Sub
 
-    Private Sub HandleNoPageBreakPrint(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportGroup.Click
+    Private Sub btnExportGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportGroup.Click
         ' False exports without page breaks; the page-break variant below passes True.
         ExportSubsidiaryLedgerToExcel(False)
     End Sub
 
-    Private Sub HandlePageBreakPrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExportGroupPageBreak.Click
+    Private Sub btnExportGroupPageBreak_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExportGroupPageBreak.Click
         ExportSubsidiaryLedgerToExcel(True)
     End Sub
 

@@ -227,7 +227,7 @@ Public Class frmCustomer
         End Try
     End Sub
 
-    Private Sub frmGrid_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvDBList.Scroll, Me.ResizeEnd
+    Private Sub frmCustomer_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvDBList.Scroll, Me.ResizeEnd
         ' Repaints so the header painting stays correct after scrolling or resizing.
         Refresh()
     End Sub

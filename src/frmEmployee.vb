@@ -288,7 +288,7 @@ Public Class frmEmployee
     ''' <summary>
     ''' Repaints after a resize ends or the grid scrolls, so headers from CellPainting are redrawn.
     ''' </summary>
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd, dgvDBList.Scroll
+    Private Sub frmEmployee_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd, dgvDBList.Scroll
         Me.Refresh()
     End Sub
 End Class

@@ -227,7 +227,7 @@ Public Class frmGLPeriod_browse
     ''' <summary>
     ''' A full repaint after resizing or scrolling redraws the header icons and bars.
     ''' </summary>
-    Private Sub Form_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd, dgvPeriodList.Scroll
+    Private Sub frmGLPeriod_browse_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd, dgvPeriodList.Scroll
         Me.Refresh()
     End Sub
     ''' <summary>
