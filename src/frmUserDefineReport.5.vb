@@ -10,7 +10,7 @@ Partial Public Class frmUserDefineReport
     '-----------------------------------------------------------------------------------------------------------------------------
     ' #Save As
     '-----------------------------------------------------------------------------------------------------------------------------
-    Private Sub SaveReport(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnbtnSaveAs.Click
+    Private Sub mnbtnSaveAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnbtnSaveAs.Click
         Try
             Dim cdb As OleDbCommandBuilder
             Dim da As OleDbDataAdapter
