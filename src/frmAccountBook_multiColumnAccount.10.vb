@@ -13,7 +13,7 @@ Imports Text2
 Partial Public Class frmAccountBook_multiColumnAccount
     Inherits Form
 
-    Private Sub ExportAccountBookToExcel2()
+    Private Sub ExportAllColumnsToExcel()
         Dim irow As Long
         Dim icol As Long
         Dim rs As DataRow

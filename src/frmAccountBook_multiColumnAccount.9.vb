@@ -115,7 +115,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         ' _currentIndex picks the export layout. Index 0 uses the second layout, 1 the third and 2
         ' the base one, and any other value exports nothing.
         If _currentIndex = 0 Then
-            ExportAccountBookToExcel2()
+            ExportAllColumnsToExcel()
         ElseIf _currentIndex = 1 Then
             OutputToExcel()
         ElseIf _currentIndex = 2 Then

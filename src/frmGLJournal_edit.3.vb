@@ -301,14 +301,14 @@ Partial Public Class frmGLJournal_edit
 			Logging.AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & StringTable.StringTable.GetString(398812), MessageBoxIcon.Exclamation, True)
 		End Try
 
-		' Only the listed operation values reach a save: two share SaveJournal2, one uses
+		' Only the listed operation values reach a save: two share SaveNewJournal, one uses
 		' SaveJournal, and any other value saves nothing. An error in the commit step above is
 		' logged but does not stop this.
 		Select Case Helpers.WorkspaceHelpers.GlJournalForm.mOperation
 			Case StringTable.StringTable.GetString(398834), StringTable.StringTable.GetString(398844)
 				If ValidateJournal() Then
 					Helpers.WorkspaceHelpers.ShowWaiting(StringTable.StringTable.GetString(398866))
-					SaveJournal2()
+					SaveNewJournal()
 					Helpers.WorkspaceHelpers.HideWaiting()
 				End If
 			Case StringTable.StringTable.GetString(398902)

@@ -7,7 +7,7 @@ Partial Public Class frmGLJournal_edit
     ''' Saves the header and its lines in one transaction. If the save fails, it rolls back and
     ''' returns early, so the open list is not updated and the entry fields keep their values.
     ''' </summary>
-    Private Sub SaveJournal2()
+    Private Sub SaveNewJournal()
         Dim objconn As OleDbConnection
         Dim sql As String
         Dim cmd As OleDbDataAdapter

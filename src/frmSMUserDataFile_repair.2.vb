@@ -12,7 +12,7 @@ Partial Public Class frmSMUserDataFile_repair
     ''' file at FileName. Any failing step shows a message and returns False. It returns True
     ''' only after every table is written and both connections are closed.
     ''' </summary>
-    Private Function gCopyDataToNewColumns(ByVal FileName As String, ByVal NewFileName As String) As Boolean
+    Private Function CopyDataToNewColumns(ByVal FileName As String, ByVal NewFileName As String) As Boolean
 
         'copy data TO NEW COLUMNS tables
         Dim MyFileName As String

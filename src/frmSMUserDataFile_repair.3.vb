@@ -106,7 +106,7 @@ Partial Public Class frmSMUserDataFile_repair
 
         Helpers.WorkspaceHelpers.ShowWaiting("Make copy")
         ' The waiting indicator is hidden in both branches before a message box is shown.
-        If gCopyDataToNewColumns(txtOldDataFile.Text, txtNewDataFile.Text) Then
+        If CopyDataToNewColumns(txtOldDataFile.Text, txtNewDataFile.Text) Then
             Helpers.WorkspaceHelpers.HideWaiting()
             MsgBox(Logging.AuditLog.FormatRecordText(462, StringTable.StringTable.GetString(555294), StringTable.StringTable.GetString(555304)), MsgBoxStyle.Information, AppConfig.DatabaseModule.Title)
             ' Clearing both paths means a second click stops at the empty-source check instead of

@@ -12,7 +12,7 @@ Partial Public Class frmSMUserDataFile_upgrade
     ''' and returns False. Nothing is rolled back, so a False result can leave a partly filled file
     ''' at DestPath.
     ''' </summary>
-    Private Function UpgradeUserDataFile2(ByVal SourcePath As String, ByVal DestPath As String) As Boolean
+    Private Function UpgradeVersion7File(ByVal SourcePath As String, ByVal DestPath As String) As Boolean
         Try
             ' CopyFile is called without the overwrite flag, so it throws when DestPath already
             ' exists; the caller must pass a path that does not yet exist. A missing template in
@@ -1009,7 +1009,7 @@ Partial Public Class frmSMUserDataFile_upgrade
 
             ' Assigning to the function name sets the return value, which the caller reads once
             ' End Try is passed.
-            UpgradeUserDataFile2 = True
+            UpgradeVersion7File = True
 
         Catch oErr As Exception
             ' Inside the Catch, Err.Description holds the message of the exception that was
@@ -1019,7 +1019,7 @@ Partial Public Class frmSMUserDataFile_upgrade
             sConDest.Close()
             ' Rows inserted by blocks that finished before the failure remain in the new file.
             ' Only the old file's rows are left as they were.
-            UpgradeUserDataFile2 = False
+            UpgradeVersion7File = False
 
         End Try
 

@@ -87,7 +87,7 @@ Partial Class frmSMUserDataFile_upgrade
         ' versions; "5.00" becomes 5.
         Dim V As Double = Math.Round(CDbl(DatabaseModule.GetDataVersion(txtOldDataFile.Text)), 2)
         ' Each version joins the chain at its own step. 5 runs all four conversions, 6 skips the
-        ' first, 7 starts at UpgradeUserDataFile2 and 8 runs only the migration.
+        ' first, 7 starts at UpgradeVersion7File and 8 runs only the migration.
         If V = 5 Then
             nSrcFile = txtOldDataFile.Text
 
@@ -102,7 +102,7 @@ Partial Class frmSMUserDataFile_upgrade
                 If (UpgradeDb(nSrcFile, nDestFile)) Then
                     nSrcFile = nDestFile
                     nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
-                    If (UpgradeUserDataFile2(nSrcFile, nDestFile)) Then
+                    If (UpgradeVersion7File(nSrcFile, nDestFile)) Then
                         nSrcFile = nDestFile
                         nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
                         If (MigrateUserDataFile(nSrcFile, nDestFile)) Then
@@ -121,7 +121,7 @@ Partial Class frmSMUserDataFile_upgrade
             If (UpgradeDb(nSrcFile, nDestFile)) Then
                 nSrcFile = nDestFile
                 nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
-                If (UpgradeUserDataFile2(nSrcFile, nDestFile)) Then
+                If (UpgradeVersion7File(nSrcFile, nDestFile)) Then
                     nSrcFile = nDestFile
                     nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
                     If (MigrateUserDataFile(nSrcFile, nDestFile)) Then
@@ -133,7 +133,7 @@ Partial Class frmSMUserDataFile_upgrade
         ElseIf V = 7 Then
             nSrcFile = txtOldDataFile.Text
             nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
-            If (UpgradeUserDataFile2(nSrcFile, nDestFile)) Then
+            If (UpgradeVersion7File(nSrcFile, nDestFile)) Then
                 nSrcFile = nDestFile
                 nDestFile = Application.StartupPath & "\finance\tmp_" & Now.Hour.ToString & Now.Minute.ToString & Now.Second.ToString & Now.Millisecond.ToString & ".mdb"
                 If (MigrateUserDataFile(nSrcFile, nDestFile)) Then
