@@ -20,7 +20,7 @@ Public Class ExpressionEvaluator
     ''' so "&lt;&gt;", "&gt;=" and "&lt;=" must stay before "&gt;" and "&lt;", and "LOG10" before
     ''' "LOG".
     ''' </summary>
-    Private Shared FunctionKK(,) As Object = { _
+    Private Shared TokenPriorities(,) As Object = { _
             {",", 0}, _
             {"=", 1}, {"<>", 1}, {">=", 1}, {"<=", 1}, {">", 1}, {"<", 1}, _
             {"+", 2}, {"-", 2}, _
@@ -74,18 +74,18 @@ Public Class ExpressionEvaluator
     End Sub
 
     Private Shared Function Find_P(ByVal FunctionName As String) As Integer
-        For i As Integer = 0 To FunctionKK.GetLength(0) - 1
-            If CStr(FunctionKK(i, 0)) = FunctionName Then
-                Return CInt(FunctionKK(i, 1)) 'found
+        For i As Integer = 0 To TokenPriorities.GetLength(0) - 1
+            If CStr(TokenPriorities(i, 0)) = FunctionName Then
+                Return CInt(TokenPriorities(i, 1)) 'found
             End If
         Next
         Return -1 'not found
     End Function
 
     Private Shared Function Find_F(ByVal expression As String) As String
-        For i As Integer = 0 To FunctionKK.GetLength(0) - 1
-            If expression.StartsWith(CStr(FunctionKK(i, 0))) Then
-                Return CStr(FunctionKK(i, 0)) 'found
+        For i As Integer = 0 To TokenPriorities.GetLength(0) - 1
+            If expression.StartsWith(CStr(TokenPriorities(i, 0))) Then
+                Return CStr(TokenPriorities(i, 0)) 'found
             End If
         Next
         Return Nothing 'not found
@@ -185,10 +185,10 @@ Public Class ExpressionEvaluator
         If p = -1 Then
             Throw New Exception("Can't calculate '" & ExpressionOrig & "'. Can't find closing bracket ')'")
         End If
-        Dim KK = expr2.Substring(0, p) ' 1 function argument 
+        Dim functionArgument = expr2.Substring(0, p) ' 1 function argument 
         ' When the closing bracket ends the text, the function value is the whole result.
         If p = expr2.Length - 1 Then
-            Return Calc(myCurrentFunction, KK)
+            Return Calc(myCurrentFunction, functionArgument)
         End If
         ' EVAL
         Dim x1 As String = ""
@@ -198,7 +198,7 @@ Public Class ExpressionEvaluator
         r1 = ""
         expr2 = expr2.Substring(p + 1, expr2.Length - p - 1) ' cut first arg 
         Next_F_A(expr2, x1, r1, x3)
-        x2 = Calc(myCurrentFunction, KK)
+        x2 = Calc(myCurrentFunction, functionArgument)
         ' Intermediate results are passed on as text and parsed again; ToString and Parse both use
         ' the current culture.
         myCurrentArg = x2(x2.Length - 1).ToString()
@@ -214,19 +214,19 @@ Public Class ExpressionEvaluator
 
     'find first-last bracket in normal operation
     Private Function Find_Right_Bracket(ByVal expression As String) As Integer
-        Dim KK As Integer = 0
+        Dim bracketLevel As Integer = 0
         For i As Integer = 0 To expression.Length - 1
             If expression.Chars(i) = ")"c Then
                 ' closing bracket levels 0 or 1
-                If KK = 0 Then
+                If bracketLevel = 0 Then
                     Return i
                 Else
-                    KK -= 1
+                    bracketLevel -= 1
                 End If
             End If
 
             If expression.Chars(i) = "("c Then
-                KK += 1 ' open brackets level 
+                bracketLevel += 1 ' open brackets level 
             End If
         Next
         Return -1
