@@ -11,7 +11,7 @@ Public Class frmCustomer_edit
 	' columns of CodeTableLoader.Codes that the customer grid shows.
 	Private Const TABLE_CUSTOMER As String = "customers"
 	Private Const CUSTOMER_ID As String = "customer_id"
-	Private Const ABBREVIAION As String = "abbreviation"
+	Private Const ABBREVIATION As String = "abbreviation"
 	Private Const FULLNAME As String = "fullname"
 	Private Const CUSTOMER_TYPE As String = "customer_type"
 	Private Const ADDRESS As String = "address"
@@ -89,7 +89,7 @@ Public Class frmCustomer_edit
 				Me.strCustomerID.Text = CStr(r.Cells(CUSTOMER_ID).Value)
 
 				'If is Null change to ""
-				Me.strAbbrName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ABBREVIAION).Value, ""))
+				Me.strAbbrName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ABBREVIATION).Value, ""))
 				Me.strFullName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(FULLNAME).Value, ""))
 				Me.strCustomerType.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(CUSTOMER_TYPE).Value, ""))
 				Me.strAddress.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ADDRESS).Value, ""))
@@ -113,7 +113,7 @@ Public Class frmCustomer_edit
 				strNote.ReadOnly = True
 
 				Me.strCustomerID.Text = CStr(r.Cells(CUSTOMER_ID).Value)
-				Me.strAbbrName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ABBREVIAION).Value, ""))
+				Me.strAbbrName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ABBREVIATION).Value, ""))
 				Me.strFullName.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(FULLNAME).Value, ""))
 				Me.strCustomerType.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(CUSTOMER_TYPE).Value, ""))
 				Me.strAddress.Text = CStr(Global.DataConversion.ImeHelper.ToNumberOrDefault(r.Cells(ADDRESS).Value, ""))
@@ -220,7 +220,7 @@ Public Class frmCustomer_edit
 			_Row(CUSTOMER_ID) = strCustomerID.Text
 			' Blank fields are stored as DBNull in the database, but as "" in the in-memory Codes
 			' row below.
-			_Row(ABBREVIAION) = IIf(strAbbrName.TextLength() = 0, System.DBNull.Value, strAbbrName.Text)
+			_Row(ABBREVIATION) = IIf(strAbbrName.TextLength() = 0, System.DBNull.Value, strAbbrName.Text)
 			_Row(FULLNAME) = IIf(strFullName.TextLength() = 0, System.DBNull.Value, strFullName.Text)
 			' The combo's Text, meaning the caption shown or typed, is stored, not its ValueMember
 			' code. It is stored even when empty, not turned into DBNull.
@@ -240,7 +240,7 @@ Public Class frmCustomer_edit
 			_Row = Global.CodeTableLoader.CodeTableLoader.Codes.NewRow()
 
 			_Row(CUSTOMER_ID) = strCustomerID.Text
-			_Row(ABBREVIAION) = strAbbrName.Text
+			_Row(ABBREVIATION) = strAbbrName.Text
 			_Row(FULLNAME) = strFullName.Text
 			_Row(CUSTOMER_TYPE) = strCustomerType.Text
 			_Row(ADDRESS) = strAddress.Text
@@ -297,7 +297,7 @@ Public Class frmCustomer_edit
 			_Row = _Table.Rows(0)
 
 			'Update data
-			_Row(ABBREVIAION) = IIf(strAbbrName.TextLength = 0, System.DBNull.Value, strAbbrName.Text)
+			_Row(ABBREVIATION) = IIf(strAbbrName.TextLength = 0, System.DBNull.Value, strAbbrName.Text)
 			_Row(FULLNAME) = IIf(strFullName.TextLength = 0, System.DBNull.Value, strFullName.Text)
 			_Row(CUSTOMER_TYPE) = strCustomerType.Text
 			_Row(ADDRESS) = IIf(strAddress.TextLength = 0, System.DBNull.Value, strAddress.Text)
@@ -317,7 +317,7 @@ Public Class frmCustomer_edit
 			_RowFind = Global.CodeTableLoader.CodeTableLoader.Codes.Select("customer_id='" & strCustomerID.Text.Replace("'", "''") & "'")
 			_Row = _RowFind(0)
 
-			_Row(ABBREVIAION) = CStr(strAbbrName.Text)
+			_Row(ABBREVIATION) = CStr(strAbbrName.Text)
 			_Row(FULLNAME) = CStr(strFullName.Text)
 			_Row(CUSTOMER_TYPE) = CStr(strCustomerType.Text)
 			_Row(ADDRESS) = CStr(strAddress.Text)
