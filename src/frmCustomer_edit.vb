@@ -317,13 +317,13 @@ Public Class frmCustomer_edit
 			_RowFind = Global.CodeTableLoader.CodeTableLoader.Codes.Select("customer_id='" & strCustomerID.Text.Replace("'", "''") & "'")
 			_Row = _RowFind(0)
 
-			_Row(ABBREVIATION) = CStr(strAbbrName.Text)
-			_Row(FULLNAME) = CStr(strFullName.Text)
-			_Row(CUSTOMER_TYPE) = CStr(strCustomerType.Text)
-			_Row(ADDRESS) = CStr(strAddress.Text)
-			_Row(PHONE) = CStr(strPhone.Text)
-			_Row(WEBSITE) = CStr(strWebSite.Text)
-			_Row(NOTE) = CStr(strNote.Text)
+			_Row(ABBREVIATION) = strAbbrName.Text
+			_Row(FULLNAME) = strFullName.Text
+			_Row(CUSTOMER_TYPE) = strCustomerType.Text
+			_Row(ADDRESS) = strAddress.Text
+			_Row(PHONE) = strPhone.Text
+			_Row(WEBSITE) = strWebSite.Text
+			_Row(NOTE) = strNote.Text
 
 			''---------------------------------------------------------------------------
 			Global.CodeTableLoader.CodeTableLoader.Codes.AcceptChanges()

@@ -43,7 +43,7 @@ Partial Public Class frmGLJournal_edit
             ' only the added row.
             cmd.Fill(DT)
             NewDataRow = DT.NewRow
-            NewDataRow.Item(Global.StringTable.StringTable.GetString(400292)) = CStr(strJournalID.Text)
+            NewDataRow.Item(Global.StringTable.StringTable.GetString(400292)) = strJournalID.Text
             NewDataRow.Item(Global.StringTable.StringTable.GetString(400320)) = CDate(dtmDate.Text)
             NewDataRow.Item(Global.StringTable.StringTable.GetString(400338)) = Calendar.DateFormatter.FormatDate(CDate(dtmDate.Text))
             ' Only the database copy is cut to 75 characters. The open list row below gets the
@@ -72,7 +72,7 @@ Partial Public Class frmGLJournal_edit
                 ' still saved with no lines.
                 If Not Global.DataConversion.ImeHelper.IsEmptyValue(mDT_vouchersub.Rows(i).Item(Global.StringTable.StringTable.GetString(400680))) Then
                     NewDataRow_2 = DT_2.NewRow
-                    NewDataRow_2.Item(Global.StringTable.StringTable.GetString(400708)) = CStr(strJournalID.Text)
+                    NewDataRow_2.Item(Global.StringTable.StringTable.GetString(400708)) = strJournalID.Text
                     NewDataRow_2.Item(Global.StringTable.StringTable.GetString(400736)) = mDT_vouchersub.Rows(i).Item(Global.StringTable.StringTable.GetString(400758))
                     NewDataRow_2.Item(Global.StringTable.StringTable.GetString(400780)) = mDT_vouchersub.Rows(i).Item(Global.StringTable.StringTable.GetString(400808))
                     ' This reads back a column of the new row, so that column must be assigned
@@ -126,7 +126,7 @@ Partial Public Class frmGLJournal_edit
             ' This mirrors the saved header into the open journal list. A failure here is only
             ' logged, because the database rows are already committed.
             NewDataRow = Global.Helpers.WorkspaceHelpers.GlJournalForm.mDT_voucherMain.NewRow
-            NewDataRow.Item(Global.StringTable.StringTable.GetString(401822)) = CStr(strJournalID.Text)
+            NewDataRow.Item(Global.StringTable.StringTable.GetString(401822)) = strJournalID.Text
             NewDataRow.Item(Global.StringTable.StringTable.GetString(401850)) = CDate(dtmDate.Text)
             NewDataRow.Item(Global.StringTable.StringTable.GetString(401868)) = Calendar.DateFormatter.FormatDate(CDate(dtmDate.Text))
             NewDataRow.Item(Global.StringTable.StringTable.GetString(401898)) = strRemark.Text

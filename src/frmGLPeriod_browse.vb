@@ -210,7 +210,7 @@ Public Class frmGLPeriod_browse
                 ' rounded to whole pixels. A 200-pixel cell with value 3 and a maximum of 12 gets
                 ' a 50-pixel bar.
                 Dim fBarWidth As Integer = e.CellBounds.Width * (e.Value / bytP_MaxCredit)
-                e.Graphics.FillRectangle(Brushes.Pink, New Rectangle(e.CellBounds.Left, e.CellBounds.Top + CInt(8), fBarWidth, e.CellBounds.Height - 16))
+                e.Graphics.FillRectangle(Brushes.Pink, New Rectangle(e.CellBounds.Left, e.CellBounds.Top + 8, fBarWidth, e.CellBounds.Height - 16))
 
                 ' These are the requested parts not yet painted, so nothing is drawn twice.
                 Dim paintFlag As DataGridViewPaintParts = CType(e.PaintParts And Not (paintParts), DataGridViewPaintParts)
