@@ -154,7 +154,6 @@ Partial Public Class frmAccountBook_multiColumnAccount
         Dim wkAccountBalanceAdapter As OleDbDataAdapter
         Dim wkSourceTable As DataTable
         Dim wkSql As String
-        Dim wkAccountPeriod As String = _accountFilter
         Dim i As Int16
         Dim wkDataRow As DataRow
 
@@ -162,7 +161,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
                 "借方期首残高,貸方期首残高," & _
                 "借方発生額,貸方発生額" & _
                 " FROM 科目員数表 WHERE 日付='" & wkDate & _
-                "' AND 会計期間='" & Replace(wkAccountPeriod, "'", "''") & _
+                "' AND 会計期間='" & Replace(_accountFilter, "'", "''") & _
                 "' Order by 集計体系番号 asc,内部ID asc"
         wkAccountBalanceAdapter = New OleDbDataAdapter(wkSql, DatabaseModule.OpenUseConn())
         wkSourceTable = New DataTable

@@ -324,10 +324,9 @@ Partial Public Class frmAccountBook_subsidiaryLedger
     End Sub
 
     Private Sub btnExportDirect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExportDirect.Click
-        Dim aDGV As DataGridView = dgvDataList
         ' Exports the entry grid as currently displayed, with its visible columns and any account
         ' filter.
-        WorkspaceHelpers.ExportGridToExcel(aDGV, Me.Text, 1)
+        WorkspaceHelpers.ExportGridToExcel(dgvDataList, Me.Text, 1)
     End Sub
 
     Private Sub btnExportGroup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExportGroup.Click

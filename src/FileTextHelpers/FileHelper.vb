@@ -69,10 +69,9 @@ Module FileHelper
     End Function
     Function ReadAllBytesFromFile(ByVal e As String) As Byte()
         'carrega um arquivo  e o retorna em bytes
-        Dim nameF As String = e
         Dim FileStreami As System.IO.FileStream
         Try
-            FileStreami = New System.IO.FileStream(nameF, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            FileStreami = New System.IO.FileStream(e, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim OFile(FileStreami.Length - 1) As Byte
             FileStreami.Read(OFile, 0, FileStreami.Length)
             FileStreami.Close()
