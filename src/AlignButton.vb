@@ -65,7 +65,7 @@ Public Class AlignButton
         ' Copies the gradient already painted on screen into the memory DC, so the frames and
         ' icons draw over it.
         NativeMethods.BitBlt(jcDC, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hTheDC, e.ClipRectangle.Left, e.ClipRectangle.Top, _
-                           &HCC0020)
+                           NativeMethods.SrcCopyRop)
         '画边框
         Select Case m_iIndex
             Case Is = 0
@@ -83,13 +83,13 @@ Public Class AlignButton
                 GraphicsUtils.DrawFramedRectangle(jcDC, 22, 0, m_iBtnWidth - 3, m_iHeight, m_clrBack, m_clrRightLight, False, 1)
         End Select
         GraphicsUtils.DrawBitmapStretched(jcDC, 3, 3, m_iBtnWidth, m_iBtnHeight, m_bmpIcons, iSplitLine * m_iBtnWidth, iBtnSide * m_iBtnHeight, m_iBtnWidth, m_iBtnHeight, _
-        &HCC0020)
+        NativeMethods.SrcCopyRop)
         ' SRCAND keeps the background wherever the arrow bitmap is white.
         GraphicsUtils.DrawBitmapStretched(jcDC, 26, 10, m_iSplitWidth, m_iSplitHeight, m_bmpSplit, 0, 0, m_iSplitWidth, m_iSplitHeight, _
         &H8800C6)
 
         NativeMethods.BitBlt(hTheDC, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, jcDC, e.ClipRectangle.Left, e.ClipRectangle.Top, _
-                           &HCC0020)
+                           NativeMethods.SrcCopyRop)
         ' The old bitmap must be selected back before DeleteDC. ReleaseHdc comes last, because the
         ' Graphics cannot be used between GetHdc and ReleaseHdc.
         NativeMethods.DeleteObject(NativeMethods.SelectObject(jcDC, hOldBmp)) : NativeMethods.DeleteDC(jcDC)
@@ -190,7 +190,7 @@ Public Class AlignButton
                 ' Cells sit 28 pixels apart across and 27 down, inside an 8-pixel margin.
                 GraphicsUtils.DrawBitmapStretched(jcDC, 8 + iX * 28, 8 + iY * 27, m_iBtnWidth, m_iBtnHeight, m_bmpIcons, iX * m_iBtnWidth, iY * m_iBtnHeight, _
                               m_iBtnWidth, m_iBtnHeight, _
-                              &HCC0020)
+                              NativeMethods.SrcCopyRop)
             Next iX
         Next iY
 
@@ -200,16 +200,16 @@ Public Class AlignButton
             3, 8 + m_iThisX * 28 + m_iBtnWidth + 3, 8 + m_iThisY * 27 + m_iBtnHeight + 3)
             ' Sunken edge while pressed, raised edge on hover.
             If m_bDown Then
-                NativeMethods.DrawEdge(jcDC, rc, 2, 15)
+                NativeMethods.DrawEdge(jcDC, rc, 2, NativeMethods.BorderAll)
             Else
-                NativeMethods.DrawEdge(jcDC, rc, 4, 15)
+                NativeMethods.DrawEdge(jcDC, rc, 4, NativeMethods.BorderAll)
             End If
         End If
 
         NativeMethods.SetRect(rc, 0, 0, PictureBox1.Width, PictureBox1.Height)
-        NativeMethods.DrawEdge(jcDC, rc, 5, 15)
+        NativeMethods.DrawEdge(jcDC, rc, 5, NativeMethods.BorderAll)
         NativeMethods.BitBlt(hTheDC, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, jcDC, e.ClipRectangle.Left, e.ClipRectangle.Top, _
-                           &HCC0020)
+                           NativeMethods.SrcCopyRop)
         NativeMethods.DeleteObject(NativeMethods.SelectObject(jcDC, hOldBmp)) : NativeMethods.DeleteDC(jcDC)
         e.Graphics.ReleaseHdc(hTheDC)
     End Sub

@@ -109,7 +109,7 @@ Public Class BorderButton
 
         ' Copies the painted gradient into the memory DC so frames and icons are drawn over it;
         ' the result is copied back for the clip area only.
-        NativeMethods.BitBlt(hdcMem, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hdcCR, e.ClipRectangle.Left, e.ClipRectangle.Top, 13369376)
+        NativeMethods.BitBlt(hdcMem, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hdcCR, e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop)
 
         Select Case curActiveStatus
             Case 0
@@ -132,7 +132,7 @@ Public Class BorderButton
 
         GraphicsUtils.DrawBitmapStretched(hdcMem, 4, 4, 13, 13, bmpBtnImgs, capPos * 13, imgPos * 13, 13, 13, 8913094)
         GraphicsUtils.DrawBitmapStretched(hdcMem, 26, 10, 5, 3, bmpBtnCapt, 0, 0, 5, 3, 8913094)
-        NativeMethods.BitBlt(hdcCR, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hdcMem, e.ClipRectangle.Left, e.ClipRectangle.Top, 13369376)
+        NativeMethods.BitBlt(hdcCR, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hdcMem, e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop)
 
         ' The previous bitmap must be selected back before the DC is deleted.
         NativeMethods.DeleteObject(NativeMethods.SelectObject(hdcMem, hBmpOld))
@@ -279,16 +279,16 @@ Public Class BorderButton
                 NativeMethods.SetRect(rect, 8 + hotPictIdx * 25 - 3, _
                 8 + hotPictIdy * 25 - 3, 8 + hotPictIdx * 25 + 13 + 3, 8 + hotPictIdy * 25 + 13 + 3)
                 If popUpHoov Then
-                    NativeMethods.DrawEdge(hdcMem, rect, 2, 15)
+                    NativeMethods.DrawEdge(hdcMem, rect, 2, NativeMethods.BorderAll)
                 Else
-                    NativeMethods.DrawEdge(hdcMem, rect, 4, 15)
+                    NativeMethods.DrawEdge(hdcMem, rect, 4, NativeMethods.BorderAll)
                 End If
         End Select
 
         NativeMethods.SetRect(rect, 0, 0, PictureBox1.Width, PictureBox1.Height)
-        NativeMethods.DrawEdge(hdcMem, rect, 5, 15)
+        NativeMethods.DrawEdge(hdcMem, rect, 5, NativeMethods.BorderAll)
 
-        NativeMethods.BitBlt(hdcCR, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hdcMem, e.ClipRectangle.Left, e.ClipRectangle.Top, 13369376)
+        NativeMethods.BitBlt(hdcCR, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, hdcMem, e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop)
 
         NativeMethods.DeleteObject(NativeMethods.SelectObject(hdcMem, hBmpOld))
         NativeMethods.DeleteDC(hdcMem)

@@ -135,7 +135,7 @@ Public Class ColorButton
         ' of the clip area, so the GDI drawing lands on top of the gradient.
         CTRL_hDC = e.Graphics.GetHdc
         CTRL_hDCBack = GraphicsUtils.CreateMemoryDC(CTRL_hDC, Me.ClientSize.Width, Me.ClientSize.Height, CTRL_hTemp)
-        NativeMethods.BitBlt(CTRL_hDCBack, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, CTRL_hDC, e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020) 'SRCCOPY
+        NativeMethods.BitBlt(CTRL_hDCBack, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, CTRL_hDC, e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop) 'SRCCOPY
 
         'hover color
         Select Case CurrentMouseOverState
@@ -167,7 +167,7 @@ Public Class ColorButton
         'draw bar
         GraphicsUtils.DrawFramedRectangle(CTRL_hDCBack, 3, 15, 16, 3, _PopupColor, _PopupColor, False, 1)
         'output to screen
-        NativeMethods.BitBlt(CTRL_hDC, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, CTRL_hDCBack, e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020) 'SRCCOPY
+        NativeMethods.BitBlt(CTRL_hDC, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, CTRL_hDCBack, e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop) 'SRCCOPY
 
         'cleanup
         NativeMethods.DeleteObject(NativeMethods.SelectObject(CTRL_hDCBack, CTRL_hTemp))
@@ -335,9 +335,9 @@ Public Class ColorButton
         Dim fontHeight As Integer
         ' A negative height asks for the character height. At 96 units per inch this is 9 * 96 /
         ' 72 = 12.
-        fontHeight = -GraphicsUtils.ComputeScaledValue(9, NativeMethods.GetDeviceCaps(DC_New, 90), 72)
+        fontHeight = -GraphicsUtils.ComputeScaledValue(9, NativeMethods.GetDeviceCaps(DC_New, NativeMethods.LogPixelsY), 72)
         Dim RcFont As IntPtr
-        RcFont = NativeMethods.CreateFont(fontHeight, 0, 0, 0, 400, 0, 0, 0, 1, 0, 0, 0, 48, "Palatino Linotype")
+        RcFont = NativeMethods.CreateFont(fontHeight, 0, 0, 0, NativeMethods.WeightNormal, 0, 0, 0, 1, 0, 0, 0, 48, "Palatino Linotype")
         Dim OldFont As IntPtr
         OldFont = NativeMethods.SelectObject(DC_New, RcFont)
         Dim RCState As NativeMethods.NativeRect
@@ -358,27 +358,27 @@ Public Class ColorButton
         If ShowCustom_Dialog = True Then
             NativeMethods.SetRect(RCState, 8 - 3, 8 - 3, 8 + 138 + 3, 8 + 18 + 3)
             If PopupMouseDown = True Then
-                NativeMethods.DrawEdge(DC_New, RCState, 2, 15) 'BDR_SUNKENOUTER, BF_RECT
+                NativeMethods.DrawEdge(DC_New, RCState, 2, NativeMethods.BorderAll) 'BDR_SUNKENOUTER, BF_RECT
             Else
-                NativeMethods.DrawEdge(DC_New, RCState, 4, 15) 'BDR_RAISEDINNER, BF_RECT
+                NativeMethods.DrawEdge(DC_New, RCState, 4, NativeMethods.BorderAll) 'BDR_RAISEDINNER, BF_RECT
             End If
         ElseIf PopupMouseOverButton >= 0 And PopupMouseOverColor >= 0 Then
             ' The highlight uses the same 3 px widening as the hit zones in ComputeMouseCoords.
             NativeMethods.SetRect(RCState, 8 + PopupMouseOverButton * 18 - 3, 32 + PopupMouseOverColor * 18 - 3, 8 + PopupMouseOverButton * 18 + 12 + 3, 32 + PopupMouseOverColor * 18 + 12 + 3)
             If PopupMouseDown = True Then
-                NativeMethods.DrawEdge(DC_New, RCState, 2, 15) 'BDR_SUNKENOUTER, BF_RECT
+                NativeMethods.DrawEdge(DC_New, RCState, 2, NativeMethods.BorderAll) 'BDR_SUNKENOUTER, BF_RECT
             Else
-                NativeMethods.DrawEdge(DC_New, RCState, 4, 15) 'BDR_RAISEDINNER, BF_RECT
+                NativeMethods.DrawEdge(DC_New, RCState, 4, NativeMethods.BorderAll) 'BDR_RAISEDINNER, BF_RECT
             End If
         End If
 
         'draw border
         NativeMethods.SetRect(RCState, 0, 0, PictureBox1.Width, PictureBox1.Height)
         ' The border is drawn last so it sits on top of the backdrop edges.
-        NativeMethods.DrawEdge(DC_New, RCState, 5, 15) 'EDGE_RAISED, BF_RECT
+        NativeMethods.DrawEdge(DC_New, RCState, 5, NativeMethods.BorderAll) 'EDGE_RAISED, BF_RECT
 
         'output
-        NativeMethods.BitBlt(DC_Window, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, DC_New, e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020) 'SRCCOPY
+        NativeMethods.BitBlt(DC_Window, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, DC_New, e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop) 'SRCCOPY
 
         'cleanup
         NativeMethods.DeleteObject(NativeMethods.SelectObject(DC_New, DC_Bitmap))

@@ -178,7 +178,7 @@ Partial Public Class FlatComboBox
         Dim S As String = ""
         ' The font is 8 points converted to pixels using the device's vertical DPI (LOGPIXELSY).
         ' The negative height selects character height.
-        Dim hFont As IntPtr = NativeMethods.CreateFont(-GraphicsUtils.ComputeScaledValue(8, NativeMethods.GetDeviceCaps(memDC, 90), 72), 0, 0, 0, 400, 0, 0, 0, 1, 0, 0, 0, 48, S)
+        Dim hFont As IntPtr = NativeMethods.CreateFont(-GraphicsUtils.ComputeScaledValue(8, NativeMethods.GetDeviceCaps(memDC, NativeMethods.LogPixelsY), 72), 0, 0, 0, NativeMethods.WeightNormal, 0, 0, 0, 1, 0, 0, 0, 48, S)
         NativeMethods.SelectObject(memDC, hFont)
         NativeMethods.SetRect(R, 2, 1, w - 1, h - 1)
         Try
@@ -192,7 +192,7 @@ Partial Public Class FlatComboBox
 
         ' Only the clip rectangle is copied from the memory DC.
         NativeMethods.BitBlt(hdc, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, _
-                memDC, e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020)
+                memDC, e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop)
         ' BM is selected back into the DC before the DC is deleted.
         NativeMethods.DeleteObject(NativeMethods.SelectObject(memDC, BM))
         NativeMethods.DeleteDC(memDC)

@@ -84,7 +84,7 @@ Public Class ToolBarControl
       DC = e.Graphics.GetHdc()
       S = GraphicsUtils.CreateMemoryDC(DC, Me.ClientSize.Width, Me.ClientSize.Height, DC2)
       'Copy the bitmap background to our new surface
-      NativeMethods.BitBlt(S, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, DC, e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020)
+      NativeMethods.BitBlt(S, e.ClipRectangle.Left, e.ClipRectangle.Top, e.ClipRectangle.Width, e.ClipRectangle.Height, DC, e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop)
       ' Grip dots at rows 6, 10, 14 and 18, each with a shadow one pixel up and left.
       For ButtonNum = 1 To 4
          'Draw punctuation (if any are required)
@@ -147,7 +147,7 @@ Public Class ToolBarControl
       'Bit blit the whole things to the screen as one unit
       NativeMethods.BitBlt(DC, e.ClipRectangle.Left, e.ClipRectangle.Top, _
           e.ClipRectangle.Width, e.ClipRectangle.Height, S, _
-          e.ClipRectangle.Left, e.ClipRectangle.Top, &HCC0020)
+          e.ClipRectangle.Left, e.ClipRectangle.Top, NativeMethods.SrcCopyRop)
       'Purge our off screen surface
       NativeMethods.DeleteObject(NativeMethods.SelectObject(S, DC2))
       ' DC2 is selected back first, since GDI expects a memory DC's original object restored
