@@ -207,37 +207,37 @@ Partial Public Class frmAccountBook_multiColumnAccount
                 dblTemp = dblSum1
                 ' Anything within ±0.0001 counts as zero. The balance cell is then left empty
                 ' and the direction reads Name5.
-                If dblTemp > 0.0001 Then
+                If dblTemp > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name2
                     MyDr.Item(COL_BALANCE) = Math.Round(dblTemp, 2)
-                ElseIf Math.Abs(dblTemp) <= 0.0001 Then
+                ElseIf Math.Abs(dblTemp) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name5
                     MyDr.Item(COL_BALANCE) = DBNull.Value
-                ElseIf dblTemp < -0.0001 Then
+                ElseIf dblTemp < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name3
                     ' The sign is dropped from the stored balance, so only the direction label
                     ' tells debit from credit.
                     MyDr.Item(COL_BALANCE) = -Math.Round(dblTemp, 2)
                 End If
             ElseIf MyDr.Item(COL_VOUCHER_NO) = "3" Then
-                If dblTemp > 0.0001 Then
+                If dblTemp > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name2
                     MyDr.Item(COL_BALANCE) = Math.Round(dblTemp, 2)
-                ElseIf Math.Abs(dblTemp) <= 0.0001 Then
+                ElseIf Math.Abs(dblTemp) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name5
                     MyDr.Item(COL_BALANCE) = DBNull.Value
-                ElseIf dblTemp < -0.0001 Then
+                ElseIf dblTemp < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name3
                     MyDr.Item(COL_BALANCE) = -Math.Round(dblTemp, 2)
                 End If
             ElseIf MyDr.Item(COL_VOUCHER_NO) = "5" Then
-                If dblTemp > 0.0001 Then
+                If dblTemp > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name2
                     MyDr.Item(COL_BALANCE) = Math.Round(dblTemp, 2)
-                ElseIf Math.Abs(dblTemp) <= 0.0001 Then
+                ElseIf Math.Abs(dblTemp) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name5
                     MyDr.Item(COL_BALANCE) = DBNull.Value
-                ElseIf dblTemp < -0.0001 Then
+                ElseIf dblTemp < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_BALANCE_DIRECTION) = Name3
                     MyDr.Item(COL_BALANCE) = -Math.Round(dblTemp, 2)
                 End If
@@ -262,7 +262,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             dblTemp = 0.0#
             For Each MyDr In MyDt1.Rows
                 If MyDr.Item(COL_VOUCHER_NO) = "9" Then
-                    If Math.Abs(dblTemp) <= 0.0001 Then
+                    If Math.Abs(dblTemp) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         MyDr.Item("" & _columnNames(lngI)) = DBNull.Value
                     Else
                         MyDr.Item("" & _columnNames(lngI)) = Math.Round(dblTemp, 2)
@@ -271,14 +271,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                     '记录发生额
                 ElseIf MyDr.Item("") = "" Then
                 ElseIf MyDr.Item(COL_VOUCHER_NO) = "4" Then
-                    If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))) <= 0.0001 Then
+                    If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         MyDr.Item("" & _columnNames(lngI)) = DBNull.Value
                     Else
                         MyDr.Item("" & _columnNames(lngI)) = Math.Round(MyDr.Item("" & _columnNames(lngI)), 2)
                     End If
                 Else
                     dblTemp = dblTemp + ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))
-                    If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))) <= 0.0001 Then
+                    If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         MyDr.Item("" & _columnNames(lngI)) = DBNull.Value
                     Else
                         MyDr.Item("" & _columnNames(lngI)) = Math.Round(MyDr.Item("" & _columnNames(lngI)), 2)
@@ -295,7 +295,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             For Each MyDr In MyDt1.Rows
                 'continue to calculate
                 If MyDr.Item(COL_VOUCHER_NO) = "9" Then
-                    If Math.Abs(dblTemp) <= 0.0001 Then
+                    If Math.Abs(dblTemp) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         MyDr.Item("" & _columnNames(lngI)) = DBNull.Value
                     Else
                         MyDr.Item("" & _columnNames(lngI)) = Math.Round(dblTemp, 2)
@@ -304,14 +304,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                     '记录发生额
                 ElseIf MyDr.Item("") = "" Then
                 ElseIf MyDr.Item(COL_VOUCHER_NO) = "5" Then
-                    If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))) <= 0.0001 Then
+                    If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         MyDr.Item("" & _columnNames(lngI)) = DBNull.Value
                     Else
                         MyDr.Item("" & _columnNames(lngI)) = Math.Round(MyDr.Item("" & _columnNames(lngI)), 2)
                     End If
                 Else
                     dblTemp = dblTemp + ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))
-                    If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))) <= 0.0001 Then
+                    If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item("" & _columnNames(lngI)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         MyDr.Item("" & _columnNames(lngI)) = DBNull.Value
                     Else
                         MyDr.Item("" & _columnNames(lngI)) = Math.Round(MyDr.Item("" & _columnNames(lngI)), 2)
@@ -327,7 +327,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         ' it, "5" rows are excluded, and zero-like values become empty.
         For Each MyDr In MyDt1.Rows
             If MyDr.Item(COL_VOUCHER_NO) = "9" Then
-                If Math.Abs(dblTemp) <= 0.0001 Then
+                If Math.Abs(dblTemp) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_DEBIT) = DBNull.Value
                 Else
                     MyDr.Item(COL_DEBIT) = Math.Round(dblTemp, 2)
@@ -336,14 +336,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                 '记录发生额
             ElseIf MyDr.Item("") = "" Then
             ElseIf MyDr.Item(COL_VOUCHER_NO) = "5" Then
-                If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item(COL_DEBIT))) <= 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item(COL_DEBIT))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_DEBIT) = DBNull.Value
                 Else
                     MyDr.Item(COL_DEBIT) = Math.Round(MyDr.Item(COL_DEBIT), 2)
                 End If
             Else
                 dblTemp = dblTemp + ImeHelper.ToDoubleOrZero(MyDr.Item(COL_DEBIT))
-                If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item(COL_DEBIT))) <= 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item(COL_DEBIT))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_DEBIT) = DBNull.Value
                 Else
                     MyDr.Item(COL_DEBIT) = Math.Round(MyDr.Item(COL_DEBIT), 2)
@@ -357,7 +357,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         ' Same as the debit pass, applied to the credit column.
         For Each MyDr In MyDt1.Rows
             If MyDr.Item(COL_VOUCHER_NO) = "9" Then
-                If Math.Abs(dblTemp) <= 0.0001 Then
+                If Math.Abs(dblTemp) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_CREDIT) = DBNull.Value
                 Else
                     MyDr.Item(COL_CREDIT) = Math.Round(dblTemp, 2)
@@ -366,14 +366,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                 '记录发生额
             ElseIf MyDr.Item("") = "" Then
             ElseIf MyDr.Item(COL_VOUCHER_NO) = "5" Then
-                If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item(COL_CREDIT))) <= 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item(COL_CREDIT))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_CREDIT) = DBNull.Value
                 Else
                     MyDr.Item(COL_CREDIT) = Math.Round(MyDr.Item(COL_CREDIT), 2)
                 End If
             Else
                 dblTemp = dblTemp + ImeHelper.ToDoubleOrZero(MyDr.Item(COL_CREDIT))
-                If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item(COL_CREDIT))) <= 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(MyDr.Item(COL_CREDIT))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MyDr.Item(COL_CREDIT) = DBNull.Value
                 Else
                     MyDr.Item(COL_CREDIT) = Math.Round(MyDr.Item(COL_CREDIT), 2)

@@ -138,35 +138,35 @@ Partial Public Class frmAccountBook_multiColumnAccount
             If drCurrentRow.Item("CODE") <> StringTable.StringTable.GetString(126398) AndAlso drCurrentRow.Item("CODE") <> StringTable.StringTable.GetString(126436) Then
                 dbl_PeriodRun = dbl_PeriodRun + DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_TOTAL")) - DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_TOTAL"))
                 dbl_PeriodEndAmount = dbl_PeriodRun
-                If dbl_PeriodEndAmount > 0.0001 Then
+                If dbl_PeriodEndAmount > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strDebitDir
                     drCurrentRow.Item("DEBIT_TOTAL") = Math.Round(dbl_PeriodEndAmount, 2)
-                ElseIf Math.Abs(dbl_PeriodEndAmount) <= 0.0001 Then
+                ElseIf Math.Abs(dbl_PeriodEndAmount) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strBalanced
                     drCurrentRow.Item("DEBIT_TOTAL") = DBNull.Value
-                ElseIf dbl_PeriodEndAmount < -0.0001 Then
+                ElseIf dbl_PeriodEndAmount < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strCreditDir
                     drCurrentRow.Item("CREDIT_TOTAL") = -Math.Round(dbl_PeriodEndAmount, 2)
                 End If
             ElseIf drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(126694) Then
-                If dbl_PeriodEndAmount > 0.0001 Then
+                If dbl_PeriodEndAmount > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strDebitDir
                     drCurrentRow.Item("DEBIT_TOTAL") = Math.Round(dbl_PeriodEndAmount, 2)
-                ElseIf Math.Abs(dbl_PeriodEndAmount) <= 0.0001 Then
+                ElseIf Math.Abs(dbl_PeriodEndAmount) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strBalanced
                     drCurrentRow.Item("DEBIT_TOTAL") = DBNull.Value
-                ElseIf dbl_PeriodEndAmount < -0.0001 Then
+                ElseIf dbl_PeriodEndAmount < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strCreditDir
                     drCurrentRow.Item("CREDIT_TOTAL") = -Math.Round(dbl_PeriodEndAmount, 2)
                 End If
             ElseIf drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(126882) Then
-                If dbl_PeriodEndAmount > 0.0001 Then
+                If dbl_PeriodEndAmount > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strDebitDir
                     drCurrentRow.Item("DEBIT_TOTAL") = Math.Round(dbl_PeriodEndAmount, 2)
-                ElseIf Math.Abs(dbl_PeriodEndAmount) <= 0.0001 Then
+                ElseIf Math.Abs(dbl_PeriodEndAmount) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strBalanced
                     drCurrentRow.Item("DEBIT_TOTAL") = DBNull.Value
-                ElseIf dbl_PeriodEndAmount < -0.0001 Then
+                ElseIf dbl_PeriodEndAmount < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CODE") = strCreditDir
                     drCurrentRow.Item("CREDIT_TOTAL") = -Math.Round(dbl_PeriodEndAmount, 2)
                 End If
@@ -183,7 +183,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             dbl_PeriodEndAmount = 0
             For Each drCurrentRow In rsLoad.Rows
                 If drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(127390) Then
-                    If Math.Abs(dbl_PeriodEndAmount) <= 0.0001 Then
+                    If Math.Abs(dbl_PeriodEndAmount) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         drCurrentRow.Item("DEBIT_" & _columnNames(i)) = DBNull.Value
                     Else
                         drCurrentRow.Item("DEBIT_" & _columnNames(i)) = Math.Round(dbl_PeriodEndAmount, 2)
@@ -191,14 +191,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                     dbl_PeriodEndAmount = 0
                 ElseIf drCurrentRow.Item("CODE") <> StringTable.StringTable.GetString(127456) Then
                     If drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(127490) Then
-                        If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_" & _columnNames(i)))) <= 0.0001 Then
+                        If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_" & _columnNames(i)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                             drCurrentRow.Item("DEBIT_" & _columnNames(i)) = DBNull.Value
                         Else
                             drCurrentRow.Item("DEBIT_" & _columnNames(i)) = Math.Round(drCurrentRow.Item("DEBIT_" & _columnNames(i)), 2)
                         End If
                     Else
                         dbl_PeriodEndAmount = dbl_PeriodEndAmount + DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_" & _columnNames(i)))
-                        If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_" & _columnNames(i)))) <= 0.0001 Then
+                        If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_" & _columnNames(i)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                             drCurrentRow.Item("DEBIT_" & _columnNames(i)) = DBNull.Value
                         Else
                             drCurrentRow.Item("DEBIT_" & _columnNames(i)) = Math.Round(drCurrentRow.Item("DEBIT_" & _columnNames(i)), 2)
@@ -214,7 +214,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             dbl_PeriodEndAmount = 0
             For Each drCurrentRow In rsLoad.Rows
                 If drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(127684) Then
-                    If Math.Abs(dbl_PeriodEndAmount) <= 0.0001 Then
+                    If Math.Abs(dbl_PeriodEndAmount) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         drCurrentRow.Item("CREDIT_" & _columnNames(i)) = DBNull.Value
                     Else
                         drCurrentRow.Item("CREDIT_" & _columnNames(i)) = Math.Round(dbl_PeriodEndAmount, 2)
@@ -222,14 +222,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                     dbl_PeriodEndAmount = 0
                 ElseIf drCurrentRow.Item("CODE") <> StringTable.StringTable.GetString(127750) Then
                     If drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(127784) Then
-                        If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_" & _columnNames(i)))) <= 0.0001 Then
+                        If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_" & _columnNames(i)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                             drCurrentRow.Item("CREDIT_" & _columnNames(i)) = DBNull.Value
                         Else
                             drCurrentRow.Item("CREDIT_" & _columnNames(i)) = Math.Round(drCurrentRow.Item("CREDIT_" & _columnNames(i)), 2)
                         End If
                     Else
                         dbl_PeriodEndAmount = dbl_PeriodEndAmount + DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_" & _columnNames(i)))
-                        If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_" & _columnNames(i)))) <= 0.0001 Then
+                        If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_" & _columnNames(i)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                             drCurrentRow.Item("CREDIT_" & _columnNames(i)) = DBNull.Value
                         Else
                             drCurrentRow.Item("CREDIT_" & _columnNames(i)) = Math.Round(drCurrentRow.Item("CREDIT_" & _columnNames(i)), 2)
@@ -243,7 +243,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         dbl_PeriodEndAmount = 0
         For Each drCurrentRow In rsLoad.Rows
             If drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(127978) Then
-                If Math.Abs(dbl_PeriodEndAmount) <= 0.0001 Then
+                If Math.Abs(dbl_PeriodEndAmount) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("DEBIT_TOTAL") = DBNull.Value
                 Else
                     drCurrentRow.Item("DEBIT_TOTAL") = Math.Round(dbl_PeriodEndAmount, 2)
@@ -251,14 +251,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                 dbl_PeriodEndAmount = 0
             ElseIf drCurrentRow.Item("CODE") <> StringTable.StringTable.GetString(128088) Then
                 If drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(128122) Then
-                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_TOTAL"))) <= 0.0001 Then
+                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_TOTAL"))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         drCurrentRow.Item("DEBIT_TOTAL") = DBNull.Value
                     Else
                         drCurrentRow.Item("DEBIT_TOTAL") = Math.Round(drCurrentRow.Item("DEBIT_TOTAL"), 2)
                     End If
                 Else
                     dbl_PeriodEndAmount = dbl_PeriodEndAmount + DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_TOTAL"))
-                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_TOTAL"))) <= 0.0001 Then
+                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("DEBIT_TOTAL"))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         drCurrentRow.Item("DEBIT_TOTAL") = DBNull.Value
                     Else
                         drCurrentRow.Item("DEBIT_TOTAL") = Math.Round(drCurrentRow.Item("DEBIT_TOTAL"), 2)
@@ -270,7 +270,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         dbl_PeriodEndAmount = 0
         For Each drCurrentRow In rsLoad.Rows
             If drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(128514) Then
-                If Math.Abs(dbl_PeriodEndAmount) <= 0.0001 Then
+                If Math.Abs(dbl_PeriodEndAmount) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCurrentRow.Item("CREDIT_TOTAL") = DBNull.Value
                 Else
                     drCurrentRow.Item("CREDIT_TOTAL") = Math.Round(dbl_PeriodEndAmount, 2)
@@ -278,14 +278,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                 dbl_PeriodEndAmount = 0
             ElseIf drCurrentRow.Item("CODE") <> StringTable.StringTable.GetString(128628) Then
                 If drCurrentRow.Item("CODE") = StringTable.StringTable.GetString(128662) Then
-                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_TOTAL"))) <= 0.0001 Then
+                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_TOTAL"))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         drCurrentRow.Item("CREDIT_TOTAL") = DBNull.Value
                     Else
                         drCurrentRow.Item("CREDIT_TOTAL") = Math.Round(drCurrentRow.Item("CREDIT_TOTAL"), 2)
                     End If
                 Else
                     dbl_PeriodEndAmount = dbl_PeriodEndAmount + DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_TOTAL"))
-                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_TOTAL"))) <= 0.0001 Then
+                    If Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drCurrentRow.Item("CREDIT_TOTAL"))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                         drCurrentRow.Item("CREDIT_TOTAL") = DBNull.Value
                     Else
                         drCurrentRow.Item("CREDIT_TOTAL") = Math.Round(drCurrentRow.Item("CREDIT_TOTAL"), 2)

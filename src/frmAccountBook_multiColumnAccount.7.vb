@@ -164,36 +164,36 @@ Partial Public Class frmAccountBook_multiColumnAccount
          If dr("REC_CONTENT") <> strSubtotalFormName1 AndAlso dr("REC_CONTENT") <> strFormText Then
             SubtotalValue = SubtotalValue + ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3")) - ImeHelper.ToDoubleOrZero(dr("REC_VALUE_4"))
             m_BalanceValue = SubtotalValue
-            If m_BalanceValue > 0.0001 Then
+            If m_BalanceValue > DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strYearToMonthBalanceFormName
                dr("REC_VALUE_3") = Math.Round(m_BalanceValue, 2)
-            ElseIf Math.Abs(m_BalanceValue) <= 0.0001 Then
+            ElseIf Math.Abs(m_BalanceValue) <= DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strNegativeYearBalanceFormName
                dr("REC_VALUE_3") = DBNull.Value
-            ElseIf m_BalanceValue < -0.0001 Then
+            ElseIf m_BalanceValue < -DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strYearBalanceFormName
                dr("REC_VALUE_3") = -Math.Round(m_BalanceValue, 2)
             End If
 
          ElseIf dr("REC_CONTENT") = strSubtotalFormName1 Then
-            If m_BalanceValue > 0.0001 Then
+            If m_BalanceValue > DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strYearToMonthBalanceFormName
                dr("REC_VALUE_3") = Math.Round(m_BalanceValue, 2)
-            ElseIf Math.Abs(m_BalanceValue) <= 0.0001 Then
+            ElseIf Math.Abs(m_BalanceValue) <= DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strNegativeYearBalanceFormName
                dr("REC_VALUE_3") = DBNull.Value
-            ElseIf m_BalanceValue < -0.0001 Then
+            ElseIf m_BalanceValue < -DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strYearBalanceFormName
                dr("REC_VALUE_3") = -Math.Round(m_BalanceValue, 2)
             End If
          ElseIf dr("REC_CONTENT") = strFormText Then
-            If m_BalanceValue > 0.0001 Then
+            If m_BalanceValue > DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strYearToMonthBalanceFormName
                dr("REC_VALUE_3") = Math.Round(m_BalanceValue, 2)
-            ElseIf Math.Abs(m_BalanceValue) <= 0.0001 Then
+            ElseIf Math.Abs(m_BalanceValue) <= DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strNegativeYearBalanceFormName
                dr("REC_VALUE_3") = DBNull.Value
-            ElseIf m_BalanceValue < -0.0001 Then
+            ElseIf m_BalanceValue < -DatabaseModule.ZERO_PRECISION Then
                dr("REC_CODE3") = strYearBalanceFormName
                dr("REC_VALUE_3") = -Math.Round(m_BalanceValue, 2)
             End If
@@ -212,7 +212,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
          m_BalanceValue = 0.0
          For Each dr In dtTemp.Rows
             If dr("REC_CODE5") = strYearBalanceFormName Then
-               If Math.Abs(m_BalanceValue) <= 0.0001 Then
+               If Math.Abs(m_BalanceValue) <= DatabaseModule.ZERO_PRECISION Then
                   dr("REC_VALUE_" & _columnNames(i)) = DBNull.Value
                Else
                   dr("REC_VALUE_" & _columnNames(i)) = Math.Round(m_BalanceValue, 2)
@@ -223,14 +223,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                   Continue For
                End If
                If dr("REC_CODE5") = strSubtotalFormName1 Then
-                  If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))) <= 0.0001 Then
+                  If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))) <= DatabaseModule.ZERO_PRECISION Then
                      dr("REC_VALUE_" & _columnNames(i)) = DBNull.Value
                   Else
                      dr("REC_VALUE_" & _columnNames(i)) = Math.Round(dr("REC_VALUE_" & _columnNames(i)), 2)
                   End If
                Else
                   m_BalanceValue += ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))
-                  If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))) <= 0.0001 Then
+                  If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))) <= DatabaseModule.ZERO_PRECISION Then
                      dr("REC_VALUE_" & _columnNames(i)) = DBNull.Value
                   Else
                      dr("REC_VALUE_" & _columnNames(i)) = Math.Round(dr("REC_VALUE_" & _columnNames(i)), 2)
@@ -245,7 +245,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
          m_BalanceValue = 0.0
          For Each dr In dtTemp.Rows
             If dr("REC_CODE5") = strYearBalanceFormName Then
-               If Math.Abs(m_BalanceValue) <= 0.0001 Then
+               If Math.Abs(m_BalanceValue) <= DatabaseModule.ZERO_PRECISION Then
                   dr("REC_VALUE_" & _columnNames(i)) = DBNull.Value
                Else
                   dr("REC_VALUE_" & _columnNames(i)) = Math.Round(m_BalanceValue, 2)
@@ -256,14 +256,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                   Continue For
                End If
                If dr("REC_CODE5") = strSubtotalFormName1 Then
-                  If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))) <= 0.0001 Then
+                  If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))) <= DatabaseModule.ZERO_PRECISION Then
                      dr("REC_VALUE_" & _columnNames(i)) = DBNull.Value
                   Else
                      dr("REC_VALUE_" & _columnNames(i)) = Math.Round(dr("REC_VALUE_" & _columnNames(i)), 2)
                   End If
                Else
                   m_BalanceValue += ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))
-                  If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))) <= 0.0001 Then
+                  If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_" & _columnNames(i)))) <= DatabaseModule.ZERO_PRECISION Then
                      dr("REC_VALUE_" & _columnNames(i)) = DBNull.Value
                   Else
                      dr("REC_VALUE_" & _columnNames(i)) = Math.Round(dr("REC_VALUE_" & _columnNames(i)), 2)
@@ -277,7 +277,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
       m_BalanceValue = 0.0
       For Each dr In dtTemp.Rows
          If dr("REC_CODE5") = strYearBalanceFormName Then
-            If Math.Abs(m_BalanceValue) <= 0.0001 Then
+            If Math.Abs(m_BalanceValue) <= DatabaseModule.ZERO_PRECISION Then
                dr("REC_VALUE_3") = DBNull.Value
             Else
                dr("REC_VALUE_3") = Math.Round(m_BalanceValue, 2)
@@ -288,14 +288,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                Continue For
             End If
             If dr("REC_CODE5") = strSubtotalFormName1 Then
-               If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3"))) <= 0.0001 Then
+               If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3"))) <= DatabaseModule.ZERO_PRECISION Then
                   dr("REC_VALUE_3") = DBNull.Value
                Else
                   dr("REC_VALUE_3") = Math.Round(dr("REC_VALUE_3"), 2)
                End If
             Else
                m_BalanceValue += ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3"))
-               If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3"))) <= 0.0001 Then
+               If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_3"))) <= DatabaseModule.ZERO_PRECISION Then
                   dr("REC_VALUE_3") = DBNull.Value
                Else
                   dr("REC_VALUE_3") = Math.Round(dr("REC_VALUE_3"), 2)
@@ -308,7 +308,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
       m_BalanceValue = 0.0
       For Each dr In dtTemp.Rows
          If dr("REC_CODE5") = strYearBalanceFormName Then
-            If Math.Abs(m_BalanceValue) <= 0.0001 Then
+            If Math.Abs(m_BalanceValue) <= DatabaseModule.ZERO_PRECISION Then
                dr("REC_VALUE_4") = DBNull.Value
             Else
                dr("REC_VALUE_4") = Math.Round(m_BalanceValue, 2)
@@ -319,14 +319,14 @@ Partial Public Class frmAccountBook_multiColumnAccount
                Continue For
             End If
             If dr("REC_CODE5") = strSubtotalFormName1 Then
-               If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_4"))) <= 0.0001 Then
+               If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_4"))) <= DatabaseModule.ZERO_PRECISION Then
                   dr("REC_VALUE_4") = DBNull.Value
                Else
                   dr("REC_VALUE_4") = Math.Round(dr("REC_VALUE_4"), 2)
                End If
             Else
                m_BalanceValue += ImeHelper.ToDoubleOrZero(dr("REC_VALUE_4"))
-               If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_4"))) <= 0.0001 Then
+               If Math.Abs(ImeHelper.ToDoubleOrZero(dr("REC_VALUE_4"))) <= DatabaseModule.ZERO_PRECISION Then
                   dr("REC_VALUE_4") = DBNull.Value
                Else
                   dr("REC_VALUE_4") = Math.Round(dr("REC_VALUE_4"), 2)
