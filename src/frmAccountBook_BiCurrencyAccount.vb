@@ -113,9 +113,9 @@ Public Class frmAccountBook_BiCurrencyAccount
     ''' and 186 (flat), taken from the home-currency balance.
     ''' </summary>
     Private Sub SetBalance(ByVal row As DataRow, ByVal balanceForeign As Double, ByVal balance As Double)
-        If balance > 0.0001 Then
+        If balance > DatabaseModule.ZERO_PRECISION Then
             row("Direction") = AuditLog.FormatRecordText(184, "", "")
-        ElseIf balance < -0.0001 Then
+        ElseIf balance < -DatabaseModule.ZERO_PRECISION Then
             row("Direction") = AuditLog.FormatRecordText(185, "", "")
         Else
             row("Direction") = AuditLog.FormatRecordText(186, "", "")

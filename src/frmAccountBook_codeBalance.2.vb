@@ -274,14 +274,14 @@ Partial Public Class frmAccountBook_codeBalance
 
         For Each objDataRow As DataRow In objDataTable.Rows
             objDataRow("custid") = DatabaseHelper.GetLookupName(CStr(objDataRow("cn_custid")))
-            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_qcye"))) < 0.0001 Then objDataRow("cn_qcye") = System.DBNull.Value
-            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_mcjf"))) < 0.0001 Then objDataRow("cn_mcjf") = System.DBNull.Value
-            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_mcdf"))) < 0.0001 Then objDataRow("cn_mcdf") = System.DBNull.Value
-            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_mcjf_ps"))) < 0.0001 Then objDataRow("cn_mcjf_ps") = System.DBNull.Value
-            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_mcdf_ps"))) < 0.0001 Then objDataRow("cn_mcdf_ps") = System.DBNull.Value
-            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_qmye"))) < 0.0001 Then objDataRow("cn_qmye") = System.DBNull.Value
-            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_tzjf"))) < 0.0001 Then objDataRow("cn_tzjf") = System.DBNull.Value
-            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_tzdf"))) < 0.0001 Then objDataRow("cn_tzdf") = System.DBNull.Value
+            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_qcye"))) < DatabaseModule.ZERO_PRECISION Then objDataRow("cn_qcye") = System.DBNull.Value
+            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_mcjf"))) < DatabaseModule.ZERO_PRECISION Then objDataRow("cn_mcjf") = System.DBNull.Value
+            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_mcdf"))) < DatabaseModule.ZERO_PRECISION Then objDataRow("cn_mcdf") = System.DBNull.Value
+            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_mcjf_ps"))) < DatabaseModule.ZERO_PRECISION Then objDataRow("cn_mcjf_ps") = System.DBNull.Value
+            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_mcdf_ps"))) < DatabaseModule.ZERO_PRECISION Then objDataRow("cn_mcdf_ps") = System.DBNull.Value
+            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_qmye"))) < DatabaseModule.ZERO_PRECISION Then objDataRow("cn_qmye") = System.DBNull.Value
+            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_tzjf"))) < DatabaseModule.ZERO_PRECISION Then objDataRow("cn_tzjf") = System.DBNull.Value
+            If System.Math.Abs(ImeHelper.ToDoubleOrZero(objDataRow("cn_tzdf"))) < DatabaseModule.ZERO_PRECISION Then objDataRow("cn_tzdf") = System.DBNull.Value
 
             objDataRow("ln") = lngDate
             If DatabaseHelper.IsDetailCode(CStr(objDataRow("cn_custid"))) OrElse DatabaseHelper.GetLookupLevel(CStr(objDataRow("cn_custid"))) = _codeGrade Then

@@ -363,28 +363,28 @@ Partial Public Class frmAccountBook_codeBalance
             ObjectRowCodeBalance_1("codebalance") = DatabaseHelper.GetLookupName(CStr(ObjectRowCodeBalance_1("codebalance")))
             ' Amounts within 0.0001 of zero are stored as DBNull so the grid shows a blank cell
             ' instead of a tiny remainder.
-            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMDEBIT"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMDEBIT"))) < DatabaseModule.ZERO_PRECISION Then
                 ObjectRowCodeBalance_1("SUMDEBIT") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMCREDIT"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMCREDIT"))) < DatabaseModule.ZERO_PRECISION Then
                 ObjectRowCodeBalance_1("SUMCREDIT") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("BEGINDEBIT"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("BEGINDEBIT"))) < DatabaseModule.ZERO_PRECISION Then
                 ObjectRowCodeBalance_1("BEGINDEBIT") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("BEGINCREDIT"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("BEGINCREDIT"))) < DatabaseModule.ZERO_PRECISION Then
                 ObjectRowCodeBalance_1("BEGINCREDIT") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("ENDINGDEBIT"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("ENDINGDEBIT"))) < DatabaseModule.ZERO_PRECISION Then
                 ObjectRowCodeBalance_1("ENDINGDEBIT") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("ENDINGCREDIT"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("ENDINGCREDIT"))) < DatabaseModule.ZERO_PRECISION Then
                 ObjectRowCodeBalance_1("ENDINGCREDIT") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMDEBIT"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMDEBIT"))) < DatabaseModule.ZERO_PRECISION Then
                 ObjectRowCodeBalance_1("SUMDEBIT") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMCREDIT"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMCREDIT"))) < DatabaseModule.ZERO_PRECISION Then
                 ObjectRowCodeBalance_1("SUMCREDIT") = System.DBNull.Value
             End If
 

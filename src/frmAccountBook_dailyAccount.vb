@@ -93,8 +93,8 @@ Public Class frmAccountBook_dailyAccount
     ''' The side of a balance, in the words of messages 184 (debit), 185 (credit) and 186 (flat).
     ''' </summary>
     Private Function Direction(ByVal balance As Double) As String
-        If balance > 0.0001 Then Return AuditLog.FormatRecordText(184, "", "")
-        If balance < -0.0001 Then Return AuditLog.FormatRecordText(185, "", "")
+        If balance > DatabaseModule.ZERO_PRECISION Then Return AuditLog.FormatRecordText(184, "", "")
+        If balance < -DatabaseModule.ZERO_PRECISION Then Return AuditLog.FormatRecordText(185, "", "")
         Return AuditLog.FormatRecordText(186, "", "")
     End Function
 

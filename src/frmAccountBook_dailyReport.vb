@@ -366,23 +366,23 @@ Public Class frmAccountBook_dailyReport
             ' flat and the amount is cleared; below it is credit with the sign flipped so the cell
             ' shows a positive figure. For example -250 becomes 250 credit, and 0.00005 becomes
             ' flat with a blank amount.
-            If drEnding.Item(StringTable.StringTable.GetString(82338)) > 0.0001 Then
+            If drEnding.Item(StringTable.StringTable.GetString(82338)) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                 drEnding.Item(StringTable.StringTable.GetString(82380)) = strDirectionDebit
-            ElseIf Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drEnding.Item(StringTable.StringTable.GetString(82440)))) <= 0.0001 Then
+            ElseIf Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drEnding.Item(StringTable.StringTable.GetString(82440)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                 drEnding.Item(StringTable.StringTable.GetString(82482)) = strDirectionFlat
                 drEnding.Item(StringTable.StringTable.GetString(82542)) = DBNull.Value
-            ElseIf drEnding.Item(StringTable.StringTable.GetString(82584)) < -0.0001 Then
+            ElseIf drEnding.Item(StringTable.StringTable.GetString(82584)) < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                 drEnding.Item(StringTable.StringTable.GetString(82626)) = strDirectionCredit
                 drEnding.Item(StringTable.StringTable.GetString(82686)) = 0 - drEnding.Item(StringTable.StringTable.GetString(82728))
             End If
 
             ' Same banding for the closing balance.
-            If drEnding.Item(StringTable.StringTable.GetString(82770)) > 0.0001 Then
+            If drEnding.Item(StringTable.StringTable.GetString(82770)) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                 drEnding.Item(StringTable.StringTable.GetString(82804)) = strDirectionDebit
-            ElseIf Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drEnding.Item(StringTable.StringTable.GetString(82856)))) <= 0.0001 Then
+            ElseIf Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(drEnding.Item(StringTable.StringTable.GetString(82856)))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                 drEnding.Item(StringTable.StringTable.GetString(82890)) = strDirectionFlat
                 drEnding.Item(StringTable.StringTable.GetString(82942)) = DBNull.Value
-            ElseIf drEnding.Item(StringTable.StringTable.GetString(82976)) < -0.0001 Then
+            ElseIf drEnding.Item(StringTable.StringTable.GetString(82976)) < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                 drEnding.Item(StringTable.StringTable.GetString(83010)) = strDirectionCredit
                 drEnding.Item(StringTable.StringTable.GetString(83062)) = 0 - drEnding.Item(StringTable.StringTable.GetString(83096))
             End If
@@ -456,7 +456,7 @@ Public Class frmAccountBook_dailyReport
                 drCode.Item(StringTable.StringTable.GetString(83566)) = dblDebit
                 drCode.Item(StringTable.StringTable.GetString(83596)) = dblCredit
                 drCode.Item(StringTable.StringTable.GetString(83628)) = bytLevel
-                If Math.Abs(dblDebit) > 0.0001 Then
+                If Math.Abs(dblDebit) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCode.Item(StringTable.StringTable.GetString(83648)) = 1
                 Else
                     drCode.Item(StringTable.StringTable.GetString(83682)) = 1
@@ -469,7 +469,7 @@ Public Class frmAccountBook_dailyReport
                 drCode = dtCode.Rows(0)
                 drCode.Item(StringTable.StringTable.GetString(83718)) = DataConversion.ImeHelper.ToDoubleOrZero(drCode.Item(StringTable.StringTable.GetString(83748))) + dblDebit
                 drCode.Item(StringTable.StringTable.GetString(83778)) = DataConversion.ImeHelper.ToDoubleOrZero(drCode.Item(StringTable.StringTable.GetString(83810))) + dblCredit
-                If Math.Abs(dblDebit) > 0.0001 Then
+                If Math.Abs(dblDebit) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     drCode.Item(StringTable.StringTable.GetString(83842)) = DataConversion.ImeHelper.ToDoubleOrZero(drCode.Item(StringTable.StringTable.GetString(83876))) + 1
                 Else
                     drCode.Item(StringTable.StringTable.GetString(83910)) = DataConversion.ImeHelper.ToDoubleOrZero(drCode.Item(StringTable.StringTable.GetString(83946))) + 1

@@ -169,7 +169,7 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
             For Each DataRow_source In DataTable_source.Rows
                 ' When _includeUnposted is set, a group whose two tested amounts are both under
                 ' 0.0001 in size adds no rows. VB And evaluates all three operands.
-                If _includeUnposted And System.Math.Abs(DataRow_source.Item(GetLiteralStr(94118))) < 0.0001 And System.Math.Abs(DataRow_source.Item(GetLiteralStr(94164))) < 0.0001 Then
+                If _includeUnposted And System.Math.Abs(DataRow_source.Item(GetLiteralStr(94118))) < DatabaseModule.ZERO_PRECISION And System.Math.Abs(DataRow_source.Item(GetLiteralStr(94164))) < DatabaseModule.ZERO_PRECISION Then
                 Else
                     ' A heading is added only when the code differs from the previous row's code,
                     ' so rows sharing a code must arrive consecutively to share one heading.
@@ -240,7 +240,7 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
             DataTable_target = New DataTable
             DbDataAdapter_target.Fill(DataTable_target)
             For Each DataRow_source In DataTable_source.Rows
-                If _includeUnposted And System.Math.Abs(DataRow_source.Item(GetLiteralStr(97726))) < 0.0001 And System.Math.Abs(DataRow_source.Item(GetLiteralStr(97772))) < 0.0001 Then
+                If _includeUnposted And System.Math.Abs(DataRow_source.Item(GetLiteralStr(97726))) < DatabaseModule.ZERO_PRECISION And System.Math.Abs(DataRow_source.Item(GetLiteralStr(97772))) < DatabaseModule.ZERO_PRECISION Then
                 Else
                     If strSubjectCode_last = DataRow_source.Item(GetLiteralStr(97810)) Then
                     Else
@@ -301,7 +301,7 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
             DataTable_target = New DataTable
             DbDataAdapter_target.Fill(DataTable_target)
             For Each DataRow_source In DataTable_source.Rows
-                If _includeUnposted And System.Math.Abs(DataRow_source.Item(GetLiteralStr(101332))) < 0.0001 And System.Math.Abs(DataRow_source.Item(GetLiteralStr(101378))) < 0.0001 Then
+                If _includeUnposted And System.Math.Abs(DataRow_source.Item(GetLiteralStr(101332))) < DatabaseModule.ZERO_PRECISION And System.Math.Abs(DataRow_source.Item(GetLiteralStr(101378))) < DatabaseModule.ZERO_PRECISION Then
                 Else
                     If strSubjectCode_last = DataRow_source.Item(GetLiteralStr(101416)) Then
                     Else
@@ -362,7 +362,7 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
             DataTable_target = New DataTable
             DbDataAdapter_target.Fill(DataTable_target)
             For Each DataRow_source In DataTable_source.Rows
-                If _includeUnposted And System.Math.Abs(DataRow_source.Item(GetLiteralStr(104938))) < 0.0001 And System.Math.Abs(DataRow_source.Item(GetLiteralStr(104984))) < 0.0001 Then
+                If _includeUnposted And System.Math.Abs(DataRow_source.Item(GetLiteralStr(104938))) < DatabaseModule.ZERO_PRECISION And System.Math.Abs(DataRow_source.Item(GetLiteralStr(104984))) < DatabaseModule.ZERO_PRECISION Then
                 Else
                     If strSubjectCode_last = DataRow_source.Item(GetLiteralStr(105022)) Then
                     Else
@@ -425,12 +425,12 @@ ByVal strStartCode As String, ByVal strEndCode As String, ByVal fDontShowIfNoDat
             ' Three bands around zero: above 0.0001 gets strName_floating; within 0.0001 either
             ' way gets strName4 and a null amount; below -0.0001 gets strName3. Exactly ±0.0001
             ' falls in the zero band.
-            If DataRow_source.Item(GetLiteralStr(107114)) > 0.0001 Then
+            If DataRow_source.Item(GetLiteralStr(107114)) > DatabaseModule.ZERO_PRECISION Then
                 DataRow_source.Item(GetLiteralStr(107138)) = strName_floating
-            ElseIf System.Math.Abs(ImeHelper.ToDoubleOrZero(DataRow_source.Item(GetLiteralStr(107164)))) <= 0.0001 Then
+            ElseIf System.Math.Abs(ImeHelper.ToDoubleOrZero(DataRow_source.Item(GetLiteralStr(107164)))) <= DatabaseModule.ZERO_PRECISION Then
                 DataRow_source.Item(GetLiteralStr(107188)) = strName4
                 DataRow_source.Item(GetLiteralStr(107214)) = System.DBNull.Value
-            ElseIf DataRow_source.Item(GetLiteralStr(107238)) < -0.0001 Then
+            ElseIf DataRow_source.Item(GetLiteralStr(107238)) < -DatabaseModule.ZERO_PRECISION Then
                 DataRow_source.Item(GetLiteralStr(107262)) = strName3
                 ' Credit balances are stored as positive numbers, with the side carried by the
                 ' label. -250.5 becomes 250.5.

@@ -166,10 +166,10 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
             ' example, -250 becomes 250 with the decrease label, and 250 becomes 250 with the
             ' increase label. Values within ±0.0001 become DBNull with the "none" label. The
             ' tolerance absorbs floating rounding left by the earlier passes.
-            If ImeHelper.ToDoubleOrZero(tmp("Dau_No")) > 0.0001 Then
+            If ImeHelper.ToDoubleOrZero(tmp("Dau_No")) > DatabaseModule.ZERO_PRECISION Then
                 tmp("Dau_No") = Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_No")))
                 tmp("No_Co") = strIncrease
-            ElseIf ImeHelper.ToDoubleOrZero(tmp("Dau_No")) < -0.0001 Then
+            ElseIf ImeHelper.ToDoubleOrZero(tmp("Dau_No")) < -DatabaseModule.ZERO_PRECISION Then
                 tmp("Dau_No") = Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_No")))
                 tmp("No_Co") = strDecrease
             Else
@@ -178,49 +178,49 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
             End If
             ' Near-zero amounts and quantities become DBNull so the grid shows blank cells instead
             ' of 0.
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("No"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("No"))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("No") = System.DBNull.Value
             Else
                 tmp("No") = Math.Abs(ImeHelper.ToDoubleOrZero(tmp("No")))
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_SL"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_SL"))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("Dau_SL") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_SL_Nguyen"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_SL_Nguyen"))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("Dau_SL_Nguyen") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Nhap_SL"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Nhap_SL"))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("Nhap_SL") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Xuat_SL"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Xuat_SL"))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("Xuat_SL") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Cuoi_SL"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Cuoi_SL"))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("Cuoi_SL") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Cuoi_SL_Nguyen_Te"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Cuoi_SL_Nguyen_Te"))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("Cuoi_SL_Nguyen_Te") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp(""))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp(""))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("") = System.DBNull.Value
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp(""))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp(""))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("") = System.DBNull.Value
             End If
 
             ' No_Co is set again here, so a non-zero Dau_Co replaces the label chosen from
             ' Dau_No.
-            If ImeHelper.ToDoubleOrZero(tmp("Dau_Co")) > 0.0001 Then
+            If ImeHelper.ToDoubleOrZero(tmp("Dau_Co")) > DatabaseModule.ZERO_PRECISION Then
                 tmp("Dau_Co") = Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_Co")))
                 tmp("No_Co") = strIncrease
-            ElseIf ImeHelper.ToDoubleOrZero(tmp("Dau_Co")) < -0.0001 Then
+            ElseIf ImeHelper.ToDoubleOrZero(tmp("Dau_Co")) < -DatabaseModule.ZERO_PRECISION Then
                 tmp("Dau_Co") = Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_Co")))
                 tmp("No_Co") = strDecrease
             Else
                 tmp("Dau_Co") = System.DBNull.Value
                 If IsDBNull(tmp("Dau_No")) Then tmp("No_Co") = strNone
             End If
-            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Co"))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Co"))) < DatabaseModule.ZERO_PRECISION Then
                 tmp("Co") = System.DBNull.Value
             Else
                 tmp("Co") = Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Co")))
@@ -232,23 +232,23 @@ Partial Public Class frmAccountBook_qtyGeneralLedger
             ' DBNull amount, the Catch skips the remaining price columns of this row only; other
             ' rows continue.
             Try
-                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_SL"))) > 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Dau_SL"))) > DatabaseModule.ZERO_PRECISION Then
                     tmp("Dau_Don_Gia") = ImeHelper.ToDoubleOrZero(tmp("Dau_No")) / ImeHelper.ToDoubleOrZero(tmp("Dau_SL"))
                 End If
-                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Nhap_SL"))) > 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Nhap_SL"))) > DatabaseModule.ZERO_PRECISION Then
                     tmp("Nhap_Don_Gia") = tmp("Nhap_No") / tmp("Nhap_SL")
                 End If
 
-                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Xuat_SL"))) > 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Xuat_SL"))) > DatabaseModule.ZERO_PRECISION Then
                     tmp("Xuat_Don_Gia") = tmp("Xuat_No") / tmp("Xuat_SL")
                 End If
-                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Cuoi_SL"))) > 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp("Cuoi_SL"))) > DatabaseModule.ZERO_PRECISION Then
                     tmp("Cuoi_Don_Gia") = tmp("Cuoi_No") / tmp("Cuoi_SL")
                 End If
-                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp(""))) > 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp(""))) > DatabaseModule.ZERO_PRECISION Then
                     tmp("") = tmp("") / tmp("")
                 End If
-                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp(""))) > 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(tmp(""))) > DatabaseModule.ZERO_PRECISION Then
                     tmp("") = tmp("") / tmp("")
                 End If
             Catch

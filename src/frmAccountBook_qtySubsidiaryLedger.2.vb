@@ -292,13 +292,13 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             ' Balances within 0.0001 of zero count as zero to absorb Double rounding. They get no
             ' direction and are blanked. Negative balances are negated so they show as positive
             ' with the credit-side label.
-            If (lDataRow.Item("bala1") > 0.0001) Then
+            If (lDataRow.Item("bala1") > AppConfig.DatabaseModule.ZERO_PRECISION) Then
                 lDataRow.Item("dir5") = _textStateEight '计算余额，必须是余额不为0时有方向，余额为0时无方向
-            ElseIf System.Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(lDataRow.Item("bala1"))) <= 0.0001 Then
+            ElseIf System.Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(lDataRow.Item("bala1"))) <= AppConfig.DatabaseModule.ZERO_PRECISION Then
                 lDataRow.Item("dir5") = _textStateTen
                 lDataRow.Item("bala1") = System.DBNull.Value
                 lDataRow.Item("bala3") = System.DBNull.Value
-            ElseIf lDataRow.Item("bala1") < -0.0001 Then
+            ElseIf lDataRow.Item("bala1") < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                 lDataRow.Item("dir5") = _textStateNine
                 lDataRow.Item("bala1") = 0 - lDataRow.Item("bala1")
                 lDataRow.Item("bala3") = 0 - lDataRow.Item("bala3")
@@ -308,15 +308,15 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             ' the remaining price columns for that row only.
             Try
                 '计算单价列=金额/数量
-                If System.Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(lDataRow.Item("deb1"))) > 0.0001 Then
+                If System.Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(lDataRow.Item("deb1"))) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     lDataRow.Item("work_timing") = lDataRow.Item("deb1") / lDataRow.Item("deb5")
                 End If
 
-                If System.Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(lDataRow.Item("cre1"))) > 0.0001 Then
+                If System.Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(lDataRow.Item("cre1"))) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     lDataRow.Item("work_hour") = lDataRow.Item("cre1") / lDataRow.Item("cre5")
                 End If
 
-                If System.Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(lDataRow.Item("bala1"))) > 0.0001 Then
+                If System.Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(lDataRow.Item("bala1"))) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     ' Both balances were negated together, so the ratio keeps its sign.
                     lDataRow.Item("con16") = lDataRow.Item("bala1") / lDataRow.Item("bala3")
                 End If

@@ -286,12 +286,12 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             rw(StringId(183616)) = ImeHelper.ZeroToDbNull(rw(StringId(183636)))
             rw(StringId(183656)) = ImeHelper.ZeroToDbNull(rw(StringId(183678)))
 
-            If rw(StringId(183700)) > 0.0001 Then
+            If rw(StringId(183700)) > DatabaseModule.ZERO_PRECISION Then
                 rw(StringId(183724)) = _valueTextD
-            ElseIf Math.Abs(ImeHelper.ToDoubleOrZero(rw(StringId(183750)))) <= 0.0001 Then
+            ElseIf Math.Abs(ImeHelper.ToDoubleOrZero(rw(StringId(183750)))) <= DatabaseModule.ZERO_PRECISION Then
                 rw(StringId(183774)) = _valueTextF
                 rw(StringId(183800)) = DBNull.Value
-            ElseIf rw(StringId(183824)) < -0.0001 Then
+            ElseIf rw(StringId(183824)) < -DatabaseModule.ZERO_PRECISION Then
                 rw(StringId(183848)) = _valueTextE
 
                 rw(StringId(183874)) = 0 - rw(StringId(183898))

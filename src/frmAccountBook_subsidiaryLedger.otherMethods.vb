@@ -92,7 +92,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
             aDA.Fill(aDT)
 
             For Each aDR In aDT.Rows
-                If ImeHelper.ToStringOrEmpty(aDR("金額")) <> "" OrElse Math.Abs(ImeHelper.ToDoubleOrZero(aDR("金額"))) > 0.0001 Then
+                If ImeHelper.ToStringOrEmpty(aDR("金額")) <> "" OrElse Math.Abs(ImeHelper.ToDoubleOrZero(aDR("金額"))) > DatabaseModule.ZERO_PRECISION Then
                     Return False
                 End If
             Next

@@ -58,7 +58,7 @@ Public Class frmAccountBook_trialBalance
             End If
             Dim period() As Double = SumLines(code, dateFrom, dateTo)
             Dim closing As Double = opening + period(0) - period(1)
-            If Math.Abs(opening) < 0.0001 And Math.Abs(period(0)) < 0.0001 And Math.Abs(period(1)) < 0.0001 Then Continue For
+            If Math.Abs(opening) < DatabaseModule.ZERO_PRECISION And Math.Abs(period(0)) < DatabaseModule.ZERO_PRECISION And Math.Abs(period(1)) < DatabaseModule.ZERO_PRECISION Then Continue For
 
             Dim row As DataRow = table.NewRow
             row("Code") = code

@@ -65,13 +65,13 @@ Public Class frmAccountBook_voucherSummary
                 rVoucher = tbDict.NewRow
                 rVoucher.Item("凭证号") = r.Item("凭证号")
                 rVoucher.Item("摘要") = DatabaseHelper.GetLookupDescription(rVoucher.Item("凭证号"))
-                If Math.Abs(ImeHelper.ToDoubleOrZero(r.Item("DebitC"))) < 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(r.Item("DebitC"))) < DatabaseModule.ZERO_PRECISION Then
                     rVoucher.Item("借方金额") = DBNull.Value
                 Else
                     rVoucher.Item("借方金额") = ImeHelper.ToDoubleOrZero(r.Item("DebitC"))
                     dblTotDebit = dblTotDebit + ImeHelper.ToDoubleOrZero(r.Item("DebitC"))
                 End If
-                If Math.Abs(ImeHelper.ToDoubleOrZero(r.Item("CreditC"))) < 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(r.Item("CreditC"))) < DatabaseModule.ZERO_PRECISION Then
                     rVoucher.Item("贷方金额") = DBNull.Value
                 Else
                     rVoucher.Item("贷方金额") = ImeHelper.ToDoubleOrZero(r.Item("CreditC"))
