@@ -248,7 +248,7 @@ Public Class frmGLAdjustExchange
         ' rows are actually removed by AcceptChanges below.
         For Each row As DataRow In dtBillRate.Rows
             ' Lines whose combined debit and credit are below 0.0001 are dropped.
-            If Math.Abs(ImeHelper.ToDoubleOrZero(row(gc_GLTemp.AmountMapDebit))) + Math.Abs(ImeHelper.ToDoubleOrZero(row(gc_GLTemp.AmountMapCredit))) < 0.0001 Then
+            If Math.Abs(ImeHelper.ToDoubleOrZero(row(gc_GLTemp.AmountMapDebit))) + Math.Abs(ImeHelper.ToDoubleOrZero(row(gc_GLTemp.AmountMapCredit))) < DatabaseModule.ZERO_PRECISION Then
                 row.Delete()
             Else
                 ' After this pass, every remaining amount sits in the credit column when the net

@@ -230,7 +230,7 @@ Public Class frmGLCloseCurrentPeriod
                 ' An exchange rate that rounds to 0 at four decimals clears bank_rate. For
                 ' example, 0.00004 becomes 0.0000, so no bank rate is carried without an exchange
                 ' rate.
-                If Math.Abs(dr("exchange_rate")) < 0.0001 Then
+                If Math.Abs(dr("exchange_rate")) < DatabaseModule.ZERO_PRECISION Then
                     dr("bank_rate") = 0
                 Else
                     dr("bank_rate") = Math.Round(ImeHelper.ToDoubleOrZero(dr1("bank_rate")), 7)

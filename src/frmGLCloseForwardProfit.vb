@@ -192,7 +192,7 @@ Public Class frmGLCloseForwardProfit
             If Tracking.DatabaseHelper.GetLookupNumber(CStr(row("CodeClass"))) = CInt(txtCodeClass.Text) Then
                 ' Balances within 0.0001 of zero are treated as already closed, so they get no
                 ' line.
-                If Math.Abs(row("CLBal")) > 0.0001 Then
+                If Math.Abs(row("CLBal")) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     Dim r As DataRow = tb2.NewRow
                     r("CodeNo") = row("CodeNo")
                     ' The balance is negated so that this line reverses it. For example, a balance
@@ -243,7 +243,7 @@ Public Class frmGLCloseForwardProfit
         ' for the negative total. Either line is skipped when its total is near zero. With details
         ' of +500 and -200, the lines are -500 and +200; combined, they would be one line of -300.
         If checkRevenueExpenseInDifferentRecord.Checked Then
-            If Math.Abs(accumRevenuePositive) < 0.0001 Then
+            If Math.Abs(accumRevenuePositive) < AppConfig.DatabaseModule.ZERO_PRECISION Then
                 ' do nothing
             Else
                 Dim r As DataRow = tb2.NewRow
@@ -266,7 +266,7 @@ Public Class frmGLCloseForwardProfit
                 tb2.Rows.InsertAt(r, 0)
             End If
 
-            If Math.Abs(accumRevenueNegative) < 0.0001 Then
+            If Math.Abs(accumRevenueNegative) < AppConfig.DatabaseModule.ZERO_PRECISION Then
                 ' do nothing
             Else
                 Dim r As DataRow = tb2.NewRow
@@ -284,7 +284,7 @@ Public Class frmGLCloseForwardProfit
 
                 tb2.Rows.InsertAt(r, 0)
             End If
-        ElseIf Math.Abs(accumRevenue) < 0.0001 Then
+        ElseIf Math.Abs(accumRevenue) < AppConfig.DatabaseModule.ZERO_PRECISION Then
             'do nothing
         Else
             Dim r As DataRow = tb2.NewRow

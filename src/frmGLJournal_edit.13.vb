@@ -65,10 +65,10 @@ Partial Public Class frmGLJournal_edit
             ' Double sums of two-decimal amounts can carry tiny rounding residue, so a gap under
             ' 0.0001 counts as balanced. Only the larger side turns pink; e.g. debit 100.00 and
             ' credit 99.50 marks the debit box.
-            If sumDebit - sumCredit > 0.0001 Then
+            If sumDebit - sumCredit > AppConfig.DatabaseModule.ZERO_PRECISION Then
                 txtDebitSum.BackColor = Color.Pink
                 txtCreditSum.BackColor = Helpers.WorkspaceHelpers.HighlightColor
-            ElseIf sumCredit - sumDebit > 0.0001 Then
+            ElseIf sumCredit - sumDebit > AppConfig.DatabaseModule.ZERO_PRECISION Then
                 txtDebitSum.BackColor = Helpers.WorkspaceHelpers.HighlightColor
                 txtCreditSum.BackColor = Color.Pink
             Else

@@ -191,7 +191,7 @@ Partial Class frmGLJournal_edit
                     ' And evaluates both operands, so IsFlagSet runs even when the debit test is
                     ' False.
                     If Tracking.DatabaseHelper.IsFlagSet(CStr(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherProjectCC").Value)) _
-                        And (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherBalanceDebit").Value)) < 0.0001) Then
+                        And (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherBalanceDebit").Value)) < AppConfig.DatabaseModule.ZERO_PRECISION) Then
                         getPosition(iError).Severity = "??????????"
                         getPosition(iError).Description = "????????????? " & microsoftRow.Index + 1 & _
                                 "????????????? " & dgvVoucherContent.Rows(microsoftRow.Index).Cells("txtVoucherProjectCC").Value & " ????"
@@ -234,7 +234,7 @@ Partial Class frmGLJournal_edit
             End If
 
             'Balance Debit - Credit
-            If Math.Abs(SumInput - SumOutput) > 0.0001 And dgvVoucherContent.RowCount > 2 Then
+            If Math.Abs(SumInput - SumOutput) > AppConfig.DatabaseModule.ZERO_PRECISION And dgvVoucherContent.RowCount > 2 Then
                 getPosition(iError).Severity = "??????????"
                 getPosition(iError).Description = Logging.AuditLog.FormatRecordText(81, CStr(Math.Abs(SumInput - SumOutput)), "   ???????? ")
                 iError += 1

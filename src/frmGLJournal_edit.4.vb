@@ -127,7 +127,7 @@ Partial Class frmGLJournal_edit
                 dblRowSum = DataConversion.ImeHelper.ToDoubleOrZero(row.Cells(StringTable.StringTable.GetString(399698)).Value) + DataConversion.ImeHelper.ToDoubleOrZero(row.Cells(StringTable.StringTable.GetString(399720)).Value) + DataConversion.ImeHelper.ToDoubleOrZero(row.Cells(StringTable.StringTable.GetString(399740)).Value) + DataConversion.ImeHelper.ToDoubleOrZero(row.Cells(StringTable.StringTable.GetString(399770)).Value)
                 ' Allows at most two decimals. 10.005 is 0.005 off its rounding and fails.
                 ' 10.00001 is within the 0.0001 tolerance and passes.
-                If Math.Abs(dblRowSum - Math.Round(dblRowSum, 2)) > 0.0001 Then
+                If Math.Abs(dblRowSum - Math.Round(dblRowSum, 2)) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     MsgBox(Logging.AuditLog.FormatRecordText(423, CStr(row.Index + 1), StringTable.StringTable.GetString(399798)), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
                     Return False
                 End If
@@ -154,14 +154,14 @@ Partial Class frmGLJournal_edit
                 ' And binds both tests before AndAlso. The question box appears only when the
                 ' flag is set and the cell is near zero. Yes lets the check go on, and No
                 ' stops the save.
-                If Tracking.DatabaseHelper.IsFlagSet(CStr(row.Cells(StringTable.StringTable.GetString(400042)).Value)) And Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(row.Cells(StringTable.StringTable.GetString(400070)).Value)) < 0.0001 AndAlso MsgBox(Logging.AuditLog.FormatRecordText(458, CStr(row.Index + 1), CStr(row.Cells(StringTable.StringTable.GetString(400096)).Value)), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, AppConfig.DatabaseModule.Title) = MsgBoxResult.No Then
+                If Tracking.DatabaseHelper.IsFlagSet(CStr(row.Cells(StringTable.StringTable.GetString(400042)).Value)) And Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(row.Cells(StringTable.StringTable.GetString(400070)).Value)) < AppConfig.DatabaseModule.ZERO_PRECISION AndAlso MsgBox(Logging.AuditLog.FormatRecordText(458, CStr(row.Index + 1), CStr(row.Cells(StringTable.StringTable.GetString(400096)).Value)), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, AppConfig.DatabaseModule.Title) = MsgBoxResult.No Then
                     Return False
                 End If
             Next
 
             ' The 0.0001 tolerance absorbs binary floating-point error in the rounded sums,
             ' such as 0.1 + 0.2.
-            If Math.Abs(dblDebit - dblCredit) > 0.0001 Then
+            If Math.Abs(dblDebit - dblCredit) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                 MsgBox(Logging.AuditLog.FormatRecordText(81, CStr(Math.Abs(dblDebit - dblCredit)), StringTable.StringTable.GetString(400124)), MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
                 Return False
             End If

@@ -48,7 +48,7 @@ Partial Public Class frmGLJournal_edit
             ' against 100.00 gives 50.00.
             dblShowEnterValue = Math.Round(dblBorrow - dblLender, 2)
             ' The value is already rounded to cents, so this catches only a true zero.
-            If Math.Abs(dblShowEnterValue) < 0.0001 Then Exit Sub
+            If Math.Abs(dblShowEnterValue) < AppConfig.DatabaseModule.ZERO_PRECISION Then Exit Sub
 
             ' Only the first row with both amounts zero (placeholder excluded) takes the
             ' difference, and the method ends there.

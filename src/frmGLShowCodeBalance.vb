@@ -65,12 +65,12 @@ Public Class frmGLShowCodeBalance
                 ' The value is rounded to 2 places first. A negative value is shown as its
                 ' absolute value with the credit word, e.g. -12.346 becomes "12.35" with credit.
                 ' Anything within ±0.0001 gets the zero word.
-                If CDbl(txtOriginalCurrency.Text) > 0.0001 Then
+                If CDbl(txtOriginalCurrency.Text) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     txtOriginalDirection.Text = mstrBalanceDirectionDebitWord
-                ElseIf CDbl(txtOriginalCurrency.Text) < -0.0001 Then
+                ElseIf CDbl(txtOriginalCurrency.Text) < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                     txtOriginalDirection.Text = mstrBalanceDirectionCreditWord
                     txtOriginalCurrency.Text = Math.Abs(CDbl(txtOriginalCurrency.Text))
-                ElseIf Math.Abs(CDbl(txtOriginalCurrency.Text)) < 0.0001 Then
+                ElseIf Math.Abs(CDbl(txtOriginalCurrency.Text)) < AppConfig.DatabaseModule.ZERO_PRECISION Then
                     txtOriginalDirection.Text = mstrBalanceDirectionZeroWord
                 End If
             End If
@@ -78,12 +78,12 @@ Public Class frmGLShowCodeBalance
 
             txtAllCurrency.Enabled = True
             txtAllCurrency.Text = Math.Round(Tracking.DatabaseHelper.GetNetBalance(txtCode.Text, labelIncludeUnpostedVoucher.Checked), 2)
-            If CDbl(txtAllCurrency.Text) > 0.0001 Then
+            If CDbl(txtAllCurrency.Text) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                 txtAllDirection.Text = mstrBalanceDirectionDebitWord
-            ElseIf CDbl(txtAllCurrency.Text) < -0.0001 Then
+            ElseIf CDbl(txtAllCurrency.Text) < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                 txtAllDirection.Text = mstrBalanceDirectionCreditWord
                 txtAllCurrency.Text = Math.Abs(CDbl(txtAllCurrency.Text))
-            ElseIf Math.Abs(CDbl(txtAllCurrency.Text)) < 0.0001 Then
+            ElseIf Math.Abs(CDbl(txtAllCurrency.Text)) < AppConfig.DatabaseModule.ZERO_PRECISION Then
                 txtAllDirection.Text = mstrBalanceDirectionZeroWord
             End If
             '
@@ -94,12 +94,12 @@ Public Class frmGLShowCodeBalance
                 txtQuantity.Enabled = True
                 ' Quantity is not rounded, unlike the two amounts.
                 txtQuantity.Text = Tracking.DatabaseHelper.GetSignedBalance(txtCode.Text, labelIncludeUnpostedVoucher.Checked)
-                If CDbl(txtQuantity.Text) > 0.0001 Then
+                If CDbl(txtQuantity.Text) > AppConfig.DatabaseModule.ZERO_PRECISION Then
                     txtQtyDirection.Text = mstrBalanceDirectionDebitWord
-                ElseIf CDbl(txtQuantity.Text) < -0.0001 Then
+                ElseIf CDbl(txtQuantity.Text) < -AppConfig.DatabaseModule.ZERO_PRECISION Then
                     txtQtyDirection.Text = mstrBalanceDirectionCreditWord
                     txtQuantity.Text = Math.Abs(CDbl(txtQuantity.Text))
-                ElseIf Math.Abs(CDbl(txtQuantity.Text)) < 0.0001 Then
+                ElseIf Math.Abs(CDbl(txtQuantity.Text)) < AppConfig.DatabaseModule.ZERO_PRECISION Then
                     txtQtyDirection.Text = mstrBalanceDirectionZeroWord
                 End If
                 '
