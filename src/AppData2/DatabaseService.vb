@@ -787,7 +787,7 @@ Module DatabaseService
 
             ' All three debit/credit pairs must agree within 0.0001. For example, 1000.00005
             ' against 1000 counts as balanced.
-            If Math.Abs(auxdebito - auscredito) < 0.0001 And Math.Abs(auxdebito_niif - auscredito_niif) < 0.0001 And Math.Abs(auxdebito_niif_ext - auscredito_niif_ext) < 0.0001 Then
+            If Math.Abs(auxdebito - auscredito) < AppConfig.DatabaseModule.ZERO_PRECISION And Math.Abs(auxdebito_niif - auscredito_niif) < AppConfig.DatabaseModule.ZERO_PRECISION And Math.Abs(auxdebito_niif_ext - auscredito_niif_ext) < AppConfig.DatabaseModule.ZERO_PRECISION Then
                 balanced = True
             Else
                 balanced = False
@@ -802,12 +802,12 @@ Module DatabaseService
             ' Magnitudes below 0.0001, including exact zero, are stored as NULL so that rounding
             ' residue from summing doubles does not show as an amount.
             For Each smallRow As DataRow In Table3.Rows
-                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("debito"))) < 0.0001) Then smallRow("debito") = DBNull.Value
-                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("credito"))) < 0.0001) Then smallRow("credito") = DBNull.Value
-                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("debito_niif"))) < 0.0001) Then smallRow("debito_niif") = DBNull.Value
-                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("credito_niif"))) < 0.0001) Then smallRow("credito_niif") = DBNull.Value
-                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("debito_niif_ext"))) < 0.0001) Then smallRow("debito_niif_ext") = DBNull.Value
-                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("credito_niif_ext"))) < 0.0001) Then smallRow("credito_niif_ext") = DBNull.Value
+                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("debito"))) < AppConfig.DatabaseModule.ZERO_PRECISION) Then smallRow("debito") = DBNull.Value
+                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("credito"))) < AppConfig.DatabaseModule.ZERO_PRECISION) Then smallRow("credito") = DBNull.Value
+                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("debito_niif"))) < AppConfig.DatabaseModule.ZERO_PRECISION) Then smallRow("debito_niif") = DBNull.Value
+                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("credito_niif"))) < AppConfig.DatabaseModule.ZERO_PRECISION) Then smallRow("credito_niif") = DBNull.Value
+                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("debito_niif_ext"))) < AppConfig.DatabaseModule.ZERO_PRECISION) Then smallRow("debito_niif_ext") = DBNull.Value
+                If (Math.Abs(DataConversion.ImeHelper.ToDoubleOrZero(smallRow("credito_niif_ext"))) < AppConfig.DatabaseModule.ZERO_PRECISION) Then smallRow("credito_niif_ext") = DBNull.Value
 
             Next
 

@@ -339,7 +339,7 @@ Module ImeHelper
     Public Function ZeroIfTiny(ByVal value As Double) As Double
         ' This threshold is 0.0001, not the 0.000001 used above: 0.00005 gives 0 and -0.0002 is
         ' kept.
-        If Math.Abs(value) < 0.0001 Then
+        If Math.Abs(value) < AppConfig.DatabaseModule.ZERO_PRECISION Then
             ' Nothing returned as a Double is 0.
             Return Nothing
         Else

@@ -384,9 +384,9 @@ Module DatabaseHelper
             If includeEntries = False Then Return balance
             dt = My.Resources.Resource261 & DateRangeStore.StartDate.ToString(My.Resources.DateFormat6) & My.Resources.Resource262 & code & My.Resources.Resource263 : ad = New OleDbDataAdapter(dt, OpenUseConn()) : tb = New DataTable : ad.Fill(tb)
             For Each dr In tb.Rows
-                If Math.Abs(ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource264))) > 0.0001 Then
+                If Math.Abs(ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource264))) > ZERO_PRECISION Then
                     balance = balance + ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource265))
-                ElseIf Math.Abs(ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource266))) > 0.0001 Then
+                ElseIf Math.Abs(ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource266))) > ZERO_PRECISION Then
                     balance = balance - ImeHelper.ToDoubleOrZero(dr(My.Resources.Resource267))
                 End If
             Next : Return balance
