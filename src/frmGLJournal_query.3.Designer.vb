@@ -1,4 +1,0 @@
-Partial Class frmGLJournal_query
-    Inherits System.Windows.Forms.Form
-
-End Class
