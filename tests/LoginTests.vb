@@ -128,6 +128,15 @@ Public Class LoginTests
         Assert.NotEmpty(Query(file, "SELECT BOX_ID FROM TB_MENSAGENS_BOX WHERE MEMO2 = 'Owner'"))
     End Sub
 
+    ''' <summary>A login id is valid with loan rights 1 or 2 and deposit rights 1 or 2.</summary>
+    <Fact>
+    Public Sub LoginIdNeedsLoanAndDepositRights()
+        TestSession.OpenData()
+        TestSession.Execute("INSERT INTO PP_UserRights (LoginId, LoanRights, DepositRights) VALUES ('CLERK', 1, 2), ('TELLER', 0, 1)")
+        Assert.True(LegacyDataAccess.DatabaseHelper.HasQualifyingRecord("CLERK"))
+        Assert.False(LegacyDataAccess.DatabaseHelper.HasQualifyingRecord("TELLER"))
+    End Sub
+
     <Fact>
     Public Sub WrongPasswordShowsAMessageAndTheLoginStays()
         LogIn()

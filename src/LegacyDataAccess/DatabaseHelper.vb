@@ -37,12 +37,12 @@ Module DatabaseHelper
             ' Rows are checked separately, so the two flags may come from different rows.
             For Each l_dRow As DataRow In l_dtTable.Rows
 
-                If (ImeHelper.ToDoubleOrZero(l_dRow("LoanRights")) <> 1 And ImeHelper.ToDoubleOrZero(l_dRow("LoanRights")) <> 2) Then
-                    l_blnDeposit = True
+                If (ImeHelper.ToDoubleOrZero(l_dRow("LoanRights")) = 1 Or ImeHelper.ToDoubleOrZero(l_dRow("LoanRights")) = 2) Then
+                    l_blnLoan = True
                 End If
 
                 If ImeHelper.ToDoubleOrZero(l_dRow("DepositRights")) = 1 Or ImeHelper.ToDoubleOrZero(l_dRow("DepositRights")) = 2 Then
-                    l_blnLoan = True
+                    l_blnDeposit = True
                 End If
             Next
 
