@@ -208,6 +208,15 @@ Public Class ToolsTests
         log.Close()
     End Sub
 
+    ''' <summary>At 10000 log rows the trim keeps the newest: those from the highest BOX_ID less 5000.</summary>
+    <Fact>
+    Public Sub OperationLogTrimKeepsTheNewestRows()
+        Start()
+        Run("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 10000) INSERT INTO TB_MENSAGENS_BOX (MEMO1) SELECT 'm' FROM n")
+        Status.UsageTelemetry.NotifyHighVolume()
+        Assert.Equal("5001", Values("select count(*) from TB_MENSAGENS_BOX")(0))
+    End Sub
+
     <Fact>
     Public Sub JournalFixClosesTheGapsInTheVoucherNumbers()
         Start(SolleVik.My.Resources.Resource.ModuloGL0202)

@@ -46,12 +46,12 @@ Module UsageTelemetry
             Dim varSQL_Msgbox As String
             Dim varSQLAdapter_Msgbox As OleDb.OleDbDataAdapter
 
-            varSQL_Msgbox = "Select * from TB_MENSAGENS_BOX"
+            varSQL_Msgbox = "Select * from TB_MENSAGENS_BOX order by BOX_ID desc"
             varSQLAdapter_Msgbox = New OleDb.OleDbDataAdapter(varSQL_Msgbox, DatabaseModule.OpenUseConn())
             varSQLAdapter_Msgbox.Fill(TabelaMsgBox)
 
             ' The whole table is loaded just to count its rows. At 10000 rows or more, rows below
-            ' the first row's BOX_ID minus 5000 are deleted. Example: if that row has BOX_ID
+            ' the first (highest) BOX_ID minus 5000 are deleted. Example: if that row has BOX_ID
             ' 12000, every row under 7000 is removed.
             If TabelaMsgBox.Rows.Count >= MAXREGISTROS Then
                 varSQL_Msgbox = "Delete * FROM TB_MENSAGENS_BOX where BOX_ID < " & (TabelaMsgBox.Rows(0).Item("BOX_ID") - 5000L)
