@@ -257,6 +257,16 @@ Public Class DataFileTests
         form.Close()
     End Sub
 
+    ' The check's recalculation sums the period detail (D_) by account: an account kept in local
+    ' currency gets its local amounts.
+    <Fact>
+    Public Sub RecalculationTakesTheLocalAmountsOfALocalCurrencyAccount()
+        OpenSession()
+        TestSession.Execute("INSERT INTO D_ (FACTURA, rfccuenta, rfccodigo, debito, credito, tipo_de_cambio) VALUES ('A1', '1', '1111', 100, 100, 1)")
+        Assert.True(AppData2.DatabaseService.RecalculateAccounts())
+        Assert.Equal({"1111|100.0|100.0"}, Query(MainFile, "SELECT codigo, debito, credito FROM calculosaldosiniciales WHERE codigo = '1111'"))
+    End Sub
+
     ' The dialog's OK caption (a label, which takes no focus) works out the year-end values as
     ' leaving a field does: 2 at 250 gives a year-end rate of 250.
     <Fact>

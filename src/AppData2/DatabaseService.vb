@@ -671,9 +671,9 @@ Module DatabaseService
             FinanceCommands.SqlExecutor.SqlAction(0, AppConfig.DatabaseModule.OpenUseConn())
             Helpers.WorkspaceHelpers.ShowWaiting("Calculando saldos iniciales.. Guardando (calculo)")
 
-            ' Groups are read by account and code in RFCCUENTA order and capped at 30000 groups.
-            ' Only FACTURA values containing "A" are summed.
-            Command1 = "SELECT Top 30000 SUM(debito) as AUXDEBITO, SUM(credito) AS AUXCREDITO, SUM(debito_niif) AS AUSDEBITO_NIIF, SUM(credito_niif) AS AUSCREDITO_NIIF, SUM(debito_ext) AS AUXDEBITO_EXT, SUM(credito_ext) AS AUXCREDITO_EXT, SUM(debito_niif_ext) AS AUSDEBITO_NIIF_EXT, SUM(credito_niif_ext) AS AUSCREDITO_NIIF_EXT, rfccuenta, rfccodigo from D_ WHERE FACTURA LIKE '%A%' GROUP BY RFCCUENTA, rfccodigo ORDER BY RFCCUENTA"
+            ' Groups are read by account, code and tipo_de_cambio in RFCCUENTA order and capped at
+            ' 30000 groups. Only FACTURA values containing "A" are summed.
+            Command1 = "SELECT Top 30000 SUM(debito) as AUXDEBITO, SUM(credito) AS AUXCREDITO, SUM(debito_niif) AS AUSDEBITO_NIIF, SUM(credito_niif) AS AUSCREDITO_NIIF, SUM(debito_ext) AS AUXDEBITO_EXT, SUM(credito_ext) AS AUXCREDITO_EXT, SUM(debito_niif_ext) AS AUSDEBITO_NIIF_EXT, SUM(credito_niif_ext) AS AUSCREDITO_NIIF_EXT, rfccuenta, rfccodigo, tipo_de_cambio from D_ WHERE FACTURA LIKE '%A%' GROUP BY RFCCUENTA, rfccodigo, tipo_de_cambio ORDER BY RFCCUENTA"
             Dim Adaptern As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(Command1, AppConfig.DatabaseModule.OpenUseConn())
             Dim Tablen As New DataTable
             Adaptern.Fill(Tablen)

@@ -344,7 +344,8 @@ CREATE TABLE [D_] (
     [debito_ext] DOUBLE,
     [credito_ext] DOUBLE,
     [debito_niif_ext] DOUBLE,
-    [credito_niif_ext] DOUBLE
+    [credito_niif_ext] DOUBLE,
+    [tipo_de_cambio] BIT
 );
 
 -- ===== Feature tables =====
