@@ -211,7 +211,7 @@ Partial Public Class frmAccountBook_codeBalance
                 ' DataTable column lookup ignores case when the name is unique, so "sumDEBIT" and
                 ' "SUMDEBIT" below name the same column.
                 ObjectRowCodeBalance_1("CODEBALANCE") = ObjectRowCodeBalanceAdd_1("sumcodebalance")
-                ObjectRowCodeBalance_1("DESCRIPTIONS") = ObjectRowCodeBalanceAdd_1("descriptions")
+                ObjectRowCodeBalance_1("DESCRIPTIONS") = DatabaseHelper.GetLookupName(CStr(ObjectRowCodeBalanceAdd_1("sumcodebalance")))
                 ' This splits a net sum by sign. A positive sum goes to BEGINDEBIT and a negative
                 ' one goes to BEGINCREDIT as its magnitude, so -250 gives BEGINCREDIT 250. A zero
                 ' sum leaves both columns unset. The GINNING sum below is split into ENDINGDEBIT
@@ -250,7 +250,7 @@ Partial Public Class frmAccountBook_codeBalance
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
                 ObjectRowCodeBalance_1 = objectTable2.NewRow()
                 ObjectRowCodeBalance_1("CODEBALANCE") = ObjectRowCodeBalanceAdd_1("sumcodebalance")
-                ObjectRowCodeBalance_1("DESCRIPTIONS") = ObjectRowCodeBalanceAdd_1("descriptions")
+                ObjectRowCodeBalance_1("DESCRIPTIONS") = DatabaseHelper.GetLookupName(CStr(ObjectRowCodeBalanceAdd_1("sumcodebalance")))
                 If ImeHelper.ToDoubleOrZero(ObjectRowCodeBalanceAdd_1("sumDEBIT")) > 0 Then
                     ObjectRowCodeBalance_1("BEGINDEBIT") = ObjectRowCodeBalanceAdd_1("SUMDEBIT")
                 ElseIf ImeHelper.ToDoubleOrZero(ObjectRowCodeBalanceAdd_1("SUMDEBIT")) < 0 Then
@@ -283,7 +283,7 @@ Partial Public Class frmAccountBook_codeBalance
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
                 ObjectRowCodeBalance_1 = objectTable2.NewRow()
                 ObjectRowCodeBalance_1("CODEBALANCE") = ObjectRowCodeBalanceAdd_1("sumcodebalance")
-                ObjectRowCodeBalance_1("DESCRIPTIONS") = ObjectRowCodeBalanceAdd_1("descriptions")
+                ObjectRowCodeBalance_1("DESCRIPTIONS") = DatabaseHelper.GetLookupName(CStr(ObjectRowCodeBalanceAdd_1("sumcodebalance")))
                 If ImeHelper.ToDoubleOrZero(ObjectRowCodeBalanceAdd_1("sumDEBIT")) > 0 Then
                     ObjectRowCodeBalance_1("BEGINDEBIT") = ObjectRowCodeBalanceAdd_1("SUMDEBIT")
                 ElseIf ImeHelper.ToDoubleOrZero(ObjectRowCodeBalanceAdd_1("SUMDEBIT")) < 0 Then
@@ -316,7 +316,7 @@ Partial Public Class frmAccountBook_codeBalance
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
                 ObjectRowCodeBalance_1 = objectTable2.NewRow()
                 ObjectRowCodeBalance_1("CODEBALANCE") = ObjectRowCodeBalanceAdd_1("sumcodebalance")
-                ObjectRowCodeBalance_1("DESCRIPTIONS") = ObjectRowCodeBalanceAdd_1("descriptions")
+                ObjectRowCodeBalance_1("DESCRIPTIONS") = DatabaseHelper.GetLookupName(CStr(ObjectRowCodeBalanceAdd_1("sumcodebalance")))
                 If ImeHelper.ToDoubleOrZero(ObjectRowCodeBalanceAdd_1("sumDEBIT")) > 0 Then
                     ObjectRowCodeBalance_1("BEGINDEBIT") = ObjectRowCodeBalanceAdd_1("SUMDEBIT")
                 ElseIf ImeHelper.ToDoubleOrZero(ObjectRowCodeBalanceAdd_1("SUMDEBIT")) < 0 Then
