@@ -357,10 +357,9 @@ Partial Public Class frmAccountBook_codeBalance
         Dim fltColumGinning As Double = 0
 
         For Each ObjectRowCodeBalance_1 In objectTable2.Rows
-            ' The lookup name overwrites the code, and it is written back to the table by the
-            ' Update below. The IsOrderCode and GetLookupLevel checks therefore see the looked-up
-            ' value, not the original code.
-            ObjectRowCodeBalance_1("codebalance") = DatabaseHelper.GetLookupName(CStr(ObjectRowCodeBalance_1("codebalance")))
+            ' The lookup name goes into descriptions, and it is written back to the table by the
+            ' Update below. The code stays, so the IsDetailCode and GetLookupLevel checks see it.
+            ObjectRowCodeBalance_1("descriptions") = DatabaseHelper.GetLookupName(CStr(ObjectRowCodeBalance_1("codebalance")))
             ' Amounts within 0.0001 of zero are stored as DBNull so the grid shows a blank cell
             ' instead of a tiny remainder.
             If Math.Abs(ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("SUMDEBIT"))) < DatabaseModule.ZERO_PRECISION Then
