@@ -361,7 +361,7 @@ Public Class frmMDI
                 ' Opens Explorer only when the label holds a path to an existing file. The quotes
                 ' keep paths with spaces intact.
                 If StatusLabelLeft.Text.Length > 3 AndAlso FileHelper.FileExists(StatusLabelLeft.Text) Then
-                    Shell("explorer """ + StatusLabelLeft.Text + """", AppWinStyle.NormalFocus)
+                    Shell("explorer /select,""" + StatusLabelLeft.Text + """", AppWinStyle.NormalFocus)
                 End If
             Catch ex As Exception
                 MsgBox(Err.Description)
@@ -378,7 +378,7 @@ Public Class frmMDI
     Private Sub btnOpenDataFileFolder_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnOpenDataFileFolder.Click
         Try
             If FileHelper.FileExists(DatabaseModule.DBName) Then
-                Shell("explorer """ + DatabaseModule.DBName + """", AppWinStyle.NormalFocus)
+                Shell("explorer /select,""" + DatabaseModule.DBName + """", AppWinStyle.NormalFocus)
             End If
         Catch
 

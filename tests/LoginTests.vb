@@ -265,9 +265,19 @@ Public Class LoginTests
     <Fact>
     Public Sub OpenDataFolderKeepsTheSession()
         LogIn()
+        ' An explorer on the path notes what it is given: the file to select in its folder.
+        Dim bin As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "explorer_" & Guid.NewGuid().ToString("N"))).FullName
+        IO.File.WriteAllText(Path.Combine(bin, "explorer"), "#!/bin/sh" & vbLf & "echo ""$*"" > """ & bin & "/args.tmp"" && mv """ & bin & "/args.tmp"" """ & bin & "/args""" & vbLf)
+        Process.Start("chmod", "+x """ & bin & "/explorer""").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
         Main.btnOpenDataFileFolder.PerformClick()
         Assert.True(Main.Visible)
         Assert.Equal(Path.Combine(TestSession.ProgramFolder, "Data/Sample.efd"), DatabaseModule.DBName.Replace("\", "/"))
+        For i As Integer = 1 To 50
+            If IO.File.Exists(Path.Combine(bin, "args")) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal("/select," & DatabaseModule.DBName, IO.File.ReadAllText(Path.Combine(bin, "args")).Trim())
     End Sub
 
     <Fact>
