@@ -189,7 +189,7 @@ Module NativeMethods
 
     Public Declare Function SetWindowLongA Lib "user32" Alias "SetWindowLongA" (ByVal p0 As Integer, ByVal p1 As Integer, ByVal p2 As Integer) As Integer
 
-    Public Declare Function ShellExecuteA Lib "shell32.dll" (ByVal p0 As Integer, ByVal p1 As String, ByVal p2 As String, ByVal p3 As String, ByVal p4 As String, ByVal p5 As Integer) As Boolean
+    Public Declare Function ShellExecuteA Lib "shell32.dll" (ByVal p0 As Integer, ByVal p1 As String, ByVal p2 As String, ByVal p3 As String, ByVal p4 As String, ByVal p5 As Integer) As Integer
 
     Public Declare Function StretchBlt Lib "gdi32" (ByVal p0 As IntPtr, ByVal p1 As Integer, ByVal p2 As Integer, ByVal p3 As Integer, ByVal p4 As Integer, ByVal p5 As IntPtr, ByVal p6 As Integer, ByVal p7 As Integer, ByVal p8 As Integer, ByVal p9 As Integer, ByVal p10 As Integer) As Boolean
 
