@@ -54,9 +54,11 @@ Partial Public Class frmAccountBook_multiColumnAccount
             intBalanceDir = -1
         End If
         If LoadAccountColumns(_accountFilter) = False Then Exit Sub
-        dbQuery = "SELECT DISTINCT TELLAVEX_ACCOUNT_YEAR FROM WD_VOUCHER_LIST WHERE TELLAVEX_ACCOUNT_DATE BETWEEN #" & _filterAccountName & "# AND #" & _codeText & "# " & _
+        dbQuery = "SELECT DISTINCT TELLAVEX_ACCOUNT_YEAR FROM WD_VOUCHER_LIST WHERE TELLAVEX_ACCOUNT_DATE BETWEEN ? AND ? " & _
           " ORDER BY TELLAVEX_ACCOUNT_YEAR"
         SDCommand = New OleDbDataAdapter(dbQuery, AppConfig.DatabaseModule.OpenUseConn())
+        SDCommand.SelectCommand.Parameters.Add("@StartDate", OleDbType.Date).Value = CDate(_filterAccountName)
+        SDCommand.SelectCommand.Parameters.Add("@EndDate", OleDbType.Date).Value = CDate(_codeText)
         YearDataTable = New DataTable
         SDCommand.Fill(YearDataTable)
         lngYearCount = YearDataTable.Rows.Count
