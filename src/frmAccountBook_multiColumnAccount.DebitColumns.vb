@@ -86,14 +86,17 @@ Partial Public Class frmAccountBook_multiColumnAccount
         Next
         rsLoad.Rows.Add(drTotalType)
         rsLoad.AcceptChanges()
-        strCondition = "select * from [wd_monthReport] where [tellavex_Account_Year]Between'" & _filterAccountName & "' And '" & _codeText & "'"
+        strCondition = "select * from [wd_monthReport] where [tellavex_Account_Year]Between ? And ?"
         If _includeZeroBalances = False Then
             strCondition = strCondition & StringTable.StringTable.GetString(124668)
         End If
-        strCondition = strCondition & " and tellavex_Account_Code='" & _accountFilter & "' "
+        strCondition = strCondition & " and tellavex_Account_Code=? and "
         strCondition = StringTable.StringTable.GetString(124834) & Text2.TextHelper.Left(strCondition, Len(strCondition) - 4)
         dbQuery = StringTable.StringTable.GetString(124850) & strCondition & StringTable.StringTable.GetString(125568)
         SD = New OleDbDataAdapter(dbQuery, AppConfig.DatabaseModule.OpenUseConn())
+        SD.SelectCommand.Parameters.AddWithValue("@StartDate", _filterAccountName)
+        SD.SelectCommand.Parameters.AddWithValue("@EndDate", _codeText)
+        SD.SelectCommand.Parameters.AddWithValue("@Code", _accountFilter)
         rs = New DataTable
         SD.Fill(rs)
         i = 0
