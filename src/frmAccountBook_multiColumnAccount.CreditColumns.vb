@@ -60,8 +60,13 @@ Partial Public Class frmAccountBook_multiColumnAccount
       End If
 
       m_strSqlText = "SELECT REC_DATE, REC_CONTENT, REC_REFERENCE, REC_CODE1, REC_CODE2, REC_CODE3, REC_CODE4, REC_CODE5, REC_VALUE_1, REC_VALUE_2, REC_VALUE_3, REC_VALUE_4, REC_VALUE_5 FROM " & _
-          " Where (REC_CODE1 = '" & _accountFilter & "' OR REC_CODE2 = '" & _accountFilter & "' OR REC_CODE3 = '" & _accountFilter & "' OR REC_CODE4 = '" & _accountFilter & "' OR REC_CODE5 = '" & _accountFilter & "' ) And REC_DATE >=#" & _filterAccountName & "# And REC_DATE <=#" & _codeText & "# Order By REC_DATE"
+          " Where (REC_CODE1 = ? OR REC_CODE2 = ? OR REC_CODE3 = ? OR REC_CODE4 = ? OR REC_CODE5 = ? ) And REC_DATE >=? And REC_DATE <=? Order By REC_DATE"
       m_da = New OleDbDataAdapter(m_strSqlText, DatabaseModule.OpenUseConn())
+      For i As Long = 1 To 5
+         m_da.SelectCommand.Parameters.AddWithValue("@Code" & i, _accountFilter)
+      Next
+      m_da.SelectCommand.Parameters.Add("@StartDate", OleDbType.Date).Value = CDate(_filterAccountName)
+      m_da.SelectCommand.Parameters.Add("@EndDate", OleDbType.Date).Value = CDate(_codeText)
       Dim m_RsTemp As New DataTable
       m_da.Fill(m_RsTemp)
       Dim m_RecCount As Long = m_RsTemp.Rows.Count
@@ -98,15 +103,20 @@ Partial Public Class frmAccountBook_multiColumnAccount
       dtTemp.AcceptChanges()
 
       m_StrTemp = "SELECT * FROM " & _
-                  " WHERE REC_DATE >= #" & _filterAccountName & "# AND REC_DATE <= #" & _codeText & "# "
+                  " WHERE REC_DATE >= ? AND REC_DATE <= ? "
       If _includeZeroBalances = False Then
          m_StrTemp = m_StrTemp & " AND REC_POST_FLAG ='" & M_lang(2782) & "'"
       End If
-      m_StrTemp = m_StrTemp & " AND (REC_CODE1 = '" & _accountFilter & "' OR REC_CODE2 = '" & _accountFilter & "' OR REC_CODE3 = '" & _accountFilter & "' OR REC_CODE4 = '" & _accountFilter & "' OR REC_CODE5 = '" & _accountFilter & "') AND "
+      m_StrTemp = m_StrTemp & " AND (REC_CODE1 = ? OR REC_CODE2 = ? OR REC_CODE3 = ? OR REC_CODE4 = ? OR REC_CODE5 = ?) AND "
       m_StrTemp = TextHelper.Left(m_StrTemp, Len(m_StrTemp) - 4)
       m_strSqlText = m_StrTemp & " ORDER BY REC_DATE, REC_UID, REC_CODE1, REC_CODE2, REC_CODE3, REC_CODE4, REC_CODE5"
 
       Dim m_da3 As OleDbDataAdapter = New OleDbDataAdapter(m_strSqlText, DatabaseModule.OpenUseConn())
+      m_da3.SelectCommand.Parameters.Add("@StartDate", OleDbType.Date).Value = CDate(_filterAccountName)
+      m_da3.SelectCommand.Parameters.Add("@EndDate", OleDbType.Date).Value = CDate(_codeText)
+      For i As Long = 1 To 5
+         m_da3.SelectCommand.Parameters.AddWithValue("@Code" & i, _accountFilter)
+      Next
       Dim m_RsTemp3 As DataTable
       m_RsTemp3 = New DataTable
       m_da3.Fill(m_RsTemp3)
