@@ -61,6 +61,10 @@ Public Class frmAuditItem_userDefine2
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
+        If (Not RecordLookup.ContainsValue("btnEdit")) Then
+            MessageBox.Show(AuditLog.FormatRecordText(4, "", ""), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         If dgvDBList.RowCount = 0 Then Exit Sub
         '编辑
         mOperation = "edit"

@@ -52,6 +52,10 @@ Public Class frmCustomer
     End Sub
 
     Private Sub dgvDBList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDBList.CellDoubleClick
+        If Not Security.RecordLookup.ContainsValue("Customers_CHANGE") Then
+            MessageBox.Show(Logging.AuditLog.FormatRecordText(4), AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         If dgvDBList.RowCount = 0 Then Exit Sub
         mOperation = "u"
         Dim frm As New frmCustomer_edit : frm.ShowDialog() : frm.Dispose()

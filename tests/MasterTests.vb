@@ -272,6 +272,29 @@ Public Class MasterTests
         Assert.Equal("Stock count", Query("SELECT DESCRIPTION FROM AuditItem WHERE userDefine2 = 'W01'").Rows(0)(0))
     End Sub
 
+    ' A user without the edit right who double-clicks an item is refused, as by Edit.
+    <Fact>
+    Public Sub DoubleClickOnItemTwoNeedsTheEditRight()
+        Start()
+        Execute("INSERT INTO auditItem (userDefine2, DESCRIPTION) VALUES ('W01', 'Stock count')")
+        App.Setup.SetupData.LookupTable = Query("SELECT * FROM auditItem")
+        Security.RecordLookup.FilterValue = "clerk"
+        Security.RecordLookup.LoadRows()
+        Dim opened As Boolean
+        Using list As New frmAuditItem_userDefine2, closer As New Timer With {.Interval = 50}
+            list.Show()
+            AddHandler closer.Tick, Sub()
+                                        For Each f As Form In Application.OpenForms.OfType(Of frmAuditItem_userDefine2_edit)().ToList()
+                                            opened = True
+                                            f.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            Answer(DialogResult.OK, Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list.dgvDBList, {New DataGridViewCellEventArgs(0, 0)}))
+        End Using
+        Assert.False(opened)
+    End Sub
+
     <Fact>
     Public Sub RenameTheUserDefinedItems()
         Start()
