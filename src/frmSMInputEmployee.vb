@@ -226,7 +226,7 @@ Public Class frmSMInputEmployee
         If e.KeyCode = Keys.F1 Then
             Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
         ElseIf e.KeyCode = Keys.F2 Then
-            Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
+            btnEdit_Click(sender, e)
         End If
     End Sub
 

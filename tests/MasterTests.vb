@@ -402,6 +402,16 @@ Public Class MasterTests
         Assert.Equal({"D1", "E1", "U1", "U2", "1001"}, picked.ToArray())
     End Sub
 
+    ' F2 in the employee picker opens the employee list, as its label 编辑F2 says.
+    <Fact>
+    Public Sub EmployeePickerEditsByF2()
+        Start()
+        Modal("frmSMInputEmployee", Sub(f)
+                                        Modal("frmEmployee", Sub(list) list.Close(), Sub() PressKey(f, Keys.F2))
+                                        f.Close()
+                                    End Sub, Sub() App.Pages.PageData.ShowEmployeeInput("E1"))
+    End Sub
+
     ' ----- 0801 change one's own password -----
 
     <Fact>
