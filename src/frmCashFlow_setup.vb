@@ -130,9 +130,11 @@ Public Class frmCashFlow_setup
     Private Sub frmCashFlow_setup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is True, so these keys reach the form even while the grid has focus.
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.OpenHelpHTMLFile()
+            ' The grid's edit of the current row is ended first, as the button's focus ends it.
+            Me.BindingContext(DT_cashflow).EndCurrentEdit()
+            btnSave_Click(sender, e)
         ElseIf e.KeyCode = Keys.F2 Then
-            WorkspaceHelpers.ToggleReportTypeAndCloseForms()
+            btnCancel_Click(sender, e)
         End If
     End Sub
 

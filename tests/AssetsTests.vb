@@ -267,6 +267,19 @@ Public Class AssetsTests
         distribute.Close()
     End Sub
 
+    ' F1, as the label 確定(F1) under the save button says, saves the marks.
+    <Fact>
+    Public Sub CashAccountsAreSavedByF1()
+        Start()
+        Execute("INSERT INTO 現金流量 (會計科目代號, 判別欄位, 現金流量匯類科目) VALUES ('1101', 1, 0)")
+        Using setup As New SolleVik.frmCashFlow_setup
+            setup.Show()
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(setup.dgvDataList, New Object() {New DataGridViewCellEventArgs(setup.dgvDataList.Columns("現金流量匯類科目").Index, 0)})
+            MasterTests.Answer(DialogResult.OK, Sub() GetType(Form).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(setup, New Object() {New KeyEventArgs(Keys.F1)}), 0)
+        End Using
+        Assert.Equal(1, Query("SELECT * FROM 現金流量 WHERE 會計科目代號 = '1101' AND 現金流量匯類科目 = 1").Rows.Count)
+    End Sub
+
     <Fact>
     Public Sub PanelAssignsCashLinesToItems()
         Start()
