@@ -198,7 +198,7 @@ Public Class frmAuditItem_userDefine2_edit
     End Sub
     Private Sub frmAuditItem_userDefine2_edit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
+            btnSave_Click(sender, e)
         ElseIf e.KeyCode = Keys.F2 Then
             Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
         End If

@@ -381,7 +381,7 @@ Public Class frmCustomer_edit
 	''' </summary>
 	Private Sub frmCustomer_edit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 		If e.KeyCode = Keys.F1 Then
-			Global.Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
+			btnSave_Click(sender, e)
 
 		ElseIf e.KeyCode = Keys.F2 Then
 			Global.Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()

@@ -69,9 +69,9 @@ Public Class frmGLCloseForwardProfit
 
         ' This handler fires only because KeyPreview is True on the form.
         If e.KeyCode = Keys.F1 Then
-            Helpers.WorkspaceHelpers.OpenHelpHTMLFile()
+            btnOKClick(sender, e)
         ElseIf e.KeyCode = Keys.F2 Then
-            Call Helpers.WorkspaceHelpers.ToggleReportTypeAndCloseForms()
+            btnExitClick(sender, e)
         End If
 
     End Sub

@@ -106,9 +106,9 @@ Public Class frmSMChangePassword
 
     Private Sub frmSMChangePassword_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
-            WorkspaceHelpers.OpenHelpHTMLFile()
+            btnSave_Click(sender, e)
         ElseIf e.KeyCode = Keys.F2 Then
-            WorkspaceHelpers.ToggleReportTypeAndCloseForms()
+            btnCancel_Click(sender, e)
         End If
     End Sub
 
