@@ -48,7 +48,7 @@ Public Class frmAccountBook_userDefineItem
 
         ' 首先清空临时表……
         Helpers.WorkspaceHelpers.ShowWaiting("正在汇总相关数据,请耐心等待...")
-        FinanceCommands.SqlExecutor.ClearTable("tbyDeBit", AppConfig.DatabaseModule.OpenUseConn())
+        FinanceCommands.SqlExecutor.ClearTable("tbySortChildStatistics", AppConfig.DatabaseModule.OpenUseConn())
 
         Select Case i_itemType
             Case 1
