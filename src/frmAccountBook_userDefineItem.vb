@@ -289,7 +289,7 @@ Public Class frmAccountBook_userDefineItem
             Next
 
             Dim dtblField As DataTable = Helpers.WorkspaceHelpers.LoadedItemTable
-            Dim drSelect() As DataRow = dtblField.Select("FormName = '" & strFormName & "' and ControlName = '" & strControlName & "' Order by Sort")
+            Dim drSelect() As DataRow = dtblField.Select("FormName = '" & strFormName & "' and ControlName = '" & strControlName & "'", "Sort")
 
             For iCount = 0 To drSelect.Length - 1
                 Dim ContextMenuItem As New System.Windows.Forms.ToolStripMenuItem

@@ -176,8 +176,8 @@ Public Class frmAccountBook_voucherSummary
                 ContextMenuDGV.Items.RemoveAt(0)
             Next
             Dim drOwn() As DataRow = WorkspaceHelpers.LoadedItemTable.Select("窗体名称='" & strFormName & "' " & _
-                                                                 "and 列表名称='" & StrDGVname & "' " & _
-                                                                 "order by 列权限,ID Desc")
+                                                                 "and 列表名称='" & StrDGVname & "'", _
+                                                                 "列权限,ID Desc")
             For i = 0 To drOwn.Length - 1
                 Dim ContextMenu As New ToolStripMenuItem
                 ContextMenu.Name = drOwn(i).Item("列英文名")

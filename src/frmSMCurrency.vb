@@ -308,7 +308,7 @@ Public Class frmSMCurrency
 
             '再重新設定
             Dim rows() As DataRow
-            rows = WorkspaceHelpers.LoadedItemTable.Select("FormName='" + strFormName + "' and GridName = '" + strGridName + "' Order By ColumnSeq")
+            rows = WorkspaceHelpers.LoadedItemTable.Select("FormName='" + strFormName + "' and GridName = '" + strGridName + "'", "ColumnSeq")
             For i = 0 To rows.Length - 1
                 Dim t As New ToolStripMenuItem
                 t.Name = rows(i)("ColumnName")
