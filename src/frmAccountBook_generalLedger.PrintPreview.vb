@@ -47,7 +47,7 @@ Partial Public Class frmAccountBook_generalLedger
             Dim f = New frmFRReport_preview
             f.MdiParent = My.Forms.frmMDI
             f.Show()
-            f.ShowReport("rptGeneralLedger.frx", labelPeriod.Text & " :" & txtPeriod.Text & "," & labelCurrency.Text & ":" & txtCurrency.Text, AppData2.DatabaseService.GetLoadedValue(), "")
+            f.ShowReport("rptGeneralLedger_PageBreak.frx", labelPeriod.Text & " :" & txtPeriod.Text & "," & labelCurrency.Text & ":" & txtCurrency.Text, AppData2.DatabaseService.GetLoadedValue(), "")
 
         Catch ex As Exception
             If Err.Number = 53 Then

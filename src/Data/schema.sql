@@ -765,7 +765,7 @@ CREATE TABLE [FormatPrintReports] (
 -- One layout per report name the account books' print buttons pass (ShowReport); the layout is
 -- FastReport XML whose first connection the preview points at the data file.
 INSERT INTO [FormatPrintReports] ([ReportName], [Description], [ReportData], [DefaultReportData])
-SELECT column1, column1, l, l FROM (VALUES ('rptGeneralLedger.frx'), ('T04/Report_accountBook_codeBalance.frx'), ('Pub99001_reports\threeremain1.frf'),
+SELECT column1, column1, l, l FROM (VALUES ('rptGeneralLedger.frx'), ('rptGeneralLedger_PageBreak.frx'), ('T04/Report_accountBook_codeBalance.frx'), ('Pub99001_reports\threeremain1.frf'),
     ('rptBook_AccountBook_subsidiaryLedger'), ('rptBook_AccountBook_subsidiaryLedger_PageBreak'), ('AccountBook_qtySubsidiaryLedger'), ('AccountBook_qtySubsidiaryLedger_pagebreak')),
     (SELECT '<?xml version="1.0" encoding="utf-8"?><Report><Dictionary><OleDbDataConnection Name="Connection" ConnectionString=""/></Dictionary></Report>' AS l);
 -- frmGLJournal_filter
