@@ -160,6 +160,20 @@ Public Class AccountsTests
         Helpers.WorkspaceHelpers.TrialBalanceForm.Close()
     End Sub
 
+    ' A right click on the currency list's heading offers its column settings.
+    <Fact>
+    Public Sub CurrencyHeaderMenuOffersTheColumnSettings()
+        Start()
+        Execute("INSERT INTO TblSetupOption (FormName, GridName, ColumnName, ColumnEName, ShowFlag, ColumnSeq) VALUES ('frmSMCurrency', 'dgvDataList', 'CurrencyName', 'Name', 1, '1')")
+        Helpers.WorkspaceHelpers.LoadItemTable()
+        Using currency As New frmSMCurrency
+            currency.Show()
+            GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(currency.dgvDataList, {New DataGridViewCellMouseEventArgs(0, -1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))})
+            Assert.Equal("Name", currency.ContextMenuDGV.Items("CurrencyName").Text)
+            currency.ContextMenuDGV.Close()
+        End Using
+    End Sub
+
     ' A rate of zero is refused with a message, and nothing is saved.
     <Fact>
     Public Sub CurrencyWithoutARateIsRefused()

@@ -233,6 +233,38 @@ Public Class BooksTests
         End Using
     End Sub
 
+    ' A refresh works the summary out afresh: the rows an earlier run left are gone (the summary's
+    ' own query is hidden text, so the refresh stops there).
+    <Fact>
+    Public Sub UserDefinedItemAnalysisRefreshStartsFromAnEmptySummary()
+        PostVouchers()
+        Execute("INSERT INTO tbySortChildStatistics (Code, Content) VALUES (?, ?)", "1001", "an earlier run")
+        Using book As New frmAccountBook_userDefineItem
+            book.Show()
+            Try
+                book.btnRefresh.PerformClick()
+            Catch
+            End Try
+            WorkspaceHelpers.HideWaiting()
+        End Using
+        Assert.Empty(TestSession.Query("SELECT * FROM tbySortChildStatistics").Rows)
+    End Sub
+
+    ' A right click on the summary's heading offers the grid's column settings.
+    <Fact>
+    Public Sub VoucherSummaryHeaderMenuOffersTheColumnSettings()
+        PostVouchers()
+        Execute("INSERT INTO TblSetupOption (窗体名称, 列表名称, 列英文名, 列中文名, 列权限) VALUES (?, ?, ?, ?, ?)", "frmAccountBook_voucherSummary", "dgvDataList", "Conid", "Conid", True)
+        WorkspaceHelpers.LoadItemTable()
+        Using book As New frmAccountBook_voucherSummary
+            book.Show()
+            book.dgvDataList.Columns.Add("Conid", "Conid")
+            GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(book.dgvDataList, {New DataGridViewCellMouseEventArgs(0, -1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))})
+            Assert.Equal(1, book.ContextMenuDGV.Items.Count)
+            book.ContextMenuDGV.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CodeBalanceDoubleClickDrillsToTheSubsidiaryLedger()
         PostVouchers()

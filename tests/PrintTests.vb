@@ -312,6 +312,22 @@ Public Class PrintTests
         Assert.Equal(1, boxes)
     End Sub
 
+    ' The general ledger's page-break print opens its own print format, not the one without breaks.
+    <Fact>
+    Public Sub GeneralLedgerPageBreakPrintTakesItsOwnFormat()
+        Start()
+        MakePrintFolders()
+        Using book As New SolleVik.frmAccountBook_generalLedger()
+            book.Show()
+            book.dgvDataList.Columns.Add("Code", "Code")
+            book.dgvDataList.Rows.Add("1001")
+            book.btnPrint_pagebreak.PerformClick()
+            Dim preview As Form = SolleVik.My.MyProject.Forms.frmMDI.MdiChildren.OfType(Of SolleVik.frmFRReport_preview)().Last()
+            Assert.Equal("rptGeneralLedger_PageBreak.frx", preview.Text)
+            preview.Close()
+        End Using
+    End Sub
+
     ' The subsidiary ledger's grouped export reads the accounts and their lines from the data file
     ' and takes its headings from the ledger grid.
     <Fact>
