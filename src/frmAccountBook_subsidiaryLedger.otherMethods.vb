@@ -28,7 +28,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
         ' early.
         aSQL = _
         "SELECT * From 傳票帳 " & _
-        "Where 傳票帳.日期<" & aDate1 & " And 傳票帳.會計科目 Like '" & Replace(aCodeNum, "'", "''") & "%' " & _
+        "Where 傳票帳.日期<#" & Format(aDate1, "yyyy-MM-dd") & "# And 傳票帳.會計科目 Like '" & Replace(aCodeNum, "'", "''") & "%' " & _
         "Order By 傳票帳.日期 Desc"
 
         aObjDA = New OleDbDataAdapter(aSQL, DatabaseModule.OpenUseConn())
@@ -43,7 +43,7 @@ Partial Public Class frmAccountBook_subsidiaryLedger
 
         aSQL = _
         "SELECT * From 傳票帳 " & _
-        "Where 傳票帳.日期>=" & aDate1 & " And 傳票帳.會計科目 Like '" & Replace(aCodeNum, "'", "''") & "%' " & _
+        "Where 傳票帳.日期>=#" & Format(aDate1, "yyyy-MM-dd") & "# And 傳票帳.會計科目 Like '" & Replace(aCodeNum, "'", "''") & "%' " & _
         "Order By 傳票帳.日期 Desc"
 
         aObjDA = New OleDbDataAdapter(aSQL, DatabaseModule.OpenUseConn())

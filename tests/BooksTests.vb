@@ -114,6 +114,20 @@ Public Class BooksTests
     End Sub
 
     <Fact>
+    Public Sub SubsidiaryLedgerAddsNoOpeningRowForAnAccountWithEarlierEntries()
+        PostVouchers()
+        Execute("INSERT INTO 傳票帳 (會計科目, 日期, 金額) VALUES (?, ?, ?)", "1001", #2/20/2024#, 200)
+        Dim account As New DataTable
+        account.Columns.Add("會計科目")
+        Dim ledger As New DataTable
+        ' The account's February entry lies before March, so its March month gets no opening row.
+        Using book As New frmAccountBook_subsidiaryLedger()
+            GetType(frmAccountBook_subsidiaryLedger).GetMethod("AddLedgerRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(book, {ledger, account.Rows.Add("1001"), #3/1/2024#, #3/31/2024#, True})
+        End Using
+        Assert.Empty(ledger.Rows)
+    End Sub
+
+    <Fact>
     Public Sub DailyReportOpensWithTheFiltersDate()
         PostVouchers()
         Using filter As New frmAccountBook_dailyReport_filter()
