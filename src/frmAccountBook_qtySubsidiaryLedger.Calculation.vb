@@ -101,11 +101,13 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
         ElseIf _startDate.Length > 0 And _endDate.Length = 0 Then
             lstrRelatedSQL &= " AND B.code >= '" & Replace(_startDate, "'", "''") & "'" _
                 & " AND RIGHT(RTRIM(B.code),1)<>'_'"
+        Else
+            lstrRelatedSQL &= " AND RIGHT(RTRIM(B.code),1)<>'_'"
         End If
 
         lstrRelatedSQL &= " ) ORDER BY length,code"
-        ' RightText drops the first four characters, the leading " AND" of the first condition. At
-        ' least one code bound must be non-empty for this to yield a valid clause.
+        ' RightText drops the first four characters, the leading " AND" of the first condition,
+        ' which every branch above supplies.
         lstrRelatedSQL = " WHERE (" & Text2.TextHelper.Right(lstrRelatedSQL, Len(lstrRelatedSQL) - 4)
 
         ' Sorted by length first, so shorter codes come before longer ones.
