@@ -64,7 +64,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
 
         Dim lDataRow, lDataRow2, lDataRow5 As DataRow
         Dim lstrRelatedSQL As String, lstrSQL As String
-        Dim i, lnCurrentMonthRowNum As Long
+        Dim i As Long
 
         '1、读取月份列表，其后，循环取出任一月份出现的任一科目
         '----------------------------------------------------
@@ -191,12 +191,11 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
             ccd = 0
 
             For Each lDataRow5 In lDataTable6.Rows
-                ' This counts the month-ends between the entry date and the end of month ccd. For
-                ' each month-end passed, a total row is written and the monthly sums are reset,
-                ' while the running balances carry over. This requires entries in date order, so
-                ' that ccd only moves forward.
-                lnCurrentMonthRowNum = Calendar.DateFormatter.MonthsBetween(lDataRow5.Item("date"), ladtEndDate(ccd))
-                For i = 1 To lnCurrentMonthRowNum
+                ' Every listed month that ends before the entry's day is closed: a total row is
+                ' written and the monthly sums are reset, while the running balances carry over.
+                ' The list holds only months with entries, so a month without any is skipped. This
+                ' requires entries in date order, so that ccd only moves forward.
+                Do While ladtEndDate(ccd) < CDate(lDataRow5.Item("date")).Date
                     lDataRow2 = lDataTable5.NewRow
                     lDataRow2.Item("type") = lDataRow.Item("con7")
                     lDataRow2.Item("date") = ladtEndDate(ccd)
@@ -215,7 +214,7 @@ Partial Public Class frmAccountBook_qtySubsidiaryLedger
                     lDataTable5.Rows.Add(lDataRow2)
                     AppendSummaryRow(lDataTable5, lDataRow2, ladtBeginDate(ccd), ladtEndDate(ccd), lfChangeHuabun)
                     ccd += 1
-                Next
+                Loop
 
                 lDataRow2 = lDataTable5.NewRow
                 lDataRow2.Item("type") = lDataRow.Item("con7")
