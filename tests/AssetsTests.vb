@@ -275,7 +275,7 @@ Public Class AssetsTests
         Using setup As New SolleVik.frmCashFlow_setup
             setup.Show()
             GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(setup.dgvDataList, New Object() {New DataGridViewCellEventArgs(setup.dgvDataList.Columns("現金流量匯類科目").Index, 0)})
-            MasterTests.Answer(DialogResult.OK, Sub() GetType(Form).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(setup, New Object() {New KeyEventArgs(Keys.F1)}), 0)
+            MasterTests.Answer(DialogResult.OK, Sub() MasterTests.PressKey(setup, Keys.F1), 0)
         End Using
         Assert.Equal(1, Query("SELECT * FROM 現金流量 WHERE 會計科目代號 = '1101' AND 現金流量匯類科目 = 1").Rows.Count)
     End Sub

@@ -217,7 +217,7 @@ Public Class MasterTests
         item.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
     End Sub
 
-    Private Shared Sub PressKey(ByVal form As Form, ByVal key As Keys)
+    Friend Shared Sub PressKey(ByVal form As Form, ByVal key As Keys)
         form.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {New KeyEventArgs(key)})
     End Sub
 
