@@ -227,7 +227,8 @@ Public Class frmSMAdjustCodeStructure
         WorkspaceHelpers.ShowWaiting("Checking for JOURN_ENTRY_SUBACCS values with NEW code structure")
         lStrSQL = "SELECT JOURN_ENTRY_SUBACCS_ID " & _
                     "FROM JOURN_ENTRY_SUBACCS " & _
-                    "GROUP BY JOURN_ENTRY_SUBACCS_ID "
+                    "GROUP BY JOURN_ENTRY_SUBACCS_ID " & _
+                    "HAVING COUNT(JOURN_ENTRY_SUBACCS_ID) > 1 "
 
         odaJournEntySubaccsGrades = New OleDbDataAdapter(lStrSQL, DatabaseModule.OpenUseConn())
         odcbJournEntySubaccsGrades = New OleDbCommandBuilder(odaJournEntySubaccsGrades)

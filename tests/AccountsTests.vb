@@ -320,14 +320,15 @@ Public Class AccountsTests
         Tracking.DatabaseHelper.FirstSegmentLength = 2 : Tracking.DatabaseHelper.SecondSegmentLength = 2
         Tracking.DatabaseHelper.ThirdSegmentLength = 2 : Tracking.DatabaseHelper.FourthSegmentLength = 2
         Execute("INSERT INTO JOURN_ENTRY_SUBACCS (JOURN_ENTRY_SUBACCS_ID, JOURN_ENTRY_SUBACCS_NO_1, JOURN_ENTRY_SUBACCS_NO_2, JOURN_ENTRY_SUBACCS_NO_3, JOURN_ENTRY_SUBACCS_NO_4) VALUES ('10010101', 1, 2, 3, 4)")
-        Using codes As New frmSMAdjustCodeStructure
+        Using codes As New frmSMAdjustCodeStructure, boxes As New BoxAnswerer(DialogResult.No)
             codes.Show()
             Assert.True(codes.Visible)
             Assert.Equal("2", codes.txtThirdGradeLength_old.Text)
             codes.txtThirdGradeLength_new.Text = "3"
-            ' The renumbered ids are saved first; the check of them that follows stops at its
-            ' hidden SQL, whose data error alone the click may hand on.
-            HiddenSqlStop(Sub() codes.btnOK.PerformClick())
+            ' The renumbered ids are saved first; none of them repeats, so the check of them
+            ' passes and the change is offered for confirmation (answered No).
+            codes.btnOK.PerformClick()
+            Assert.Equal(1, boxes.Boxes)
         End Using
         Assert.Equal("100100101", CStr(Query("SELECT JOURN_ENTRY_SUBACCS_ID FROM JOURN_ENTRY_SUBACCS").Rows(0)(0)))
     End Sub
