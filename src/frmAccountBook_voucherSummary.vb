@@ -38,14 +38,14 @@ Public Class frmAccountBook_voucherSummary
             Dim dblTotDebit As Double = 0
             Dim dblTotCredit As Double = 0
 
-            strSQL1 = "(" & mstrStartDate & ") between ( " & mstrEndDate & " )"
+            strSQL1 = "cDate(voucher_record.involvedate) between ? and ? and "
 
             Select Case mintScope
                 Case 1
                 Case 2
-                    strSQL1 = strSQL1 & " and [voucher_record].[记账] = true"
+                    strSQL1 = strSQL1 & "[voucher_record].[记账] = true and "
                 Case 3
-                    strSQL1 = strSQL1 & " and [voucher_record].[记账] = false"
+                    strSQL1 = strSQL1 & "[voucher_record].[记账] = false and "
             End Select
             strSQL1 = "" & TextHelper.Left(strSQL1, Len(strSQL1) - 4)
             strSQL = "" & DatabaseHelper.FirstSegmentLength & _
@@ -53,6 +53,8 @@ Public Class frmAccountBook_voucherSummary
                      strSQL1 & " group by voucher_record.凭证号 ,voucher_record.involvedate,voucher_record.制单人 order by cDate(voucher_record.involvedate),voucher_record.凭证号 " & _
                      DatabaseHelper.FirstSegmentLength & "" & DatabaseHelper.FirstSegmentLength & ""
             Dim adapterVoucher As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
+            adapterVoucher.SelectCommand.Parameters.Add("@StartDate", OleDb.OleDbType.Date).Value = CDate(mstrStartDate)
+            adapterVoucher.SelectCommand.Parameters.Add("@EndDate", OleDb.OleDbType.Date).Value = CDate(mstrEndDate)
             adapterVoucher.Fill(tbVoucher)
 
             strSQL = "SELECT Voucher_Record.凭证号,Voucher_Record.摘要,Voucher_Record.DebitC,Voucher_Record.CreditC FROM Voucher_Record order by voucherflag"
