@@ -134,7 +134,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
             drTotalType("VOUCHER_NO") = DBNull.Value
             drTotalType("ABSTRACT") = strMonthTotal
             rsLoad.Rows.Add(drTotalType)
-            If _includeSubAccounts = True Then EnsureOpeningRow(rsLoad, dDate(i), dShowDate(j))
+            If _includeSubAccounts = True Then EnsureOpeningRow(rsLoad, dDate(j), dShowDate(j))
         Next
         rsLoad.AcceptChanges()
         dbl_PeriodEndAmount = 0
