@@ -91,7 +91,7 @@ Partial Public Class frmAccountBook_codeBalance
             ' exception reaches the caller because this part is outside any Try.
             ObjectRowCodeBalanceAdd_1("COMPANY") = CDate(EndDate)
             ObjectRowCodeBalanceAdd_1("CODEBALANCE") = ObjectRowCodeBalance_1("CODEBALANCE")
-            ObjectRowCodeBalanceAdd_1("DESCRIPTIONS") = ImeHelper.ToDoubleOrZero(ObjectRowCodeBalance_1("DESCRIPTION"))
+            ObjectRowCodeBalanceAdd_1("DESCRIPTIONS") = ObjectRowCodeBalance_1("DESCRIPTION")
             ObjectRowCodeBalanceAdd_1("SUMDEBIT") = 0
             ObjectRowCodeBalanceAdd_1("SUMCREDIT") = 0
             ObjectRowCodeBalanceAdd_1("BEGINDEBIT") = 0
