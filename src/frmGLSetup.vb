@@ -34,9 +34,9 @@ Public Class frmGLSetup
                     Return False
                 End If
 
-                ' The second query counts every account, not only operating ones, and passes only
-                ' when the count is exactly 1.
-                sql = "SELECT * FROM GLAccount"
+                ' The second query counts the operating accounts only (any number of other
+                ' accounts may be there) and passes only when exactly one is operating.
+                sql = "SELECT * FROM GLAccount WHERE IsOperating = True"
                 adapter = New OleDbDataAdapter(sql, AppConfig.DatabaseModule.OpenUseConn())
                 table = New DataTable
                 adapter.Fill(table)

@@ -233,6 +233,39 @@ Public Class LoginTests
         Assert.Equal({"1", "2", "3", "5", "6"}, Query(file, "SELECT stepnumber FROM GLSetup WHERE stepdoneon IS NOT NULL"))
     End Sub
 
+    ''' <summary>
+    ''' Step 2 with three accounts, one of them operating, as its message asks: the step is
+    ''' recorded. The step's dialog writes the operating account; the two others no job writes.
+    ''' </summary>
+    <Fact>
+    Public Sub SetupWizardsStep2TakesThreeAccountsWithOneOperating()
+        Dim file As String = LogInToNewDataFile()
+        Query(file, "INSERT INTO SysCurrencyTB (CurrencyCode, CurrencyStatus) VALUES ('USD', 0), ('EUR', 0)")
+        Dim wizard As frmGLSetup = Helpers.WorkspaceHelpers.GlSetupForm
+        Dim answered As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If Not open.Visible OrElse Not answered.Add(open) Then Continue For
+                                       If open.GetType().Name = "MessageBoxForm" Then
+                                           open.DialogResult = DialogResult.Yes
+                                       ElseIf TypeOf open Is frmSMCompanySetup Then
+                                           CType(open, frmSMCompanySetup).strCompanyName.Text = "Acme Ltd"
+                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmSMCompanySetup).btnSave.PerformClick))
+                                       ElseIf TypeOf open Is frmGLInitiateCompanyAccount Then
+                                           CType(open, frmGLInitiateCompanyAccount).comboBusinessType.SelectedIndex = 0
+                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmGLInitiateCompanyAccount).btnSave.PerformClick))
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        wizard.btn1.PerformClick()
+        wizard.TabControl1.SelectedTab = wizard.pageStep2
+        wizard.btn2.PerformClick()
+        timer.Dispose()
+        Assert.Equal({"1", "2"}, Query(file, "SELECT stepnumber FROM GLSetup WHERE stepdoneon IS NOT NULL"))
+    End Sub
+
     ''' <summary>Whether the control itself is set visible (its window need not be shown).</summary>
     Private Shared Function SetVisible(ByVal control As Control) As Boolean
         Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(control))
