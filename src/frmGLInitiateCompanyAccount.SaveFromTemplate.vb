@@ -17,8 +17,7 @@ Partial Public Class frmGLInitiateCompanyAccount
         Dim sSQL As String = ""
         Try
             Helpers.WorkspaceHelpers.ShowWaiting("8838")
-            ' LastStatus holds the currency code from here on, and the child-group steps later
-            ' write this value into intUserAddingCode.
+            ' LastStatus holds the currency code from here on.
             NumberSpelling.NumberSpeller.LastStatus = txtDefaultCurrencyCode.Text
             sSQL = "select * from SysCurrencyTB"
             adapter = New OleDb.OleDbDataAdapter(sSQL, AppConfig.DatabaseModule.connstr)
@@ -230,7 +229,7 @@ Partial Public Class frmGLInitiateCompanyAccount
                 ' intLineNum records the level: 1 here, 2 and 3 in the later child-group steps.
                 row("intLineNum") = 1
                 row("bolChildGroupIsUsed") = dtRoW("bolChildGroupIsUsed")
-                row("intUserAddingCode") = NumberSpelling.NumberSpeller.LastStatus
+                row("intUserAddingCode") = dtRoW("intUserAddingCode")
                 dt2.Rows.Add(row)
             Next
             targetAdapter.Update(dt2)
@@ -261,7 +260,7 @@ Partial Public Class frmGLInitiateCompanyAccount
                 row("intSubMainGroup_FK") = dtRoW("intChildGroup_pk")
                 row("intLineNum") = 2
                 row("bolChildGroupIsUsed") = dtRoW("bolChildGroupIsUsed")
-                row("intUserAddingCode") = NumberSpelling.NumberSpeller.LastStatus
+                row("intUserAddingCode") = dtRoW("intUserAddingCode")
                 dt2.Rows.Add(row)
                 rowsCounter = rowsCounter + 1
                 ' Floating division equals integer division only on exact multiples, so the
@@ -303,7 +302,7 @@ Partial Public Class frmGLInitiateCompanyAccount
                 row("intSubMainGroup_FK") = dtRoW("intSubMainGroup_FK")
                 row("intLineNum") = 3
                 row("bolChildGroupIsUsed") = dtRoW("bolChildGroupIsUsed")
-                row("intUserAddingCode") = NumberSpelling.NumberSpeller.LastStatus
+                row("intUserAddingCode") = dtRoW("intUserAddingCode")
                 dt2.Rows.Add(row)
                 ' The same string is built with the default lengths, as in the level-2 step, so it
                 ' differs from the saved name whenever the chosen lengths differ from the

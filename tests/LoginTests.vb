@@ -266,6 +266,23 @@ Public Class LoginTests
         Assert.Equal({"1", "2"}, Query(file, "SELECT stepnumber FROM GLSetup WHERE stepdoneon IS NOT NULL"))
     End Sub
 
+    ''' <summary>
+    ''' The account set from a business template with the default currency VND: the template's
+    ''' child group (template rows no job writes) is copied into the new file.
+    ''' </summary>
+    <Fact>
+    Public Sub AccountSetFromATemplateCopiesItsChildGroups()
+        Dim file As String = LogInToNewDataFile()
+        Query(Path.Combine(TestSession.ProgramFolder, "Data/CashFlow.mdb"), "INSERT INTO GL_MainGroupsTB VALUES (1, 1, 'Assets'); INSERT INTO GL_GroupsTB (intGLGroupCode_pk, intMainGroup_FK) VALUES (2, 1); INSERT INTO GL_SubGroupTB (intGLGroup_FK) VALUES (2); INSERT INTO GL_SubMainGroup_TB (intSubGroupId_FK, intSubGroupCode_pk) VALUES (3, 3); INSERT INTO GL_ChildGroup_TB (intChildGroup_pk, strChildGroupName, intSubMainGroup_FK, intSubMainGroup_pk, bolChildGroupIsUsed) VALUES (4, 'Cash', 3, 3, 1)")
+        Using answer As New LoginAnswerer(), account As New frmGLInitiateCompanyAccount
+            account.Show()
+            account.comboBusinessType.SelectedIndex = 0
+            account.btnSave.PerformClick()
+        End Using
+        Assert.Equal({"Cash|1"}, Query(file, "SELECT strChildGroupName || '|' || intLineNum FROM StdGL_ChildGroup_TB WHERE intLineNum = 1"))
+        Helpers.WorkspaceHelpers.GlSetupForm.Close()
+    End Sub
+
     ''' <summary>Whether the control itself is set visible (its window need not be shown).</summary>
     Private Shared Function SetVisible(ByVal control As Control) As Boolean
         Return CBool(GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(control))

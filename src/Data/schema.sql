@@ -930,6 +930,7 @@ CREATE TABLE [GL_ChildGroup_TB] (
     [intSubGroupId_FK] INT,
     [intSubMainGroup_FK] INT,
     [intSubMainGroup_pk] INT,
+    [intUserAddingCode] INT,
     [strChildGroupName] TEXT COLLATE NOCASE
 );
 -- frmGLInitiateCompanyAccount  [builder ins?]
