@@ -59,7 +59,7 @@ Partial Public Class frmGLJournal_edit
             If oldImage IsNot Nothing Then oldImage.Dispose()
             ToolTip1.SetToolTip(Me.memory1Clear, "Clear the data in Memory 1")
 
-            strSQL = " SELECT * FROM temp_vouchersub WHERE strBatchCode='1' "
+            strSQL = " SELECT * FROM temp_vouchersub WHERE ID=1 "
             ad = New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
             rs = New DataTable : ad.Fill(rs)
 
