@@ -148,6 +148,7 @@ Partial Public Class frmGLJournal_edit
                     If DataConversion.ImeHelper.IsEmptyValue(mDT_vouchersub.Rows(index).Item("id_account")) = False Then
                         Dim mDRow As DataRow = mDT.NewRow
                         mDRow("type_transaction") = 2     'GLJournal
+                        mDRow("id_header") = frmGLJournal.intMemory_voucherid
                         mDRow("date_voucher") = Me.dtmDate.Text
                         ' CInt throws on a non-numeric attachment count. The Catch then shows the
                         ' message, and nothing is written.

@@ -200,6 +200,27 @@ Public Class VoucherTests
         End Using
     End Sub
 
+    ' Template slot 2 saved again holds the lines of the last save only (the lines' columns are
+    ' hidden texts, so the test gives the lines table the columns Save reads).
+    <Fact>
+    Public Sub SavingTemplateTwoAgainReplacesItsLines()
+        Start()
+        Using list As frmGLJournal = OpenList()
+            WhenShown(Of frmGLJournal_edit)(Sub(editor)
+                                                 For Each name As String In {"id_account", "description", "AccountName_Display", "type_account", "Amount1", "Amount2", "Document_type", "document_no", "ref_no", "id_project", "id_brand", "id_customer", "id_supplier", "id_department"}
+                                                     editor.mDT_vouchersub.Columns.Add(name)
+                                                 Next
+                                                 editor.mDT_vouchersub.Rows.Add("6421", "Rent")
+                                                 editor.mDT_vouchersub.Rows.Add("1001", "Cash")
+                                                 Raise(editor, "OnSaveClick", EventArgs.Empty)
+                                                 Raise(editor, "OnSaveClick", EventArgs.Empty)
+                                                 editor.Close()
+                                             End Sub)
+            list.btnNewVoucher.PerformClick()
+            Assert.Equal(2, Query("SELECT * FROM voucher_header").Rows.Count)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PrintShowsTheSelectedVoucherInTheChosenLayout()
         Start()

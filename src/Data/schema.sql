@@ -1918,7 +1918,7 @@ CREATE TABLE [voucher] (
     [work_hour] TEXT COLLATE NOCASE,
     [work_timing] TEXT COLLATE NOCASE
 );
--- frmGLJournal_edit  [builder ins+upd]
+-- frmGLJournal_edit  [builder ins]: template slot 2, one row per line, all under id_header 1
 CREATE TABLE [voucher_header] (
     [AccountID_Display] TEXT COLLATE NOCASE,
     [AccountName_Display] TEXT COLLATE NOCASE,
@@ -1938,7 +1938,7 @@ CREATE TABLE [voucher_header] (
     [id_brand] TEXT COLLATE NOCASE,
     [id_customer] TEXT COLLATE NOCASE,
     [id_department] TEXT COLLATE NOCASE,
-    [id_header] TEXT COLLATE NOCASE PRIMARY KEY,
+    [id_header] TEXT COLLATE NOCASE,
     [id_project] TEXT COLLATE NOCASE,
     [id_supplier] TEXT COLLATE NOCASE,
     [ref_no] TEXT COLLATE NOCASE,
