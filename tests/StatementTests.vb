@@ -126,6 +126,12 @@ Public Class StatementTests
     End Sub
 
     <Fact>
+    Public Sub APacketsFirstLineGivesItsFieldsValue()
+        ' The formula sums read a code's value from each row's packet of name=value lines.
+        Assert.Equal(12.0R, CDbl(LegacyDataAccess.DatabaseHelper.ExtractNumericField("Qty=12" & vbLf & "Price=5" & vbLf, "Qty")))
+    End Sub
+
+    <Fact>
     Public Sub AReportsGridFileIsKeptAsWritten()
         ' The report's grid file as its save reads it into FileContent and its open writes it out.
         Dim file As String = IO.Path.Combine(TestSession.ProgramFolder, "report_grid.cel")

@@ -114,9 +114,9 @@ Module DatabaseHelper
         lPos = InStr(1, packet, fieldName, vbTextCompare)
         If (lPos > 0) Then
 
-            ' The name must start a line; if the first match does not follow a line feed, the
-            ' result is DBNull even when a later line holds the field.
-            If Mid(packet, lPos - 1, 1) <> vbLf Then
+            ' The name must start a line (the packet's first line too); if the first match does
+            ' not, the result is DBNull even when a later line holds the field.
+            If lPos > 1 AndAlso Mid(packet, lPos - 1, 1) <> vbLf Then
                 Return DBNull.Value
             End If
 
