@@ -132,6 +132,11 @@ Public Class StatementTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptyPacketFieldGivesNoValue()
+        Assert.Equal(DBNull.Value, LegacyDataAccess.DatabaseHelper.ExtractNumericField(vbLf & "Qty=" & vbLf & "Price=5" & vbLf, "Qty"))
+    End Sub
+
+    <Fact>
     Public Sub AReportsGridFileIsKeptAsWritten()
         ' The report's grid file as its save reads it into FileContent and its open writes it out.
         Dim file As String = IO.Path.Combine(TestSession.ProgramFolder, "report_grid.cel")

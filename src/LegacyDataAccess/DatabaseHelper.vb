@@ -121,9 +121,10 @@ Module DatabaseHelper
             End If
 
             ' The value starts right after "=". For vbLf & "Qty=12" & vbLf and "Qty": found at 2,
-            ' lPos = 7, line feed at 8, Mid(packet, 6, 2) = "12".
+            ' lPos = 7, line feed at 8, Mid(packet, 6, 2) = "12". The line feed is sought from the
+            ' value's start, so an empty value ends at its own line.
             lPos = lPos + Len(fieldName) + 1
-            lColonPos = InStr(lPos, packet, vbLf, vbTextCompare)
+            lColonPos = InStr(lPos - 1, packet, vbLf, vbTextCompare)
             ' A value with no line feed after it, as on an unterminated last line, gives DBNull.
             If (lColonPos > 0) Then
 
