@@ -169,7 +169,8 @@ Namespace Global.GraphicsHelpers
 
         ''' <summary>
         ''' Returns a memory DC the same size as the target. oldBitmap receives the DC's original
-        ''' bitmap so the caller can select it back before calling DeleteDC.
+        ''' bitmap so the caller can select it back before calling DeleteDC, and delete the bitmap
+        ''' made here, which that SelectObject hands back.
         ''' </summary>
         Public Function CreateMemoryDC(ByVal hdc As IntPtr, _
                 ByVal width As Integer, _
@@ -179,7 +180,6 @@ Namespace Global.GraphicsHelpers
             Dim memoryDC As IntPtr = CreateCompatibleDC(hdc)
             hBitmap = CreateCompatibleBitmap(hdc, width, height)
             oldBitmap = SelectObject(memoryDC, hBitmap)
-            DeleteObject(hBitmap)
             Return memoryDC
         End Function
 
