@@ -190,6 +190,7 @@ Public Class frmSMUnit
         Catch
             Call WorkspaceHelpers.HideWaiting()
             MessageBox.Show(AuditLog.FormatRecordText(488, "Update Error", ""), DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         End Try
 
         mDataTable.AcceptChanges()

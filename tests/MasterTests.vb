@@ -350,6 +350,26 @@ Public Class MasterTests
         Assert.Equal(True, saved.Rows(0)(2))
     End Sub
 
+    ' A renamed unit that another user's list deleted meanwhile cannot be saved: after the message
+    ' the new name stays in the list instead of being thrown away by a reload.
+    <Fact>
+    Public Sub UnitSaveThatFailsKeepsTheEdit()
+        Start()
+        Using mine As New frmSMUnit, other As New frmSMUnit
+            mine.Show()
+            Dim typed As DataRow = CType(mine.dgvDataList.DataSource, DataTable).NewRow()
+            typed("DESCRIPTION") = "Box"
+            CType(mine.dgvDataList.DataSource, DataTable).Rows.Add(typed)
+            mine.btnSave.PerformClick()
+            other.Show()
+            CType(other.dgvDataList.DataSource, DataTable).Rows(0).Delete()
+            other.btnSave.PerformClick()
+            CType(mine.dgvDataList.DataSource, DataTable).Rows(0)("DESCRIPTION") = "Carton"
+            Answer(DialogResult.OK, AddressOf mine.btnSave.PerformClick)
+            Assert.Equal("Carton", CType(mine.dgvDataList.DataSource, DataTable).Rows(0)("DESCRIPTION"))
+        End Using
+    End Sub
+
     ' ----- pickers -----
 
     <Fact>
