@@ -65,7 +65,7 @@ Public Class frmSMUnit
             Call WorkspaceHelpers.FormatGridColumns(Me, dgvDataList)
 
         Catch
-            'Do nothing
+            Call AuditLog.WriteAuditEntry(Err.Number, Err.Description, Me.Name & ":Form_Refresh", MessageBoxIcon.Warning, False)
         End Try
     End Sub
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
