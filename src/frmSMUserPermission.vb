@@ -77,8 +77,9 @@ Public Class frmSMUserPermission
             da.SelectCommand.Parameters.AddWithValue("usercode", If(usercode, ""))
             Dim permissionTable As New DataTable
             da.Fill(permissionTable)
-            ' Only boxes that have a row for this user are set; a user with no rows leaves every
-            ' box as it was.
+            ' Every box is cleared first, so a box with no row for this user (every box for a user
+            ' with no rows) shows unchecked rather than the previous user's value.
+            Call btnCheckNone_Click(Nothing, Nothing)
             If permissionTable.Rows.Count = 0 Then Exit Sub
 
             For Each permissionRow As DataRow In permissionTable.Rows

@@ -530,6 +530,21 @@ Public Class MasterTests
         Assert.DoesNotContain("frmSMUserPermission", Logged())
     End Sub
 
+    ' The owner, with no rights saved, shows no box ticked after a user whose rights were saved.
+    <Fact>
+    Public Sub AUserWithoutSavedRightsShowsNoneOfThePreviousOnes()
+        Start()
+        Using manager As New frmSMUserPermission
+            manager.Show()
+            NewUser(manager, "clerk", "pw")
+            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "clerk")).Cells("UserCode")
+            manager.btnCheckAll.PerformClick()
+            manager.btnSave.PerformClick()
+            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "Owner")).Cells("UserCode")
+            Assert.DoesNotContain(manager.pagePermission.Controls.OfType(Of CheckBox)(), Function(b) b.Checked)
+        End Using
+    End Sub
+
     ' ----- 0803 local display options -----
 
     <Fact>
