@@ -27,11 +27,16 @@ Partial Public Class frmGLJournal
         Dim DT As New DataTable
         Dim cmdBD As OleDbCommandBuilder
         Dim DA As OleDbDataAdapter
+        Dim Trans As OleDbTransaction = Nothing
         Try
             ' OleDb binds "?" placeholders by position; the parameter name is ignored, so the
             ' order of added parameters is what counts.
             MySQL = "select * from tblVouchers where Journal=?"
             DA = New OleDbDataAdapter(MySQL, AppConfig.DatabaseModule.OpenUseConn())
+            ' Both deletes run on this transaction, so the header and its lines go together or
+            ' not at all.
+            Trans = DA.SelectCommand.Connection.BeginTransaction
+            DA.SelectCommand.Transaction = Trans
             ' A Nothing code is sent as an empty string rather than as a Nothing parameter value.
             DA.SelectCommand.Parameters.AddWithValue("@Journal", If(strJournalCode, String.Empty))
             ' The command builder generates the DELETE statements that Update runs, so the select
@@ -45,6 +50,7 @@ Partial Public Class frmGLJournal
 
             MySQL = "select * from tblVouchersSub where Journal=?"
             DA = New OleDbDataAdapter(MySQL, AppConfig.DatabaseModule.OpenUseConn())
+            DA.SelectCommand.Transaction = Trans
             DA.SelectCommand.Parameters.AddWithValue("@Journal", If(strJournalCode, String.Empty))
             cmdBD = New OleDbCommandBuilder(DA)
             DA.Fill(DT)
@@ -52,8 +58,14 @@ Partial Public Class frmGLJournal
                 allDr.Delete()
             Next
             DA.Update(DT)
+            Trans.Commit()
         Catch ex As Exception
-            ' On failure the handler returns before the grid and local tables are touched.
+            ' On failure the header delete is rolled back with the lines' delete, and the handler
+            ' returns before the grid and local tables are touched.
+            Try
+                If Trans IsNot Nothing Then Trans.Rollback()
+            Catch
+            End Try
             Logging.AuditLog.WriteAuditEntry(Err.Number(), Err.Description(), Me.Name & "->btnDeleteVoucher_Click", MessageBoxIcon.Exclamation, False)
             Exit Sub
         End Try
