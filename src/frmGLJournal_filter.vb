@@ -349,11 +349,11 @@ Public Class frmGLJournal_filter
             strCompanyID_desc.Text = ""
         Else
             ' The first three characters of the code choose the lookup source. "002" and "001" use
-            ' different loaders, and any other prefix shows no name.
-            If strCompanyID.Text.Substring(0, 3).ToUpper = "002" Then
+            ' different loaders, and any other prefix, or a shorter code, shows no name.
+            If Text2.TextHelper.Left(strCompanyID.Text, 3).ToUpper = "002" Then
                 strCompanyID_desc.Text = CodeTableLoader.GetNameByCode(strCompanyID.Text)
             Else
-                If strCompanyID.Text.Substring(0, 3).ToUpper = "001" Then
+                If Text2.TextHelper.Left(strCompanyID.Text, 3).ToUpper = "001" Then
                     strCompanyID_desc.Text = CodeTableLoaderAlt.GetNameByCode(strCompanyID.Text)
                 Else
                     strCompanyID_desc.Text = ""

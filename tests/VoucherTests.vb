@@ -398,4 +398,16 @@ Public Class VoucherTests
         Assert.Equal(0, Query("SELECT * FROM digest").Rows.Count)
     End Sub
 
+    ' The filter's company box, which the company picker fills, names the company by its code's
+    ' first three characters; a shorter code names none.
+    <Fact>
+    Public Sub FilterTakesACompanyCodeOfTwoCharacters()
+        Start()
+        Using filter As New frmGLJournal_filter
+            filter.Show()
+            filter.strCompanyID.Text = "00"
+            Assert.Equal("", filter.strCompanyID_desc.Text)
+        End Using
+    End Sub
+
 End Class
