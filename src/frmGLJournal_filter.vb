@@ -366,9 +366,9 @@ Public Class frmGLJournal_filter
         If strEmployeeID.TextLength = 0 Then
             strEmployeeID_desc.Text = ""
         Else
-            ' Only codes starting with "003" get a name. Any other prefix shows an empty
-            ' description.
-            If strEmployeeID.Text.Substring(0, 3).ToUpper = "003" Then
+            ' Only codes starting with "003" get a name. Any other prefix, or a shorter code, shows
+            ' an empty description.
+            If Text2.TextHelper.Left(strEmployeeID.Text, 3).ToUpper = "003" Then
                 strEmployeeID_desc.Text = App.Pages.PageData.GetPageText(strEmployeeID.Text)
             Else
                 strEmployeeID_desc.Text = ""

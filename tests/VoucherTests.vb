@@ -410,4 +410,15 @@ Public Class VoucherTests
         End Using
     End Sub
 
+    ' So does its employee box, which the employee picker fills: only codes starting "003" are named.
+    <Fact>
+    Public Sub FilterTakesAnEmployeeCodeOfTwoCharacters()
+        Start()
+        Using filter As New frmGLJournal_filter
+            filter.Show()
+            filter.strEmployeeID.Text = "00"
+            Assert.Equal("", filter.strEmployeeID_desc.Text)
+        End Using
+    End Sub
+
 End Class
