@@ -274,6 +274,7 @@ Partial Public Class frmGLJournal
                 mFilter.Close()
             Catch
             End Try
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation, AppConfig.DatabaseModule.Title)
         Finally
             mFilter.Dispose()
         End Try

@@ -70,6 +70,7 @@ Partial Public Class frmGLJournal_query
                 frmX.Close()
             Catch
             End Try
+            MessageBox.Show(ex.Message, AppConfig.DatabaseModule.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
