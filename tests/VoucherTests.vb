@@ -398,24 +398,15 @@ Public Class VoucherTests
         Assert.Equal(0, Query("SELECT * FROM digest").Rows.Count)
     End Sub
 
-    ' The filter's company box, which the company picker fills, names the company by its code's
-    ' first three characters; a shorter code names none.
+    ' The filter's company and employee boxes, which their pickers fill, name a code by its first
+    ' three characters; a shorter code names none.
     <Fact>
-    Public Sub FilterTakesACompanyCodeOfTwoCharacters()
+    Public Sub FilterTakesCodesOfTwoCharacters()
         Start()
         Using filter As New frmGLJournal_filter
             filter.Show()
             filter.strCompanyID.Text = "00"
             Assert.Equal("", filter.strCompanyID_desc.Text)
-        End Using
-    End Sub
-
-    ' So does its employee box, which the employee picker fills: only codes starting "003" are named.
-    <Fact>
-    Public Sub FilterTakesAnEmployeeCodeOfTwoCharacters()
-        Start()
-        Using filter As New frmGLJournal_filter
-            filter.Show()
             filter.strEmployeeID.Text = "00"
             Assert.Equal("", filter.strEmployeeID_desc.Text)
         End Using
