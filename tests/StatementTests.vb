@@ -126,13 +126,9 @@ Public Class StatementTests
     End Sub
 
     <Fact>
-    Public Sub APacketsFirstLineGivesItsFieldsValue()
+    Public Sub APacketsFieldsGiveTheirValuesOnTheFirstLineAndWhenEmpty()
         ' The formula sums read a code's value from each row's packet of name=value lines.
         Assert.Equal(12.0R, CDbl(LegacyDataAccess.DatabaseHelper.ExtractNumericField("Qty=12" & vbLf & "Price=5" & vbLf, "Qty")))
-    End Sub
-
-    <Fact>
-    Public Sub AnEmptyPacketFieldGivesNoValue()
         Assert.Equal(DBNull.Value, LegacyDataAccess.DatabaseHelper.ExtractNumericField(vbLf & "Qty=" & vbLf & "Price=5" & vbLf, "Qty"))
     End Sub
 
