@@ -197,27 +197,7 @@ Public Class LoginTests
     Public Sub SetupWizardRecordsItsSteps()
         Dim file As String = LogInToNewDataFile()
         Dim wizard As frmGLSetup = Helpers.WorkspaceHelpers.GlSetupForm
-        Dim answered As New HashSet(Of Form)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If Not open.Visible OrElse Not answered.Add(open) Then Continue For
-                                       If open.GetType().Name = "MessageBoxForm" Then
-                                           open.DialogResult = DialogResult.Yes
-                                       ElseIf TypeOf open Is frmSMCompanySetup Then
-                                           CType(open, frmSMCompanySetup).strCompanyName.Text = "Acme Ltd"
-                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmSMCompanySetup).btnSave.PerformClick))
-                                       ElseIf TypeOf open Is frmGLInitiateCompanyAccount Then
-                                           CType(open, frmGLInitiateCompanyAccount).comboBusinessType.SelectedIndex = 0
-                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmGLInitiateCompanyAccount).btnSave.PerformClick))
-                                       ElseIf TypeOf open Is frmGLPeriod Then
-                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmGLPeriod).btnOK.PerformClick))
-                                       ElseIf TypeOf open Is frmSMCurrency OrElse TypeOf open Is frmSMRegisterPay Then
-                                           open.BeginInvoke(New MethodInvoker(AddressOf open.Close))
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
+        Dim timer As Timer = AnswerWizardDialogs()
         wizard.btn1.PerformClick()
         wizard.TabControl1.SelectedTab = wizard.pageStep2
         wizard.btn2.PerformClick()
@@ -242,23 +222,7 @@ Public Class LoginTests
         Dim file As String = LogInToNewDataFile()
         Query(file, "INSERT INTO SysCurrencyTB (CurrencyCode, CurrencyStatus) VALUES ('USD', 0), ('EUR', 0)")
         Dim wizard As frmGLSetup = Helpers.WorkspaceHelpers.GlSetupForm
-        Dim answered As New HashSet(Of Form)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If Not open.Visible OrElse Not answered.Add(open) Then Continue For
-                                       If open.GetType().Name = "MessageBoxForm" Then
-                                           open.DialogResult = DialogResult.Yes
-                                       ElseIf TypeOf open Is frmSMCompanySetup Then
-                                           CType(open, frmSMCompanySetup).strCompanyName.Text = "Acme Ltd"
-                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmSMCompanySetup).btnSave.PerformClick))
-                                       ElseIf TypeOf open Is frmGLInitiateCompanyAccount Then
-                                           CType(open, frmGLInitiateCompanyAccount).comboBusinessType.SelectedIndex = 0
-                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmGLInitiateCompanyAccount).btnSave.PerformClick))
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
+        Dim timer As Timer = AnswerWizardDialogs()
         wizard.btn1.PerformClick()
         wizard.TabControl1.SelectedTab = wizard.pageStep2
         wizard.btn2.PerformClick()
@@ -282,6 +246,32 @@ Public Class LoginTests
         Assert.Equal({"Cash|1"}, Query(file, "SELECT strChildGroupName || '|' || intLineNum FROM StdGL_ChildGroup_TB WHERE intLineNum = 1"))
         Helpers.WorkspaceHelpers.GlSetupForm.Close()
     End Sub
+
+    ''' <summary>Answers each setup wizard dialog once, as the user would (every box with Yes).</summary>
+    Private Shared Function AnswerWizardDialogs() As Timer
+        Dim answered As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If Not open.Visible OrElse Not answered.Add(open) Then Continue For
+                                       If open.GetType().Name = "MessageBoxForm" Then
+                                           open.DialogResult = DialogResult.Yes
+                                       ElseIf TypeOf open Is frmSMCompanySetup Then
+                                           CType(open, frmSMCompanySetup).strCompanyName.Text = "Acme Ltd"
+                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmSMCompanySetup).btnSave.PerformClick))
+                                       ElseIf TypeOf open Is frmGLInitiateCompanyAccount Then
+                                           CType(open, frmGLInitiateCompanyAccount).comboBusinessType.SelectedIndex = 0
+                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmGLInitiateCompanyAccount).btnSave.PerformClick))
+                                       ElseIf TypeOf open Is frmGLPeriod Then
+                                           open.BeginInvoke(New MethodInvoker(AddressOf CType(open, frmGLPeriod).btnOK.PerformClick))
+                                       ElseIf TypeOf open Is frmSMCurrency OrElse TypeOf open Is frmSMRegisterPay Then
+                                           open.BeginInvoke(New MethodInvoker(AddressOf open.Close))
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
 
     ''' <summary>Whether the control itself is set visible (its window need not be shown).</summary>
     Private Shared Function SetVisible(ByVal control As Control) As Boolean

@@ -522,27 +522,16 @@ Public Class MasterTests
             manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "clerk")).Cells("UserCode")
             Dim boxes As CheckBox() = manager.pagePermission.Controls.OfType(Of CheckBox)().ToArray()
             Assert.Equal({"SMSysError"}, boxes.Where(Function(b) Not b.Checked).Select(Function(b) b.Name).ToArray())
+            ' The owner, with no rights saved, shows none of the clerk's ticked.
+            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "Owner")).Cells("UserCode")
+            Assert.DoesNotContain(boxes, Function(b) b.Checked)
+            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "clerk")).Cells("UserCode")
             manager.btnCheckNone.PerformClick()
             Assert.DoesNotContain(boxes, Function(b) b.Checked)
             Answer(DialogResult.Yes, AddressOf manager.btnDeleteUser.PerformClick)
             Assert.Equal({"Owner"}, Users(manager))
         End Using
         Assert.DoesNotContain("frmSMUserPermission", Logged())
-    End Sub
-
-    ' The owner, with no rights saved, shows no box ticked after a user whose rights were saved.
-    <Fact>
-    Public Sub AUserWithoutSavedRightsShowsNoneOfThePreviousOnes()
-        Start()
-        Using manager As New frmSMUserPermission
-            manager.Show()
-            NewUser(manager, "clerk", "pw")
-            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "clerk")).Cells("UserCode")
-            manager.btnCheckAll.PerformClick()
-            manager.btnSave.PerformClick()
-            manager.dgvUserList.CurrentCell = manager.dgvUserList.Rows(Array.IndexOf(Users(manager), "Owner")).Cells("UserCode")
-            Assert.DoesNotContain(manager.pagePermission.Controls.OfType(Of CheckBox)(), Function(b) b.Checked)
-        End Using
     End Sub
 
     ' ----- 0803 local display options -----
