@@ -316,8 +316,9 @@ Public Class BooksTests
         Assert.Same(Global.SolleVik.My.MyProject.Forms.frmMDI, book.MdiParent)
         Dim codes As String = ""
         Dim timer As New Timer With {.Interval = 50}
+        ' The filter's Load runs DoEvents before it sets the codes; it lists itself in mFormList at its end.
         AddHandler timer.Tick, Sub()
-                                   For Each reopened As frmAccountBook_qtySubsidiaryLedger_filter In Application.OpenForms.OfType(Of frmAccountBook_qtySubsidiaryLedger_filter)().Where(Function(f) f.Visible).ToList()
+                                   For Each reopened As frmAccountBook_qtySubsidiaryLedger_filter In Application.OpenForms.OfType(Of frmAccountBook_qtySubsidiaryLedger_filter)().Where(Function(f) f.Visible AndAlso Global.SolleVik.My.MyProject.Forms.frmMDI.mFormList.Contains(f)).ToList()
                                        codes = reopened.txtStartCode.Text & "-" & reopened.txtEndCode.Text
                                        reopened.Close()
                                    Next
