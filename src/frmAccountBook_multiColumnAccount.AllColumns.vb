@@ -6,8 +6,8 @@ Partial Public Class frmAccountBook_multiColumnAccount
     Inherits System.Windows.Forms.Form
 
     ' Column names of _dataTable: BuildMultiColumnTable names them from StringTable, which gives
-    ' empty strings, so these hold empty strings too. The separator and sort suffix are the
-    ' ones CalcShow_debit uses.
+    ' empty strings, so these hold empty strings too. The separator is the one CalcShow_debit
+    ' uses; the sort suffix is used nowhere.
     Private Const COL_VOUCHER_NO As String = ""
     Private Const COL_POST_DATE As String = ""
     Private Const COL_TEXT As String = ""

@@ -308,7 +308,7 @@ Partial Public Class frmAccountBook_multiColumnAccount
         Next
         Try
             _bindingSource.DataSource = _dataTable
-            _bindingSource.Sort = "VOUCHER_NO ASC"
+            _bindingSource.Sort = Nothing
             dgvDataList.DataSource = _bindingSource
             ChangeInterfaceLanguage()
         Catch
