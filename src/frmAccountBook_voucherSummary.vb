@@ -50,7 +50,7 @@ Public Class frmAccountBook_voucherSummary
             strSQL1 = "" & TextHelper.Left(strSQL1, Len(strSQL1) - 4)
             strSQL = "" & DatabaseHelper.FirstSegmentLength & _
                      "select DISTINCT voucher_record.凭证号,voucher_record.制单人,voucher_record.involvedate,voucher_record.附件数 from voucher_record where " & _
-                     strSQL1 & " group by voucher_record.凭证号 ,voucher_record.involvedate,voucher_record.制单人 order by cDate(voucher_record.involvedate),voucher_record.凭证号 " & _
+                     strSQL1 & " group by voucher_record.凭证号 ,voucher_record.involvedate,voucher_record.制单人,voucher_record.附件数 order by cDate(voucher_record.involvedate),voucher_record.凭证号 " & _
                      DatabaseHelper.FirstSegmentLength & "" & DatabaseHelper.FirstSegmentLength & ""
             Dim adapterVoucher As New OleDb.OleDbDataAdapter(strSQL, DatabaseModule.OpenUseConn())
             adapterVoucher.SelectCommand.Parameters.Add("@StartDate", OleDb.OleDbType.Date).Value = CDate(mstrStartDate)
