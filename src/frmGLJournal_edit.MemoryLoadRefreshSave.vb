@@ -174,7 +174,7 @@ Partial Public Class frmGLJournal_edit
                         mDRow("ref_no") = mDT_vouchersub.Rows(index).Item("ref_no")
                         mDRow("discription") = mDT_vouchersub.Rows(index).Item("description")
 
-                        Dim myrequest As String = Tracking.DatabaseHelper.GetTextValue(CStr(mDRow.Item("discription")))
+                        Dim myrequest As String = DataConversion.ImeHelper.ToStringOrEmpty(mDRow.Item("discription"))
                         ' An empty description is stored as DBNull.
                         mDRow("discription") = IIf(myrequest.Length = 0, DBNull.Value, myrequest)
 

@@ -200,8 +200,9 @@ Public Class VoucherTests
         End Using
     End Sub
 
-    ' Template slot 2 saved again holds the lines of the last save only (the lines' columns are
-    ' hidden texts, so the test gives the lines table the columns Save reads).
+    ' Template slot 2 saved again holds the lines of the last save only, each with its own
+    ' description (the lines' columns are hidden texts, so the test gives the lines table the
+    ' columns Save reads).
     <Fact>
     Public Sub SavingTemplateTwoAgainReplacesItsLines()
         Start()
@@ -218,6 +219,7 @@ Public Class VoucherTests
                                              End Sub)
             list.btnNewVoucher.PerformClick()
             Assert.Equal(2, Query("SELECT * FROM voucher_header").Rows.Count)
+            Assert.Equal("Rent", Query("SELECT discription FROM voucher_header WHERE id_account = '6421'").Rows(0)(0))
         End Using
     End Sub
 
