@@ -193,7 +193,9 @@ Partial Public Class frmAccountBook_codeBalance
         objDataAdapter.Fill(objectTable2)
         ' The grade blocks add up. A _codeGrade of 3 runs the grade 1, 2 and 3 blocks in that
         ' order. Each grade groups by a longer code prefix, so with segment lengths 1 and 2, grade
-        ' 2 puts code 11201 under 112.
+        ' 2 puts code 11201 under 112. Grades 2 to 4 group only codes longer than the grade before,
+        ' so the rows an earlier grade inserted (1 and 112) are not grouped again as their own
+        ' prefix.
         If _codeGrade >= 1 Then
             WorkspaceHelpers.ShowWaiting("Group by totalbalance grade 1")
             tmpString = "Select Left(acc_codebalance.CODEBALANCE, " & DatabaseHelper.FirstSegmentLength & ") AS sumcodebalance, " & _
@@ -243,8 +245,10 @@ Partial Public Class frmAccountBook_codeBalance
                              "Sum(acc_codebalance.GINNING) AS sumGINNING, " & _
                              "Sum(acc_codebalance.closing) AS sumclosing, " & _
                              "Sum(acc_codebalance.CREDIT) AS sumCREDIT from acc_codebalance " & _
+                             "where Len(acc_codebalance.CODEBALANCE) > ? " & _
                               "group by Left(acc_codebalance.CODEBALANCE, " & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength) & ")"
             ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
+            ObjectDataAdapterCodeBalance.SelectCommand.Parameters.AddWithValue("?", DatabaseHelper.FirstSegmentLength)
             ObjectTableCodeBalance = New DataTable()
             ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
@@ -276,8 +280,10 @@ Partial Public Class frmAccountBook_codeBalance
                              "Sum(acc_codebalance.GINNING) AS sumGINNING, " & _
                              "Sum(acc_codebalance.closing) AS sumclosing, " & _
                              "Sum(acc_codebalance.CREDIT) AS sumCREDIT from acc_codebalance " & _
+                             "where Len(acc_codebalance.CODEBALANCE) > ? " & _
                               "group by Left(acc_codebalance.CODEBALANCE, " & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength) & ")"
             ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
+            ObjectDataAdapterCodeBalance.SelectCommand.Parameters.AddWithValue("?", DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength)
             ObjectTableCodeBalance = New DataTable()
             ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
@@ -309,8 +315,10 @@ Partial Public Class frmAccountBook_codeBalance
                              "Sum(acc_codebalance.GINNING) AS sumGINNING, " & _
                              "Sum(acc_codebalance.closing) AS sumclosing, " & _
                              "Sum(acc_codebalance.CREDIT) AS sumCREDIT from acc_codebalance " & _
+                             "where Len(acc_codebalance.CODEBALANCE) > ? " & _
                               "group by Left(acc_codebalance.CODEBALANCE, " & (DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength + DatabaseHelper.FourthSegmentLength) & ")"
             ObjectDataAdapterCodeBalance = New OleDbDataAdapter(tmpString, DatabaseModule.OpenUseConn())
+            ObjectDataAdapterCodeBalance.SelectCommand.Parameters.AddWithValue("?", DatabaseHelper.FirstSegmentLength + DatabaseHelper.SecondSegmentLength + DatabaseHelper.ThirdSegmentLength)
             ObjectTableCodeBalance = New DataTable()
             ObjectDataAdapterCodeBalance.Fill(ObjectTableCodeBalance)
             For Each ObjectRowCodeBalanceAdd_1 In ObjectTableCodeBalance.Rows
