@@ -221,12 +221,12 @@ Public Class frmGLJournal_filter
 
             If dblAmount.TextLength > 0 And IsNumeric(dblAmount.Text) Then
                 ' Any of the four amount columns within 0.0001 of the entered value counts as a
-                ' match, which tolerates float rounding. The text goes into the SQL as typed, so
-                ' it must already be numeric.
-                strCriteria &= " and ( (abs(debitamount-" & dblAmount.Text & ")<" & 0.0001 & _
-                               ") or (abs(debitammount2-" & dblAmount.Text & ")<" & 0.0001 & _
-                               ") or (abs(creditamount-" & dblAmount.Text & ")<" & 0.0001 & _
-                               ") or (abs(creditammount2-" & dblAmount.Text & ")<" & 0.0001 & _
+                ' match, which tolerates float rounding. The amount goes in as a number, one
+                ' parameter for each column, added to the query below.
+                strCriteria &= " and ( (abs(debitamount-?)<0.0001" & _
+                               ") or (abs(debitammount2-?)<0.0001" & _
+                               ") or (abs(creditamount-?)<0.0001" & _
+                               ") or (abs(creditammount2-?)<0.0001" & _
                                ") )"
             End If
 
@@ -241,6 +241,11 @@ Public Class frmGLJournal_filter
             ' into voucher IDs, so one matching line selects its whole voucher.
             Dim strSQL As String = " select distinct journalid from FXJOURD where 1 = 1 " & strCriteria & " order by journalid"
             Dim mydta As New OleDbDataAdapter(strSQL, AppConfig.DatabaseModule.OpenUseConn())
+            If dblAmount.TextLength > 0 And IsNumeric(dblAmount.Text) Then
+                For i As Integer = 1 To 4
+                    mydta.SelectCommand.Parameters.AddWithValue("?", CDbl(dblAmount.Text))
+                Next
+            End If
             Dim tbl As New DataTable
             Try
                 mydta.Fill(tbl)

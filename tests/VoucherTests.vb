@@ -414,4 +414,21 @@ Public Class VoucherTests
         End Using
     End Sub
 
+    ' An amount typed with a thousands separator finds the voucher whose line holds it (a failed
+    ' search shows a box, closed here so that the case ends).
+    <Fact>
+    Public Sub FilterFindsAnAmountTypedWithAThousandsSeparator()
+        Start()
+        Execute("INSERT INTO FXJOURD (journalid, debitamount) VALUES ('GJE24010001', 1000.5), ('GJE24010002', 20)")
+        Using filter As New frmGLJournal_filter, boxes As New Timer With {.Interval = 200}
+            AddHandler boxes.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            boxes.Start()
+            filter.Show()
+            filter.labelUserParameter.Checked = True
+            filter.dblAmount.Text = "1,000.50"
+            filter.btnOK.PerformClick()
+            Assert.Equal(" and upper(journalid) in ('GJE24010001')", filter.mstrFilterCriteria)
+        End Using
+    End Sub
+
 End Class
