@@ -318,9 +318,8 @@ Public Class frmSMCheckAccountData
                     txtResult.Text = txtResult.Text & sResult
                 End If
 
-                ' This write happens for every row whether or not auto-repair is checked, so the
-                ' Update below can change rows even with repair off.
-                objRow("entry_item_id_len") = DatabaseHelper.BuildSegmentDescription(objRow("entry_item_id"))
+                ' With auto-repair on, every row's segment description is written again.
+                If labelAutoRepair.Checked = True Then objRow("entry_item_id_len") = DatabaseHelper.BuildSegmentDescription(objRow("entry_item_id"))
             Next
 
             ' Sends all modified rows in one call, using the commands built by CmdBuilder.
