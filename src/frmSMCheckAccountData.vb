@@ -110,13 +110,13 @@ Public Class frmSMCheckAccountData
                 CheckCurrentDate()
 
             Else
-                Exit Sub
+                Exit Try
             End If
 
             If labelAccountCode.Checked = True Then
                 CheckAccountCodeAndItem()
             Else
-                Exit Sub
+                Exit Try
             End If
 
             If labelAccountData.Checked = True Then
@@ -125,14 +125,14 @@ Public Class frmSMCheckAccountData
                 DatabaseHelper.RefreshLookupTable()
 
             Else
-                Exit Sub
+                Exit Try
             End If
 
 
             If labelLocalData.Checked = True Then
                 LocalDocument()
             Else
-                Exit Sub
+                Exit Try
             End If
 
             txtResult.Text = txtResult.Text & vbCrLf & AuditLog.FormatRecordText(372, "", "")

@@ -264,15 +264,19 @@ Public Class ToolsTests
         ' missing, one after a gap in the numbers, an entry whose document is missing.
         Dim faults As String() = {"", "INSERT INTO Document VALUES (3, '2000-06-30 00:00:00', 1, 7)", "INSERT INTO Document VALUES (5, '2000-06-30 00:00:00', 1, 1)", "INSERT INTO Entry (entry_document_id) VALUES (99)"}
         Dim results As New List(Of String)
-        Dim kept As String = Nothing
+        Dim kept As String = Nothing, waiting As Boolean = True
         Run("INSERT INTO Account (account_id) VALUES (1)")
         Run("INSERT INTO Document VALUES (1, '2000-06-30 00:00:00', 1, 1), (2, '2000-06-30 00:00:00', 1, 1)")
         WhenShown(Of frmSMCheckAccountData)(Sub(f)
-                                                ' First a run with repair off: it keeps an entry as it is.
+                                                ' First a run with repair off that stops at the last box: it keeps an
+                                                ' entry as it is and hides its waiting window.
                                                 Run("INSERT INTO Entry (entry_account_id, entry_account_id_len, entry_item_id, entry_item_id_len, entry_item_valid, entry_document_id) VALUES (1001, 2, 1001, 'Cash', 1, 1)")
                                                 f.labelAutoRepair.Checked = False
+                                                f.labelLocalData.Checked = False
                                                 UserClick(f.btnStart)
                                                 kept = Values("select entry_item_id_len from Entry")(0)
+                                                waiting = Helpers.WorkspaceHelpers.WaitingForm.Visible
+                                                f.labelLocalData.Checked = True
                                                 For Each fault As String In faults
                                                     If fault <> "" Then Run(fault)
                                                     Run("INSERT INTO Entry (entry_document_id) SELECT document_id FROM Document")
@@ -283,6 +287,7 @@ Public Class ToolsTests
                                             End Sub)
         PanelClick(Function(n) n.FunctionText0705)
         Assert.Equal("Cash", kept)
+        Assert.False(waiting)
         Assert.Contains("Принадлежность в учетных периодахПроверка объекта учета и счета", results(0))
         Assert.Contains("Принадлежность в учетных периодах - ы в документе.Проверка", results(1))
         Assert.Contains("Ошибка последовательности документов", results(2))
